@@ -1,0 +1,54 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents FdMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents DopMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents DrivenPileItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents BoredPileItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents m_svai As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MksewjiMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MksewjiMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents JhbjhSeparator As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents DetailMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents TgrtSeparator As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents RfweMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents HkhjdMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents SkvvaaMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _erfeh_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _erfeh_2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _erfeh_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _erfeh_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents erfeh1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents shema As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _m_podbor1_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _m_podbor1_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _m_podbor1_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _m_podbor1_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _m_podbor1_5 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _m_podbor1_6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _m_podbor1_7 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _m_podbor1_8 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _m_podbor1_9 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _m_podbor1_10 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _m_podbor1_11 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _m_podbor1_12 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents m_podbor As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents GbfdsMenuItem0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents GbfdsMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents GbfdsMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents GbfdsSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents GbfdsMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents GbfdsMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents GbfdsSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents GbfdsMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents GbfdsMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents GbfdsSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents GbfdsMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents FgbrMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents SpSubMenuItem0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents SpSubMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents SpMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents KeyMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents StopCalculationItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+End Class
