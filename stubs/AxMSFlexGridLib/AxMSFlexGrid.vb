@@ -302,7 +302,7 @@ Namespace AxMSFlexGridLib
                 If parts(0).Length > 0 Then
                     Cols = heads.Length
                     If Rows < 1 Then Rows = 1
-                    Using g = CreateGraphics()
+                    Using bmp As New Bitmap(1, 1), g = Graphics.FromImage(bmp)
                         For i = 0 To heads.Length - 1
                             Dim h = heads(i)
                             aligns(i) = 9
