@@ -7,7 +7,7 @@ using System.Windows.Forms;
 using System.Runtime.InteropServices;
 using System.Security.Cryptography;
 
-namespace osr
+namespace OSr
 {
     internal partial class Form1 : System.Windows.Forms.Form
     {
@@ -260,10 +260,7 @@ namespace osr
                         withBlock.ms1.CellBackColor = Color.White;
                     if (j == 0)
                         withBlock.ms1.CellBackColor = ColorTranslator.FromOle(0xC0FFFF);
-                    // WM_SETTEXT is used here as the column index for s_qesw, placed between
-                    // columns 11 and 13. Changing that constant changes which column receives this
-                    // text.
-                    withBlock.ms1.Col = WM_SETTEXT;
+                    withBlock.ms1.Col = 12;
                     withBlock.ms1.Text = s_qesw[i];
                     if (j == 1)
                         withBlock.ms1.CellBackColor = Color.White;
