@@ -174,10 +174,10 @@ Partial Public Class NextSampleCommand
                             ' in the file make it throw.
                             dllForm1.dgv1.Item(3, col_mat).Style.BackColor = System.Drawing.Color.FromArgb(colr, colg, colb)
                             ' Every row's material combo is bound to the same list of document
-                            ' material names filled above.
-                            dllForm1.dgv1.Item(1, col_mat) = New DataGridViewComboBoxCell With {
-                            .DataSource = list
-                            }
+                            ' material names filled above. The cell of the combo column is given
+                            ' the list (Mono's grid inserts a cell set through Item instead of
+                            ' replacing it, which shifts the colour cell out of column 3).
+                            DirectCast(dllForm1.dgv1.Item(1, col_mat), DataGridViewComboBoxCell).DataSource = list
                             ' col_mat counts finished records. It must not exceed the row count
                             ' set from "$$kol1:" or the next Item access goes out of range.
                             col_mat += 1

@@ -162,7 +162,7 @@ ERR_:
 		' Only the clipboard read goes to ERR_. Errors after this line are not caught here.
 		On Error GoTo 0
 		
-		If VB.Left(v, 10) = "Zenmetro^001_" Then
+		If VB.Left(v, 13) = "Zenmetro^001_" Then
 			oo = MsgBox("Вставить таблицу из буфера обмена ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Вставка таблицы")
 			If oo = MsgBoxResult.No Then Exit Sub
 			b_contr_skvaj = True
@@ -171,8 +171,8 @@ ERR_:
 			Exit Sub
 		End If
 		
-		' The prefix is removed by length 10, and the rest is parsed one character at a time.
-		v = VB.Right(v, Len(v) - 10)
+		' The prefix is removed by its length, and the rest is parsed one character at a time.
+		v = VB.Right(v, Len(v) - 13)
 		
 		' Two rows leave the header and one empty data row to fill first.
 		text = "" : MainGrid.Rows = 2
@@ -239,7 +239,7 @@ ERR_:
 		On Error GoTo 0
 		
 		vrem = v
-		If VB.Left(v, 10) = "Zenmetro^002_" Or VB.Left(v, 10) = "Zenmetro^005_" Or VB.Left(v, 10) = "Zenmetro^006_" Or VB.Left(v, 10) = "Zenmetro^007_" Or VB.Left(v, 10) = "Zenmetro^012_" Or VB.Left(v, 10) = "Zenmetro^013_" Or VB.Left(v, 10) = "Zenmetro^014_" Or VB.Left(v, 10) = "Zenmetro^015_" Then
+		If VB.Left(v, 13) = "Zenmetro^002_" Or VB.Left(v, 13) = "Zenmetro^005_" Or VB.Left(v, 13) = "Zenmetro^006_" Or VB.Left(v, 13) = "Zenmetro^007_" Or VB.Left(v, 13) = "Zenmetro^012_" Or VB.Left(v, 13) = "Zenmetro^013_" Or VB.Left(v, 13) = "Zenmetro^014_" Or VB.Left(v, 13) = "Zenmetro^015_" Then
 			oo = MsgBox("Вставить таблицу из буфера обмена ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Вставка таблицы")
 			If oo = MsgBoxResult.No Then Exit Sub
 		Else
@@ -249,7 +249,7 @@ ERR_:
 		
 		b_contr_skvaj = True
 		
-		v = VB.Right(v, Len(v) - 10)
+		v = VB.Right(v, Len(v) - 13)
 		
 		text = "" : ExtendedGrid.Rows = 2
 		ExtendedGrid.Col = 0 : ExtendedGrid.Row = 1
@@ -263,7 +263,7 @@ Str5:
 		
 Str6: 
 		' In this layout a row has 14 fields (columns 0 to 13), and column 14 is cleared.
-		If VB.Left(vrem, 10) = "Zenmetro^002_" Then
+		If VB.Left(vrem, 13) = "Zenmetro^002_" Then
 			If ExtendedGrid.Col < 13 Then
 				ExtendedGrid.Text = text
 				
@@ -285,7 +285,7 @@ Str6:
 		End If
 		
 		' In this layout a row has 15 fields (columns 0 to 14), and column 15 is cleared.
-		If VB.Left(vrem, 10) = "Zenmetro^005_" Then
+		If VB.Left(vrem, 13) = "Zenmetro^005_" Then
 			If ExtendedGrid.Col < 13 Or ExtendedGrid.Col = 14 Then
 				ExtendedGrid.Text = text
 			Else
@@ -308,7 +308,7 @@ Str6:
 		' In these layouts column 14 is cleared and skipped, and the field after the colour goes
 		' to column 15. ii counts the extra fields of the 013 and 015 layouts, which go back into
 		' columns 23 and 24, and, for 015, into column 14.
-		If VB.Left(vrem, 10) = "Zenmetro^006_" Or VB.Left(vrem, 10) = "Zenmetro^013_" Or VB.Left(vrem, 10) = "Zenmetro^015_" Then
+		If VB.Left(vrem, 13) = "Zenmetro^006_" Or VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_" Then
 			
 			If ExtendedGrid.Col < 13 Then
 				ExtendedGrid.Text = text
@@ -375,7 +375,7 @@ Str6:
 				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
 			End If
 			
-			If ExtendedGrid.Col = 25 And VB.Left(vrem, 10) = "Zenmetro^006_" Then
+			If ExtendedGrid.Col = 25 And VB.Left(vrem, 13) = "Zenmetro^006_" Then
 				ExtendedGrid.Text = ""
 				ExtendedGrid.Col = 0
 				ExtendedGrid.Rows = ExtendedGrid.Rows + 1
@@ -383,28 +383,28 @@ Str6:
 				text = ""
 				GoTo Str5
 			End If
-			If ExtendedGrid.Col = 25 And (VB.Left(vrem, 10) = "Zenmetro^013_" Or VB.Left(vrem, 10) = "Zenmetro^015_") And ii = "0" Then
+			If ExtendedGrid.Col = 25 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "0" Then
 				ExtendedGrid.Text = ""
 				text = ""
 				ii = "1"
 				GoTo Str5
 			End If
-			If ExtendedGrid.Col = 25 And (VB.Left(vrem, 10) = "Zenmetro^013_" Or VB.Left(vrem, 10) = "Zenmetro^015_") And ii = "1" Then
+			If ExtendedGrid.Col = 25 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "1" Then
 				ExtendedGrid.Col = 23
 				ExtendedGrid.Text = text
 				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
 				ii = "2"
 				GoTo Str5
 			End If
-			If ExtendedGrid.Col = 24 And (VB.Left(vrem, 10) = "Zenmetro^013_" Or VB.Left(vrem, 10) = "Zenmetro^015_") And ii = "2" Then
+			If ExtendedGrid.Col = 24 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "2" Then
 				ExtendedGrid.Text = text
 				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
 				ii = "3"
 				GoTo Str5
 			End If
-			If ExtendedGrid.Col = 25 And (VB.Left(vrem, 10) = "Zenmetro^013_" Or VB.Left(vrem, 10) = "Zenmetro^015_") And ii = "3" Then
+			If ExtendedGrid.Col = 25 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "3" Then
 				ExtendedGrid.Text = text
-				If VB.Left(vrem, 10) = "Zenmetro^013_" Then
+				If VB.Left(vrem, 13) = "Zenmetro^013_" Then
 					ExtendedGrid.Col = 0
 					ExtendedGrid.Rows = ExtendedGrid.Rows + 1
 					ExtendedGrid.Row = ExtendedGrid.Row + 1
@@ -416,7 +416,7 @@ Str6:
 					GoTo Str5
 				End If
 			End If
-			If VB.Left(vrem, 10) = "Zenmetro^015_" And ii = "4" Then
+			If VB.Left(vrem, 13) = "Zenmetro^015_" And ii = "4" Then
 				ExtendedGrid.Col = 14 : ExtendedGrid.Text = text
 				ExtendedGrid.Col = 0
 				ExtendedGrid.Rows = ExtendedGrid.Rows + 1
@@ -429,7 +429,7 @@ Str6:
 		
 		
 		' In this layout a row has 21 fields (columns 0 to 20).
-		If VB.Left(vrem, 10) = "Zenmetro^007_" Then
+		If VB.Left(vrem, 13) = "Zenmetro^007_" Then
 			If ExtendedGrid.Col < 13 Or ExtendedGrid.Col > 13 Then
 				ExtendedGrid.Text = text
 			Else
@@ -449,7 +449,7 @@ Str6:
 		End If
 		
 		' In this layout a row has 24 fields (columns 0 to 23).
-		If VB.Left(vrem, 10) = "Zenmetro^012_" Then
+		If VB.Left(vrem, 13) = "Zenmetro^012_" Then
 			If ExtendedGrid.Col < 13 Or ExtendedGrid.Col > 13 Then
 				ExtendedGrid.Text = text
 			Else
@@ -470,7 +470,7 @@ Str6:
 		
 		' In this layout a row has 26 fields (columns 0 to 25), the same layout that Image4_Click
 		' writes.
-		If VB.Left(vrem, 10) = "Zenmetro^014_" Then
+		If VB.Left(vrem, 13) = "Zenmetro^014_" Then
 			If ExtendedGrid.Col <> 13 Then
 				ExtendedGrid.Text = text
 			Else

@@ -5,7 +5,6 @@ Partial Friend Class BoreholeForm
 	
 	Public WithEvents BoreholeGrid As AxMSFlexGridLib.AxMSFlexGrid
 	
-    Dim sipmort As String
 	
 	Private Sub Image5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Image5.Click
 		Dim k_col, Answer, i, j As Short
@@ -103,8 +102,8 @@ Partial Friend Class BoreholeForm
 		
 		be_skv = ""
 		vst = My.Computer.Clipboard.GetText
-		If Microsoft.VisualBasic.Left(vst, 20) = "Zenmetro^009_14_03_2026" Or Microsoft.VisualBasic.Left(vst, 20) = "Zenmetro^015_14_03_2026" Then 
-			If Microsoft.VisualBasic.Left(vst, 20) = "Zenmetro^015_14_03_2026" Then otms3 = True
+		If Microsoft.VisualBasic.Left(vst, 23) = "Zenmetro^009_14_03_2026" Or Microsoft.VisualBasic.Left(vst, 23) = "Zenmetro^015_14_03_2026" Then 
+			If Microsoft.VisualBasic.Left(vst, 23) = "Zenmetro^015_14_03_2026" Then otms3 = True
 			Answer = MsgBox("Вставить таблицу из буфера обмена ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Вставка таблицы")
 			If Answer = vbNo Then Exit Sub
 		Else 
@@ -112,7 +111,7 @@ Partial Friend Class BoreholeForm
 			Exit Sub
 		End If
 		
-		vst = Microsoft.VisualBasic.Right(vst, Len(vst) - 20)
+		vst = Microsoft.VisualBasic.Right(vst, Len(vst) - 23)
 		sra = Microsoft.VisualBasic.Left(vst, 4)
 		' The pasted row count must equal this grid's row count exactly, otherwise nothing is
 		' imported.
@@ -457,7 +456,7 @@ be_1:
         Dim Answer As Short
 
         vst = My.Computer.Clipboard.GetText
-        If Microsoft.VisualBasic.Left(vst, 10) = "Zenmetro^004_" Then
+        If Microsoft.VisualBasic.Left(vst, 13) = "Zenmetro^004_" Then
             Answer = MsgBox("Вставить таблицу из буфера обмена ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Вставка таблицы")
             If Answer = vbNo Then Exit Sub
         Else
@@ -465,7 +464,7 @@ be_1:
             Exit Sub
         End If
         b_contr_skvaj = True
-        vst = Microsoft.VisualBasic.Right(vst, Microsoft.VisualBasic.Len(vst) - 10)
+        vst = Microsoft.VisualBasic.Right(vst, Microsoft.VisualBasic.Len(vst) - 13)
 
         lo_skv = ""
         ' Clears the grid down to the header and one row before filling.

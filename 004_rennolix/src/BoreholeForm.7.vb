@@ -135,9 +135,9 @@ Partial Class BoreholeForm
                 BoreholeGrid.Col = 1
             End If
 
-            ' With no cap rows in Form1.MS1, nros is forced to 1 so the loop still runs once.
-            nros = Form1.MS1.Rows - 1
-            If Form1.MS1.Rows = 1 Or nros < 1 Then nros = 1
+            ' With no cap rows in Form1.PileGrid, nros is forced to 1 so the loop still runs once.
+            nros = Form1.PileGrid.Rows - 1
+            If Form1.PileGrid.Rows = 1 Or nros < 1 Then nros = 1
             For iros = 1 To nros
                 ' ipris has to be set before priss() is called.
                 ipris = iros
@@ -339,10 +339,10 @@ Partial Class BoreholeForm
 56571:
                 If MrzIndex = 1 Then
                     os.Check1.CheckState = 0 : os.Check2.CheckState = 0 : os.Check9.CheckState = 0
-                    Form1.Command45.Image = rqn._Image3_1.Image
-                    arm.Check1.CheckState = 0
-                    Form1.Command4.Image = rqn.Image2.Image
-                    rqn.Check9.CheckState = 0 : rqn.Check8.CheckState = 0
+                    Form1.Command45.Image = PileCapacityForm._Image3_1.Image
+                    MainForm.Check1.CheckState = 0
+                    Form1.Command4.Image = PileCapacityForm.Image2.Image
+                    PileCapacityForm.Check9.CheckState = 0 : PileCapacityForm.Check8.CheckState = 0
                 End If
 
                 ' Columns that do not apply to a type are emptied before any of the checks

@@ -95,8 +95,8 @@ Partial Friend Class BoreholeForm
 
         BoreholeGrid.Col = 0
 
-        i_max = Form1.MS1.Rows - 1
-        If Form1.MS1.Rows = 1 Or i_max < 1 Then i_max = 1
+        i_max = Form1.PileGrid.Rows - 1
+        If Form1.PileGrid.Rows = 1 Or i_max < 1 Then i_max = 1
         ' A borehole whose name appears in SkvNames cannot be deleted. i_max is kept at least 1,
         ' so the first entry is always checked.
         For i_del = 1 To i_max

@@ -301,7 +301,7 @@ Partial Friend Class BoreholeForm
 		_borderPen.Width = 2
 		_borderPen.Color = Color.Black
 
-		Graf.DrawRectangle(_borderPen, (k_reszr - k_sv) / 2, (k_ir - k_sl) / 2, k_sv, k_sl)
+		Graf.DrawRectangle(_borderPen, CSng((k_reszr - k_sv) / 2), CSng((k_ir - k_sl) / 2), k_sv, k_sl)
 
 		BoreholeGrid.Col = 0
 		Graf.DrawString("Скв. " & BoreholeGrid.Text, Shrift, System.Drawing.Brushes.Black, 10, k_ir - 20)
@@ -325,7 +325,7 @@ Partial Friend Class BoreholeForm
 		For l1 = 1 To LskvTable(BoreholeGrid.Row, 1)
 			y0 = y0 + LskvTable(BoreholeGrid.Row, l1 + 31)
 			If l1 = LskvTable(BoreholeGrid.Row, 1) Then y0 = y_c
-			Graf.DrawLine(_borderPen, (k_reszr - k_sv) / 2, (k_ir - k_sl) / 2 + y0 * hskv, (k_reszr - k_sv) / 2 + k_sv, (k_ir - k_sl) / 2 + y0 * hskv)
+			Graf.DrawLine(_borderPen, CSng((k_reszr - k_sv) / 2), CSng((k_ir - k_sl) / 2 + y0 * hskv), CSng((k_reszr - k_sv) / 2 + k_sv), CSng((k_ir - k_sl) / 2 + y0 * hskv))
 			ExtendedGrid.Col = 1
 			ExtendedGrid.Row = LskvTable(BoreholeGrid.Row, l1 + 1)
 			Graf.DrawString(" " & ExtendedGrid.Text, Shrift, Brushes.Black, (k_reszr - k_sv) / 2 + k_sv, (k_ir - k_sl) / 2 + y0 * hskv - 10)
@@ -345,7 +345,7 @@ Partial Friend Class BoreholeForm
 		' Levels are written at each layer top. Thickness/1000 turns mm into m. Example: 152.3
 		' minus a 2500 layer gives 149.8.
 		For l1 = 1 To LskvTable(BoreholeGrid.Row, 1)
-			Graf.DrawLine(_borderPen, 0, (k_ir - k_sl) / 2 + y0 * hskv, 10, (k_ir - k_sl) / 2 + y0 * hskv)
+			Graf.DrawLine(_borderPen, 0, CSng((k_ir - k_sl) / 2 + y0 * hskv), 10, CSng((k_ir - k_sl) / 2 + y0 * hskv))
 			If Option3.Checked Then
 				Graf.DrawString(Format(hwat, "0.0##"), Shrift, Brushes.Black, 23, (k_ir - k_sl) / 2 + y0 * hskv - 10)
 			End If
@@ -408,23 +408,23 @@ Partial Friend Class BoreholeForm
 				' Marks repeat every 300 thickness units, starting 25 below the layer top. Pattern
 				' 2 stops 250 short of the bottom, so a thin layer may get none.
 				For j = y1 + 25 To y0 - 15 Step 300
-					Graf.DrawRectangle(_borderPen, (k_reszr - k_sv) / 2 + k_sv / 6, CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 5, 5)
-					Graf.DrawRectangle(_borderPen, (k_reszr - k_sv) / 2 + k_sv / 2 - 2, CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 5)
-					Graf.DrawRectangle(_borderPen, (k_reszr - k_sv) / 2 + k_sv - k_sv / 6 - 5, CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 5, 5)
+					Graf.DrawRectangle(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv / 6), CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 5, 5)
+					Graf.DrawRectangle(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv / 2 - 2), CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 5)
+					Graf.DrawRectangle(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv - k_sv / 6 - 5), CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 5, 5)
 				Next j
 			End If
 			If i_nras = 2 Then
 				For j = y1 + 25 To y0 - 250 Step 300
-					Graf.DrawEllipse(_borderPen, (k_reszr - k_sv) / 2 + k_sv / 6, CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 4)
-					Graf.DrawEllipse(_borderPen, (k_reszr - k_sv) / 2 + k_sv / 2 - 2, CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 4)
-					Graf.DrawEllipse(_borderPen, (k_reszr - k_sv) / 2 + k_sv - k_sv / 6 - 5, CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 4)
+					Graf.DrawEllipse(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv / 6), CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 4)
+					Graf.DrawEllipse(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv / 2 - 2), CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 4)
+					Graf.DrawEllipse(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv - k_sv / 6 - 5), CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 4)
 				Next j
 			End If
 			If i_nras = 3 Or i_nras = 4 Then
 				For j = y1 + 5 To y0 - 5 Step 300
-					Graf.DrawEllipse(_borderPen, (k_reszr - k_sv) / 2 + k_sv / 6, CInt((k_ir - k_sl) / 2 + j * hskv) + 4, 2, 2)
-					Graf.DrawEllipse(_borderPen, (k_reszr - k_sv) / 2 + k_sv / 2 - 1, CInt((k_ir - k_sl) / 2 + j * hskv) + 4, 2, 2)
-					Graf.DrawEllipse(_borderPen, (k_reszr - k_sv) / 2 + k_sv - k_sv / 6 - 2, CInt((k_ir - k_sl) / 2 + j * hskv) + 4, 2, 2)
+					Graf.DrawEllipse(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv / 6), CInt((k_ir - k_sl) / 2 + j * hskv) + 4, 2, 2)
+					Graf.DrawEllipse(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv / 2 - 1), CInt((k_ir - k_sl) / 2 + j * hskv) + 4, 2, 2)
+					Graf.DrawEllipse(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv - k_sv / 6 - 2), CInt((k_ir - k_sl) / 2 + j * hskv) + 4, 2, 2)
 				Next j
 			End If
 			If i_nras = 5 Or i_nras = 10 Then
@@ -458,9 +458,9 @@ Partial Friend Class BoreholeForm
 			If i_nras = 9 Then
 				_borderPen.Color = Drawing.Color.Fuchsia
 				For j = y1 + 25 To y0 - 15 Step 300
-					Graf.DrawRectangle(_borderPen, (k_reszr - k_sv) / 2 + k_sv / 6, CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 5, 5)
-					Graf.DrawRectangle(_borderPen, (k_reszr - k_sv) / 2 + k_sv / 2 - 2, CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 5)
-					Graf.DrawRectangle(_borderPen, (k_reszr - k_sv) / 2 + k_sv - k_sv / 6 - 5, CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 5, 5)
+					Graf.DrawRectangle(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv / 6), CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 5, 5)
+					Graf.DrawRectangle(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv / 2 - 2), CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 4, 5)
+					Graf.DrawRectangle(_borderPen, CSng((k_reszr - k_sv) / 2 + k_sv - k_sv / 6 - 5), CInt((k_ir - k_sl) / 2 + j * hskv) + 2, 5, 5)
 				Next j
 				_borderPen.Color = Drawing.Color.Black
 			End If
@@ -501,7 +501,7 @@ Partial Friend Class BoreholeForm
 			_borderPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
 
 			If hwat >= 0 Then
-				Graf.DrawLine(_borderPen, 0, (k_ir - k_sl) / 2 + hwat * hskv, k_reszr, (k_ir - k_sl) / 2 + hwat * hskv)
+				Graf.DrawLine(_borderPen, 0, CSng((k_ir - k_sl) / 2 + hwat * hskv), k_reszr, CSng((k_ir - k_sl) / 2 + hwat * hskv))
 				If Option3.Checked Then
 					' BoreholeGrid.Col was set to 1 above, so top level minus depth/1000 gives
 					' back the level. Option5 shows it relative to Text1.
@@ -523,7 +523,7 @@ Partial Friend Class BoreholeForm
 				End If
 			End If
 
-			Graf.DrawLine(_borderPen, 0, (k_ir - k_sl) / 2 + hv_nitk * hskv, k_reszr, (k_ir - k_sl) / 2 + hv_nitk * hskv)
+			Graf.DrawLine(_borderPen, 0, CSng((k_ir - k_sl) / 2 + hv_nitk * hskv), k_reszr, CSng((k_ir - k_sl) / 2 + hv_nitk * hskv))
 			If Option3.Checked Then
 				Graf.DrawString("Низ сваи                 " & Format(Val(BoreholeGrid.Text) - hv_nitk / 1000, "0.0##"), Shrift, Brushes.Black, 10, CInt((k_ir - k_sl) / 2 + hv_nitk * hskv) - 10)
 			End If

@@ -21,7 +21,7 @@ Partial Friend Class Form1
     Public WithEvents Grid1 As AxMSFlexGridLib.AxMSFlexGrid
     Public WithEvents erfeh As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
 
-    Public Sub erfeh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub erfeh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles erfeh.Click
 
         Dim Index As Short = erfeh.GetIndex(eventSender)
 
@@ -69,13 +69,13 @@ Partial Friend Class Form1
                 Exit Sub
             End If
 
-            If rqn.Check9.CheckState = CheckState.Unchecked And Index = 4 Then
+            If PileCapacityForm.Check9.CheckState = CheckState.Unchecked And Index = 4 Then
                 If WrIndex = 12 Then WrIndex = 17
                 MsgBox("Не включен расчет несущей способности сваи по грунту при расчете свайного куста.", MsgBoxStyle.Exclamation, "Отчет")
                 Exit Sub
             End If
 
-            If Not rqn.argreg2.Checked And Index = 4 Then
+            If Not PileCapacityForm.argreg2.Checked And Index = 4 Then
                 MsgBox("Не включен учет отрицательной силы трения при планировке территории подсыпкой.", MsgBoxStyle.Exclamation, "Отчет")
                 Exit Sub
             End If
@@ -112,7 +112,7 @@ Partial Friend Class Form1
                 ' pick is stored in i_tutu and reused on later runs.
                 If i_tutu = -1 Or i_tutu = 0 Then
                     Me.Enabled = False
-                    vib_or.Show()
+                    PositionPickerForm.Show()
                     ' This loop only ends when vib_or sets this form's Enabled back to True.
                     ' vib_or must do that on every way it closes, or the menu handler never
                     ' returns.
@@ -150,7 +150,7 @@ Partial Friend Class Form1
             i_otch_os = 0
             If iothos = 1 Then Exit Sub
 
-            If vzv.Text10.Text = "<0" And Index = 3 Then
+            If SoilWeightForm.Text10.Text = "<0" And Index = 3 Then
                 If WrIndex = 12 Then WrIndex = 19
                 MsgBox("Дополнительное напряжение меньше нуля.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Отчет")
                 Exit Sub
@@ -175,7 +175,7 @@ Partial Friend Class Form1
             ' Any runtime error from here jumps to 5, which asks whether to start the settlement
             ' program. Yes resumes at 778.
             On Error GoTo 5
-            Dim q As String = vzv.Text10.Text
+            Dim q As String = SoilWeightForm.Text10.Text
             Dim retval As Short
             ' 183 is the Win32 "already exists" code. If the mutex already exists, another process
             ' holds that name and the code moves on to the readiness check at 60. Otherwise this
@@ -293,7 +293,7 @@ Partial Friend Class Form1
 9494:
             ' q was taken from vzv.Text10 before the mutex steps and is written back, so the box
             ' shows exactly what is exported.
-            vzv.Text10.Text = q
+            SoilWeightForm.Text10.Text = q
             On Error GoTo 99
             Dim pageHandle As Long
             Dim WindowClassName As String
@@ -425,9 +425,9 @@ Partial Friend Class Form1
         If i <= acad.Combo1(6).Items.Count - 1 Then acad.Combo1(6).SelectedIndex = i
     End Sub
 
-    Private Sub Form1_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Form1_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
         ProgressBar.Visible = False
-        If Me.Enabled = True And PileForm.Visible = True Then PileForm.Visible = False
+        If Me.Enabled = True And BoreholeForm.Visible = True Then BoreholeForm.Visible = False
         ' kaktiv makes the work below run only on the first activation.
         If kaktiv = 1 Then Exit Sub
 
@@ -494,18 +494,18 @@ Partial Friend Class Form1
         ' Each form is shown minimized, restored and closed so it is loaded ahead of first use.
         ' load_f stays True for this whole sequence.
         load_f = True
-        rqn.WindowState = System.Windows.Forms.FormWindowState.Minimized
-        rqn.Show()
-        rqn.WindowState = System.Windows.Forms.FormWindowState.Normal
-        rqn.Close()
+        PileCapacityForm.WindowState = System.Windows.Forms.FormWindowState.Minimized
+        PileCapacityForm.Show()
+        PileCapacityForm.WindowState = System.Windows.Forms.FormWindowState.Normal
+        PileCapacityForm.Close()
         Form44.WindowState = System.Windows.Forms.FormWindowState.Minimized
         Form44.Show()
         Form44.WindowState = System.Windows.Forms.FormWindowState.Normal
         Form44.Close()
-        arm.WindowState = System.Windows.Forms.FormWindowState.Minimized
-        arm.Show()
-        arm.WindowState = System.Windows.Forms.FormWindowState.Normal
-        arm.Close()
+        MainForm.WindowState = System.Windows.Forms.FormWindowState.Minimized
+        MainForm.Show()
+        MainForm.WindowState = System.Windows.Forms.FormWindowState.Normal
+        MainForm.Close()
         polez.WindowState = System.Windows.Forms.FormWindowState.Minimized
         polez.Show()
         polez.WindowState = System.Windows.Forms.FormWindowState.Normal
@@ -516,15 +516,18 @@ Partial Friend Class Form1
         Form1_.WindowState = System.Windows.Forms.FormWindowState.Normal
         Form1_.Close()
 
-        PileForm.WindowState = System.Windows.Forms.FormWindowState.Minimized
-        PileForm.Show()
-        PileForm.WindowState = System.Windows.Forms.FormWindowState.Normal
-        PileForm.Close()
+        BoreholeForm.WindowState = System.Windows.Forms.FormWindowState.Minimized
+        BoreholeForm.Show()
+        BoreholeForm.WindowState = System.Windows.Forms.FormWindowState.Normal
+        BoreholeForm.Close()
 
         load_f = False
         ' The preloaded forms took focus, so this form is activated and shown again.
         Activate()
         Show()
+        ' The start ends here: the licence agreement (Timer33) and the registration check (Timer15).
+        Timer33.Enabled = True
+        Timer15.Enabled = True
 
         SysText9 = SysText8
         Exit Sub

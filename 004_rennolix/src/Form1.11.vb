@@ -173,7 +173,7 @@ Partial Friend Class Form1
         ibaza2(164) = 460
         ibaza2(165) = 0
     End Sub
-    Private Sub Form1_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form1_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim Answer As Short
         Dim hWnd1 As Long
         Dim hWnd2 As Long
@@ -271,7 +271,7 @@ Partial Friend Class Form1
         Form44.Close()
         setka_.Close()
         kombi.Close()
-        PileForm.Close()
+        BoreholeForm.Close()
         os.Close()
         Form1_.Close()
         Form_gr.Close()
@@ -282,20 +282,20 @@ Partial Friend Class Form1
         sh_obj.Close()
         sh_os.Close()
         sh_skv.Close()
-        plan.Close()
-        vzv.Close()
-        rqn.Close()
-        arm.Close()
+        PlanForm.Close()
+        SoilWeightForm.Close()
+        PileCapacityForm.Close()
+        MainForm.Close()
         osad_vyravn.Close()
         kolpod.Close()
         acad.Close()
         fact_m.Close()
-        aut.Close()
+        MainForm2.Close()
         Form5.Close()
         jest.Close()
         word_form.Close()
         b_fom_close = False
-        LoadsForm.Close()
+        FoundationLoadForm.Close()
         ' Every Kill that fails, for example on a file that is absent or listed twice, resumes at
         ' the next line. Cleanup therefore always reaches the settings write.
         On Error GoTo ErrorHandler
@@ -416,25 +416,25 @@ ErrorHandler:
             Next l
         Next j
         For i = 1 To 8
-            aut.b(i).Checked = False
+            MainForm2.OptionMenuItems(i).Checked = False
         Next i
 
     End Sub
 
-    Private Sub Form1_ImeModeChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Form1_ImeModeChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.ImeModeChanged
 
     End Sub
 
 
-    Private Sub Form1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Form1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Leave
     End Sub
 
-    Private Sub Form1_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.LocationChanged
 
 
     End Sub
 
-    Private Sub Form1_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Form1_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
         Dim hor As String
         Dim ver As String
         If IsInitializing Then

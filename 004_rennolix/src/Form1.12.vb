@@ -65,7 +65,7 @@ Partial Friend Class Form1
 	''' Command6_Click runs with bpole and bpole1 True only for this call. Row and column are saved
 	''' first and put back afterwards because that call can move them.
 	''' </summary>
-	Private Sub Grid1_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Grid1_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Grid1.ClickEvent
         Dim sv8 As Short
 		If Grid1.Rows < 3 Then Exit Sub
         _selectedRow = Grid1.Row
@@ -77,7 +77,7 @@ Partial Friend Class Form1
         Grid1.Row = _selectedRow
         Grid1.Col = sv8
     End Sub
-	Private Sub Grid1_dblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Grid1_dblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Grid1.DblClick
         Dim mksva As String
 		Dim X As Short
         Dim nsva1 As Short
@@ -121,7 +121,7 @@ k2m18:
 		Grid1.Col = sv5
 		Call Grid1_ClickEvent(Grid1, New System.EventArgs())
     End Sub
-	Private Sub Grid1_MouseDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSFlexGridLib.DMSFlexGridEvents_MouseDownEvent)
+	Private Sub Grid1_MouseDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSFlexGridLib.DMSFlexGridEvents_MouseDownEvent) Handles Grid1.MouseDownEvent
 		Dim nfl1, nc2 As Short
 		Dim sv9 As Short
 		Dim X As Short
@@ -259,7 +259,7 @@ kaaa1:
 			Exit Sub
 		End If
 	End Sub
-	Private Sub Image2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub Image2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Image2.MouseMove
 		Dim Button As Short = eventArgs.Button \ &H100000
 		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)

@@ -31,7 +31,7 @@ Partial Friend Class Form1
 		
 	End Sub
 	
-	Private Sub Label30_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Label30_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label30.Click
 		
 		Dim ir As Short
 		Dim ir2 As Short
@@ -130,13 +130,13 @@ Partial Friend Class Form1
 		
 		If PileGrid.Rows <= 1 Then ij = MsgBox("Не заданы ростверки !", MsgBoxStyle.Exclamation, "Расчет значения Yч") : Exit Sub
 		
-		vzv.MS1.Visible = True
-		vzv.MS2.Visible = False
+		SoilWeightForm.FirstSoilGrid.Visible = True
+		SoilWeightForm.SecondSoilGrid.Visible = False
 		
-		vzv.MS1.FormatString = "№     |  Высота слоя h, м  | Удельный вес частиц грунта Ys,т/м3| Коэффициент пористости e | Значение YI', т/м3 | Грунтовые воды"
+		SoilWeightForm.FirstSoilGrid.FormatString = "№     |  Высота слоя h, м  | Удельный вес частиц грунта Ys,т/м3| Коэффициент пористости e | Значение YI', т/м3 | Грунтовые воды"
 		
-		vzv.Label1.Text = "  Заглубление ростверка :"
-		vzv.Frame2.Text = "Грунтовые слои от отметки ростверка до планировки"
+		SoilWeightForm.Label1.Text = "  Заглубление ростверка :"
+		SoilWeightForm.Frame2.Text = "Грунтовые слои от отметки ростверка до планировки"
 		
 		iconver = 1
 		conver()
@@ -156,46 +156,46 @@ Partial Friend Class Form1
 		ir1 = InStr(1, gt, ",", CompareMethod.Text)
 		If ir1 > 0 Then gt = Strings.Left(gt, ir1 - 1) & "." & Strings.Right(gt, Len(gt) - ir1)
 		
-		vzv.Label3.Text = gt & " м"
+		SoilWeightForm.Label3.Text = gt & " м"
 		
-		If PileForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then vzv.Label5.Text = "не представлены"
+		If BoreholeForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then SoilWeightForm.Label5.Text = "не представлены"
 		
-		gt1 = PileForm.Text9.Text
+		gt1 = BoreholeForm.Text9.Text
 		
 		' The sign of Text9 sets the wording: negative means below the base, zero means at the
 		' base, positive means above it.
-		If PileForm.Check4.CheckState = System.Windows.Forms.CheckState.Checked And Val(PileForm.Text9.Text) < 0 Then
+		If BoreholeForm.Check4.CheckState = System.Windows.Forms.CheckState.Checked And Val(BoreholeForm.Text9.Text) < 0 Then
 			
-			gt = Format(Val(PileForm.Text9.Text), "0.0##")
+			gt = Format(Val(BoreholeForm.Text9.Text), "0.0##")
 			ir1 = InStr(1, gt, ",", CompareMethod.Text)
 			If ir1 > 0 Then gt = Strings.Left(gt, ir1 - 1) & "." & Strings.Right(gt, Len(gt) - ir1)
 			
-			vzv.Label5.Text = gt & " м (ниже подошвы)"
+			SoilWeightForm.Label5.Text = gt & " м (ниже подошвы)"
 		End If
 		
-		If PileForm.Check4.CheckState = System.Windows.Forms.CheckState.Checked And Val(PileForm.Text9.Text) = 0 Then
+		If BoreholeForm.Check4.CheckState = System.Windows.Forms.CheckState.Checked And Val(BoreholeForm.Text9.Text) = 0 Then
 			
-			gt = Format(Val(PileForm.Text9.Text), "0.0##")
+			gt = Format(Val(BoreholeForm.Text9.Text), "0.0##")
 			ir1 = InStr(1, gt, ",", CompareMethod.Text)
 			If ir1 > 0 Then gt = Strings.Left(gt, ir1 - 1) & "." & Strings.Right(gt, Len(gt) - ir1)
 			
-			vzv.Label5.Text = gt & " м (на уровне подошвы)"
+			SoilWeightForm.Label5.Text = gt & " м (на уровне подошвы)"
 		End If
 		
-		If PileForm.Check4.CheckState = System.Windows.Forms.CheckState.Checked And Val(PileForm.Text9.Text) > 0 Then
+		If BoreholeForm.Check4.CheckState = System.Windows.Forms.CheckState.Checked And Val(BoreholeForm.Text9.Text) > 0 Then
 			
-			gt = Format(Val(PileForm.Text9.Text), "0.0##")
+			gt = Format(Val(BoreholeForm.Text9.Text), "0.0##")
 			ir1 = InStr(1, gt, ",", CompareMethod.Text)
 			If ir1 > 0 Then gt = Strings.Left(gt, ir1 - 1) & "." & Strings.Right(gt, Len(gt) - ir1)
 			
-			vzv.Label5.Text = gt & " м (выше подошвы)"
+			SoilWeightForm.Label5.Text = gt & " м (выше подошвы)"
 		End If
 		
-		vzv.Show()
+		SoilWeightForm.Show()
 		
 	End Sub
 	
-	Private Sub Label57_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Label57_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label57.Click
 		
 		Dim Index As Short = Label57.GetIndex(eventSender)
 		
@@ -293,8 +293,8 @@ Partial Friend Class Form1
 			ir = MsgBox("Не удалось подключить модуль расчета армирования!", MsgBoxStyle.Exclamation, "Загрузка модулей")
 			Command24.Enabled = False
 			Command26.Enabled = False
-			arm.Command26.Enabled = False
-			arm.Command3.Enabled = False
+			MainForm.Command26.Enabled = False
+			MainForm.Command3.Enabled = False
 		End If
 		
 343:    ' сообщение и включение
@@ -305,8 +305,8 @@ Partial Friend Class Form1
 		End If
 		Command26.Enabled = True
 		Command26.Visible = True
-		If Grid1.Visible = True Then arm.Command3.Enabled = True
-		arm.Command26.Enabled = True
+		If Grid1.Visible = True Then MainForm.Command3.Enabled = True
+		MainForm.Command26.Enabled = True
 		
 		Exit Sub
 		
@@ -325,8 +325,8 @@ Partial Friend Class Form1
 		_blState = 0
 		Command24.Enabled = False
 		Command26.Enabled = False
-		arm.Command3.Enabled = False
-		arm.Command26.Enabled = False
+		MainForm.Command3.Enabled = False
+		MainForm.Command26.Enabled = False
 		Resume Next
 	End Sub
 	
@@ -405,11 +405,11 @@ Partial Friend Class Form1
 		If Index >= 8 And Index <= 10 Then
 			
 			If Index = 10 Then
-				If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked Then
+				If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked Then
 					ir = MsgBox("Расчет стоимости доступен только при включенной настройке расчета несущей способности сваи при расчете свайного куста.", MsgBoxStyle.Exclamation, "Расчет стоимости")
 					Exit Sub
 				End If
-				If PileForm.Text2.Text = "0" Or PileForm.Text4.Text = "0" Then
+				If BoreholeForm.Text2.Text = "0" Or BoreholeForm.Text4.Text = "0" Then
 					ir = MsgBox("Неверные исходные данные по скважинам !", MsgBoxStyle.Exclamation, "Скважины")
 					Exit Sub
 				End If
@@ -482,7 +482,7 @@ Partial Friend Class Form1
 		
 	End Sub
 	
-	Private Sub MS1_ClickEvent(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub MS1_ClickEvent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PileGrid.ClickEvent
 		' The flag is true only while the recalculation runs, so the called handler can tell it
 		' came from a grid click.
 		b_ms1_click = True
@@ -494,7 +494,7 @@ Partial Friend Class Form1
 		b_ms1_click = False
 	End Sub
 	
-	Private Sub MS1_dblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub MS1_dblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PileGrid.DblClick
 		Check1.Checked = False
 		Command31_Click(Command31, New System.EventArgs())
 	End Sub

@@ -8,7 +8,7 @@ Partial Friend Class Form1
     ''' option flags, soil and pull-out tables and results into this form and the rqn, arm, kombi,
     ''' os and kolpod forms.
     ''' </summary>
-    Private Sub MS1_RowColChange(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub MS1_RowColChange(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PileGrid.RowColChange
         ' A value of 1 means the handler is already moving rows itself. A grid with only its
         ' header row has no support to load.
         If Ms1ChangeIndex = 1 Or PileGrid.Rows = 1 Then Exit Sub
@@ -238,116 +238,116 @@ Partial Friend Class Form1
         Combo11.SelectedIndex = Val(sros(ns, 91))
 
         If sros(ns, 92) = "1" Then kombi.Check2.CheckState = 1 Else kombi.Check2.CheckState = 0 'наличие подошвы
-        rqn.Option1(2).Checked = True 'плитный вариант
+        PileCapacityForm.Option1(2).Checked = True 'плитный вариант
         ' Column 93 is a string of one-character flags read by 1-based position; position 1 is not
         ' read here. Mid past the end returns "", which fails every = "0" test, so missing flags
         ' take the Else branch (checked or enabled). Val("") is 0, so option arrays fall back to
         ' index 0.
-        rqn.Option8(Val(Mid(sros(ns, 93), 2, 1))).Checked = True
+        PileCapacityForm.Option8(Val(Mid(sros(ns, 93), 2, 1))).Checked = True
 
-        rqn.Option7(Val(Mid(sros(ns, 93), 3, 1))).Checked = True
+        PileCapacityForm.Option7(Val(Mid(sros(ns, 93), 3, 1))).Checked = True
 
-        If Mid(sros(ns, 93), 4, 1) = "0" Then rqn.Check1.CheckState = 0 Else rqn.Check1.CheckState = 1
-        If Mid(sros(ns, 93), 5, 1) = "0" Then rqn.Check4.CheckState = 0 Else rqn.Check4.CheckState = 1
-        If Mid(sros(ns, 93), 6, 1) = "0" Then rqn.Check3.CheckState = 0 Else rqn.Check3.CheckState = 1
-        rqn.Option6(Val(Mid(sros(ns, 93), 7, 1))).Checked = True
+        If Mid(sros(ns, 93), 4, 1) = "0" Then PileCapacityForm.Check1.CheckState = 0 Else PileCapacityForm.Check1.CheckState = 1
+        If Mid(sros(ns, 93), 5, 1) = "0" Then PileCapacityForm.Check4.CheckState = 0 Else PileCapacityForm.Check4.CheckState = 1
+        If Mid(sros(ns, 93), 6, 1) = "0" Then PileCapacityForm.Check3.CheckState = 0 Else PileCapacityForm.Check3.CheckState = 1
+        PileCapacityForm.Option6(Val(Mid(sros(ns, 93), 7, 1))).Checked = True
 
-        If Mid(sros(ns, 93), 8, 1) = "0" Then rqn.Frame22.Enabled = False Else rqn.Frame22.Enabled = True
+        If Mid(sros(ns, 93), 8, 1) = "0" Then PileCapacityForm.Frame22.Enabled = False Else PileCapacityForm.Frame22.Enabled = True
 
 
         If Mid(sros(ns, 93), 9, 1) = "0" Then
 
-            rqn.Combo2.Visible = False
+            PileCapacityForm.Combo2.Visible = False
 
         Else
 
-            rqn.Combo2.Visible = True
+            PileCapacityForm.Combo2.Visible = True
 
         End If
 
         If Mid(sros(ns, 93), 10, 1) = "0" Then
 
-            rqn.Combo3.Visible = False
+            PileCapacityForm.Combo3.Visible = False
 
         Else
 
-            rqn.Combo3.Visible = True
+            PileCapacityForm.Combo3.Visible = True
 
         End If
 
         If Mid(sros(ns, 93), 11, 1) = "0" Then
 
-            rqn.Label25.Visible = False
+            PileCapacityForm.Label25.Visible = False
 
         Else
 
-            rqn.Label25.Visible = True
+            PileCapacityForm.Label25.Visible = True
 
         End If
 
         If Mid(sros(ns, 93), 12, 1) = "0" Then
 
-            rqn.Label26.Visible = False
+            PileCapacityForm.Label26.Visible = False
 
         Else
 
-            rqn.Label26.Visible = True
+            PileCapacityForm.Label26.Visible = True
 
         End If
 
         ''''''''подсветка сваи бетон
-        If Mid(sros(ns, 93), 13, 1) = "0" Then rqn.Check5.CheckState = 0 Else rqn.Check5.CheckState = 1
+        If Mid(sros(ns, 93), 13, 1) = "0" Then PileCapacityForm.Check5.CheckState = 0 Else PileCapacityForm.Check5.CheckState = 1
         ''''''подсветка свая арм
-        If Mid(sros(ns, 93), 14, 1) = "0" Then rqn.Check8.CheckState = 0 Else rqn.Check8.CheckState = 1
+        If Mid(sros(ns, 93), 14, 1) = "0" Then PileCapacityForm.Check8.CheckState = 0 Else PileCapacityForm.Check8.CheckState = 1
         ''''' сетка выделил значок
-        If Mid(sros(ns, 93), 15, 1) = "0" Then rqn.Check9.CheckState = 0 Else rqn.Check9.CheckState = 1
-        If rqn.Check9.CheckState = 1 Then Command4.Image = rqn.Image1.Image Else Command4.Image = rqn.Image2.Image
-        If Mid(sros(ns, 93), 16, 1) = "0" Then rqn.Check6.CheckState = 0 Else rqn.Check6.CheckState = 1
-        If Mid(sros(ns, 93), 17, 1) = "0" Then rqn.Check7.CheckState = 0 Else rqn.Check7.CheckState = 1 ' плита
-        If Mid(sros(ns, 93), 18, 1) = "0" Then rqn.Check10.CheckState = 0 Else rqn.Check10.CheckState = 1 ' плита
+        If Mid(sros(ns, 93), 15, 1) = "0" Then PileCapacityForm.Check9.CheckState = 0 Else PileCapacityForm.Check9.CheckState = 1
+        If PileCapacityForm.Check9.CheckState = 1 Then Command4.Image = PileCapacityForm.Image1.Image Else Command4.Image = PileCapacityForm.Image2.Image
+        If Mid(sros(ns, 93), 16, 1) = "0" Then PileCapacityForm.Check6.CheckState = 0 Else PileCapacityForm.Check6.CheckState = 1
+        If Mid(sros(ns, 93), 17, 1) = "0" Then PileCapacityForm.Check7.CheckState = 0 Else PileCapacityForm.Check7.CheckState = 1 ' плита
+        If Mid(sros(ns, 93), 18, 1) = "0" Then PileCapacityForm.Check10.CheckState = 0 Else PileCapacityForm.Check10.CheckState = 1 ' плита
 
-        If Mid(sros(ns, 93), 19, 1) = "0" Then rqn.Check13.CheckState = 0 Else rqn.Check13.CheckState = 1 'душа
+        If Mid(sros(ns, 93), 19, 1) = "0" Then PileCapacityForm.Check13.CheckState = 0 Else PileCapacityForm.Check13.CheckState = 1 'душа
         If Mid(sros(ns, 93), 20, 1) = "0" Then kombi.Check2.CheckState = 0 Else kombi.Check2.CheckState = 1 ' плиты подошвы
         If Mid(sros(ns, 93), 21, 1) = "0" Then rfefwe.Checked = False Else rfefwe.Checked = True ' подсветка подошвы
-        If Mid(sros(ns, 93), 22, 1) = "0" Then arm.Option1.Checked = False Else arm.Option1.Checked = True ' подсыпка свая
-        If Mid(sros(ns, 93), 23, 1) = "0" Then arm.Option2.Checked = False Else arm.Option2.Checked = True ' плита
-        If Mid(sros(ns, 93), 24, 1) = "0" Then arm.Check1.CheckState = 0 Else arm.Check1.CheckState = 1 'пучение
-        If Mid(sros(ns, 93), 25, 1) = "0" Then arm.Check3.CheckState = 0 Else arm.Check3.CheckState = 1 'пазуха сверху
-        If Mid(sros(ns, 93), 26, 1) = "0" Then arm.Check4.CheckState = 0 Else arm.Check4.CheckState = 1 'пазуха сбоку 
-        If Mid(sros(ns, 93), 27, 1) = "0" Then arm.rfwe.Checked = False Else arm.rfwe.Checked = True ' плита
+        If Mid(sros(ns, 93), 22, 1) = "0" Then MainForm.Option1.Checked = False Else MainForm.Option1.Checked = True ' подсыпка свая
+        If Mid(sros(ns, 93), 23, 1) = "0" Then MainForm.Option2.Checked = False Else MainForm.Option2.Checked = True ' плита
+        If Mid(sros(ns, 93), 24, 1) = "0" Then MainForm.Check1.CheckState = 0 Else MainForm.Check1.CheckState = 1 'пучение
+        If Mid(sros(ns, 93), 25, 1) = "0" Then MainForm.Check3.CheckState = 0 Else MainForm.Check3.CheckState = 1 'пазуха сверху
+        If Mid(sros(ns, 93), 26, 1) = "0" Then MainForm.Check4.CheckState = 0 Else MainForm.Check4.CheckState = 1 'пазуха сбоку 
+        If Mid(sros(ns, 93), 27, 1) = "0" Then MainForm.rfwe.Checked = False Else MainForm.rfwe.Checked = True ' плита
 
         If Mid(sros(ns, 93), 29, 1) = "0" Then polez.Check7.CheckState = 0 Else polez.Check7.CheckState = 1 ' плита
         ' Strings of 29 characters or fewer stop here, and the controls for later positions keep
         ' their previous values. Position 28 is not read.
         If Len(sros(ns, 93)) <= 29 Then GoTo met
-        If Mid(sros(ns, 93), 30, 1) = "0" Then rqn.lider.Text = "Лидерные скважины (нет)" Else rqn.lider.Text = "Лидерные скважины (есть)"
-        If Mid(sros(ns, 93), 30, 1) = "0" Then rqn.ldr1.Checked = False Else rqn.ldr1.Checked = True ' лидерные скважины 
-        If Mid(sros(ns, 93), 31, 1) = "0" Then rqn.ldr2.Checked = False Else rqn.ldr2.Checked = True ' лидерные скважины 
-        If Mid(sros(ns, 93), 32, 1) = "0" Then rqn.ldr3.Checked = False Else rqn.ldr3.Checked = True ' лидерные скважины 
+        If Mid(sros(ns, 93), 30, 1) = "0" Then PileCapacityForm.lider.Text = "Лидерные скважины (нет)" Else PileCapacityForm.lider.Text = "Лидерные скважины (есть)"
+        If Mid(sros(ns, 93), 30, 1) = "0" Then PileCapacityForm.MenuItem10.Checked = False Else PileCapacityForm.MenuItem10.Checked = True ' лидерные скважины 
+        If Mid(sros(ns, 93), 31, 1) = "0" Then PileCapacityForm.MenuItem11.Checked = False Else PileCapacityForm.MenuItem11.Checked = True ' лидерные скважины 
+        If Mid(sros(ns, 93), 32, 1) = "0" Then PileCapacityForm.MenuItem12.Checked = False Else PileCapacityForm.MenuItem12.Checked = True ' лидерные скважины 
         If Len(sros(ns, 93)) <= 32 Then GoTo met
-        If Mid(sros(ns, 93), 33, 1) = "0" Then rqn.argreg.Checked = False Else rqn.argreg.Checked = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 34, 1) = "0" Then rqn.rgeg54.Checked = False Else rqn.rgeg54.Checked = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 35, 1) = "0" Then rqn.erffef.Checked = False Else rqn.erffef.Checked = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 36, 1) = "0" Then rqn.ererea.Checked = False Else rqn.ererea.Checked = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 37, 1) = "0" Then rqn.ldr2.Enabled = False Else rqn.ldr2.Enabled = True ' лидерные скважины 
-        If Mid(sros(ns, 93), 38, 1) = "0" Then rqn.ldr3.Enabled = False Else rqn.ldr3.Enabled = True ' лидерные скважины 
-        If Mid(sros(ns, 93), 39, 1) = "0" Then rqn.ldr4.Enabled = False Else rqn.ldr4.Enabled = True ' лидерные скважины 
-        If Mid(sros(ns, 93), 40, 1) = "0" Then rqn.ergewgw.Enabled = False Else rqn.ergewgw.Enabled = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 41, 1) = "0" Then rqn.erffef.Enabled = False Else rqn.erffef.Enabled = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 42, 1) = "0" Then rqn.ererea.Enabled = False Else rqn.ererea.Enabled = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 43, 1) = "0" Then rqn.ererea1.Enabled = False Else rqn.ererea1.Enabled = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 44, 1) = "0" Then rqn.argreg1.Checked = False Else rqn.argreg1.Checked = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 33, 1) = "0" Then PileCapacityForm.argreg.Checked = False Else PileCapacityForm.argreg.Checked = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 34, 1) = "0" Then PileCapacityForm.rgeg54.Checked = False Else PileCapacityForm.rgeg54.Checked = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 35, 1) = "0" Then PileCapacityForm.erffef.Checked = False Else PileCapacityForm.erffef.Checked = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 36, 1) = "0" Then PileCapacityForm.ererea.Checked = False Else PileCapacityForm.ererea.Checked = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 37, 1) = "0" Then PileCapacityForm.MenuItem11.Enabled = False Else PileCapacityForm.MenuItem11.Enabled = True ' лидерные скважины 
+        If Mid(sros(ns, 93), 38, 1) = "0" Then PileCapacityForm.MenuItem12.Enabled = False Else PileCapacityForm.MenuItem12.Enabled = True ' лидерные скважины 
+        If Mid(sros(ns, 93), 39, 1) = "0" Then PileCapacityForm.MenuItem13.Enabled = False Else PileCapacityForm.MenuItem13.Enabled = True ' лидерные скважины 
+        If Mid(sros(ns, 93), 40, 1) = "0" Then PileCapacityForm.MenuItem22.Enabled = False Else PileCapacityForm.MenuItem22.Enabled = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 41, 1) = "0" Then PileCapacityForm.erffef.Enabled = False Else PileCapacityForm.erffef.Enabled = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 42, 1) = "0" Then PileCapacityForm.ererea.Enabled = False Else PileCapacityForm.ererea.Enabled = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 43, 1) = "0" Then PileCapacityForm.ererea1.Enabled = False Else PileCapacityForm.ererea1.Enabled = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 44, 1) = "0" Then PileCapacityForm.argreg1.Checked = False Else PileCapacityForm.argreg1.Checked = True 'подсветка схемы армирования ростверка-плиты
         ' Position 44 has three states: "0" checks neither box, "1" checks argreg1 only, and "2"
         ' checks argreg2 only. This line undoes the argreg1 check set just above for "2".
-        If Mid(sros(ns, 93), 44, 1) = "2" Then rqn.argreg1.Checked = False
-        If Mid(sros(ns, 93), 44, 1) = "2" Then rqn.argreg2.Checked = True Else rqn.argreg2.Checked = False
-        If Mid(sros(ns, 93), 45, 1) = "0" Then rqn.ererea2.Enabled = False Else rqn.ererea2.Enabled = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 46, 1) = "0" Then rqn.ererea2.Checked = False Else rqn.ererea2.Checked = True 'подсветка схемы армирования ростверка-плиты
-        If Mid(sros(ns, 93), 47, 1) = "0" Then rqn.m_tolsh_podsip.Enabled = False Else rqn.m_tolsh_podsip.Enabled = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 44, 1) = "2" Then PileCapacityForm.argreg1.Checked = False
+        If Mid(sros(ns, 93), 44, 1) = "2" Then PileCapacityForm.argreg2.Checked = True Else PileCapacityForm.argreg2.Checked = False
+        If Mid(sros(ns, 93), 45, 1) = "0" Then PileCapacityForm.ererea2.Enabled = False Else PileCapacityForm.ererea2.Enabled = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 46, 1) = "0" Then PileCapacityForm.ererea2.Checked = False Else PileCapacityForm.ererea2.Checked = True 'подсветка схемы армирования ростверка-плиты
+        If Mid(sros(ns, 93), 47, 1) = "0" Then PileCapacityForm.m_tolsh_podsip.Enabled = False Else PileCapacityForm.m_tolsh_podsip.Enabled = True 'подсветка схемы армирования ростверка-плиты
 
-        If Mid(sros(ns, 93), 48, 1) = "0" Then arm.Check5.CheckState = 0 Else arm.Check5.CheckState = 1 'ростверк-плита
+        If Mid(sros(ns, 93), 48, 1) = "0" Then MainForm.Check5.CheckState = 0 Else MainForm.Check5.CheckState = 1 'ростверк-плита
 
-        If Mid(sros(ns, 93), 49, 1) = "0" Then rqn.Option11(1).Checked = True Else rqn.Option11(0).Checked = True
+        If Mid(sros(ns, 93), 49, 1) = "0" Then PileCapacityForm.Option11(1).Checked = True Else PileCapacityForm.Option11(0).Checked = True
         ' Other values leave the button text unchanged.
         If Mid(sros(ns, 93), 50, 1) = "0" Then Me.Command30(1).Text = "1"
         If Mid(sros(ns, 93), 50, 1) = "1" Then Me.Command30(1).Text = "2X"
@@ -405,26 +405,26 @@ Partial Friend Class Form1
             If Val(Mid(sros(ns, 93), 75, 1)) = 1 Then kombi.RadioButton2.Checked = True Else kombi.RadioButton2.Checked = False
 
             ' Default used when position 76 is missing or outside 1-5.
-            arm.RadioButton2.Checked = True
-            If Val(Mid(sros(ns, 93), 76, 1)) = 1 Then arm.RadioButton1.Checked = True
-            If Val(Mid(sros(ns, 93), 76, 1)) = 2 Then arm.RadioButton2.Checked = True
-            If Val(Mid(sros(ns, 93), 76, 1)) = 3 Then arm.RadioButton3.Checked = True
-            If Val(Mid(sros(ns, 93), 76, 1)) = 4 Then arm.RadioButton4.Checked = True
-            If Val(Mid(sros(ns, 93), 76, 1)) = 5 Then arm.RadioButton5.Checked = True
+            MainForm.RadioButton2.Checked = True
+            If Val(Mid(sros(ns, 93), 76, 1)) = 1 Then MainForm.RadioButton1.Checked = True
+            If Val(Mid(sros(ns, 93), 76, 1)) = 2 Then MainForm.RadioButton2.Checked = True
+            If Val(Mid(sros(ns, 93), 76, 1)) = 3 Then MainForm.RadioButton3.Checked = True
+            If Val(Mid(sros(ns, 93), 76, 1)) = 4 Then MainForm.RadioButton4.Checked = True
+            If Val(Mid(sros(ns, 93), 76, 1)) = 5 Then MainForm.RadioButton5.Checked = True
 
             ' Cleared only when position 77 exists and Val gives 0, which includes any non-digit.
-            arm.CheckBox1.Checked = True
-            If Val(Mid(sros(ns, 93), 77, 1)) = 0 And Len(Mid(sros(ns, 93), 77, 1)) >= 1 Then arm.CheckBox1.Checked = False
+            MainForm.CheckBox1.Checked = True
+            If Val(Mid(sros(ns, 93), 77, 1)) = 0 And Len(Mid(sros(ns, 93), 77, 1)) >= 1 Then MainForm.CheckBox1.Checked = False
 
             If Val(Mid(sros(ns, 93), 78, 1)) = 1 Then WellCrushMenu.Checked = True Else WellCrushMenu.Checked = False
-            If Val(Mid(sros(ns, 93), 79, 1)) = 1 Then rqn.CheckBox1.Checked = True Else rqn.CheckBox1.Checked = False
+            If Val(Mid(sros(ns, 93), 79, 1)) = 1 Then PileCapacityForm.CheckBox1.Checked = True Else PileCapacityForm.CheckBox1.Checked = False
 
         End If
 
 ' Both the early exits and the full parse land here, so the icons always follow the current
 ' checkbox state.
 met:
-        If arm.Check1.CheckState = 1 Then Command45.Image = rqn._Image3_0.Image Else Command45.Image = rqn._Image3_1.Image
+        If MainForm.Check1.CheckState = 1 Then Command45.Image = PileCapacityForm._Image3_0.Image Else Command45.Image = PileCapacityForm._Image3_1.Image
         If Form44.Check9.CheckState = 1 Then Command49.Image = Form44.Image1.Image Else Command49.Image = Form44.Image2.Image
 
         ''''''' номера свай в скважинах
@@ -433,54 +433,54 @@ met:
         ' "12/3" splits into "12" and "3". Without a slash, the whole text goes to Text2(2) and
         ' TextBox1 gets "0".
         If m < 1 Then
-            rqn.Text2(2).Text = sros(ns, 94)
-            rqn.TextBox1.Text = "0"
+            PileCapacityForm.Text2(2).Text = sros(ns, 94)
+            PileCapacityForm.TextBox1.Text = "0"
         Else
-            rqn.Text2(2).Text = Strings.Left(sros(ns, 94), m - 1)
-            rqn.TextBox1.Text = Strings.Right(sros(ns, 94), Len(sros(ns, 94)) - m)
+            PileCapacityForm.Text2(2).Text = Strings.Left(sros(ns, 94), m - 1)
+            PileCapacityForm.TextBox1.Text = Strings.Right(sros(ns, 94), Len(sros(ns, 94)) - m)
         End If
         '''''''' номера свай в скважинах
         '''''''трутрубки по колонкам
-        rqn.Text2(4).Text = sros(ns, 95)
-        rqn.Text2(5).Text = sros(ns, 96)
-        rqn.Text2(15).Text = sros(ns, 97)
-        rqn.Text2(14).Text = sros(ns, 98)
-        rqn.Text2(12).Text = sros(ns, 99)
-        rqn.Text2(13).Text = sros(ns, 100)
-        rqn.Text2(8).Text = sros(ns, 101)
-        rqn.Text2(9).Text = sros(ns, 102)
-        rqn.Text2(11).Text = sros(ns, 103)
-        rqn.Text2(35).Text = sros(ns, 104)
-        rqn.Text2(16).Text = sros(ns, 105)
-        rqn.Text2(17).Text = sros(ns, 106)
+        PileCapacityForm.Text2(4).Text = sros(ns, 95)
+        PileCapacityForm.Text2(5).Text = sros(ns, 96)
+        PileCapacityForm.Text2(15).Text = sros(ns, 97)
+        PileCapacityForm.Text2(14).Text = sros(ns, 98)
+        PileCapacityForm.Text2(12).Text = sros(ns, 99)
+        PileCapacityForm.Text2(13).Text = sros(ns, 100)
+        PileCapacityForm.Text2(8).Text = sros(ns, 101)
+        PileCapacityForm.Text2(9).Text = sros(ns, 102)
+        PileCapacityForm.Text2(11).Text = sros(ns, 103)
+        PileCapacityForm.Text2(35).Text = sros(ns, 104)
+        PileCapacityForm.Text2(16).Text = sros(ns, 105)
+        PileCapacityForm.Text2(17).Text = sros(ns, 106)
         ' The default is written back into sros, not only shown.
         If sros(ns, 107) = "" Then sros(ns, 107) = "2.5 (т/м3) - Объемный вес ж/б сваи"
         LayerMenuArray(1).Text = sros(ns, 107)
-        arm.Combo2.Text = sros(ns, 108) ' арматпакеты количество
-        arm.Combo2.Text = sros(ns, 109) ' арматпакеты количество
-        arm.Combo2.Text = sros(ns, 110) ' арматпакеты количество
-        arm.Text1(20).Text = sros(ns, 111) '   длина рабочей арматуры в квадрате
-        arm.Text1(1).Text = sros(ns, 112) '   от края до первого стержня
-        arm.Text1(4).Text = sros(ns, 113) '   от края до первого стержня
+        MainForm.Combo2.Text = sros(ns, 108) ' арматпакеты количество
+        MainForm.Combo2.Text = sros(ns, 109) ' арматпакеты количество
+        MainForm.Combo2.Text = sros(ns, 110) ' арматпакеты количество
+        MainForm.Text1(20).Text = sros(ns, 111) '   длина рабочей арматуры в квадрате
+        MainForm.Text1(1).Text = sros(ns, 112) '   от края до первого стержня
+        MainForm.Text1(4).Text = sros(ns, 113) '   от края до первого стержня
         ' Packed as characters 1-2, 3-4 and 5-7; "0103005" gives indices 1, 3 and 5.
-        arm.Combo8.SelectedIndex = Val(Mid(sros(ns, 114), 1, 2)) ' номер свай
-        arm.Combo4.SelectedIndex = Val(Mid(sros(ns, 114), 3, 2))  ' номер скважины
-        arm.Combo3.SelectedIndex = Val(Mid(sros(ns, 114), 5, 3))  ' номер скважины
-        arm.Text1(0).Text = sros(ns, 115) ' шаг 8
-        arm.Text1(3).Text = sros(ns, 116) ' вылет 
+        MainForm.Combo8.SelectedIndex = Val(Mid(sros(ns, 114), 1, 2)) ' номер свай
+        MainForm.Combo4.SelectedIndex = Val(Mid(sros(ns, 114), 3, 2))  ' номер скважины
+        MainForm.Combo3.SelectedIndex = Val(Mid(sros(ns, 114), 5, 3))  ' номер скважины
+        MainForm.Text1(0).Text = sros(ns, 115) ' шаг 8
+        MainForm.Text1(3).Text = sros(ns, 116) ' вылет 
 
-        rqn.kolsvvkuste.Text = sros(ns, 119) ' количество свай в кусте
-        rqn.ldr4.Text = sros(ns, 120) 'название
-        rqn.ergewgw.Text = sros(ns, 121) 'название
+        PileCapacityForm.PileCountItem.Text = sros(ns, 119) ' количество свай в кусте
+        PileCapacityForm.MenuItem13.Text = sros(ns, 120) 'название
+        PileCapacityForm.MenuItem22.Text = sros(ns, 121) 'название
         kombi.Text2.Text = sros(ns, 122) 'название
-        rqn.ererea1.Text = sros(ns, 123) 'название
-        rqn.m_tolsh_podsip.Text = sros(ns, 124) 'название
+        PileCapacityForm.ererea1.Text = sros(ns, 123) 'название
+        PileCapacityForm.m_tolsh_podsip.Text = sros(ns, 124) 'название
         os.Text3.Text = sros(ns, 125) 'название
         os.Text4.Text = sros(ns, 126) 'название
         kolpod.Text1.Text = sros(ns, 127) 'номер колодца на игл
         kolpod.Text2.Text = sros(ns, 128) 'номер колодца на игл
 
-        arm.Text2(0).Text = sros(ns, 129) 'номер колодца на игл
+        MainForm.Text2(0).Text = sros(ns, 129) 'номер колодца на игл
         '' расстояние от оси опоры до сваепорфиля
         os.Text6(9).Text = sros(ns, 130)
         os.Text6(8).Text = sros(ns, 131)
@@ -536,7 +536,7 @@ met:
         os.TextBox7.Text = sros(ns, 149)
         If sros(ns, 150) = "1" Then os.CheckBox110.Checked = True Else os.CheckBox110.Checked = False
         os.TextBox8.Text = sros(ns, 151)
-        rqn.m_minrast.Text = sros(ns, 153)
+        PileCapacityForm.m_minrast.Text = sros(ns, 153)
         kombi.TextBox1.Text = sros(ns, 154)
 
         ''' номер гигриго слоя

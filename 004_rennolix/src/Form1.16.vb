@@ -11,7 +11,7 @@ Partial Friend Class Form1
     ''' non-sortable column to koef_table for each check. Mode 2 copies each shown text and its
     ''' colour into row zi - 1 of koef_table.dgv1.
     ''' </summary>
-    Private Sub P2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles P2.Click
+    Private Sub P2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PlotBox.Click
         Dim a, an, sna, elemName As String
         Dim i As Short
 
@@ -45,13 +45,13 @@ Partial Friend Class Form1
         End If
 
         ispyitan()
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             ' Col 0 holds the check title, Col 1 the value text and Col 2 the colour band. Rows
             ' alternate between a grey and a white base colour.
             .Col = 0
             .Row = 1 : .Text = "Местная прочность " & elemName & " (С)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k2", "C")
                 koef_table.dgv1.Columns("k2").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -79,15 +79,15 @@ Partial Friend Class Form1
             ' Summary column indexes must follow the order in which i_kf = 1 adds the columns.
             ' Moving or inserting a block here without changing both sides shifts every later
             ' check into the wrong column.
-            If i_kf = 2 Then koef_table.dgv1.Item(1, zi - 1).Value = sna : koef_table.dgv1.Item(1, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(1, zi - 1).Value = sna : koef_table.dgv1.Item(1, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
 
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 2 : .Text = "Прочность " & elemName & " на внецентренное сжатие (растяжение) (N)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k3", "N")
                 koef_table.dgv1.Columns("k3").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -108,15 +108,15 @@ Partial Friend Class Form1
             ' A negative N factor is shown as " !" and is banded red as well.
             If nkif(zi, 10) > 1 Or nkif(zi, 10) < 0 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = Color.White
-            If i_kf = 2 Then koef_table.dgv1.Item(2, zi - 1).Value = sna : koef_table.dgv1.Item(2, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(2, zi - 1).Value = sna : koef_table.dgv1.Item(2, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
 
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 3 : .Text = "Прочность " & elemName & " на поперечную силу без учета поперечной арматуры (Q)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k4", "Q")
                 koef_table.dgv1.Columns("k4").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -132,7 +132,7 @@ Partial Friend Class Form1
             If nkif(zi, 12) > 0.9 And nkif(zi, 12) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 12) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
-            If i_kf = 2 Then koef_table.dgv1.Item(3, zi - 1).Value = sna : koef_table.dgv1.Item(3, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(3, zi - 1).Value = sna : koef_table.dgv1.Item(3, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
             .Col = 0
             a = ""
         End With
@@ -142,10 +142,10 @@ Partial Friend Class Form1
         ' summary column 4.
         If nkif(zi, 12) <= 1 Or i_kf >= 1 Then GoTo m111
 
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Row = 4 : .Text = "Прочность " & elemName & " на поперечную силу с учетом поперечной арматуры (Qx)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k5", "Qx")
                 koef_table.dgv1.Columns("k5").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -170,7 +170,7 @@ Partial Friend Class Form1
             a = ""
             .Row = 5 : .Text = "Прочность " & elemName & " на поперечную силу с учетом поперечной арматуры (Qy)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k6", "Qy")
                 koef_table.dgv1.Columns("k6").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -192,10 +192,10 @@ Partial Friend Class Form1
             a = ""
         End With
 m111:
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Row = 6 : .Text = "Площадь сечения арматуры (As)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k7", "As")
                 koef_table.dgv1.Columns("k7").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -216,14 +216,14 @@ m111:
             ' As with N, a negative As shows " !" and is red.
             If nkif(zi, 11) > 1 Or nkif(zi, 11) < 0 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = Color.White
-            If i_kf = 2 Then koef_table.dgv1.Item(4, zi - 1).Value = sna : koef_table.dgv1.Item(4, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(4, zi - 1).Value = sna : koef_table.dgv1.Item(4, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 7 : .Text = "Продолжительное раскрытие трещин в " & an & " (Тп)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k8", "Тп")
                 koef_table.dgv1.Columns("k8").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -268,23 +268,23 @@ m1:     End With
         ' the computed result. It leaves Col at 1, so the summary write below takes column 1's
         ' colour while sna keeps the text captured before the override.
         If DetailMenuItem.Checked = False Then
-            With koef.MS6
+            With CoefficientsForm.ResultGrid
                 .CellBackColor = Color.White
                 .Col = 1
                 .Text = "отключено"
             End With
         End If
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             ' The summary write sits after the jump label and the override, so it runs whether or
             ' not the crack-width block jumped out early.
-            If i_kf = 2 Then koef_table.dgv1.Item(5, zi - 1).Value = sna : koef_table.dgv1.Item(5, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(5, zi - 1).Value = sna : koef_table.dgv1.Item(5, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
             .Col = 0
             a = ""
             .Row = 8
             .CellBackColor = Color.White
             .Text = "Кратковременное раскрытие трещин в " & an & " (Тк)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k9", "Тк")
                 koef_table.dgv1.Columns("k9").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -323,14 +323,14 @@ m1:     End With
 m2:     End With
 
         If DetailMenuItem.Checked = False Then
-            With koef.MS6
+            With CoefficientsForm.ResultGrid
                 .CellBackColor = Color.White
                 .Col = 1
                 .Text = "отключено"
             End With
         End If
-        With koef.MS6
-            If i_kf = 2 Then koef_table.dgv1.Item(6, zi - 1).Value = sna : koef_table.dgv1.Item(6, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+        With CoefficientsForm.ResultGrid
+            If i_kf = 2 Then koef_table.dgv1.Item(6, zi - 1).Value = sna : koef_table.dgv1.Item(6, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
             .Col = 0
             a = ""
             ' Row 9 is a blank grey separator between the rows above and the "плиты" rows.
@@ -346,7 +346,7 @@ m2:     End With
             .CellBackColor = Color.White
             .Text = "Прочность плиты на поперечную силу без поперечной арматуры (Qп)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k10", "Qп")
                 koef_table.dgv1.Columns("k10").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -361,14 +361,14 @@ m2:     End With
             If nkif(zi, 14) > 0.9 And nkif(zi, 14) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 14) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = Color.White
-            If i_kf = 2 Then koef_table.dgv1.Item(7, zi - 1).Value = sna : koef_table.dgv1.Item(7, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(7, zi - 1).Value = sna : koef_table.dgv1.Item(7, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 11 : .Text = "Прочность плиты на действие изгибающего момента (М)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k11", "M")
                 koef_table.dgv1.Columns("k11").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -384,16 +384,16 @@ m2:     End With
             If nkif(zi, 13) > 0.9 And nkif(zi, 13) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 13) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
-            If i_kf = 2 Then koef_table.dgv1.Item(8, zi - 1).Value = sna : koef_table.dgv1.Item(8, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(8, zi - 1).Value = sna : koef_table.dgv1.Item(8, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 12
             .CellBackColor = Color.White
             .Text = "Прочность плиты на продавливание подколонником (ПРо)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k12", "ПРо")
                 koef_table.dgv1.Columns("k12").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -408,16 +408,16 @@ m2:     End With
             If nkif(zi, 15) > 0.9 And nkif(zi, 15) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 15) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = Color.White
-            If i_kf = 2 Then koef_table.dgv1.Item(9, zi - 1).Value = sna : koef_table.dgv1.Item(9, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(9, zi - 1).Value = sna : koef_table.dgv1.Item(9, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 13
             .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
             .Text = "Прочность плиты на продавливание угловой сваей (ПРс)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k13", "ПРс")
                 koef_table.dgv1.Columns("k13").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -432,16 +432,16 @@ m2:     End With
             If nkif(zi, 16) > 0.9 And nkif(zi, 16) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 16) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
-            If i_kf = 2 Then koef_table.dgv1.Item(10, zi - 1).Value = sna : koef_table.dgv1.Item(10, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(10, zi - 1).Value = sna : koef_table.dgv1.Item(10, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 14
             .CellBackColor = Color.White
             .Text = "Достаточность анкеровки арматуры в плите (А)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k14", "А")
                 koef_table.dgv1.Columns("k14").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -456,15 +456,15 @@ m2:     End With
             If nkif(zi, 17) > 0.9 And nkif(zi, 17) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 17) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = Color.White
-            If i_kf = 2 Then koef_table.dgv1.Item(11, zi - 1).Value = sna : koef_table.dgv1.Item(11, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(11, zi - 1).Value = sna : koef_table.dgv1.Item(11, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
 
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 15 : .Text = "Продолжительное раскрытие трещин в плите (Тпп)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k15", "Тпп")
                 koef_table.dgv1.Columns("k15").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -502,21 +502,21 @@ m2:     End With
 m3:     End With
 
         If DetailMenuItem.Checked = False Then
-            With koef.MS6
+            With CoefficientsForm.ResultGrid
                 .CellBackColor = Color.White
                 .Col = 1
                 .Text = "отключено"
             End With
         End If
-        With koef.MS6
-            If i_kf = 2 Then koef_table.dgv1.Item(12, zi - 1).Value = sna : koef_table.dgv1.Item(12, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+        With CoefficientsForm.ResultGrid
+            If i_kf = 2 Then koef_table.dgv1.Item(12, zi - 1).Value = sna : koef_table.dgv1.Item(12, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
             .Col = 0
             a = ""
             .Row = 16
             .CellBackColor = Color.White
             .Text = "Кратковременное раскрытие трещин в плите (Ткп)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k16", "Ткп")
                 koef_table.dgv1.Columns("k16").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -552,21 +552,21 @@ m3:     End With
 m4:     End With
 
         If DetailMenuItem.Checked = False Then
-            With koef.MS6
+            With CoefficientsForm.ResultGrid
                 .CellBackColor = Color.White
                 .Col = 1
                 .Text = "отключено"
             End With
         End If
-        With koef.MS6
-            If i_kf = 2 Then koef_table.dgv1.Item(13, zi - 1).Value = sna : koef_table.dgv1.Item(13, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+        With CoefficientsForm.ResultGrid
+            If i_kf = 2 Then koef_table.dgv1.Item(13, zi - 1).Value = sna : koef_table.dgv1.Item(13, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
             .Col = 0
             a = ""
             .Row = 18
             .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
             .Text = "MAX допустимая нагрузка на сваю (Rсв, по испытаниям)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k17", "Rсв")
                 koef_table.dgv1.Columns("k17").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -585,9 +585,9 @@ m4:     End With
             If nkif(zi, 18) > 0.9 And nkif(zi, 18) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 18) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
-            If i_kf = 2 Then koef_table.dgv1.Item(14, zi - 1).Value = sna : koef_table.dgv1.Item(14, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(14, zi - 1).Value = sna : koef_table.dgv1.Item(14, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
 
             .Col = 0
             a = ""
@@ -595,7 +595,7 @@ m4:     End With
             .CellBackColor = Color.White
             .Text = "MAX допустимая нагрузка на сваю (Qсв, по испытаниям)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k18", "Qсв")
                 koef_table.dgv1.Columns("k18").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -612,16 +612,16 @@ m4:     End With
             If nkif(zi, 19) > 0.9 And nkif(zi, 19) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 19) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = Color.White
-            If i_kf = 2 Then koef_table.dgv1.Item(15, zi - 1).Value = sna : koef_table.dgv1.Item(15, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(15, zi - 1).Value = sna : koef_table.dgv1.Item(15, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 20
             .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
             .Text = "MAX допустимая нагрузка (выдергивание) на сваю (Nсв, по испытаниям)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k19", "Nсв")
                 koef_table.dgv1.Columns("k19").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -638,15 +638,15 @@ m4:     End With
             If nkif(zi, 20) > 0.9 And nkif(zi, 20) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 20) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
-            If i_kf = 2 Then koef_table.dgv1.Item(16, zi - 1).Value = sna : koef_table.dgv1.Item(16, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(16, zi - 1).Value = sna : koef_table.dgv1.Item(16, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             .Row = 21
             .CellBackColor = Color.White
             .Text = "MAX допустимая нагрузка на сваю (Mсв, по испытаниям)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k20", "Mсв")
                 koef_table.dgv1.Columns("k20").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -666,16 +666,16 @@ m4:     End With
             If nkif(zi, 29) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = Color.White
 
-            If i_kf = 2 Then koef_table.dgv1.Item(17, zi - 1).Value = sna : koef_table.dgv1.Item(17, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(17, zi - 1).Value = sna : koef_table.dgv1.Item(17, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             a = ""
             .Row = 23
             .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
             .Text = "Устойчивость основания (У)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k21", "У")
                 koef_table.dgv1.Columns("k21").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -693,15 +693,15 @@ m4:     End With
             If nkif(zi, 26) > 0.9 And nkif(zi, 26) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 26) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If nkif(zi, 26) = -1 Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
-            If i_kf = 2 Then koef_table.dgv1.Item(18, zi - 1).Value = sna : koef_table.dgv1.Item(18, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(18, zi - 1).Value = sna : koef_table.dgv1.Item(18, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             .Row = 24
             .CellBackColor = Color.White
             .Text = "Несущая способность сваи по грунту на прижим с учетом Yк (Fd)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k22", "Fd")
                 koef_table.dgv1.Columns("k22").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -718,15 +718,15 @@ m4:     End With
             If nkif(zi, 27) > 0.9 And nkif(zi, 27) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 27) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If nkif(zi, 27) = -1 Or FdMenuOne.Checked = True Then .CellBackColor = Color.White
-            If i_kf = 2 Then koef_table.dgv1.Item(19, zi - 1).Value = sna : koef_table.dgv1.Item(19, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(19, zi - 1).Value = sna : koef_table.dgv1.Item(19, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             .Row = 25
             .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
             .Text = "Несущая способность сваи по грунту на выдергивание с учетом Yк (Fdu)"
             If i_kf = 1 Then
-                koef_table.chlb1.Items.Add(koef.MS6.Text)
+                koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                 koef_table.dgv1.Columns.Add("k23", "Fdu")
                 koef_table.dgv1.Columns("k23").SortMode = DataGridViewColumnSortMode.NotSortable
             End If
@@ -743,9 +743,9 @@ m4:     End With
             If nkif(zi, 28) > 0.9 And nkif(zi, 28) <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkif(zi, 28) > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If nkif(zi, 28) = -1 Or FdMenuTwo.Checked = True Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
-            If i_kf = 2 Then koef_table.dgv1.Item(20, zi - 1).Value = sna : koef_table.dgv1.Item(20, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(20, zi - 1).Value = sna : koef_table.dgv1.Item(20, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             ' Pile titles are set in every mode. In mode 1, k24 to k29 are added last and in row
             ' order, matching the summary indexes 21 to 26 used below.
@@ -765,32 +765,32 @@ m4:     End With
                 End If
                 If i_kf = 1 Then
                     If i = 27 Then
-                        koef_table.chlb1.Items.Add(koef.MS6.Text)
+                        koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                         koef_table.dgv1.Columns.Add("k24", "Nc")
                         koef_table.dgv1.Columns("k24").SortMode = DataGridViewColumnSortMode.NotSortable
                     End If
                     If i = 28 Then
-                        koef_table.chlb1.Items.Add(koef.MS6.Text)
+                        koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                         koef_table.dgv1.Columns.Add("k25", "Asc")
                         koef_table.dgv1.Columns("k25").SortMode = DataGridViewColumnSortMode.NotSortable
                     End If
                     If i = 29 Then
-                        koef_table.chlb1.Items.Add(koef.MS6.Text)
+                        koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                         koef_table.dgv1.Columns.Add("k26", "Qb")
                         koef_table.dgv1.Columns("k26").SortMode = DataGridViewColumnSortMode.NotSortable
                     End If
                     If i = 30 Then
-                        koef_table.chlb1.Items.Add(koef.MS6.Text)
+                        koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                         koef_table.dgv1.Columns.Add("k27", "Qa")
                         koef_table.dgv1.Columns("k27").SortMode = DataGridViewColumnSortMode.NotSortable
                     End If
                     If i = 31 Then
-                        koef_table.chlb1.Items.Add(koef.MS6.Text)
+                        koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                         koef_table.dgv1.Columns.Add("k28", "Тпс")
                         koef_table.dgv1.Columns("k28").SortMode = DataGridViewColumnSortMode.NotSortable
                     End If
                     If i = 32 Then
-                        koef_table.chlb1.Items.Add(koef.MS6.Text)
+                        koef_table.chlb1.Items.Add(CoefficientsForm.ResultGrid.Text)
                         koef_table.dgv1.Columns.Add("k29", "Ткс")
                         koef_table.dgv1.Columns("k29").SortMode = DataGridViewColumnSortMode.NotSortable
                     End If
@@ -804,9 +804,9 @@ m4:     End With
         ' leads to the parsing at m22.
         If WrIndex <> 26 And WrIndex <> 27 Then
             For i = 0 To 5
-                If sv_kfi_color(PileGrid.Row, i) <> arm.TextBox1.BackColor Then GoTo m22
+                If sv_kfi_color(PileGrid.Row, i) <> MainForm.TextBox1.BackColor Then GoTo m22
             Next i
-            With koef.MS6
+            With CoefficientsForm.ResultGrid
                 For i = 27 To 32
                     .Row = i
                     If i = 27 Or i = 29 Or i = 31 Then .CellBackColor = Color.White Else .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
@@ -823,7 +823,7 @@ m4:     End With
                         ' to column 26. These are the same columns the parsed values below write
                         ' with k + 21.
                         koef_table.dgv1.Item(i - 6, zi - 1).Value = "не выполнено"
-                        koef_table.dgv1.Item(i - 6, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+                        koef_table.dgv1.Item(i - 6, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
                     End If
                 Next i
             End With
@@ -838,7 +838,7 @@ m22:
         sna = VB.Replace(SvKfiTable(zi, 0), ",", ".")
         sna = VB.Right(sna, Len(sna) - InStr(sna, ":"))
         nkiarsvn = Val(sna)
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Row = 27
             .CellBackColor = Color.White
             .Col = 1
@@ -855,12 +855,12 @@ m22:
             ' A negative Nc shows " !" and is banded red.
             If nkiarsvn > 1 Or nkiarsvn < 0 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
 
-            If i_kf = 2 Then koef_table.dgv1.Item(0 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(0 + 21, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(0 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(0 + 21, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
         sna = VB.Replace(SvKfiTable(zi, 1), ",", ".")
         sna = VB.Right(sna, Len(sna) - InStr(sna, ":"))
         nkiarsvma = Val(sna)
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             .Row = 28
             .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
@@ -881,19 +881,19 @@ m22:
             If nkiarsvma > 0.9 And nkiarsvma <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkiarsvma > 1 Or nkiarsvma < 0 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = Color.White
-            If i_kf = 2 Then koef_table.dgv1.Item(1 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(1 + 21, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(1 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(1 + 21, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
         sna = VB.Replace(SvKfiTable(zi, 2), ",", ".")
         sna = VB.Right(sna, Len(sna) - InStr(sna, ":"))
         a = ""
         nkiarsvqb = Val(sna)
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             .Row = 29
             .CellBackColor = Color.White
             .Col = 1
             ' With arm.Check4 cleared, Qb reads "отключено" and its check cell is reset to grey.
-            If arm.Check4.CheckState = CheckState.Checked Then .Text = Format(nkiarsvqb, "0.00") Else .Text = "отключено" : a = "^"
+            If MainForm.Check4.CheckState = CheckState.Checked Then .Text = Format(nkiarsvqb, "0.00") Else .Text = "отключено" : a = "^"
             .CellBackColor = Color.White
             sna = .Text
             .Col = 2
@@ -901,22 +901,22 @@ m22:
             If nkiarsvqb > 0.9 And nkiarsvqb <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
             If nkiarsvqb > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
-            If i_kf = 2 Then koef_table.dgv1.Item(2 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(2 + 21, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(2 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(2 + 21, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
         a = ""
         sna = VB.Replace(SvKfiTable(zi, 3), ",", ".")
         sna = VB.Right(sna, Len(sna) - InStr(sna, ":"))
         nkiarsvqa = Val(sna)
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             .Row = 30
             .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
             .Col = 1
-            If arm.Check4.CheckState = CheckState.Checked Then
+            If MainForm.Check4.CheckState = CheckState.Checked Then
                 .Text = Format(nkiarsvqa, "0.00")
                 ' A Qa field reading "Qa:!" replaces the number with " !" and, below, forces the
                 ' check cell red.
-                If arm.Text8(2).Text = "Qa:!" Then .Text = " !"
+                If MainForm.Text8(2).Text = "Qa:!" Then .Text = " !"
             Else
                 .Text = "отключено" : a = "^"
             End If
@@ -926,10 +926,10 @@ m22:
             .Col = 2
             If nkiarsvqa <= 0.9 Then .CellBackColor = ColorTranslator.FromOle(&H80FF80)
             If nkiarsvqa > 0.9 And nkiarsvqa <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
-            If nkiarsvqa > 1 Or arm.Text8(2).Text = "Qa:!" Then .CellBackColor = ColorTranslator.FromOle(&HFF)
+            If nkiarsvqa > 1 Or MainForm.Text8(2).Text = "Qa:!" Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
 
-            If i_kf = 2 Then koef_table.dgv1.Item(3 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(3 + 21, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+            If i_kf = 2 Then koef_table.dgv1.Item(3 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(3 + 21, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         End With
         ' Entry 5, not 4, feeds the long-term row 31; entry 4 feeds the short-term row 32 below.
         sna = VB.Replace(SvKfiTable(zi, 5), ",", ".")
@@ -937,7 +937,7 @@ m22:
 
         nkiarsvtrp = Val(sna)
 
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             .Row = 31
             .CellBackColor = Color.White
@@ -969,20 +969,20 @@ m22:
             End If
             ' A cleared arm.Check3 overrides whatever was shown with "отключено" on white. The
             ' summary write after this With runs later, so it takes the white colour.
-            If arm.Check3.Checked = False Then
+            If MainForm.Check3.Checked = False Then
                 .CellBackColor = Color.White
                 .Col = 1
                 .Text = "отключено"
             End If
         End With
-        If i_kf = 2 Then koef_table.dgv1.Item(4 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(4 + 21, zi - 1).Style.BackColor = koef.MS6.CellBackColor
+        If i_kf = 2 Then koef_table.dgv1.Item(4 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(4 + 21, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
         a = ""
         sna = VB.Replace(SvKfiTable(zi, 4), ",", ".")
         sna = VB.Right(sna, Len(sna) - InStr(sna, ":"))
 
         nkiarsvtrk = Val(sna)
 
-        With koef.MS6
+        With CoefficientsForm.ResultGrid
             .Col = 0
             .Row = 32
             .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
@@ -1010,27 +1010,27 @@ m22:
                 If nkiarsvtrk > 0.9 And nkiarsvtrk <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
                 If nkiarsvtrk > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             End If
-            If arm.Check3.Checked = False Then
+            If MainForm.Check3.Checked = False Then
                 .CellBackColor = Color.White
                 .Col = 1
                 .Text = "отключено"
             End If
         End With
-        If i_kf = 2 Then koef_table.dgv1.Item(5 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(5 + 21, zi - 1).Style.BackColor = koef.MS6.CellBackColor
-        koef.MS6.Col = 0
+        If i_kf = 2 Then koef_table.dgv1.Item(5 + 21, zi - 1).Value = sna : koef_table.dgv1.Item(5 + 21, zi - 1).Style.BackColor = CoefficientsForm.ResultGrid.CellBackColor
+        CoefficientsForm.ResultGrid.Col = 0
         a = ""
 m0:
         ' Label1 is hidden first and shown again only under four conditions: arm.Option1 and
         ' rqn.Check4 are checked, sros(row, 152) is nonzero, and that value divided by 1000
         ' exceeds _Text2_10 minus _Text2_22 minus _Text2_23 minus 0.04.
-        koef.Label1.Visible = False
-        If arm.Option1.Checked Then
-            arm.Label4.Text = ""
-            If Val(sros(PileGrid.Row, 152)) <> 0 And rqn.Check4.Checked = True Then
+        CoefficientsForm.Label1.Visible = False
+        If MainForm.Option1.Checked Then
+            MainForm.Label4.Text = ""
+            If Val(sros(PileGrid.Row, 152)) <> 0 And PileCapacityForm.Check4.Checked = True Then
                 ' Example: 450 gives 0.45. With 1.2, 0.5 and 0.2 in the fields the limit is 1.2 -
                 ' 0.5 - 0.2 - 0.04 = 0.46, so the label stays hidden.
                 If Val(sros(PileGrid.Row, 152)) / 1000 > Val(_Text2_10.Text) - Val(_Text2_22.Text) - Val(_Text2_23.Text) - 0.04 Then
-                    koef.Label1.Visible = True
+                    CoefficientsForm.Label1.Visible = True
                 End If
             End If
         End If
@@ -1042,7 +1042,7 @@ m0:
         ' Only mode 0 disables this form and shows koef; the summary modes only fill koef_table.
         If i_kf = 0 Then
             Enabled = False
-            koef.Show()
+            CoefficientsForm.Show()
         End If
     End Sub
 End Class

@@ -161,7 +161,7 @@ Partial Friend Class Form1
         End If
 
     End Sub
-    Public Sub pzych_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles pzych.Click
+    Public Sub pzych_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PzychMenuItem.Click
         Dim s, s1, s13 As String
         Dim vc3, ims1_tek As Short
 
@@ -180,7 +180,7 @@ Partial Friend Class Form1
         iconver = 2
         conver()
         ' A zero hч stops here, before the bore-data check.
-        If Val(PileForm.Text7.Text) = 0 Then
+        If Val(BoreholeForm.Text7.Text) = 0 Then
             MsgBox("Расстояние hч от подошвы до черновой отметки земли до момента устройства котлована равно нулю.", MsgBoxStyle.Exclamation, "Подсчет Yч")
             Exit Sub
         End If
@@ -188,12 +188,12 @@ Partial Friend Class Form1
             MsgBox("Неверные исходные данные по скважинам!", MsgBoxStyle.Exclamation, "Расчет значения Yч")
             Exit Sub
         End If
-        vzv.MS2.Visible = True
-        vzv.MS1.Visible = False
-        vzv.MS2.FormatString = "№     |  Высота слоя h, м  | Удельный вес частиц грунта Ys,т/м3| Коэффициент пористости e | Значение Y'', т/м3 | Грунтовые воды"
-        vzv.Label1.Text = " От отметки подошвы до черновой отметки hч :"
-        vzv.Frame2.Text = "Грунтовые слои от отметки подошвы условного фундамента до черновой отметки земли"
-        s = Format(Val(PileForm.Text7.Text), "0.0##")
+        SoilWeightForm.SecondSoilGrid.Visible = True
+        SoilWeightForm.FirstSoilGrid.Visible = False
+        SoilWeightForm.SecondSoilGrid.FormatString = "№     |  Высота слоя h, м  | Удельный вес частиц грунта Ys,т/м3| Коэффициент пористости e | Значение Y'', т/м3 | Грунтовые воды"
+        SoilWeightForm.Label1.Text = " От отметки подошвы до черновой отметки hч :"
+        SoilWeightForm.Frame2.Text = "Грунтовые слои от отметки подошвы условного фундамента до черновой отметки земли"
+        s = Format(Val(BoreholeForm.Text7.Text), "0.0##")
         ' The culture may format the decimal separator as a comma. The label shows a dot: 2.5 may
         ' format as "2,5" and then shows as "2.5". The "0.0##" format adds no group separator, so
         ' there is at most one comma.
@@ -201,42 +201,42 @@ Partial Friend Class Form1
         If vc3 > 0 Then
             s = Microsoft.VisualBasic.Left(s, vc3 - 1) & "." & Microsoft.VisualBasic.Right(s, Len(s) - vc3)
         End If
-        vzv.Label3.Text = s & " м"
+        SoilWeightForm.Label3.Text = s & " м"
         If Check4_4.CheckState = 0 Then
-            vzv.Label5.Text = "не представлены"
+            SoilWeightForm.Label5.Text = "не представлены"
         End If
         ' The groundwater level's sign picks the wording: negative is below the base, zero is at
         ' the base, positive is above. When Check4_4 is unchecked, the level is reported as not
         ' given.
-        If (Check4_4.CheckState = 1 And Val(PileForm.Text9.Text) < 0) Then
-            s = Format(Val(PileForm.Text9.Text), "0.0##")
+        If (Check4_4.CheckState = 1 And Val(BoreholeForm.Text9.Text) < 0) Then
+            s = Format(Val(BoreholeForm.Text9.Text), "0.0##")
             vc3 = InStr(1, s, ",", 1)
             If vc3 > 0 Then
                 s = Microsoft.VisualBasic.Left(s, vc3 - 1) & "." & Microsoft.VisualBasic.Right(s, Len(s) - vc3)
             End If
-            vzv.Label5.Text = s & " м (ниже подошвы)"
+            SoilWeightForm.Label5.Text = s & " м (ниже подошвы)"
         End If
-        If (Check4_4.CheckState = 1 And Val(PileForm.Text9.Text) = 0) Then
-            s = Format(Val(PileForm.Text9.Text), "0.0##")
+        If (Check4_4.CheckState = 1 And Val(BoreholeForm.Text9.Text) = 0) Then
+            s = Format(Val(BoreholeForm.Text9.Text), "0.0##")
             vc3 = InStr(1, s, ",", 1)
             If vc3 > 0 Then
                 s = Microsoft.VisualBasic.Left(s, vc3 - 1) & "." & Microsoft.VisualBasic.Right(s, Len(s) - vc3)
             End If
-            vzv.Label5.Text = s & " м (на уровне подошвы)"
+            SoilWeightForm.Label5.Text = s & " м (на уровне подошвы)"
         End If
-        If (Check4_4.CheckState = 1 And Val(PileForm.Text9.Text) > 0) Then
-            s = Format(Val(PileForm.Text9.Text), "0.0##")
+        If (Check4_4.CheckState = 1 And Val(BoreholeForm.Text9.Text) > 0) Then
+            s = Format(Val(BoreholeForm.Text9.Text), "0.0##")
             vc3 = InStr(1, s, ",", 1)
             If vc3 > 0 Then
                 s = Microsoft.VisualBasic.Left(s, vc3 - 1) & "." & Microsoft.VisualBasic.Right(s, Len(s) - vc3)
             End If
-            vzv.Label5.Text = s & " м (выше подошвы)"
+            SoilWeightForm.Label5.Text = s & " м (выше подошвы)"
         End If
-        vzv.Show()
+        SoilWeightForm.Show()
     End Sub
 
 
-    Private Sub Rb2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Rb2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ReportBox.MouseMove
 
         ' Dividing by &H100000 turns WinForms button flags into VB6 codes: Left, &H100000, becomes
         ' 1.
@@ -348,92 +348,92 @@ Partial Friend Class Form1
         Me.Enabled = False
 
         If os.Check11.CheckState = 1 Then
-            plan.ToolStripButton16.Enabled = True
+            PlanForm.ToolStripButton16.Enabled = True
         Else
-            plan.ToolStripButton16.Enabled = False
-            plan.ToolStripButton16.Checked = False
+            PlanForm.ToolStripButton16.Enabled = False
+            PlanForm.ToolStripButton16.Checked = False
         End If
         k = 0
         ' The plan window's settings and dg1 rows are copied before Close and written back
         ' afterwards, so reopening keeps them.
         If b_3dplan = True Then
-            fr1 = plan.Ch1.Checked
-            fr2 = plan.ch2.Checked
-            fr3 = plan.CheckBox1.Checked
-            fr4 = plan.CheckBox2.Checked
-            fr5 = plan.CheckBox3.Checked
-            fr6 = plan.CheckBox4.Checked
-            fr7 = plan.CheckBox5.Checked
-            pg1 = plan.CheckBox6.Checked
-            bsa = plan.CheckBox7.Checked
+            fr1 = PlanForm.ChannelCheck1.Checked
+            fr2 = PlanForm.ChannelCheck2.Checked
+            fr3 = PlanForm.CheckBox1.Checked
+            fr4 = PlanForm.CheckBox2.Checked
+            fr5 = PlanForm.CheckBox3.Checked
+            fr6 = PlanForm.CheckBox4.Checked
+            fr7 = PlanForm.CheckBox5.Checked
+            pg1 = PlanForm.CheckBox6.Checked
+            bsa = PlanForm.CheckBox7.Checked
 
-            vc3 = plan.TrackBar9.Value
-            vc4 = plan.TrackBar11.Value
-            vc5 = plan.TrackBar8.Value
-            vc6 = plan.TrackBar10.Value
-            sv1 = plan.TextBox1.Text
-            sv2 = plan.TextBox2.Text
-            sv3 = plan.TextBox3.Text
-            sv4 = plan.TextBox4.Text
-            sv5 = plan.TextBox5.Text
+            vc3 = PlanForm.TrackBar9.Value
+            vc4 = PlanForm.TrackBar11.Value
+            vc5 = PlanForm.TrackBar8.Value
+            vc6 = PlanForm.TrackBar10.Value
+            sv1 = PlanForm.TextBox1.Text
+            sv2 = PlanForm.TextBox2.Text
+            sv3 = PlanForm.TextBox3.Text
+            sv4 = PlanForm.TextBox4.Text
+            sv5 = PlanForm.TextBox5.Text
 
-            If plan.dg1.Rows.Count > 0 Then
+            If PlanForm.FiguresGrid.Rows.Count > 0 Then
                 ' The buffers exist only when dg1 has rows. With none, k stays 0 and the restore
                 ' loop runs zero times.
-                ReDim s(1, plan.dg1.Rows.Count - 1)
-                ReDim stc(plan.dg1.Rows.Count - 1)
-                k = plan.dg1.Rows.Count
-                For i = 0 To plan.dg1.Rows.Count - 1
-                    s(0, i) = plan.dg1.Item(0, i).Value.ToString
-                    s(1, i) = plan.dg1.Item(1, i).Value.ToString
-                    stc(i) = plan.dg1.Item(1, i).Style.BackColor
+                ReDim s(1, PlanForm.FiguresGrid.Rows.Count - 1)
+                ReDim stc(PlanForm.FiguresGrid.Rows.Count - 1)
+                k = PlanForm.FiguresGrid.Rows.Count
+                For i = 0 To PlanForm.FiguresGrid.Rows.Count - 1
+                    s(0, i) = PlanForm.FiguresGrid.Item(0, i).Value.ToString
+                    s(1, i) = PlanForm.FiguresGrid.Item(1, i).Value.ToString
+                    stc(i) = PlanForm.FiguresGrid.Item(1, i).Style.BackColor
                 Next
             End If
             ' b_exit is True only for the duration of this Close call.
             b_exit = True
-            plan.Close()
+            PlanForm.Close()
             b_exit = False
-            plan.dg1.RowCount = k
-            For i = 0 To plan.dg1.Rows.Count - 1
-                plan.dg1.Item(0, i).Value = s(0, i)
-                plan.dg1.Item(1, i).Value = s(1, i)
-                plan.dg1.Item(1, i).Style.BackColor = stc(i)
+            PlanForm.FiguresGrid.RowCount = k
+            For i = 0 To PlanForm.FiguresGrid.Rows.Count - 1
+                PlanForm.FiguresGrid.Item(0, i).Value = s(0, i)
+                PlanForm.FiguresGrid.Item(1, i).Value = s(1, i)
+                PlanForm.FiguresGrid.Item(1, i).Style.BackColor = stc(i)
             Next
-            plan.Ch1.Checked = fr1
-            plan.ch2.Checked = fr2
-            plan.CheckBox1.Checked = fr3
-            plan.CheckBox2.Checked = fr4
-            plan.CheckBox3.Checked = fr5
-            plan.CheckBox4.Checked = fr6
-            plan.CheckBox5.Checked = fr7
-            plan.CheckBox6.Checked = pg1
-            plan.CheckBox7.Checked = bsa
-            plan.TextBox1.Text = sv1
-            plan.TextBox2.Text = sv2
-            plan.TextBox3.Text = sv3
-            plan.TextBox4.Text = sv4
-            plan.TextBox5.Text = sv5
-            plan.TrackBar9.Value = vc3
-            plan.TrackBar11.Value = vc4
-            plan.TrackBar8.Value = vc5
-            plan.TrackBar10.Value = vc6
+            PlanForm.ChannelCheck1.Checked = fr1
+            PlanForm.ChannelCheck2.Checked = fr2
+            PlanForm.CheckBox1.Checked = fr3
+            PlanForm.CheckBox2.Checked = fr4
+            PlanForm.CheckBox3.Checked = fr5
+            PlanForm.CheckBox4.Checked = fr6
+            PlanForm.CheckBox5.Checked = fr7
+            PlanForm.CheckBox6.Checked = pg1
+            PlanForm.CheckBox7.Checked = bsa
+            PlanForm.TextBox1.Text = sv1
+            PlanForm.TextBox2.Text = sv2
+            PlanForm.TextBox3.Text = sv3
+            PlanForm.TextBox4.Text = sv4
+            PlanForm.TextBox5.Text = sv5
+            PlanForm.TrackBar9.Value = vc3
+            PlanForm.TrackBar11.Value = vc4
+            PlanForm.TrackBar8.Value = vc5
+            PlanForm.TrackBar10.Value = vc6
         End If
 
 
         ' The loops move ms1's cursor, so Row and Col are saved here and restored after the loop.
-        i = PileForm.ms1.Row
-        j = PileForm.ms1.Col
+        i = BoreholeForm.ExtendedGrid.Row
+        j = BoreholeForm.ExtendedGrid.Col
         ' ms1 has a header row and a trailing row that are not piles, so it has Rows - 2 data
         ' rows. Example: Rows = 5 maps ms1 rows 1..3 to dg1 rows 0..2. When the count differs, the
         ' name comparison is skipped and kk99 stays False.
-        If plan.dg1.RowCount <> PileForm.ms1.Rows - 2 Then GoTo 10
+        If PlanForm.FiguresGrid.RowCount <> BoreholeForm.ExtendedGrid.Rows - 2 Then GoTo 10
 
 
-        If plan.dg1.Rows.Count > 0 Then
-            PileForm.ms1.Col = 1
-            For k = 1 To PileForm.ms1.Rows - 2
-                PileForm.ms1.Row = k
-                If plan.dg1.Item(0, k - 1).Value.ToString <> PileForm.ms1.Text Then
+        If PlanForm.FiguresGrid.Rows.Count > 0 Then
+            BoreholeForm.ExtendedGrid.Col = 1
+            For k = 1 To BoreholeForm.ExtendedGrid.Rows - 2
+                BoreholeForm.ExtendedGrid.Row = k
+                If PlanForm.FiguresGrid.Item(0, k - 1).Value.ToString <> BoreholeForm.ExtendedGrid.Text Then
                     GoTo 10
                 End If
             Next
@@ -442,40 +442,40 @@ Partial Friend Class Form1
             kk99 = True
         End If
 10:
-        plan.dg1.RowCount = PileForm.ms1.Rows - 2
-        For k = 1 To PileForm.ms1.Rows - 2
-            PileForm.ms1.Row = k
-            PileForm.ms1.Col = 1
-            plan.dg1.Item(0, k - 1).Value = PileForm.ms1.Text
+        PlanForm.FiguresGrid.RowCount = BoreholeForm.ExtendedGrid.Rows - 2
+        For k = 1 To BoreholeForm.ExtendedGrid.Rows - 2
+            BoreholeForm.ExtendedGrid.Row = k
+            BoreholeForm.ExtendedGrid.Col = 1
+            PlanForm.FiguresGrid.Item(0, k - 1).Value = BoreholeForm.ExtendedGrid.Text
             ' ms1 column 13's back color is copied into dg1 column 2.
-            PileForm.ms1.Col = 13
-            plan.dg1.Item(2, k - 1).Style.BackColor = PileForm.ms1.CellBackColor
+            BoreholeForm.ExtendedGrid.Col = 13
+            PlanForm.FiguresGrid.Item(2, k - 1).Style.BackColor = BoreholeForm.ExtendedGrid.CellBackColor
             If kk99 = False Then
-                plan.dg1.Item(1, k - 1).Value = "Да"
+                PlanForm.FiguresGrid.Item(1, k - 1).Value = "Да"
             End If
-            plan.dg1.Item(0, k - 1).Style.Font = CmDlg1_Text
-            plan.dg1.Item(1, k - 1).Style.Font = CmDlg1_Text
+            PlanForm.FiguresGrid.Item(0, k - 1).Style.Font = CmDlg1_Text
+            PlanForm.FiguresGrid.Item(1, k - 1).Style.Font = CmDlg1_Text
         Next
-        PileForm.ms1.Row = i
-        PileForm.ms1.Col = j
+        BoreholeForm.ExtendedGrid.Row = i
+        BoreholeForm.ExtendedGrid.Col = j
 
         ' b_3dplan is cleared before the window is shown again.
         b_3dplan = False
-        plan.Show()
-        plan.Activate()
+        PlanForm.Show()
+        PlanForm.Activate()
     End Sub
 
-    Public Sub skvvaa_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles skvvaa.Click
+    Public Sub skvvaa_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SkvvaaMenuItem.Click
         ' The row/column change handler runs first so PileForm opens in step with the selected
         ' row.
         MS1_RowColChange(PileGrid, New System.EventArgs())
         Me.Enabled = False
-        PileForm.Visible = True
-        PileForm.Label3.Visible = False
-        PileForm.Label5.Visible = False
-        PileForm.Refresh()
+        BoreholeForm.Visible = True
+        BoreholeForm.Label3.Visible = False
+        BoreholeForm.Label5.Visible = False
+        BoreholeForm.Refresh()
         b_contr_skvaj = False
-        PileForm.Show()
+        BoreholeForm.Show()
     End Sub
 
 
@@ -503,7 +503,7 @@ Partial Friend Class Form1
         BoredPileItem.Checked = False
     End Sub
 
-    Private Sub Text1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Text1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text1.TextChanged
         Dim Index As Short = Text1.GetIndex(eventSender)
         ' The handler acts only while IsInitializing is True.
         If IsInitializing = False Then Exit Sub
@@ -517,7 +517,7 @@ Partial Friend Class Form1
     End Sub
 
 
-    Private Sub Text1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Text1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Text1.MouseDown
         Dim Index As Short = Text1.GetIndex(eventSender)
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
@@ -540,7 +540,7 @@ Partial Friend Class Form1
             If Index = 5 Then Image2(0).Image = Image2(7).Image
         End If
     End Sub
-    Private Sub Text15_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Text15_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text15.TextChanged
         Dim m2 As Short
 
         ' Changes made while IsInitializing is False are not counted in DvvValue.
@@ -567,7 +567,7 @@ Partial Friend Class Form1
         End If
     End Sub
 
-    Private Sub Text15_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Text15_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text15.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
 
         SysText5 = SysText5 + Chr(KeyAscii)

@@ -11,7 +11,7 @@ Partial Friend Class Form1
 	Public WithEvents _Text2_6 As System.Windows.Forms.TextBox
 	Public WithEvents Label57 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
 
-    Private Sub Text2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Text2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text2.TextChanged
         Dim index As Short = Text2.GetIndex(eventSender)
         ' The whole handler runs only while IsInitializing is set and b_text2_change is clear.
         ' Writing to Text below raises TextChanged again, so each rewrite is handled once more
@@ -180,7 +180,7 @@ Partial Friend Class Form1
 1:
     End Sub
 
-    Private Sub Text2_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Text2_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text2.Enter
         Dim index As Short = Text2.GetIndex(eventSender)
         If file_.Visible = False Then Exit Sub
         ' If any picture is missing, the error jumps to 56 and the previous image stays.
@@ -200,7 +200,7 @@ Partial Friend Class Form1
         HelpText.Text = "НЕ НАЙДЕНЫ ФАЙЛЫ ПОМОЩИ !"
     End Sub
 
-    Private Sub Text2_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Text2_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text2.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         Dim index As Short = Text2.GetIndex(eventSender)
         ' The message appears on every key, but the key is still accepted.

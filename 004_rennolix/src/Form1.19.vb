@@ -4,11 +4,11 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class Form1
 	Inherits System.Windows.Forms.Form
 
-	Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
 		Dim y, x, w, v, u, t As String
 		' These menu items stay disabled unless some record in this file reports "#true#".
-		Form3.m_ndm.Enabled = False
-		Form3.m_ndm1.Enabled = False
+		Form3.PedestalNdmItem.Enabled = False
+		Form3.PedestalNdmNminItem.Enabled = False
 		icheck = 0
 		' Reentrancy guard: MsgBox runs a message loop, so further ticks can arrive while a
 		' message box from this handler is open. The flag is cleared at L2, and at the timeout and
@@ -62,18 +62,18 @@ Partial Friend Class Form1
 			INPUT(1, str_)
 			If iarm_sva = 0 Then GoTo L20
 			If LCase(str_) = "#true#" Then
-				Form3.m_sv_ndm.Enabled = True
+				Form3.PileNmaxNdmItem.Enabled = True
 			Else
-				Form3.m_sv_ndm.Enabled = False
+				Form3.PileNmaxNdmItem.Enabled = False
 			End If
 L20:
 			INPUT(1, str_)
 			If LCase(str_) = "#true#" Then
-				Form3.m_ndm.Enabled = True
+				Form3.PedestalNdmItem.Enabled = True
 			End If
 			INPUT(1, str_)
 			If LCase(str_) = "#true#" Then
-				Form3.m_ndm1.Enabled = True
+				Form3.PedestalNdmNminItem.Enabled = True
 			End If
 			INPUT(1, str_)
 			If iarm_sva = 0 Then
@@ -81,10 +81,10 @@ L20:
 				' to keep the file position.
 				If str_ = "none" Or Combo14.SelectedIndex = 1 Or Combo14.SelectedIndex = 3 Then
 					Text3.Text = "нет расчетного усилия"
-					Form3.mxme.Enabled = False
+					Form3.PedestalMxItem.Enabled = False
 				Else
 					Text3.Text = str_
-					Form3.mxme.Enabled = True
+					Form3.PedestalMxItem.Enabled = True
 				End If
 				INPUT(1, str_)
 				Text1(0).Text = str_
@@ -92,12 +92,12 @@ L20:
 				GoTo L21
 			End If
 			If str_ = "none" Then
-				My.Forms.arm.Text3.Text = "нет расчетного усилия"
+				My.Forms.MainForm.Text3.Text = "нет расчетного усилия"
 			Else
-				My.Forms.arm.Text3.Text = str_
+				My.Forms.MainForm.Text3.Text = str_
 			End If
 			INPUT(1, str_)
-			My.Forms.arm.Text1(2).Text = str_
+			My.Forms.MainForm.Text1(2).Text = str_
 L21:
 			INPUT(1, y)
 			If Combo14.SelectedIndex = 1 Or Combo14.SelectedIndex = 3 Then
@@ -121,19 +121,19 @@ L21:
 			' divisor field is positive.
 			If nkiom <> -1 And iarm_sva = 0 And Check3.CheckState = System.Windows.Forms.CheckState.Checked And Val(ssvaya50) > 0 Then Call ankerpodk_a()
 			If iarm_sva <> 0 Then
-				If nkiarsvma <> -1 And My.Forms.arm.Option1.Checked = True And My.Forms.rqn.Check4.Checked = True Then Call ankersv_a()
+				If nkiarsvma <> -1 And My.Forms.MainForm.Option1.Checked = True And My.Forms.PileCapacityForm.Check4.Checked = True Then Call ankersv_a()
 			End If
 			INPUT(1, str_)
-			If Left(str_, 1) <> "-" Then
+			If Microsoft.VisualBasic.Left(str_, 1) <> "-" Then
 				' Drops the first three characters of the field. A field shorter than three
 				' characters makes Right raise, which jumps to L2.
-				str_ = Right(str_, Len(str_) - 3)
+				str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 3)
 				Dim nngss As Short
 				' Val reads only "." as the decimal point, so "0,85" would give 0. Only the first
 				' comma is swapped: "0,85" becomes "0.85" and gives 0.85.
 				nngss = InStr(1, str_, ",", CompareMethod.Text)
 				If nngss > 0 Then
-					str_ = Left(str_, nngss - 1) & "." & Right(str_, Len(str_) - nngss)
+					str_ = Microsoft.VisualBasic.Left(str_, nngss - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - nngss)
 				End If
 				If iarm_sva = 0 Then
 					Dim nkioqt As Single
@@ -146,12 +146,12 @@ L21:
 				End If
 			End If
 			INPUT(1, str_)
-			If Left(str_, 1) <> "-" Then
-				str_ = Right(str_, Len(str_) - 3)
+			If Microsoft.VisualBasic.Left(str_, 1) <> "-" Then
+				str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 3)
 				Dim nngss As Short
 				nngss = InStr(1, str_, ",", CompareMethod.Text)
 				If nngss > 0 Then
-					str_ = Left(str_, nngss - 1) & "." & Right(str_, Len(str_) - nngss)
+					str_ = Microsoft.VisualBasic.Left(str_, nngss - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - nngss)
 				End If
 				If iarm_sva = 0 Then
 					Dim nkioqxt As Single
@@ -168,16 +168,16 @@ L21:
 			INPUT(1, str_)
 			' InStr returns 0 when the phrase is absent and 1 when it starts the field. Only
 			' fields where it appears further in are skipped.
-			If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 Then
+			If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 Then
 				komt_1 = InStr(1, str_, "Rs,ser < Gs")
 				' -1 marks an unsatisfactory result. The ">= 0" guard below then stops any later
 				' value from overwriting it.
 				If komt_1 >= 1 And iarm_sva = 0 Then qkitro = -1
 				If komt_1 >= 1 And iarm_sva <> 0 Then nkiarsvtrp = -1
-				str_ = Right(str_, Len(str_) - 5)
+				str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 				komt_3 = InStr(1, str_, ",", CompareMethod.Text)
 				If komt_3 > 0 Then
-					str_ = Left(str_, komt_3 - 1) & "." & Right(str_, Len(str_) - komt_3)
+					str_ = Microsoft.VisualBasic.Left(str_, komt_3 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_3)
 				End If
 				If iarm_sva = 0 Then
 					Dim qkitrot As Single
@@ -190,14 +190,14 @@ L21:
 				End If
 			End If
 			INPUT(1, str_)
-			If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 Then
-				str_ = Right(str_, Len(str_) - 5)
+			If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 Then
+				str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 				komt_1 = InStr(1, str_, "Rs,ser < Gs")
 				If komt_1 >= 1 And iarm_sva = 0 Then qkitro1 = -1
 				If komt_1 >= 1 And iarm_sva <> 0 Then nkiarsvtrk = -1
 				komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 				If komt_2 > 0 Then
-					str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+					str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 				End If
 				If iarm_sva = 0 Then
 					Dim qkitro1t As Single
@@ -213,7 +213,7 @@ L21:
 			Dim ngss As Short
 			ngss = InStr(1, str_, ",", CompareMethod.Text)
 			If ngss > 0 Then
-				str_ = Left(str_, ngss - 1) & "." & Right(str_, Len(str_) - ngss)
+				str_ = Microsoft.VisualBasic.Left(str_, ngss - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - ngss)
 			End If
 			' A value outside 0..1 keeps the largest ssvaya5/ssvaya50 ratio in nkiom, then sets
 			' ssvaya5 to "!". A zero divisor skips the ratio.
@@ -251,13 +251,13 @@ L21:
 				' Only a larger dspop1 replaces the shown text. -1 marks an unsatisfactory result
 				' and clears Text5.
 				If dspop1 > dspop Then
-					My.Forms.arm.Text5.Text = spop1
-					My.Forms.arm.Text4.Text = spop2
+					My.Forms.MainForm.Text5.Text = spop1
+					My.Forms.MainForm.Text4.Text = spop2
 					dspop = CStr(dspop1)
 				End If
 				If dspop1 = -1 Then
-					My.Forms.arm.Text5.Text = ""
-					My.Forms.arm.Text4.Text = "Неудовлетворительный результат"
+					My.Forms.MainForm.Text5.Text = ""
+					My.Forms.MainForm.Text4.Text = "Неудовлетворительный результат"
 					dspop = CStr(dspop1)
 				End If
 				INPUT(1, ikolswpop1)
@@ -283,27 +283,27 @@ L21:
 			INPUT(1, str_)
 			If iarm_sva = 0 Then GoTo L30
 			If LCase(str_) = "#true#" Then
-				Form3.m_sv_ndm1.Enabled = True
+				Form3.PileNminNdmItem.Enabled = True
 			Else
-				Form3.m_sv_ndm1.Enabled = False
+				Form3.PileNminNdmItem.Enabled = False
 			End If
 L30:
 			INPUT(1, str_)
 			If LCase(str_) = "#true#" Then
-				Form3.m_ndm.Enabled = True
+				Form3.PedestalNdmItem.Enabled = True
 			End If
 			INPUT(1, str_)
 			If LCase(str_) = "#true#" Then
-				Form3.m_ndm1.Enabled = True
+				Form3.PedestalNdmNminItem.Enabled = True
 			End If
 			INPUT(1, str_)
 			If iarm_sva = 0 Then
 				If str_ = "none" Or Combo14.SelectedIndex = 2 Or Combo14.SelectedIndex = 4 Then
 					Text5.Text = "нет расчетного усилия"
-					Form3.myme.Enabled = False
+					Form3.PedestalMyItem.Enabled = False
 				Else
 					Text5.Text = str_
-					Form3.myme.Enabled = True
+					Form3.PedestalMyItem.Enabled = True
 				End If
 				INPUT(1, str_)
 				Text4.Text = str_
@@ -311,12 +311,12 @@ L30:
 				GoTo L31
 			End If
 			If str_ = "none" Then
-				My.Forms.arm.Text6.Text = "нет расчетного усилия"
+				My.Forms.MainForm.Text6.Text = "нет расчетного усилия"
 			Else
-				My.Forms.arm.Text6.Text = str_
+				My.Forms.MainForm.Text6.Text = str_
 			End If
 			INPUT(1, str_)
-			My.Forms.arm.Text1(5).Text = str_
+			My.Forms.MainForm.Text1(5).Text = str_
 L31:
 			INPUT(1, x)
 			If Combo14.SelectedIndex = 2 Or Combo14.SelectedIndex = 4 Then
@@ -336,15 +336,15 @@ L31:
 			INPUT(1, isv_k6)
 			If nkiom <> -1 And iarm_sva = 0 And Check3.CheckState = System.Windows.Forms.CheckState.Checked And Val(ssvaya60) > 0 Then Call ankerpodk_b()
 			If iarm_sva <> 0 Then
-				If nkiarsvma <> -1 And My.Forms.arm.Option1.Checked = True And My.Forms.rqn.Check4.Checked = True Then Call ankersv_b()
+				If nkiarsvma <> -1 And My.Forms.MainForm.Option1.Checked = True And My.Forms.PileCapacityForm.Check4.Checked = True Then Call ankersv_b()
 			End If
 			INPUT(1, str_)
-			If Left(str_, 1) <> "-" Then
-				str_ = Right(str_, Len(str_) - 3)
+			If Microsoft.VisualBasic.Left(str_, 1) <> "-" Then
+				str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 3)
 				Dim nngss As Short
 				nngss = InStr(1, str_, ",", CompareMethod.Text)
 				If nngss > 0 Then
-					str_ = Left(str_, nngss - 1) & "." & Right(str_, Len(str_) - nngss)
+					str_ = Microsoft.VisualBasic.Left(str_, nngss - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - nngss)
 				End If
 				If iarm_sva = 0 Then
 					Dim nkioqt As Single
@@ -357,12 +357,12 @@ L31:
 				End If
 			End If
 			INPUT(1, str_)
-			If Left(str_, 1) <> "-" Then
-				str_ = Right(str_, Len(str_) - 3)
+			If Microsoft.VisualBasic.Left(str_, 1) <> "-" Then
+				str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 3)
 				Dim nngss As Short
 				nngss = InStr(1, str_, ",", CompareMethod.Text)
 				If nngss > 0 Then
-					str_ = Left(str_, nngss - 1) & "." & Right(str_, Len(str_) - nngss)
+					str_ = Microsoft.VisualBasic.Left(str_, nngss - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - nngss)
 				End If
 				If iarm_sva = 0 Then
 					Dim nkioqyt As Single
@@ -375,14 +375,14 @@ L31:
 				End If
 			End If
 			INPUT(1, str_)
-			If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 Then
+			If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 Then
 				komt_1 = InStr(1, str_, "Rs,ser < Gs")
 				If komt_1 >= 1 And iarm_sva = 0 Then qkitro = -1
 				If komt_1 >= 1 And iarm_sva <> 0 Then nkiarsvtrp = -1
-				str_ = Right(str_, Len(str_) - 5)
+				str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 				komt_3 = InStr(1, str_, ",", CompareMethod.Text)
 				If komt_3 > 0 Then
-					str_ = Left(str_, komt_3 - 1) & "." & Right(str_, Len(str_) - komt_3)
+					str_ = Microsoft.VisualBasic.Left(str_, komt_3 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_3)
 				End If
 				If iarm_sva = 0 Then
 					Dim qkitrot As Single
@@ -395,14 +395,14 @@ L31:
 				End If
 			End If
 			INPUT(1, str_)
-			If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 Then
-				str_ = Right(str_, Len(str_) - 5)
+			If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 Then
+				str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 				komt_1 = InStr(1, str_, "Rs,ser < Gs")
 				If komt_1 >= 1 And iarm_sva = 0 Then qkitro1 = -1
 				If komt_1 >= 1 And iarm_sva <> 0 Then nkiarsvtrk = -1
 				komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 				If komt_2 > 0 Then
-					str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+					str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 				End If
 				If iarm_sva = 0 Then
 					Dim qkitro1t As Single
@@ -418,7 +418,7 @@ L31:
 			Dim ngss As Short
 			ngss = InStr(1, str_, ",", CompareMethod.Text)
 			If ngss > 0 Then
-				str_ = Left(str_, ngss - 1) & "." & Right(str_, Len(str_) - ngss)
+				str_ = Microsoft.VisualBasic.Left(str_, ngss - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - ngss)
 			End If
 			If iarm_sva = 0 Then
 				nkion1 = Val(str_)
@@ -444,13 +444,13 @@ L31:
 				INPUT(1, spop2)
 				INPUT(1, dspop1)
 				If dspop1 > dspop Then
-					My.Forms.arm.Text5.Text = spop1
-					My.Forms.arm.Text4.Text = spop2
+					My.Forms.MainForm.Text5.Text = spop1
+					My.Forms.MainForm.Text4.Text = spop2
 					dspop = CStr(dspop1)
 				End If
 				If dspop1 = -1 Then
-					My.Forms.arm.Text5.Text = ""
-					My.Forms.arm.Text4.Text = "Неудовлетворительный результат"
+					My.Forms.MainForm.Text5.Text = ""
+					My.Forms.MainForm.Text4.Text = "Неудовлетворительный результат"
 					dspop = CStr(dspop1)
 				End If
 				INPUT(1, ikolswpop1)
@@ -482,10 +482,10 @@ L31:
 		' so the crack-width fields below are read but not parsed.
 		If str_ = "plus" Then
 			Text7.Text = "нет расчетного усилия"
-			Form3.mxpme.Enabled = False
+			Form3.SlabMxTopItem.Enabled = False
 		Else
 			Text7.Text = str_
-			Form3.mxpme.Enabled = True
+			Form3.SlabMxTopItem.Enabled = True
 		End If
 		INPUT(1, str_)
 		Text6.Text = str_
@@ -498,13 +498,13 @@ L31:
 		INPUT(1, str_)
 		INPUT(1, str_)
 		INPUT(1, str_)
-		If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "plus" Then
+		If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "plus" Then
 			komt_1 = InStr(1, str_, "Rs,ser < Gs")
 			If komt_1 >= 1 Then TpLeftValue = -1
-			str_ = Right(str_, Len(str_) - 5)
+			str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 			komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 			If komt_2 > 0 Then
-				str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+				str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 			End If
 			Dim qkitrpt As Single
 			qkitrpt = Val(str_)
@@ -513,13 +513,13 @@ L31:
 			If qkitrpt > TpLeftValue And TpLeftValue >= 0 Then TpLeftValue = qkitrpt
 		End If
 		INPUT(1, str_)
-		If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "plus" Then
-			str_ = Right(str_, Len(str_) - 5)
+		If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "plus" Then
+			str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 			komt_1 = InStr(1, str_, "Rs,ser < Gs")
 			If komt_1 >= 1 Then TkLeftValue = -1
 			komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 			If komt_2 > 0 Then
-				str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+				str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 			End If
 			Dim qkitrp1t As Single
 			qkitrp1t = Val(str_)
@@ -535,10 +535,10 @@ L31:
 		str_1 = str_
 		If str_ = "minus" Then
 			Text10.Text = "нет расчетного усилия"
-			Form3.mxpmen.Enabled = False
+			Form3.SlabMxBottomItem.Enabled = False
 		Else
 			Text10.Text = str_
-			Form3.mxpmen.Enabled = True
+			Form3.SlabMxBottomItem.Enabled = True
 		End If
 		INPUT(1, str_)
 		Text12.Text = str_
@@ -550,26 +550,26 @@ L31:
 		INPUT(1, str_)
 		INPUT(1, str_)
 		INPUT(1, str_)
-		If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "minus" Then
+		If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "minus" Then
 			komt_1 = InStr(1, str_, "Rs,ser < Gs")
 			If komt_1 >= 1 Then TpLeftValue = -1
-			str_ = Right(str_, Len(str_) - 5)
+			str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 			komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 			If komt_2 > 0 Then
-				str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+				str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 			End If
 			Dim qkitrpt As Single
 			qkitrpt = Val(str_)
 			If qkitrpt > TpLeftValue And TpLeftValue >= 0 Then TpLeftValue = qkitrpt
 		End If
 		INPUT(1, str_)
-		If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "minus" Then
-			str_ = Right(str_, Len(str_) - 5)
+		If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "minus" Then
+			str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 			komt_1 = InStr(1, str_, "Rs,ser < Gs")
 			If komt_1 >= 1 Then TkLeftValue = -1
 			komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 			If komt_2 > 0 Then
-				str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+				str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 			End If
 			Dim qkitrp1t As Single
 			qkitrp1t = Val(str_)
@@ -583,10 +583,10 @@ L31:
 		str_1 = str_
 		If str_ = "plus" Then
 			Text8.Text = "нет расчетного усилия"
-			Form3.mypme.Enabled = False
+			Form3.SlabMyTopItem.Enabled = False
 		Else
 			Text8.Text = str_
-			Form3.mypme.Enabled = True
+			Form3.SlabMyTopItem.Enabled = True
 		End If
 		INPUT(1, str_)
 		Text9.Text = str_
@@ -598,26 +598,26 @@ L31:
 		INPUT(1, str_)
 		INPUT(1, str_)
 		INPUT(1, str_)
-		If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "plus" Then
+		If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "plus" Then
 			komt_1 = InStr(1, str_, "Rs,ser < Gs")
 			If komt_1 >= 1 Then TpLeftValue = -1
-			str_ = Right(str_, Len(str_) - 5)
+			str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 			komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 			If komt_2 > 0 Then
-				str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+				str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 			End If
 			Dim qkitrpt As Single
 			qkitrpt = Val(str_)
 			If qkitrpt > TpLeftValue And TpLeftValue >= 0 Then TpLeftValue = qkitrpt
 		End If
 		INPUT(1, str_)
-		If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "plus" Then
-			str_ = Right(str_, Len(str_) - 5)
+		If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "plus" Then
+			str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 			komt_1 = InStr(1, str_, "Rs,ser < Gs")
 			If komt_1 >= 1 Then TkLeftValue = -1
 			komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 			If komt_2 > 0 Then
-				str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+				str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 			End If
 			Dim qkitrp1t As Single
 			qkitrp1t = Val(str_)
@@ -631,10 +631,10 @@ L31:
 		str_1 = str_
 		If str_ = "minus" Then
 			Text11.Text = "нет расчетного усилия"
-			Form3.mypmen.Enabled = False
+			Form3.SlabMyBottomItem.Enabled = False
 		Else
 			Text11.Text = str_
-			Form3.mypmen.Enabled = True
+			Form3.SlabMyBottomItem.Enabled = True
 		End If
 		INPUT(1, str_)
 		Text13.Text = str_
@@ -646,26 +646,26 @@ L31:
 		INPUT(1, str_)
 		INPUT(1, str_)
 		INPUT(1, str_)
-		If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "minus" Then
+		If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "minus" Then
 			komt_1 = InStr(1, str_, "Rs,ser < Gs")
 			If komt_1 >= 1 Then TpLeftValue = -1
-			str_ = Right(str_, Len(str_) - 5)
+			str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 			komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 			If komt_2 > 0 Then
-				str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+				str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 			End If
 			Dim qkitrpt As Single
 			qkitrpt = Val(str_)
 			If qkitrpt > TpLeftValue And TpLeftValue >= 0 Then TpLeftValue = qkitrpt
 		End If
 		INPUT(1, str_)
-		If Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "minus" Then
-			str_ = Right(str_, Len(str_) - 5)
+		If Microsoft.VisualBasic.Left(str_, 1) <> "-" And InStr(1, str_, "М < Mcrc") <= 1 And str_1 <> "minus" Then
+			str_ = Microsoft.VisualBasic.Right(str_, Len(str_) - 5)
 			komt_1 = InStr(1, str_, "Rs,ser < Gs")
 			If komt_1 >= 1 Then TkLeftValue = -1
 			komt_2 = InStr(1, str_, ",", CompareMethod.Text)
 			If komt_2 > 0 Then
-				str_ = Left(str_, komt_2 - 1) & "." & Right(str_, Len(str_) - komt_2)
+				str_ = Microsoft.VisualBasic.Left(str_, komt_2 - 1) & "." & Microsoft.VisualBasic.Right(str_, Len(str_) - komt_2)
 			End If
 			Dim qkitrp1t As Single
 			qkitrp1t = Val(str_)
@@ -715,7 +715,7 @@ lenn:
 		Timer1.Enabled = False
 		itm = 0
 		' Read as (Check1 ticked and iarm_sva = 0) or (Check2 ticked and iarm_sva <> 0).
-		If Check1.CheckState = System.Windows.Forms.CheckState.Checked And iarm_sva = 0 Or My.Forms.arm.Check2.CheckState = System.Windows.Forms.CheckState.Checked And iarm_sva <> 0 Then
+		If Check1.CheckState = System.Windows.Forms.CheckState.Checked And iarm_sva = 0 Or My.Forms.MainForm.Check2.CheckState = System.Windows.Forms.CheckState.Checked And iarm_sva <> 0 Then
 			On Error GoTo L3
 			Form3.RichTextBox1.LoadFile(stempdir_ & "sysrostv.rrr")
 			Form3.Frame1.Text = "Ростверк и свайный куст"

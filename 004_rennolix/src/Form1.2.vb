@@ -101,11 +101,11 @@ Done:
         ' Text matching none of the five hive names, or any error, leaves lblValue unchanged.
         Select Case cboHKey.Text
             ' These are the Win32 predefined hive handles, HKEY_CLASSES_ROOT being &H80000000.
-            Case Is = "HKEY_CLASSES_ROOT" : lblValue.Text = GetRegKeyValue(&H80000000, arm.txtKey.Text, txtSubkey.Text)
-            Case Is = "HKEY_CURRENT_CONFIG" : lblValue.Text = GetRegKeyValue(&H80000005, arm.txtKey.Text, txtSubkey.Text)
-            Case Is = "HKEY_CURRENT_USER" : lblValue.Text = GetRegKeyValue(&H80000001, arm.txtKey.Text, txtSubkey.Text)
-            Case Is = "HKEY_LOCAL_MACHINE" : lblValue.Text = GetRegKeyValue(&H80000002, arm.txtKey.Text, txtSubkey.Text)
-            Case Is = "HKEY_USERS" : lblValue.Text = GetRegKeyValue(&H80000003, arm.txtKey.Text, txtSubkey.Text)
+            Case Is = "HKEY_CLASSES_ROOT" : lblValue.Text = GetRegKeyValue(&H80000000, MainForm.txtKey.Text, txtSubkey.Text)
+            Case Is = "HKEY_CURRENT_CONFIG" : lblValue.Text = GetRegKeyValue(&H80000005, MainForm.txtKey.Text, txtSubkey.Text)
+            Case Is = "HKEY_CURRENT_USER" : lblValue.Text = GetRegKeyValue(&H80000001, MainForm.txtKey.Text, txtSubkey.Text)
+            Case Is = "HKEY_LOCAL_MACHINE" : lblValue.Text = GetRegKeyValue(&H80000002, MainForm.txtKey.Text, txtSubkey.Text)
+            Case Is = "HKEY_USERS" : lblValue.Text = GetRegKeyValue(&H80000003, MainForm.txtKey.Text, txtSubkey.Text)
         End Select
 lop:
     End Sub

@@ -21,7 +21,7 @@ Partial Class Form1
     ''' reaches zero unlocks frames and menus, warns about missing modules, applies the domain rules
     ''' and shows licence and update messages.
     ''' </summary>
-    Private Sub Timer10_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Timer10_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer10.Tick
 
         Dim n As NetworkInformation = NetworkInformation.LocalComputer()
 
@@ -78,12 +78,12 @@ Partial Class Form1
             Command24.Enabled = False
             Command26.Enabled = False
             Command26.Visible = False
-            arm.Command26.Enabled = False
-            arm.Command3.Enabled = False
+            MainForm.Command26.Enabled = False
+            MainForm.Command3.Enabled = False
 
         End If
         
-        rqn.Timer2.Enabled = True
+        PileCapacityForm.Timer2.Enabled = True
 
         Dim st As String
         st = n.DomainName
@@ -91,7 +91,7 @@ Partial Class Form1
         If LCase(st) = LCase("CO1А") Or LCase(st) = LCase("CO1A") Or LCase(st) = LCase("CO1А") Or LCase(st) = LCase("СО1А") Or LCase(st) = LCase("СО1A") Or LCase(st) = LCase("CO1A") Then
 
             m_telegram.Visible = False
-            plan.ToolStripButton411.Visible = False
+            PlanForm.ToolStripButton411.Visible = False
 
             Dim Computer As String = LCase(Net.Dns.GetHostName())
             Dim all_network As String = ""
@@ -107,7 +107,7 @@ Partial Class Form1
             ' Substring test: a host name that occurs anywhere in the list, even inside a longer
             ' name, re-enables the button.
             If InStr(LCase(all_network), LCase(Computer)) > 0 Then
-                plan.ToolStripButton411.Visible = True
+                PlanForm.ToolStripButton411.Visible = True
             End If
 ' Every error path resumes here, and the handler is then cleared so later errors in this method
 ' are not caught by met or met1.
@@ -120,43 +120,43 @@ met2:
         If LCase(st) = LCase("CO1Б") Or LCase(st) = LCase("CO1B") Or LCase(st) = LCase("CO1Б") Or LCase(st) = LCase("СО1Б") Or LCase(st) = LCase("СО1B") Or LCase(st) = LCase("CO1B") Then
 
             So1bFlag = True
-            aut.m_s245.Visible = False
-            aut.m_s255.Visible = False
-            aut.m_s355.Visible = False
-            plan.ToolStripButton49.Visible = False
+            MainForm2.Scale245MenuItem.Visible = False
+            MainForm2.Scale255MenuItem.Visible = False
+            MainForm2.Scale355MenuItem.Visible = False
+            PlanForm.ToolStripButton49.Visible = False
             sh_kot.Button3.Visible = False
             m_ispitan.Visible = False
             fact_m.m_min_zadel.Visible = False
             fact_m.m_min_zad_check.Visible = False
             fact_m.m_ved_kust.Visible = False
-            fact_m.m_pdb.Visible = False
-            aut.m_podg_tol.Visible = False
-            plan.ToolStripButton471.Visible = False
-            plan.ToolStripButton4111.Visible = False
-            plan.ToolStripButton501.Visible = False
-            plan.ToolStripButton411.Visible = False
-            plan.Button1.Visible = False
-            plan.Button2.Visible = False
-            plan.Button3.Visible = False
-            plan.Button4.Visible = False
-            plan.Button5.Visible = False
+            fact_m.PdbMenuItem.Visible = False
+            MainForm2.m_podg_tol.Visible = False
+            PlanForm.ToolStripButton471.Visible = False
+            PlanForm.ToolStripButton4111.Visible = False
+            PlanForm.ToolStripButton501.Visible = False
+            PlanForm.ToolStripButton411.Visible = False
+            PlanForm.Button1.Visible = False
+            PlanForm.Button2.Visible = False
+            PlanForm.Button3.Visible = False
+            PlanForm.Button4.Visible = False
+            PlanForm.Button5.Visible = False
             m_save_rezerv.Visible = False
             acad.Button1.Visible = False
             acad.Button2.Visible = False
             WordMenu.Visible = False
-            plan.ToolStripButton48.Visible = False
+            PlanForm.ToolStripButton48.Visible = False
             m_torev19.Visible = False
             ToolStripSeparator6.Visible = False
             Button2.Visible = False
-            plan.ToolStripButton45.Visible = False
+            PlanForm.ToolStripButton45.Visible = False
             sh_f.Label1.Visible = False
             sh_f.label2.Visible = False
             sh_f.Button1.Visible = False
             sh_f.Button2.Visible = False
             sh_f.TextBox1.Visible = False
             sh_bt.Button1.Visible = False
-            PileForm.PictureBox2.Visible = False
-            PileForm.PictureBox1.Visible = False
+            BoreholeForm.PictureBox2.Visible = False
+            BoreholeForm.PictureBox1.Visible = False
             WellCrushMenu.Visible = False
             ' The guard keeps Remove from failing on an index that does not exist when the list
             ' has five items or fewer.
@@ -201,7 +201,7 @@ met1:
 ''' Turns itself off at once and passes control to Timer12, so the close sequence runs after one
 ''' more timer interval rather than inside this tick.
 ''' </summary>
-Private Sub Timer11_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+Private Sub Timer11_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer11.Tick
         Timer11.Enabled = False
         On Error GoTo kk
 
@@ -214,7 +214,7 @@ kk:
 ''' <summary>
 ''' Closes every form and then ends the process with End; nothing placed after End runs.
 ''' </summary>
-Private Sub Timer12_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+Private Sub Timer12_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer12.Tick
 
       
         SysText9 = SysText8
@@ -229,7 +229,7 @@ Private Sub Timer12_Tick(ByVal eventSender As System.Object, ByVal eventArgs As 
 
         kombi.Close()
 
-        PileForm.Close()
+        BoreholeForm.Close()
         os.Close()
 
         Form1_.Close()
@@ -240,15 +240,15 @@ Private Sub Timer12_Tick(ByVal eventSender As System.Object, ByVal eventArgs As 
         sh_obj.Close()
         sh_os.Close()
         sh_skv.Close()
-        plan.Close()
-        vzv.Close()
-        rqn.Close()
-        arm.Close()
+        PlanForm.Close()
+        SoilWeightForm.Close()
+        PileCapacityForm.Close()
+        MainForm.Close()
         osad_vyravn.Close()
         kolpod.Close()
         acad.Close()
         fact_m.Close()
-        aut.Close()
+        MainForm2.Close()
         Form_gr.Close()
         Form5.Close()
         jest.Close()
@@ -262,7 +262,7 @@ Private Sub Timer12_Tick(ByVal eventSender As System.Object, ByVal eventArgs As 
 ''' Copies the pile type at row istrans into a new variant named "&lt;name&gt;-&gt;&lt;strans&gt;",
 ''' copying all its data arrays and grid rows.
 ''' </summary>
-Private Sub Timer13_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+Private Sub Timer13_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer13.Tick
         ' ikontr works as a re-entry guard: a tick that arrives while a copy is running does
         ' nothing.
         If ikontr = 2 Then Exit Sub
@@ -427,7 +427,7 @@ met1:
 ''' One-shot timer: with FisIndex set it runs conver for that index and clears it; otherwise it
 ''' refreshes the current grid row unless irasfd is set, then runs conver with index 1.
 ''' </summary>
-Private Sub Timer14_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+Private Sub Timer14_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer14.Tick
 
         Timer14.Enabled = False
         If FisIndex <> 0 Then
@@ -450,7 +450,7 @@ Private Sub Timer14_Tick(ByVal eventSender As System.Object, ByVal eventArgs As 
 ''' <summary>
 ''' One-shot timer; itimer15 stays at 1 only while VerifyRegistration runs.
 ''' </summary>
-Private Sub Timer15_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+Private Sub Timer15_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer15.Tick
         itimer15 = 1
         Timer15.Enabled = False
         Call VerifyRegistration()

@@ -107,7 +107,7 @@ Partial Friend Class Form1
 		For i = 1 To Len(sKeys)
 			sDecoded = sDecoded & Chr(Asc(Mid(sKeys, i, 1)) + 3)
 		Next
-		arm.txtKey.Text = sDecoded
+		MainForm.txtKey.Text = sDecoded
 		sDecoded = ""
 		sKeys = "rxrsdlqnns"
 		For i = 1 To Len(sKeys)
@@ -134,7 +134,7 @@ Partial Friend Class Form1
 		For i = 1 To Len(sKeys)
 			sDecoded = sDecoded & Chr(Asc(Mid(sKeys, i, 1)) + 5)
 		Next
-		arm.txtKey.Text = sDecoded
+		MainForm.txtKey.Text = sDecoded
 		sDecoded = ""
 		sKeys = "oqnbdrrnqm`ldrsqhmf"
 		For i = 1 To Len(sKeys)

@@ -1,8 +1,7 @@
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim QaYValue, QValue, nkion, nkios, nkiom, QaXValue, MLeftValue, nkipp, _
-    nkipma, QAltValue, nkirr As Single
+    Dim QaYValue As Single
 
     Public WithEvents Command43 As Button
 
@@ -405,16 +404,16 @@ Partial Friend Class Form1
             Dim xm, ym As Short
             ' The loop moves the cursor of MS3 on the other form. Its row and column are saved
             ' here and restored after the loop.
-            xm = My.Forms.PileForm.MS3.Row
-            ym = My.Forms.PileForm.MS3.Col
-            My.Forms.PileForm.MS3.Col = (0)
+            xm = My.Forms.BoreholeForm.BoreholeGrid.Row
+            ym = My.Forms.BoreholeForm.BoreholeGrid.Col
+            My.Forms.BoreholeForm.BoreholeGrid.Col = (0)
             ' Rows 0 and Rows-1 are never compared with Combo9.
-            For k4 = 1 To My.Forms.PileForm.MS3.Rows - 2
-                My.Forms.PileForm.MS3.Row = (k4)
-                If My.Forms.PileForm.MS3.Text = Combo9.Text Then
-                    My.Forms.PileForm.MS3.Col = (1)
+            For k4 = 1 To My.Forms.BoreholeForm.BoreholeGrid.Rows - 2
+                My.Forms.BoreholeForm.BoreholeGrid.Row = (k4)
+                If My.Forms.BoreholeForm.BoreholeGrid.Text = Combo9.Text Then
+                    My.Forms.BoreholeForm.BoreholeGrid.Col = (1)
                     '110124
-                    If Val(My.Forms.PileForm.Text1.Text) + Val(Text2(48).Text) - Val(Text2(10).Text) - 0.00001 > Val(My.Forms.PileForm.MS3.Text) Then
+                    If Val(My.Forms.BoreholeForm.Text1.Text) + Val(Text2(48).Text) - Val(Text2(10).Text) - 0.00001 > Val(My.Forms.BoreholeForm.BoreholeGrid.Text) Then
                         PileGrid.CellBackColor = System.Drawing.Color.White
                     Else
                         PileGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HC0FFC0)
@@ -423,8 +422,8 @@ Partial Friend Class Form1
                 End If
 
             Next k4
-            My.Forms.PileForm.MS3.Row = (xm)
-            My.Forms.PileForm.MS3.Col = (ym)
+            My.Forms.BoreholeForm.BoreholeGrid.Row = (xm)
+            My.Forms.BoreholeForm.BoreholeGrid.Col = (ym)
         End If
 
 150:

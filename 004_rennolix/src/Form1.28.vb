@@ -183,10 +183,10 @@ lf3:
         FdIndex = 1
         Dim lsv, lsvy, qtrosv, lschet As Single
         Do
-            rqn.Text2(1).Text = ""
-            rqn.Text2(0).Text = ""
-            rqn.Text2(6).Text = ""
-            rqn.Text2(7).Text = ""
+            PileCapacityForm.Text2(1).Text = ""
+            PileCapacityForm.Text2(0).Text = ""
+            PileCapacityForm.Text2(6).Text = ""
+            PileCapacityForm.Text2(7).Text = ""
             ' Timer1Index has to be reset on every pass. Otherwise the wait loop below would
             ' end at once on the Y pass and keep the X results.
             Timer1Index = 0
@@ -194,19 +194,19 @@ lf3:
             Call Command4_Click(Command4, New System.EventArgs())
             If Check1.CheckState = 0 Then
                 irasfd = 1
-                Form3.trrwt.Enabled = False
+                Form3.PlaneMyTyItem.Enabled = False
             Else
                 irasfd = 0
-                Form3.trrwt.Enabled = True
+                Form3.PlaneMyTyItem.Enabled = True
             End If
 
             ' ssesm "6" selects option 0. ssesm must map to an existing Option7 index, or this
             ' line throws.
-            rqn.Option7(CShort(Val(ssesm) - 6)).Checked = True
-            rqn.Text2(17).Text = "0"
+            PileCapacityForm.Option7(CShort(Val(ssesm) - 6)).Checked = True
+            PileCapacityForm.Text2(17).Text = "0"
             ' n holds Check8 as it was before the axis settings below can force it on. After
             ' the pass, Check8 is turned back off only if it was off.
-            If rqn.Check8.CheckState = 0 Then
+            If PileCapacityForm.Check8.CheckState = 0 Then
                 n = 0
             Else
                 n = 1
@@ -215,86 +215,86 @@ lf3:
             ' A 1 in irasodmx on the X pass, or in irasodmy on the Y pass, forces Check10 and
             ' Check8 on. A 0 clears only Check10.
             If FdIndex = 1 And irasodmx = 1 Then
-                rqn.Check10.CheckState = 1
-                rqn.Check8.CheckState = 1
+                PileCapacityForm.Check10.CheckState = 1
+                PileCapacityForm.Check8.CheckState = 1
             End If
 
-            If FdIndex = 1 And irasodmx = 0 Then rqn.Check10.CheckState = 0
+            If FdIndex = 1 And irasodmx = 0 Then PileCapacityForm.Check10.CheckState = 0
             If FdIndex = 2 And irasodmy = 1 Then
-                rqn.Check10.CheckState = 1
-                rqn.Check8.CheckState = 1
+                PileCapacityForm.Check10.CheckState = 1
+                PileCapacityForm.Check8.CheckState = 1
             End If
 
-            If FdIndex = 2 And irasodmy = 0 Then rqn.Check10.CheckState = 0
+            If FdIndex = 2 And irasodmy = 0 Then PileCapacityForm.Check10.CheckState = 0
 
             If FdIndex = 1 Then
                 RqnXy = 1
                 If ssesm = "6" Then
-                    rqn.Text2(15).Text = Replace(Format(Math.Abs(dqtecx), "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked = 0 Then rqn.Text2(14).Text = Replace(Format(dmtecx, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(15).Text = Replace(Format(Math.Abs(dqtecx), "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked = 0 Then PileCapacityForm.Text2(14).Text = Replace(Format(dmtecx, "0.00##"), ",", ".")
                     ' In combined mode the moment keeps its sign when isinmx matches the sign
                     ' of dqtecx and is negated otherwise. For example, isinmx = 1, dqtecx = -3
                     ' and dmtecx = 5 give -5.
-                    If CombinedModeItem.Checked And isinmx = Math.Sign(dqtecx) Then rqn.Text2(14).Text = Replace(Format(dmtecx, "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked And isinmx <> Math.Sign(dqtecx) Then rqn.Text2(14).Text = Replace(Format(-dmtecx, "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked And isinmx = Math.Sign(dqtecx) Then PileCapacityForm.Text2(14).Text = Replace(Format(dmtecx, "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked And isinmx <> Math.Sign(dqtecx) Then PileCapacityForm.Text2(14).Text = Replace(Format(-dmtecx, "0.00##"), ",", ".")
                     'мом. эпюры левых редуцированный
-                    rqn.Text2(12).Text = Replace(Format(qm1fd_x, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(12).Text = Replace(Format(qm1fd_x, "0.00##"), ",", ".")
                     'мом. эпюры левых разность
-                    rqn.Text2(13).Text = Replace(Format(qm1 - qm1fd_x, "0.00##"), ",", ".")
-                    rqn.Text2(8).Text = "0"
-                    rqn.Text2(9).Text = "0"
-                    rqn.Text2(11).Text = "0"
-                    rqn.Text2(35).Text = "0"
+                    PileCapacityForm.Text2(13).Text = Replace(Format(qm1 - qm1fd_x, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(8).Text = "0"
+                    PileCapacityForm.Text2(9).Text = "0"
+                    PileCapacityForm.Text2(11).Text = "0"
+                    PileCapacityForm.Text2(35).Text = "0"
                 Else
-                    rqn.Text2(15).Text = "0"
-                    rqn.Text2(14).Text = "0"
-                    rqn.Text2(12).Text = "0"
-                    rqn.Text2(13).Text = "0"
-                    rqn.Text2(8).Text = Replace(Format(Math.Abs(dqtecx), "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked = 0 Then rqn.Text2(9).Text = Replace(Format(dmtecx, "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked And isinmx = Math.Sign(dqtecx) Then rqn.Text2(9).Text = Replace(Format(dmtecx, "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked And isinmx <> Math.Sign(dqtecx) Then rqn.Text2(9).Text = Replace(Format(-dmtecx, "0.00##"), ",", ".")
-                    rqn.Text2(11).Text = Replace(Format(qm1fd_x, "0.00##"), ",", ".")
-                    rqn.Text2(35).Text = Replace(Format(qm1 - qm1fd_x, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(15).Text = "0"
+                    PileCapacityForm.Text2(14).Text = "0"
+                    PileCapacityForm.Text2(12).Text = "0"
+                    PileCapacityForm.Text2(13).Text = "0"
+                    PileCapacityForm.Text2(8).Text = Replace(Format(Math.Abs(dqtecx), "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked = 0 Then PileCapacityForm.Text2(9).Text = Replace(Format(dmtecx, "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked And isinmx = Math.Sign(dqtecx) Then PileCapacityForm.Text2(9).Text = Replace(Format(dmtecx, "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked And isinmx <> Math.Sign(dqtecx) Then PileCapacityForm.Text2(9).Text = Replace(Format(-dmtecx, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(11).Text = Replace(Format(qm1fd_x, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(35).Text = Replace(Format(qm1 - qm1fd_x, "0.00##"), ",", ".")
                 End If
             Else
                 RqnXy = 2
                 If ssesm = "6" Then
-                    rqn.Text2(15).Text = Replace(Format(Math.Abs(dqtecy), "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked = 0 Then rqn.Text2(14).Text = Replace(Format(dmtecy, "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked And isinmy = Math.Sign(dqtecy) Then rqn.Text2(14).Text = Replace(Format(dmtecy, "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked And isinmy <> Math.Sign(dqtecy) Then rqn.Text2(14).Text = Replace(Format(-dmtecy, "0.00##"), ",", ".")
-                    rqn.Text2(12).Text = Replace(Format(qm1fd_y, "0.00##"), ",", ".")
-                    rqn.Text2(13).Text = Replace(Format(qm2 - qm1fd_y, "0.00##"), ",", ".")
-                    rqn.Text2(8).Text = "0"
-                    rqn.Text2(9).Text = "0"
-                    rqn.Text2(11).Text = "0"
-                    rqn.Text2(35).Text = "0"
+                    PileCapacityForm.Text2(15).Text = Replace(Format(Math.Abs(dqtecy), "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked = 0 Then PileCapacityForm.Text2(14).Text = Replace(Format(dmtecy, "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked And isinmy = Math.Sign(dqtecy) Then PileCapacityForm.Text2(14).Text = Replace(Format(dmtecy, "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked And isinmy <> Math.Sign(dqtecy) Then PileCapacityForm.Text2(14).Text = Replace(Format(-dmtecy, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(12).Text = Replace(Format(qm1fd_y, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(13).Text = Replace(Format(qm2 - qm1fd_y, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(8).Text = "0"
+                    PileCapacityForm.Text2(9).Text = "0"
+                    PileCapacityForm.Text2(11).Text = "0"
+                    PileCapacityForm.Text2(35).Text = "0"
                 Else
-                    rqn.Text2(15).Text = "0"
-                    rqn.Text2(14).Text = "0"
-                    rqn.Text2(12).Text = "0"
-                    rqn.Text2(13).Text = "0"
-                    rqn.Text2(8).Text = Replace(Format(Math.Abs(dqtecy), "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked = 0 Then rqn.Text2(9).Text = Replace(Format(-dmtecy, "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked And isinmy = Math.Sign(dqtecy) Then rqn.Text2(9).Text = Replace(Format(dmtecy, "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked And isinmy <> Math.Sign(dqtecy) Then rqn.Text2(9).Text = Replace(Format(-dmtecy, "0.00##"), ",", ".")
-                    rqn.Text2(11).Text = Replace(Format(qm1fd_y, "0.00##"), ",", ".")
-                    rqn.Text2(35).Text = Replace(Format(qm2 - qm1fd_y, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(15).Text = "0"
+                    PileCapacityForm.Text2(14).Text = "0"
+                    PileCapacityForm.Text2(12).Text = "0"
+                    PileCapacityForm.Text2(13).Text = "0"
+                    PileCapacityForm.Text2(8).Text = Replace(Format(Math.Abs(dqtecy), "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked = 0 Then PileCapacityForm.Text2(9).Text = Replace(Format(-dmtecy, "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked And isinmy = Math.Sign(dqtecy) Then PileCapacityForm.Text2(9).Text = Replace(Format(dmtecy, "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked And isinmy <> Math.Sign(dqtecy) Then PileCapacityForm.Text2(9).Text = Replace(Format(-dmtecy, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(11).Text = Replace(Format(qm1fd_y, "0.00##"), ",", ".")
+                    PileCapacityForm.Text2(35).Text = Replace(Format(qm2 - qm1fd_y, "0.00##"), ",", ".")
                 End If
             End If
             RqnIndex = 1
-            rqn.kolsvvkuste.Text = Str(SvvCount) & " - количество свай в кусте, шт."
+            PileCapacityForm.PileCountItem.Text = Str(SvvCount) & " - количество свай в кусте, шт."
             SwellRadius = 0
             SwellFd = 0
             FiOtrSwell = 0
             SwellV = 0
             ' b_contr_moment is only set here, never cleared, so a nonzero moment on the X
             ' pass still counts on the Y pass.
-            If Val(rqn.Text2(14).Text) <> 0 Or Val(rqn.Text2(9).Text) <> 0 Then b_contr_moment = True
+            If Val(PileCapacityForm.Text2(14).Text) <> 0 Or Val(PileCapacityForm.Text2(9).Text) <> 0 Then b_contr_moment = True
             If b_contr_moment Then b_contr_rqn_epuri = False
 
-            rqn.Timer1.Enabled = True
+            PileCapacityForm.Timer1.Enabled = True
             ' Waits here, pumping messages, until Timer1Index turns nonzero, so this pass uses
             ' rqn's results for the current axis only.
             Do
@@ -303,7 +303,7 @@ lf3:
 
             RqnXy = 0
             If n = 0 Then
-                rqn.Check8.CheckState = 0
+                PileCapacityForm.Check8.CheckState = 0
             Else
                 n = 1
             End If
@@ -349,23 +349,23 @@ lf3:
             If info = 35 Then info10 = 1
             If Kiuo <> 0 And irasu = 1 And Kiuo > UValue Then UValue = Kiuo
             If ssesm = "6" Then
-                rqn.Text2(1).Text = Replace(rqn.Text2(1).Text, ",", ".")
+                PileCapacityForm.Text2(1).Text = Replace(PileCapacityForm.Text2(1).Text, ",", ".")
                 ' And binds tighter than Or here too. sfd is replaced when it is empty or
                 ' larger than this axis result, so after both passes it holds the smaller of
                 ' the two.
-                If sfd = "" Or sfd <> "" And Val(sfd) > Val(rqn.Text2(1).Text) Then sfd = rqn.Text2(1).Text
+                If sfd = "" Or sfd <> "" And Val(sfd) > Val(PileCapacityForm.Text2(1).Text) Then sfd = PileCapacityForm.Text2(1).Text
                 If nqmax_sv < nqmax Then nqmax_sv = nqmax
                 If nmmax_sv < nmmax Then nmmax_sv = nmmax
             Else
-                rqn.Text2(0).Text = Replace(rqn.Text2(0).Text, ",", ".")
-                If sfd = "" Or sfd <> "" And Val(sfd) > Val(rqn.Text2(0).Text) Then sfd = rqn.Text2(6).Text
+                PileCapacityForm.Text2(0).Text = Replace(PileCapacityForm.Text2(0).Text, ",", ".")
+                If sfd = "" Or sfd <> "" And Val(sfd) > Val(PileCapacityForm.Text2(0).Text) Then sfd = PileCapacityForm.Text2(6).Text
                 If nqmax_sv < nqmaxeq Then nqmax_sv = nqmaxeq
                 If nmmax_sv < nmmaxeq Then nmmax_sv = nmmaxeq
             End If
             If ssesm = "6" Then
-                If sfdu = "" Or sfdu <> "" And Val(sfdu) > Val(rqn.Text2(0).Text) Then sfdu = rqn.Text2(0).Text
+                If sfdu = "" Or sfdu <> "" And Val(sfdu) > Val(PileCapacityForm.Text2(0).Text) Then sfdu = PileCapacityForm.Text2(0).Text
             Else
-                If sfdu = "" Or sfdu <> "" And Val(sfdu) > Val(rqn.Text2(7).Text) Then sfdu = rqn.Text2(7).Text
+                If sfdu = "" Or sfdu <> "" And Val(sfdu) > Val(PileCapacityForm.Text2(7).Text) Then sfdu = PileCapacityForm.Text2(7).Text
             End If
             FdIndex = FdIndex + 1
         Loop While FdIndex <= 2
@@ -398,24 +398,24 @@ lf3:
         ' nycrr_fdu takes the count-based factor before the m_yk overrides, so those overrides
         ' change only nycrr.
         nycrr_fdu = nycrr
-        If (rqn.m_yk.Checked = True) And (itsv <> 0) Then nycrr = 1.4
-        If (rqn.m_yk_fdu.Checked = True) And (itsv = 0) Then nycrr = 1.4
+        If (PileCapacityForm.CompressionMenu.Checked = True) And (itsv <> 0) Then nycrr = 1.4
+        If (PileCapacityForm.PileCapGlobalItem.Checked = True) And (itsv = 0) Then nycrr = 1.4
         ' Typed factors apply only when Check1 is off and the value is nonzero. Zero or blank
         ' keeps the computed factor.
-        If rqn.Check1.Checked = False Then
-            If Val(rqn.Text2(2).Text) <> 0 Then nycrr = Val(rqn.Text2(2).Text)
-            If Val(rqn.TextBox1.Text) <> 0 Then nycrr_fdu = Val(rqn.TextBox1.Text)
+        If PileCapacityForm.Check1.Checked = False Then
+            If Val(PileCapacityForm.Text2(2).Text) <> 0 Then nycrr = Val(PileCapacityForm.Text2(2).Text)
+            If Val(PileCapacityForm.TextBox1.Text) <> 0 Then nycrr_fdu = Val(PileCapacityForm.TextBox1.Text)
         End If
 
-        If rqn.snip.Checked Then
+        If PileCapacityForm.SnipStandardItem.Checked Then
             nycrry0 = 1
             nycrryn = 1
         Else
             nycrry0 = 1
             ' If none of ur1 to ur3 is checked, nycrryn keeps its previous value.
-            If rqn.ur1.Checked Then nycrryn = NynCoef1
-            If rqn.ur2.Checked Then nycrryn = NynCoef2
-            If rqn.ur3.Checked Then nycrryn = NynCoef3
+            If PileCapacityForm.MenuItem5.Checked Then nycrryn = NynCoef1
+            If PileCapacityForm.MenuItem6.Checked Then nycrryn = NynCoef2
+            If PileCapacityForm.MenuItem7.Checked Then nycrryn = NynCoef3
         End If
 
     End Sub

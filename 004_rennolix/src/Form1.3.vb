@@ -175,17 +175,17 @@ Partial Friend Class Form1
                 End If
 
                 If idd = 2 And iarm_sva <> 0 Then
-                    arm.Label48.Visible = True : arm.Label48.Refresh()
+                    MainForm.Label48.Visible = True : MainForm.Label48.Refresh()
                 End If
             End If
 
             ' When the question is asked, either answer gives a single pass. Answering No (7) runs
             ' it without the live load.
-            If Val(Text2(31).Text) > 0 And CheckedMenuItem.Checked = True And (Check1.CheckState = 1 Or (arm.Check2.CheckState = 1 And iarm_sva <> 0)) And idd = 1 Then
+            If Val(Text2(31).Text) > 0 And CheckedMenuItem.Checked = True And (Check1.CheckState = 1 Or (MainForm.Check2.CheckState = 1 And iarm_sva <> 0)) And idd = 1 Then
                 i = MsgBox("Выполнить расчет на выбранную комбинацию с учетом полезной нагрузки ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Нагрузки")
                 If i = 7 Then
                     Label48.Visible = True
-                    If iarm_sva <> 0 Then arm.Label48.Visible = True : arm.Label48.Refresh()
+                    If iarm_sva <> 0 Then MainForm.Label48.Visible = True : MainForm.Label48.Refresh()
                     Text2(31).Text = "0"
                 End If
                 idd = 2
@@ -195,7 +195,7 @@ Partial Friend Class Form1
             Combo10.SelectedIndex = iv
 
             Dim ill As Boolean : ill = False
-            If iarm_sva <> 0 Then arm.Combo10.SelectedIndex = iv
+            If iarm_sva <> 0 Then MainForm.Combo10.SelectedIndex = iv
             If Combo10.SelectedIndex = 0 Then
                 ' Index 0 means all combinations, taken from rows 1 to Rows - 1 of kombi.MS1.
                 ' Combo14 index 1 or 2 limits this to the first combination.
@@ -215,7 +215,7 @@ Partial Friend Class Form1
             End If
 
             If iarm_sva <> 0 Then
-                arm.pb1.Min = 0 : arm.pb1.Max = ioxot_max : If ioxot < ioxot_max Then arm.pb1.Min = ioxot
+                MainForm.ProgressBar1.Min = 0 : MainForm.ProgressBar1.Max = ioxot_max : If ioxot < ioxot_max Then MainForm.ProgressBar1.Min = ioxot
             End If
 
             ' A value of 8 in row 1, column 5 of MS7 sets nkarst_cilindr to -2. Through
@@ -230,7 +230,7 @@ Partial Friend Class Form1
                 If ill And ioxot1 > 1 Then ioxot1 = ioxot_max
                 If Combo14.SelectedIndex = 5 And ioxot1 = 2 Then ioxot1 = 4
                 Combo10.SelectedIndex = ioxot1
-                If iarm_sva <> 0 Then arm.Combo10.SelectedIndex = ioxot1
+                If iarm_sva <> 0 Then MainForm.Combo10.SelectedIndex = ioxot1
 
                 ' A combination whose name ends in "к" is a karst case, unless ityparm is already
                 ' 2.
@@ -323,9 +323,9 @@ Partial Friend Class Form1
                         Check2.Visible = False
 
                         If ioxot < ioxot_max And iarm_sva = 0 Then pb1.Visible = True
-                        If ioxot < ioxot_max And iarm_sva <> 0 Then arm.pb1.Visible = True
+                        If ioxot < ioxot_max And iarm_sva <> 0 Then MainForm.ProgressBar1.Visible = True
                         If iarm_sva = 0 Then pb1.Value = ioxot1
-                        If iarm_sva <> 0 Then arm.pb1.Value = ioxot1
+                        If iarm_sva <> 0 Then MainForm.ProgressBar1.Value = ioxot1
                         iuuu = 0
                         inza = ioxot1
                         ierror = 0
@@ -347,7 +347,7 @@ Partial Friend Class Form1
                         ' The run stops on a crash, an error, a user stop, or, in per-pile mode,
                         ' when any of the listed arm fields is red. Colors are compared by their
                         ' OLE value.
-                        If icrash = 1 Or ierror = 1 Or _stopRequested = 1 Or (ipodarmsva = 1 And (i_neud = 1 Or ColorTranslator.ToOle(arm.Text8(1).BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(arm.Text8(0).BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(arm.Text8(2).BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(arm.Text23.BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(arm.Text24.BackColor) = ColorTranslator.ToOle(Color.Red))) Then
+                        If icrash = 1 Or ierror = 1 Or _stopRequested = 1 Or (ipodarmsva = 1 And (i_neud = 1 Or ColorTranslator.ToOle(MainForm.Text8(1).BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(MainForm.Text8(0).BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(MainForm.Text8(2).BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(MainForm.Text23.BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(MainForm.Text24.BackColor) = ColorTranslator.ToOle(Color.Red))) Then
                             If _stopRequested = 1 Then
                                 MsgBox("Расчет прерван пользователем.", MsgBoxStyle.Exclamation, "Расчет армирования")
                             End If
@@ -364,9 +364,9 @@ Partial Friend Class Form1
                             Text9.Text = ""
                             Check2.Visible = True
                             pb1.Visible = False : Form11.Close() : HelpText.Visible = True : FileMenuArray(6).Enabled = True
-                            arm.pb1.Visible = False
+                            MainForm.ProgressBar1.Visible = False
                             Combo10.SelectedIndex = iv
-                            If iarm_sva <> 0 Then arm.Combo10.SelectedIndex = iv
+                            If iarm_sva <> 0 Then MainForm.Combo10.SelectedIndex = iv
                             If iprkarst = 9 And Grid1.Visible = True Then Picture1_Click(Picture1, New System.EventArgs)
                             Exit Sub
                         End If
@@ -392,7 +392,7 @@ Partial Friend Class Form1
         b_contr_rqn_epuri = False
         ispovt = 0
         Check2.Visible = True
-        pb1.Visible = False : arm.pb1.Visible = False : Form11.Close() : HelpText.Visible = True : FileMenuArray(6).Enabled = True
+        pb1.Visible = False : MainForm.ProgressBar1.Visible = False : Form11.Close() : HelpText.Visible = True : FileMenuArray(6).Enabled = True
         unlocking()
         ' The text boxes show the governing results kept across all passes, not those of the last
         ' pass.
@@ -413,13 +413,13 @@ Partial Friend Class Form1
             Text4.Text = txt4
             ReportBox.Text = ""
         Else
-            arm.Text3.Text = txt3
-            arm.Text1(2).Text = txt1
+            MainForm.Text3.Text = txt3
+            MainForm.Text1(2).Text = txt1
         End If
         Combo10.SelectedIndex = iv
-        If iarm_sva <> 0 Then arm.Combo10.SelectedIndex = iv
+        If iarm_sva <> 0 Then MainForm.Combo10.SelectedIndex = iv
         Label48.Visible = False
-        If iarm_sva <> 0 Then arm.Label48.Visible = False
+        If iarm_sva <> 0 Then MainForm.Label48.Visible = False
         ' Exit Sub keeps normal flow from falling into the merge block below L1.
         Text2(31).Text = pro1 : Exit Sub
 L1:
@@ -626,12 +626,12 @@ L1:
 3933:
         ' Element 6 is folded into element 5 when it is "!" or numerically larger, so only one
         ' governing value reaches columns 13 and 14.
-        If ssvaya6 = "!" Then ssvaya5 = ssvaya6 : arm.Text3.Text = arm.Text6.Text : arm.Text1(2).Text = arm.Text1(5).Text
-        If ssvaya5 <> "!" And Val(ssvaya6) > Val(ssvaya5) Then ssvaya5 = ssvaya6 : ssvaya50 = ssvaya60 : arm.Text3.Text = arm.Text6.Text : arm.Text1(2).Text = arm.Text1(5).Text : isv_d51 = isv_d5 : isv_k51 = isv_k5
+        If ssvaya6 = "!" Then ssvaya5 = ssvaya6 : MainForm.Text3.Text = MainForm.Text6.Text : MainForm.Text1(2).Text = MainForm.Text1(5).Text
+        If ssvaya5 <> "!" And Val(ssvaya6) > Val(ssvaya5) Then ssvaya5 = ssvaya6 : ssvaya50 = ssvaya60 : MainForm.Text3.Text = MainForm.Text6.Text : MainForm.Text1(2).Text = MainForm.Text1(5).Text : isv_d51 = isv_d5 : isv_k51 = isv_k5
         ichi = 0
         If ssvaya5 = "!" Or res5 = "" Then
-            txt3 = arm.Text3.Text
-            txt1 = arm.Text1(2).Text
+            txt3 = MainForm.Text3.Text
+            txt1 = MainForm.Text1(2).Text
             res5 = ssvaya5
             res50 = ssvaya50
             ichi = 1
@@ -642,8 +642,8 @@ L1:
             If ssvaya5 = "-" Then GoTo 50
             If ssvaya5 = "+" And res5 <> "-" Then GoTo 5055
             If ssvaya5 = "+" And res5 = "-" Then
-                txt3 = arm.Text3.Text
-                txt1 = arm.Text1(2).Text
+                txt3 = MainForm.Text3.Text
+                txt1 = MainForm.Text1(2).Text
                 res5 = ssvaya5
                 res50 = ssvaya50
                 isv_d51 = isv_d5
@@ -651,8 +651,8 @@ L1:
             Else
                 If Val(ssvaya5) > 0 And res5 = "!" Then GoTo 5055
                 If Val(ssvaya5) > Val(res5) Then
-                    txt3 = arm.Text3.Text
-                    txt1 = arm.Text1(2).Text
+                    txt3 = MainForm.Text3.Text
+                    txt1 = MainForm.Text1(2).Text
                     res5 = ssvaya5
                     res50 = ssvaya50
                     ichi = 1

@@ -27,7 +27,7 @@ Partial Friend Class Form1
         If Check1.CheckState = 1 Then sdsr = "" : q2 = vbCrLf
         If Check1.CheckState = 1 Then sdsr = "<< Расчет стоимости строительства свайного фундамента >>" & q2 & q2
 
-        If PileForm.MS3.Rows <= 2 Then
+        If BoreholeForm.BoreholeGrid.Rows <= 2 Then
             If Check1.CheckState = 1 Then sdsr = sdsr & "Не заданы скважины" & q2 & q2
             nn3 = 0
             ' Assigning 1/0 (infinity) to a Short raises an overflow, which the handler at label
@@ -36,7 +36,7 @@ Partial Friend Class Form1
             a1 = 1 / nn3
         End If
 
-        If PileForm.Text2.Text = "0" Or PileForm.Text4.Text = "0" Then
+        If BoreholeForm.Text2.Text = "0" Or BoreholeForm.Text4.Text = "0" Then
             If Check1.CheckState = 1 Then sdsr = sdsr & "Неверные исходные данные по геологии." & q2 & q2
             nn3 = 0
             ' Same forced overflow as above, here for a zero in Text2 or Text4 of PileForm.
@@ -51,12 +51,12 @@ Partial Friend Class Form1
             If Strings.Right(srosk(PileGrid.Row, i * 2), 1) = "-" Or Strings.Right(srosk(PileGrid.Row, i * 2 + 1), 1) = "-" Then GoTo 55323 'приямки тоже не надо
             lids_skv = lids_skv + 1
 55323:  Next
-        rr = PileForm.MS3.Row
-        PileForm.MS3.Row = Combo9.SelectedIndex + 1
-        PileForm.MS3.Col = 1
+        rr = BoreholeForm.BoreholeGrid.Row
+        BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
+        BoreholeForm.BoreholeGrid.Col = 1
         ' Pit depth below the borehole top. Example: 5.0 - (3.0 + 0.5 - 1.2) = 2.7 m; zero or less
         ' means no pit.
-        dl_kotl = Val(PileForm.MS3.Text) - (Val(PileForm.Text1.Text) + Val(Text2(48).Text) - Val(Text2(10).Text))
+        dl_kotl = Val(BoreholeForm.BoreholeGrid.Text) - (Val(BoreholeForm.Text1.Text) + Val(Text2(48).Text) - Val(Text2(10).Text))
         i1 = 1
         a1 = 1
         If dl_kotl <= 0 Then 'мин. глубина котлована
@@ -70,11 +70,11 @@ Partial Friend Class Form1
             st_kotl = 0
             v1_dig = 0
             For a1 = 1 To LskvTable(Combo9.SelectedIndex + 1, 1)
-                PileForm.ms1.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1)
-                PileForm.ms1.Col = 1
-                If Check1.CheckState = 1 Then sdsr = sdsr & "Разработка грунта " & PileForm.ms1.Text & q2
-                PileForm.ms1.Col = 9
-                If Check1.CheckState = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(PileForm.ms1.Text), 1)) & q2
+                BoreholeForm.ExtendedGrid.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1)
+                BoreholeForm.ExtendedGrid.Col = 1
+                If Check1.CheckState = 1 Then sdsr = sdsr & "Разработка грунта " & BoreholeForm.ExtendedGrid.Text & q2
+                BoreholeForm.ExtendedGrid.Col = 9
+                If Check1.CheckState = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 1)) & q2
                 'определяю толщину слоя грунта bs
                 If v1_dig + LskvTable(Combo9.SelectedIndex + 1, a1 + 31) / 1000 >= dl_kotl Then
                     hsl = dl_kotl - v1_dig
@@ -87,14 +87,14 @@ Partial Friend Class Form1
                 llsl = Val(Text2(6).Text) + 1.6 + dl_kotl * 2 - 2 * v1_dig - hsl
                 vsl = bbsl * llsl * hsl
                 v_dig = v_dig + vsl
-                PileForm.ms1.Col = 4
+                BoreholeForm.ExtendedGrid.Col = 4
                 ' Column 4 of the soil row turns volume into the tonnage reported later as the
                 ' weight hauled away.
-                v99_dig = v99_dig + vsl * Val(PileForm.ms1.Text)
-                PileForm.ms1.Col = 9
+                v99_dig = v99_dig + vsl * Val(BoreholeForm.ExtendedGrid.Text)
+                BoreholeForm.ExtendedGrid.Col = 9
                 If Check1.CheckState = 1 Then sdsr = sdsr & "Объем разработки Vsl = " & Format(vsl, "0.0##") & "м3" & q2
                 'определяю стоимость грунта в грунтовом слое (по базе)
-                s_hsl = ibaza2(ibaza1(Val(PileForm.ms1.Text), 1)) / 1000 * vsl
+                s_hsl = ibaza2(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 1)) / 1000 * vsl
                 dsro2 = dsro2 + s_hsl
                 st_kotl = st_kotl + s_hsl
                 If Check1.CheckState = 1 Then sdsr = sdsr & "Стоимость (в базе) разработки Сsl = " & Format(s_hsl, "0.0##") & "руб" & q2
@@ -115,18 +115,18 @@ Partial Friend Class Form1
         n_dl_kotl = dl_kotl
         n_hsl1 = n_hsl
         v1_dig1 = v1_dig
-        If Not DrivenPileItem.Checked Or (DrivenPileItem.Checked And Not rqn.ldr1.Checked) Then GoTo 3425
+        If Not DrivenPileItem.Checked Or (DrivenPileItem.Checked And Not PileCapacityForm.MenuItem10.Checked) Then GoTo 3425
         If Check1.CheckState = 1 Then sdsr = sdsr & q2
-        If Val(rqn.ldr4.Text) = 0 Then n_dl_kotl = n_dl_kotl + _grillageLength - 1 'устройство лидерных скважин выше сваи определяю глубину
+        If Val(PileCapacityForm.MenuItem13.Text) = 0 Then n_dl_kotl = n_dl_kotl + _grillageLength - 1 'устройство лидерных скважин выше сваи определяю глубину
         'привязка устройства лидерных скважин к какому грунту мне незвестно поэтому мне надо учесть их для все грунтов
         If n_dl_kotl < 0 Then GoTo 3425
-        If Not Val(rqn.ldr4.Text) = 0 Then n_dl_kotl = n_dl_kotl + Val(rqn.ldr4.Text) / 1000
+        If Not Val(PileCapacityForm.MenuItem13.Text) = 0 Then n_dl_kotl = n_dl_kotl + Val(PileCapacityForm.MenuItem13.Text) / 1000
         For a1 = i1 To LskvTable(Combo9.SelectedIndex + 1, 1)
-            PileForm.ms1.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1) 'лидерной скважины
-            PileForm.ms1.Col = 1
-            If Check1.CheckState = 1 Then sdsr = sdsr & "Устройство лидерных скважин в грунте " & PileForm.ms1.Text & q2
-            PileForm.ms1.Col = 9
-            If Check1.CheckState = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(PileForm.ms1.Text), 5)) & q2
+            BoreholeForm.ExtendedGrid.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1) 'лидерной скважины
+            BoreholeForm.ExtendedGrid.Col = 1
+            If Check1.CheckState = 1 Then sdsr = sdsr & "Устройство лидерных скважин в грунте " & BoreholeForm.ExtendedGrid.Text & q2
+            BoreholeForm.ExtendedGrid.Col = 9
+            If Check1.CheckState = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 5)) & q2
 
             'определяю толщину слоя грунта bs
             If v1_dig + LskvTable(Combo9.SelectedIndex + 1, a1 + 31) / 1000 - n_hsl >= n_dl_kotl Then
@@ -138,17 +138,17 @@ Partial Friend Class Form1
             If Check1.CheckState = 1 Then sdsr = sdsr & "Толщина слоя hsl = " & Format(hsl, "0.0##") & "м" & q2
 
             'определяю стоимость устройства лидерных скважин в грунтовом слое (по базе)
-            If ibaza1(Val(PileForm.ms1.Text), 3) = 0 Then i2 = 139
-            If ibaza1(Val(PileForm.ms1.Text), 3) = 1 Then i2 = 142
-            If ibaza1(Val(PileForm.ms1.Text), 3) = 2 Then i2 = 145
-            If ibaza1(Val(PileForm.ms1.Text), 3) = 3 Then i2 = 148
-            If ibaza1(Val(PileForm.ms1.Text), 3) = 4 Then i2 = 151
-            If ibaza1(Val(PileForm.ms1.Text), 3) = 5 Then i2 = 154
-            If ibaza1(Val(PileForm.ms1.Text), 3) = 6 Then i2 = 157
-            If ibaza1(Val(PileForm.ms1.Text), 3) = 7 Then i2 = 160
+            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 0 Then i2 = 139
+            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 1 Then i2 = 142
+            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 2 Then i2 = 145
+            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 3 Then i2 = 148
+            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 4 Then i2 = 151
+            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 5 Then i2 = 154
+            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 6 Then i2 = 157
+            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 7 Then i2 = 160
 
             'определяю на какую длину сваи
-            If rqn.ldr3.Checked = True Then
+            If PileCapacityForm.MenuItem12.Checked = True Then
                 z = 50
             Else
                 z = 0
@@ -178,14 +178,14 @@ Partial Friend Class Form1
         n_dl_kotl = n_dl_kotl + _grillageLength 'устройство сваи глубина расчитывается от нижней отметки ростверка  n_dl_kotl = глубина лидреных свдажин
         st_kotl = 0
         For a1 = i1 To LskvTable(Combo9.SelectedIndex + 1, 1)
-            PileForm.ms1.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1) 'лидерной скважины
-            PileForm.ms1.Col = 1
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = True Then sdsr = sdsr & "Забивка сваи в грунт " & PileForm.ms1.Text & q2
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = False Then sdsr = sdsr & "Устройство буронабивной сваи в грунте " & PileForm.ms1.Text & q2
-            PileForm.ms1.Col = 9
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = True Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(PileForm.ms1.Text), 2)) & q2
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = False And ibaza2(138) = 0 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(PileForm.ms1.Text), 3)) & q2
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = False And ibaza2(138) = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(PileForm.ms1.Text), 4)) & q2
+            BoreholeForm.ExtendedGrid.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1) 'лидерной скважины
+            BoreholeForm.ExtendedGrid.Col = 1
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = True Then sdsr = sdsr & "Забивка сваи в грунт " & BoreholeForm.ExtendedGrid.Text & q2
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = False Then sdsr = sdsr & "Устройство буронабивной сваи в грунте " & BoreholeForm.ExtendedGrid.Text & q2
+            BoreholeForm.ExtendedGrid.Col = 9
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = True Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 2)) & q2
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = False And ibaza2(138) = 0 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3)) & q2
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = False And ibaza2(138) = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4)) & q2
             'определяю толщину слоя грунта bs
             If v1_dig + LskvTable(Combo9.SelectedIndex + 1, a1 + 31) / 1000 - n_hsl >= n_dl_kotl Then
                 hsl = n_dl_kotl - v1_dig
@@ -195,9 +195,9 @@ Partial Friend Class Form1
             If Check1.CheckState = 1 Then sdsr = sdsr & "Толщина слоя hsl = " & Format(hsl, "0.0##") & "м" & q2
             'определяю стоимость забивки сваи в грунтовый слой (по базе)
             If DrivenPileItem.Checked = True Then
-                If ibaza1(Val(PileForm.ms1.Text), 2) = 0 Then i2 = 8
-                If ibaza1(Val(PileForm.ms1.Text), 2) = 1 Then i2 = 12
-                If ibaza1(Val(PileForm.ms1.Text), 2) = 2 Then i2 = 16
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 2) = 0 Then i2 = 8
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 2) = 1 Then i2 = 12
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 2) = 2 Then i2 = 16
                 ' Length class from _grillageLength: ≤6, ≤8, ≤12, ≤16 give 0–3. Longer values keep
                 ' the previous i3.
                 If _grillageLength <= 16 Then i3 = 3
@@ -212,14 +212,14 @@ Partial Friend Class Form1
             ' ibaza2(138) selects the bored method. With 0, rates come from column 3 at 20–48;
             ' with 1, from column 4 at 52–80. Each block holds four diameter classes.
             If DrivenPileItem.Checked = False And ibaza2(138) = 0 Then
-                If ibaza1(Val(PileForm.ms1.Text), 3) = 0 Then i2 = 20
-                If ibaza1(Val(PileForm.ms1.Text), 3) = 1 Then i2 = 24
-                If ibaza1(Val(PileForm.ms1.Text), 3) = 2 Then i2 = 28
-                If ibaza1(Val(PileForm.ms1.Text), 3) = 3 Then i2 = 32
-                If ibaza1(Val(PileForm.ms1.Text), 3) = 4 Then i2 = 36
-                If ibaza1(Val(PileForm.ms1.Text), 3) = 5 Then i2 = 40
-                If ibaza1(Val(PileForm.ms1.Text), 3) = 6 Then i2 = 44
-                If ibaza1(Val(PileForm.ms1.Text), 3) = 7 Then i2 = 48
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 0 Then i2 = 20
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 1 Then i2 = 24
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 2 Then i2 = 28
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 3 Then i2 = 32
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 4 Then i2 = 36
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 5 Then i2 = 40
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 6 Then i2 = 44
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 7 Then i2 = 48
                 ' Any diameter above 1200 mm falls into class 3, the same as 1200–1500.
                 If Val(Text2(3).Text) * 1000 > 1500 Then i3 = 3
                 If Val(Text2(3).Text) * 1000 <= 1500 Then i3 = 3
@@ -231,14 +231,14 @@ Partial Friend Class Form1
             End If
 
             If DrivenPileItem.Checked = False And ibaza2(138) = 1 Then
-                If ibaza1(Val(PileForm.ms1.Text), 4) = 0 Then i2 = 52
-                If ibaza1(Val(PileForm.ms1.Text), 4) = 1 Then i2 = 56
-                If ibaza1(Val(PileForm.ms1.Text), 4) = 2 Then i2 = 60
-                If ibaza1(Val(PileForm.ms1.Text), 4) = 3 Then i2 = 64
-                If ibaza1(Val(PileForm.ms1.Text), 4) = 4 Then i2 = 68
-                If ibaza1(Val(PileForm.ms1.Text), 4) = 5 Then i2 = 72
-                If ibaza1(Val(PileForm.ms1.Text), 4) = 6 Then i2 = 76
-                If ibaza1(Val(PileForm.ms1.Text), 4) = 7 Then i2 = 80
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 0 Then i2 = 52
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 1 Then i2 = 56
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 2 Then i2 = 60
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 3 Then i2 = 64
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 4 Then i2 = 68
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 5 Then i2 = 72
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 6 Then i2 = 76
+                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 7 Then i2 = 80
                 'на диаметр сваи
                 If Val(Text2(3).Text) * 1000 > 1020 Then i3 = 3
                 If Val(Text2(3).Text) * 1000 <= 1020 Then i3 = 3
@@ -412,9 +412,9 @@ Partial Friend Class Form1
         End If
 2435:
         'определяю установки водопонижения
-        If PileForm.Check4.CheckState = 1 And ibaza2(114) = 1 Then
-            PileForm.MS3.Col = 2
-            dl_kotl = Val(PileForm.MS3.Text) - (Val(PileForm.Text1.Text) + Val(Text2(48).Text) - Val(Text2(10).Text))
+        If BoreholeForm.Check4.CheckState = 1 And ibaza2(114) = 1 Then
+            BoreholeForm.BoreholeGrid.Col = 2
+            dl_kotl = Val(BoreholeForm.BoreholeGrid.Text) - (Val(BoreholeForm.Text1.Text) + Val(Text2(48).Text) - Val(Text2(10).Text))
             If dl_kotl > 0 Then 'принимаем что котлован разработан до грунтовых вод
                 'определяю объем мокрого грунта
                 bbsl = Val(Text2(5).Text) + 1.6 + dl_kotl
@@ -433,7 +433,7 @@ Partial Friend Class Form1
         If Check1.CheckState = 1 Then sdsr = sdsr & "Коэффициент инфляции = " & Format(ibaza2(110) / 100, "0.00") & q2
         If Check1.CheckState = 1 Then sdsr = sdsr & "Общая стоимость в текущих ценах Сtot = " & Format(dsro2 / 1000, "0.0##") & "тыс. руб" & q2
 
-        PileForm.MS3.Row = rr
+        BoreholeForm.BoreholeGrid.Row = rr
         _Text71_2.Text = "C: " & Format(dsro2 / 1000, "0.0")
         ' Cost in roubles; -1 marks a failed calculation.
         nkif(PileGrid.Row, 39) = dsro2

@@ -254,7 +254,7 @@ Partial Class Form1
         If (InStr(1, s1_trans, "Aм >= Ar") <> 0 Or InStr(1, s2_trans, "Aм >= Ar") <> 0) Then
             i_neud = 1
             ' This writes to Text3 on arm, not to this form's Text3.
-            arm.Text3.Text = "Aм >= Ar"
+            MainForm.Text3.Text = "Aм >= Ar"
         End If
 
         If (InStr(1, s1_trans, "полосе не выполняется") <> 0) Then 'бетонная полоса на сжатие
@@ -357,7 +357,7 @@ Partial Class Form1
         End If
     End Sub
 
-    Private Sub _gbfds_10_Click(sender As Object, e As EventArgs) Handles _gbfds_10.Click
+    Private Sub _gbfds_10_Click(sender As Object, e As EventArgs) Handles GbfdsMenuItem10.Click
     End Sub
 
 

@@ -11,7 +11,7 @@ Partial Friend Class Form1
     ''' first save it asks for a name. Before writing it copies the 3D and picture temp files beside
     ''' the project and keeps a daily copy plus rotating backup copies.
     ''' </summary>
-    Private Sub _of_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _of_3.Click
+    Private Sub _of_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterMenuItem.Click
 
         Dim p, j, k, n, m, o As Short
         Dim i, h, g As Short
@@ -290,23 +290,23 @@ L2:
         WriteLine(1, Combo9.SelectedIndex)
         WriteLine(1, Image3.Visible)
         WriteLine(1, Image5.Visible)
-        WriteLine(1, PileForm.Text7.Text)
-        WriteLine(1, PileForm.Text8.Text)
-        WriteLine(1, PileForm.Text9.Text)
-        WriteLine(1, PileForm.Text1.Text)
-        WriteLine(1, PileForm.Check4.CheckState)
+        WriteLine(1, BoreholeForm.Text7.Text)
+        WriteLine(1, BoreholeForm.Text8.Text)
+        WriteLine(1, BoreholeForm.Text9.Text)
+        WriteLine(1, BoreholeForm.Text1.Text)
+        WriteLine(1, BoreholeForm.Check4.CheckState)
         ' Here the count excludes the header row. Each row then carries 3 cell texts, 61 LskvTable
         ' values and 151 NskvTable values, 215 lines in all. Column 3 of the same rows is written
         ' much later.
-        WriteLine(1, PileForm.MS3.Rows - 1)
-        For n = 1 To PileForm.MS3.Rows - 1
-            PileForm.MS3.Row = n
-            PileForm.MS3.Col = 0
-            WriteLine(1, PileForm.MS3.Text)
-            PileForm.MS3.Col = 1
-            WriteLine(1, PileForm.MS3.Text)
-            PileForm.MS3.Col = 2
-            WriteLine(1, PileForm.MS3.Text)
+        WriteLine(1, BoreholeForm.BoreholeGrid.Rows - 1)
+        For n = 1 To BoreholeForm.BoreholeGrid.Rows - 1
+            BoreholeForm.BoreholeGrid.Row = n
+            BoreholeForm.BoreholeGrid.Col = 0
+            WriteLine(1, BoreholeForm.BoreholeGrid.Text)
+            BoreholeForm.BoreholeGrid.Col = 1
+            WriteLine(1, BoreholeForm.BoreholeGrid.Text)
+            BoreholeForm.BoreholeGrid.Col = 2
+            WriteLine(1, BoreholeForm.BoreholeGrid.Text)
             For m = 1 To 61
                 WriteLine(1, LskvTable(n, m))
             Next
@@ -316,24 +316,24 @@ L2:
         Next n
         ' PileForm.ms1 columns 0..13 are written here. Later blocks write column 13's back colour
         ' and columns 14 to 25 one column at a time, each over rows 1..Rows-1.
-        WriteLine(1, PileForm.ms1.Rows - 1)
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
+        WriteLine(1, BoreholeForm.ExtendedGrid.Rows - 1)
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
             For m = 0 To 13
-                PileForm.ms1.Col = m
-                WriteLine(1, PileForm.ms1.Text)
+                BoreholeForm.ExtendedGrid.Col = m
+                WriteLine(1, BoreholeForm.ExtendedGrid.Text)
             Next
         Next n
-        WriteLine(1, PileForm.MS2.Rows - 1)
-        For n = 1 To PileForm.MS2.Rows - 1
-            PileForm.MS2.Row = n
+        WriteLine(1, BoreholeForm.MainGrid.Rows - 1)
+        For n = 1 To BoreholeForm.MainGrid.Rows - 1
+            BoreholeForm.MainGrid.Row = n
             For m = 0 To 5
-                PileForm.MS2.Col = m
-                WriteLine(1, PileForm.MS2.Text)
+                BoreholeForm.MainGrid.Col = m
+                WriteLine(1, BoreholeForm.MainGrid.Text)
             Next
         Next n
-        WriteLine(1, PileForm.Text2.Text)
-        WriteLine(1, PileForm.Text4.Text)
+        WriteLine(1, BoreholeForm.Text2.Text)
+        WriteLine(1, BoreholeForm.Text4.Text)
         For p = 1 To PileGrid.Rows - 1
             WriteLine(1, SkvNames(p))
         Next p
@@ -445,11 +445,11 @@ L2:
         WriteLine(1, "###>>>4_Zenmetro_fund_end")
 
 
-        PileForm.ms1.Col = 13
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
+        BoreholeForm.ExtendedGrid.Col = 13
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
             ' Colours are stored as OLE colour integers through ColorTranslator.ToOle.
-            WriteLine(1, ColorTranslator.ToOle(PileForm.ms1.CellBackColor))
+            WriteLine(1, ColorTranslator.ToOle(BoreholeForm.ExtendedGrid.CellBackColor))
         Next
 
         For p = 1 To PileGrid.Rows - 1
@@ -566,10 +566,10 @@ L2:
         Next
 
 
-        PileForm.ms1.Col = 14
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        BoreholeForm.ExtendedGrid.Col = 14
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
 
         WriteLine(1, Command40.Text)
@@ -600,40 +600,40 @@ L2:
         Ms1ChangeIndex = 0
 
         WriteLine(1, DetailMenuItem.Checked)
-        PileForm.ms1.Col = 15
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        BoreholeForm.ExtendedGrid.Col = 15
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
-        PileForm.ms1.Col = 16
+        BoreholeForm.ExtendedGrid.Col = 16
 
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
-        PileForm.ms1.Col = 17
+        BoreholeForm.ExtendedGrid.Col = 17
 
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next n
-        PileForm.ms1.Col = 18
+        BoreholeForm.ExtendedGrid.Col = 18
 
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
-        PileForm.ms1.Col = 19
+        BoreholeForm.ExtendedGrid.Col = 19
 
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
-        PileForm.ms1.Col = 20
+        BoreholeForm.ExtendedGrid.Col = 20
 
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
         For p = 1 To PileGrid.Rows - 1
             For o = 101 To 120
@@ -642,62 +642,62 @@ L2:
         Next
 
         For o = 0 To 2
-            WriteLine(1, rqn.Option1.Item(o).Checked)
-            WriteLine(1, rqn.Option8.Item(o).Checked)
+            WriteLine(1, PileCapacityForm.Option1.Item(o).Checked)
+            WriteLine(1, PileCapacityForm.Option8.Item(o).Checked)
         Next
         For o = 0 To 3
-            WriteLine(1, rqn.Option7(o).Checked)
+            WriteLine(1, PileCapacityForm.Option7(o).Checked)
         Next
-        WriteLine(1, rqn.Text2.Item(2).Text)
-        WriteLine(1, rqn.Check1.CheckState)
+        WriteLine(1, PileCapacityForm.Text2.Item(2).Text)
+        WriteLine(1, PileCapacityForm.Check1.CheckState)
 
-        WriteLine(1, rqn.Check4.CheckState)
+        WriteLine(1, PileCapacityForm.Check4.CheckState)
 
-        WriteLine(1, rqn.Text2.Item(4).Text)
-        WriteLine(1, rqn.Check3.CheckState)
+        WriteLine(1, PileCapacityForm.Text2.Item(4).Text)
+        WriteLine(1, PileCapacityForm.Check3.CheckState)
 
-        WriteLine(1, rqn.Text2.Item(5).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(5).Text)
         For o = 0 To 1
-            WriteLine(1, rqn.Option6(o).Checked)
+            WriteLine(1, PileCapacityForm.Option6(o).Checked)
         Next
-        WriteLine(1, rqn.Frame22.Enabled)
-        WriteLine(1, rqn.Combo2.Visible)
-        WriteLine(1, rqn.Combo3.Visible)
-        WriteLine(1, rqn.Label25.Visible)
-        WriteLine(1, rqn.Label26.Visible)
+        WriteLine(1, PileCapacityForm.Frame22.Enabled)
+        WriteLine(1, PileCapacityForm.Combo2.Visible)
+        WriteLine(1, PileCapacityForm.Combo3.Visible)
+        WriteLine(1, PileCapacityForm.Label25.Visible)
+        WriteLine(1, PileCapacityForm.Label26.Visible)
 
-        WriteLine(1, rqn.Text2.Item(15).Text)
-        WriteLine(1, rqn.Text2.Item(14).Text)
-        WriteLine(1, rqn.Text2.Item(12).Text)
-        WriteLine(1, rqn.Text2.Item(13).Text)
-        WriteLine(1, rqn.Text2.Item(8).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(15).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(14).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(12).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(13).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(8).Text)
 
-        WriteLine(1, rqn.Text2.Item(9).Text)
-        WriteLine(1, rqn.Text2.Item(11).Text)
-        WriteLine(1, rqn.Text2.Item(35).Text)
-        WriteLine(1, rqn.Text2.Item(16).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(9).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(11).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(35).Text)
+        WriteLine(1, PileCapacityForm.Text2.Item(16).Text)
 
-        WriteLine(1, rqn.Check5.CheckState)
-        WriteLine(1, rqn.Text2.Item(17).Text)
+        WriteLine(1, PileCapacityForm.Check5.CheckState)
+        WriteLine(1, PileCapacityForm.Text2.Item(17).Text)
 
-        WriteLine(1, rqn.Check8.CheckState)
-        WriteLine(1, rqn.Check9.CheckState)
-        WriteLine(1, rqn.Check6.CheckState)
-        WriteLine(1, rqn.Check7.CheckState)
-        WriteLine(1, rqn.Check10.CheckState)
+        WriteLine(1, PileCapacityForm.Check8.CheckState)
+        WriteLine(1, PileCapacityForm.Check9.CheckState)
+        WriteLine(1, PileCapacityForm.Check6.CheckState)
+        WriteLine(1, PileCapacityForm.Check7.CheckState)
+        WriteLine(1, PileCapacityForm.Check10.CheckState)
 
-        WriteLine(1, rqn.Combo1.SelectedIndex)
-        WriteLine(1, rqn.Combo2.SelectedIndex)
-        WriteLine(1, rqn.Combo3.SelectedIndex)
+        WriteLine(1, PileCapacityForm.Combo1.SelectedIndex)
+        WriteLine(1, PileCapacityForm.Combo2.SelectedIndex)
+        WriteLine(1, PileCapacityForm.Combo3.SelectedIndex)
         WriteLine(1, kombi.Check2.CheckState)
 
-        WriteLine(1, rqn.Check13.CheckState)
+        WriteLine(1, PileCapacityForm.Check13.CheckState)
 
-        WriteLine(1, rqn.Check11.CheckState)
+        WriteLine(1, PileCapacityForm.Check11.CheckState)
 
-        WriteLine(1, rqn.Check12.CheckState)
+        WriteLine(1, PileCapacityForm.Check12.CheckState)
 
-        WriteLine(1, rqn.Check2.CheckState)
+        WriteLine(1, PileCapacityForm.Check2.CheckState)
         For p = 1 To 1000
             For o = 26 To 30
                 WriteLine(1, nkif(p, o))
@@ -717,53 +717,53 @@ L2:
 
         WriteLine(1, nkirm)
 
-        WriteLine(1, arm.Combo2.Text)
-        WriteLine(1, arm.Combo6.Text)
-        WriteLine(1, arm.Combo5.Text)
+        WriteLine(1, MainForm.Combo2.Text)
+        WriteLine(1, MainForm.Combo6.Text)
+        WriteLine(1, MainForm.Combo5.Text)
 
-        WriteLine(1, arm.Option1.Checked)
-        WriteLine(1, arm.Option2.Checked)
+        WriteLine(1, MainForm.Option1.Checked)
+        WriteLine(1, MainForm.Option2.Checked)
 
-        WriteLine(1, arm.Text1.Item(20).Text)
+        WriteLine(1, MainForm.Text1.Item(20).Text)
 
-        WriteLine(1, arm.Text1.Item(1).Text)
+        WriteLine(1, MainForm.Text1.Item(1).Text)
 
-        WriteLine(1, arm.Text1.Item(4).Text)
+        WriteLine(1, MainForm.Text1.Item(4).Text)
 
-        WriteLine(1, arm.Combo8.SelectedIndex)
+        WriteLine(1, MainForm.Combo8.SelectedIndex)
 
-        WriteLine(1, arm.Text1.Item(0).Text)
-        WriteLine(1, arm.Text1.Item(3).Text)
+        WriteLine(1, MainForm.Text1.Item(0).Text)
+        WriteLine(1, MainForm.Text1.Item(3).Text)
 
-        WriteLine(1, arm.Combo4.SelectedIndex)
+        WriteLine(1, MainForm.Combo4.SelectedIndex)
 
-        WriteLine(1, arm.Combo3.SelectedIndex)
+        WriteLine(1, MainForm.Combo3.SelectedIndex)
 
-        WriteLine(1, arm.Check1.CheckState)
+        WriteLine(1, MainForm.Check1.CheckState)
 
-        WriteLine(1, arm.Check3.CheckState)
+        WriteLine(1, MainForm.Check3.CheckState)
 
-        WriteLine(1, arm.Check4.CheckState)
+        WriteLine(1, MainForm.Check4.CheckState)
 
-        WriteLine(1, arm.mksewji.Text)
-        WriteLine(1, arm.mksewji1.Text)
+        WriteLine(1, MainForm.mksewji.Text)
+        WriteLine(1, MainForm.mksewji1.Text)
 
 
-        WriteLine(1, arm.rfwe.Checked)
-        WriteLine(1, rqn.teoria.Text)
-        WriteLine(1, rqn.snip.Checked)
-        WriteLine(1, rqn.sp24.Checked)
+        WriteLine(1, MainForm.rfwe.Checked)
+        WriteLine(1, PileCapacityForm.teoria.Text)
+        WriteLine(1, PileCapacityForm.SnipStandardItem.Checked)
+        WriteLine(1, PileCapacityForm.AltHelpMenuItem.Checked)
 
-        WriteLine(1, rqn.otvetsoor.Visible)
-        WriteLine(1, rqn.otvetsoor.Text)
-        WriteLine(1, rqn.ur1.Checked)
-        WriteLine(1, rqn.ur2.Checked)
-        WriteLine(1, rqn.ur3.Checked)
-        WriteLine(1, rqn.kolsvvkuste.Text)
-        WriteLine(1, rqn.Check13.Text)
-        WriteLine(1, rqn.Frame23.Text)
-        WriteLine(1, rqn.Check1.Text)
-        WriteLine(1, rqn.Check3.Text)
+        WriteLine(1, PileCapacityForm.otvetsoor.Visible)
+        WriteLine(1, PileCapacityForm.otvetsoor.Text)
+        WriteLine(1, PileCapacityForm.MenuItem5.Checked)
+        WriteLine(1, PileCapacityForm.MenuItem6.Checked)
+        WriteLine(1, PileCapacityForm.MenuItem7.Checked)
+        WriteLine(1, PileCapacityForm.PileCountItem.Text)
+        WriteLine(1, PileCapacityForm.Check13.Text)
+        WriteLine(1, PileCapacityForm.Frame23.Text)
+        WriteLine(1, PileCapacityForm.Check1.Text)
+        WriteLine(1, PileCapacityForm.Check3.Text)
 
         WriteLine(1, polez.MS2.Rows - 1)
         For n = 1 To polez.MS2.Rows - 1
@@ -814,30 +814,30 @@ L2:
         WriteLine(1, os.Check9.CheckState)
 
         WriteLine(1, os.Check10.CheckState)
-        For n = 1 To PileForm.MS3.Rows - 1
-            PileForm.MS3.Row = n
-            PileForm.MS3.Col = 3
-            WriteLine(1, PileForm.MS3.Text)
+        For n = 1 To BoreholeForm.BoreholeGrid.Rows - 1
+            BoreholeForm.BoreholeGrid.Row = n
+            BoreholeForm.BoreholeGrid.Col = 3
+            WriteLine(1, BoreholeForm.BoreholeGrid.Text)
         Next n
 
-        WriteLine(1, PileForm.Text6.Text)
-        WriteLine(1, rqn.lider.Text)
-        WriteLine(1, rqn.ldr1.Checked)
-        WriteLine(1, rqn.ldr2.Checked)
-        WriteLine(1, rqn.ldr3.Checked)
-        WriteLine(1, rqn.ldr4.Text)
-        WriteLine(1, rqn.argreg.Checked)
-        WriteLine(1, rqn.rgeg54.Checked)
-        WriteLine(1, rqn.erffef.Checked)
-        WriteLine(1, rqn.ererea.Checked)
-        WriteLine(1, rqn.ergewgw.Text)
+        WriteLine(1, BoreholeForm.Text6.Text)
+        WriteLine(1, PileCapacityForm.lider.Text)
+        WriteLine(1, PileCapacityForm.MenuItem10.Checked)
+        WriteLine(1, PileCapacityForm.MenuItem11.Checked)
+        WriteLine(1, PileCapacityForm.MenuItem12.Checked)
+        WriteLine(1, PileCapacityForm.MenuItem13.Text)
+        WriteLine(1, PileCapacityForm.argreg.Checked)
+        WriteLine(1, PileCapacityForm.rgeg54.Checked)
+        WriteLine(1, PileCapacityForm.erffef.Checked)
+        WriteLine(1, PileCapacityForm.ererea.Checked)
+        WriteLine(1, PileCapacityForm.MenuItem22.Text)
 
-        WriteLine(1, rqn.ldr2.Enabled)
-        WriteLine(1, rqn.ldr3.Enabled)
-        WriteLine(1, rqn.ldr4.Enabled)
-        WriteLine(1, rqn.ergewgw.Enabled)
-        WriteLine(1, rqn.erffef.Enabled)
-        WriteLine(1, rqn.ererea.Enabled)
+        WriteLine(1, PileCapacityForm.MenuItem11.Enabled)
+        WriteLine(1, PileCapacityForm.MenuItem12.Enabled)
+        WriteLine(1, PileCapacityForm.MenuItem13.Enabled)
+        WriteLine(1, PileCapacityForm.MenuItem22.Enabled)
+        WriteLine(1, PileCapacityForm.erffef.Enabled)
+        WriteLine(1, PileCapacityForm.ererea.Enabled)
 
         WriteLine(1, kombi.Text2.Text)
         For p = 1 To PileGrid.Rows - 1
@@ -846,29 +846,29 @@ L2:
             Next
         Next
 
-        WriteLine(1, rqn.ererea2.Checked)
-        WriteLine(1, rqn.ererea2.Enabled)
-        WriteLine(1, rqn.ererea1.Text)
-        WriteLine(1, rqn.ererea1.Enabled)
+        WriteLine(1, PileCapacityForm.ererea2.Checked)
+        WriteLine(1, PileCapacityForm.ererea2.Enabled)
+        WriteLine(1, PileCapacityForm.ererea1.Text)
+        WriteLine(1, PileCapacityForm.ererea1.Enabled)
 
-        WriteLine(1, rqn.argreg1.Checked)
+        WriteLine(1, PileCapacityForm.argreg1.Checked)
 
-        WriteLine(1, rqn.m_tolsh_podsip.Enabled)
-        WriteLine(1, rqn.m_tolsh_podsip.Text)
-        WriteLine(1, arm.Check5.CheckState)
+        WriteLine(1, PileCapacityForm.m_tolsh_podsip.Enabled)
+        WriteLine(1, PileCapacityForm.m_tolsh_podsip.Text)
+        WriteLine(1, MainForm.Check5.CheckState)
 
         WriteLine(1, lrabzonex1, lrabzonex2, lrabzoney1, lrabzoney2, j)
 
 
-        WriteLine(1, Str(sh_obj.MS1.Rows))
-        For n = 1 To sh_obj.MS1.Rows - 1
-            sh_obj.MS1.Row = n
+        WriteLine(1, Str(sh_obj.PositionGrid.Rows))
+        For n = 1 To sh_obj.PositionGrid.Rows - 1
+            sh_obj.PositionGrid.Row = n
             For m = 0 To 7
-                sh_obj.MS1.Col = m
+                sh_obj.PositionGrid.Col = m
                 If m < 7 Then
-                    WriteLine(1, sh_obj.MS1.Text)
+                    WriteLine(1, sh_obj.PositionGrid.Text)
                 Else
-                    WriteLine(1, ColorTranslator.ToOle(sh_obj.MS1.CellBackColor))
+                    WriteLine(1, ColorTranslator.ToOle(sh_obj.PositionGrid.CellBackColor))
                 End If
             Next
         Next
@@ -969,7 +969,7 @@ L2:
             WriteLine(1, fact_m.Check1.Item(p).CheckState)
         Next p
 
-        WriteLine(1, arm.Text2(0).Text)
+        WriteLine(1, MainForm.Text2(0).Text)
 
         WriteLine(1, fact_m.Check1.Item(12).CheckState)
         For n = 1 To PileGrid.Rows - 1
@@ -991,7 +991,7 @@ L2:
         WriteLine(1, m_anker.Checked)
 
         WriteLine(1, Label37.Item(1).Visible)
-        WriteLine(1, rqn.m_yk.Checked)
+        WriteLine(1, PileCapacityForm.CompressionMenu.Checked)
         WriteLine(1, os.Label14.Enabled)
         WriteLine(1, os.Label15.Enabled)
         WriteLine(1, os.Check13.CheckState)
@@ -1009,21 +1009,21 @@ L2:
 
         ' The first value, the item count of aut.Combo1, sizes every per-item block from here on.
         ' That includes this one and the later VbmTable, HbTable, OyTable and VbmTable1 blocks.
-        WriteLine(1, aut.Combo1.Items.Count, CfIndex, CkpIndex, CpIndex, CkplIndex, CplIndex, CkbIndex, CkshIndex, CbIndex)
+        WriteLine(1, MainForm2.Combo1.Items.Count, CfIndex, CkpIndex, CpIndex, CkplIndex, CplIndex, CkbIndex, CkshIndex, CbIndex)
 
         For p = 0 To 21
-            WriteLine(1, aut.Text1.Item(p).Text)
+            WriteLine(1, MainForm2.Text1.Item(p).Text)
         Next
         ' Per item there are two lines of pairs, then VynTable and the item text. For each of 6
         ' values of i come 10 single values, 5 layer-1 values, 4 values for each h = 1..6, and
         ' VbmTable for h = 1..3, which is 42 lines. Then 7 values follow for each g = 1..5. That
         ' totals 4 + 252 + 35 = 291 lines per item.
-        For o = 1 To aut.Combo1.Items.Count
+        For o = 1 To MainForm2.Combo1.Items.Count
             WriteLine(1, UosTable(1, o), UosTable(2, o))
             WriteLine(1, VrazTable(o, 1), VrazTable(o, 2))
 
             WriteLine(1, VynTable(o))
-            WriteLine(1, GetItemString(aut.Combo1, o - 1))
+            WriteLine(1, GetItemString(MainForm2.Combo1, o - 1))
             For i = 1 To 6
                 WriteLine(1, KTable5(o, i))
                 WriteLine(1, KTable6(o, i))
@@ -1060,19 +1060,19 @@ L2:
                 WriteLine(1, KTable4(o, g))
             Next g
         Next o
-        WriteLine(1, CetIndex, cfil, aut.Option1.Checked, aut.Option2.Checked, aut.Option3.Checked, aut.Option4.Checked, aut.Check1.CheckState, Check2.CheckState)
-        WriteLine(1, aut.Combo1.Text, aut.Combo2.Text, CrIndex, Cr2Index)
-        WriteLine(1, aut.Combo3.Items.Count)
-        For g = 1 To aut.Combo3.Items.Count
-            WriteLine(1, GetItemString(aut.Combo3, g - 1))
+        WriteLine(1, CetIndex, cfil, MainForm2.Option1.Checked, MainForm2.Option2.Checked, MainForm2.Option3.Checked, MainForm2.Option4.Checked, MainForm2.Check1.CheckState, Check2.CheckState)
+        WriteLine(1, MainForm2.Combo1.Text, MainForm2.Combo2.Text, CrIndex, Cr2Index)
+        WriteLine(1, MainForm2.Combo3.Items.Count)
+        For g = 1 To MainForm2.Combo3.Items.Count
+            WriteLine(1, GetItemString(MainForm2.Combo3, g - 1))
         Next
-        WriteLine(1, aut.Combo4.Items.Count)
-        For g = 1 To aut.Combo4.Items.Count
-            WriteLine(1, GetItemString(aut.Combo4, g - 1))
+        WriteLine(1, MainForm2.Combo4.Items.Count)
+        For g = 1 To MainForm2.Combo4.Items.Count
+            WriteLine(1, GetItemString(MainForm2.Combo4, g - 1))
         Next
         ' The VbmTable indexes are written in separate passes: 1..3 above, 4..10 here and 11..37
         ' further down. Each pass loops over all items again.
-        For o = 1 To aut.Combo1.Items.Count
+        For o = 1 To MainForm2.Combo1.Items.Count
             For i = 1 To 6
                 For h = 4 To 10
                     WriteLine(1, VbmTable(o, i, h))
@@ -1080,22 +1080,22 @@ L2:
             Next
         Next
 
-        WriteLine(1, aut.Text1.Item(15).Text)
+        WriteLine(1, MainForm2.Text1.Item(15).Text)
         For o = 1 To 3
-            WriteLine(1, aut.m_b(o).Checked)
+            WriteLine(1, MainForm2.m_b(o).Checked)
         Next
 
-        WriteLine(1, aut.Check2.CheckState)
-        WriteLine(1, aut.Check1.CheckState)
+        WriteLine(1, MainForm2.Check2.CheckState)
+        WriteLine(1, MainForm2.Check1.CheckState)
         WriteLine(1, ColorTranslator.ToOle(acad.Label1(4).BackColor))
         WriteLine(1, ColorTranslator.ToOle(acad.Combo1(6).BackColor))
         WriteLine(1, acad.Combo1(6).SelectedIndex)
         WriteLine(1, acad.Text2.Item(10).Text)
 
-        WriteLine(1, aut.Check3.CheckState)
+        WriteLine(1, MainForm2.Check3.CheckState)
         WriteLine(1, ColorTranslator.ToOle(acad.Label1(5).BackColor))
 
-        For o = 1 To aut.Combo1.Items.Count
+        For o = 1 To MainForm2.Combo1.Items.Count
             For i = 1 To 6
                 For h = 11 To 37
                     WriteLine(1, VbmTable(o, i, h))
@@ -1105,7 +1105,7 @@ L2:
 
         ' HbTable, BxTable, ByTable and VbTable indexes 7..24 for all items. Indexes 1..6 went
         ' with each item above, and 25..48 come near the end together with CbvTable.
-        For o = 1 To aut.Combo1.Items.Count
+        For o = 1 To MainForm2.Combo1.Items.Count
             For i = 1 To 6
                 For h = 7 To 24
                     WriteLine(1, HbTable(o, i, h))
@@ -1117,7 +1117,7 @@ L2:
         Next
 
         ' Second layer (last index 2) of the O tables; layer 1 went with each item above.
-        For o = 1 To aut.Combo1.Items.Count
+        For o = 1 To MainForm2.Combo1.Items.Count
             For i = 1 To 6
                 WriteLine(1, OyTable(o, i, 2))
                 WriteLine(1, OxTable(o, i, 2))
@@ -1127,40 +1127,40 @@ L2:
             Next
         Next
         For p = 1 To 5
-            WriteLine(1, aut.m_ar1(p).Checked)
+            WriteLine(1, MainForm2.m_ar1(p).Checked)
         Next
-        WriteLine(1, aut.m_sh1.Text)
-        WriteLine(1, aut.m_sh2.Text)
-        WriteLine(1, aut.m_sh3.Text)
+        WriteLine(1, MainForm2.SectionHeightMenuItem.Text)
+        WriteLine(1, MainForm2.HeightMenuItem.Text)
+        WriteLine(1, MainForm2.EmbedDepthMenuItem.Text)
         For p = 0 To 4
-            WriteLine(1, aut.m_xom(p).Checked)
+            WriteLine(1, MainForm2.ExtraMenuItems(p).Checked)
         Next
-        WriteLine(1, aut.m_shhom.Text)
+        WriteLine(1, MainForm2.m_shhom.Text)
 
-        WriteLine(1, aut.Option5.Checked)
-        WriteLine(1, aut.Option6.Checked)
+        WriteLine(1, MainForm2.Option5.Checked)
+        WriteLine(1, MainForm2.Option6.Checked)
         For p = 0 To 4
-            WriteLine(1, aut.Text2.Item(p).Text)
+            WriteLine(1, MainForm2.Text2.Item(p).Text)
         Next
-        WriteLine(1, aut.Text2.Item(4).Visible)
-        WriteLine(1, aut.Image2.Visible)
-        WriteLine(1, aut.Image3.Visible)
-        WriteLine(1, aut.Check5.CheckState)
+        WriteLine(1, MainForm2.Text2.Item(4).Visible)
+        WriteLine(1, MainForm2.Image2.Visible)
+        WriteLine(1, MainForm2.Image3.Visible)
+        WriteLine(1, MainForm2.Check5.CheckState)
         WriteLine(1, fact_m.Check1.Item(13).CheckState)
         WriteLine(1, Combo12(0).SelectedIndex)
-        PileForm.ms1.Col = 21
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        BoreholeForm.ExtendedGrid.Col = 21
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
-        PileForm.ms1.Col = 22
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        BoreholeForm.ExtendedGrid.Col = 22
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
 
         WriteLine(1, MrzIndex)
-        WriteLine(1, rqn.m_vmr2.Text)
+        WriteLine(1, PileCapacityForm.MenuItem30.Text)
         WriteLine(1, Text2.Item(49).Text)
         WriteLine(1, Text2.Item(50).Text)
 
@@ -1226,16 +1226,16 @@ L5:
         WriteLine(1, m_podbor1(6).Checked)
         WriteLine(1, Combo14.SelectedIndex)
 
-        WriteLine(1, aut.m_hom1.Checked)
+        WriteLine(1, MainForm2.HomMenuItem.Checked)
 
         For p = 1 To PileGrid.Rows - 1
             For o = 37 To 38
                 WriteLine(1, nkif(p, o))
             Next o
         Next p
-        WriteLine(1, aut.m_um.Text)
-        WriteLine(1, aut.m_um1.Text)
-        WriteLine(1, aut.m_um2.Text)
+        WriteLine(1, MainForm2.StraightBarLengthItem.Text)
+        WriteLine(1, MainForm2.UmFirstMenuItem.Text)
+        WriteLine(1, MainForm2.DistributionBarDiameterItem.Text)
 
         ' Same walk as above, this time reading the column 0 text of every row.
         Ms1ChangeIndex = 1
@@ -1253,10 +1253,10 @@ L5:
         WriteLine(1, kombi.MS1.Visible)
         WriteLine(1, kombi.MS2.Visible)
 
-        WriteLine(1, PileForm.ms1.Visible)
-        WriteLine(1, PileForm.MS6.Visible)
-        WriteLine(1, PileForm.MS2.Visible)
-        WriteLine(1, PileForm.MS7.Visible)
+        WriteLine(1, BoreholeForm.ExtendedGrid.Visible)
+        WriteLine(1, BoreholeForm.FallbackGrid.Visible)
+        WriteLine(1, BoreholeForm.MainGrid.Visible)
+        WriteLine(1, BoreholeForm.SecondaryGrid.Visible)
         ' ibaza1 columns 1..4 are written here; column 5 of the same 16 rows comes after ibaza2.
         For p = 1 To 16
             WriteLine(1, ibaza1(p, 1), ibaza1(p, 2), ibaza1(p, 3), ibaza1(p, 4))
@@ -1280,21 +1280,21 @@ L5:
         For m = 11 To 14
             WriteLine(1, acad.Text2.Item(m).Text)
         Next
-        WriteLine(1, aut.m_f0.Text)
-        WriteLine(1, aut.m_w0.Text)
-        WriteLine(1, aut.m_f1.Text)
-        WriteLine(1, aut.m_w1.Text)
-        WriteLine(1, aut.m_f2.Text)
-        WriteLine(1, aut.m_w2.Text)
+        WriteLine(1, MainForm2.F0Item.Text)
+        WriteLine(1, MainForm2.W0Item.Text)
+        WriteLine(1, MainForm2.F1Item.Text)
+        WriteLine(1, MainForm2.W1Item.Text)
+        WriteLine(1, MainForm2.F2Item.Text)
+        WriteLine(1, MainForm2.W2Item.Text)
         ' ibaza2 163..165 go into the file in the order 165, 163, 164.
         WriteLine(1, ibaza2(165))     'm_ugt
         WriteLine(1, ibaza2(163))    'm_zazobr_min
         WriteLine(1, ibaza2(164))     'm_zazobr_max
 
-        WriteLine(1, rqn.m_rhl1.Text)
+        WriteLine(1, PileCapacityForm.ComparisonItem.Text)
 
         WriteLine(1, os.Check14.CheckState)
-        WriteLine(1, rqn.argreg2.Checked)
+        WriteLine(1, PileCapacityForm.argreg2.Checked)
 
         WriteLine(1, jest.Text1.Text)
         WriteLine(1, jest.Option1.Checked)
@@ -1319,8 +1319,8 @@ L5:
         Next
 
         WriteLine(1, os.Check15.CheckState)
-        WriteLine(1, rqn.m_ush.Checked)
-        WriteLine(1, rqn.m_uchb.Checked)
+        WriteLine(1, PileCapacityForm.FlagOneMenuItem.Checked)
+        WriteLine(1, PileCapacityForm.FlagTwoMenuItem.Checked)
         For n = 1 To sh_bt.MS1.Rows - 1
             sh_bt.MS1.Row = n
             For m = 4 To 4
@@ -1394,18 +1394,18 @@ L5:
                 WriteLine(1, sros(p, o))
             Next
         Next
-        For n = 1 To sh_obj.MS1.Rows - 1
-            sh_obj.MS1.Row = n
+        For n = 1 To sh_obj.PositionGrid.Rows - 1
+            sh_obj.PositionGrid.Row = n
             For m = 8 To 9
-                sh_obj.MS1.Col = m
-                WriteLine(1, sh_obj.MS1.Text)
+                sh_obj.PositionGrid.Col = m
+                WriteLine(1, sh_obj.PositionGrid.Text)
             Next
         Next
-        WriteLine(1, plan.TextBox1.Text)
-        WriteLine(1, plan.TextBox2.Text)
-        WriteLine(1, plan.CheckBox5.Checked)
-        WriteLine(1, plan.CheckBox6.Checked)
-        WriteLine(1, plan.CheckBox7.Checked)
+        WriteLine(1, PlanForm.TextBox1.Text)
+        WriteLine(1, PlanForm.TextBox2.Text)
+        WriteLine(1, PlanForm.CheckBox5.Checked)
+        WriteLine(1, PlanForm.CheckBox6.Checked)
+        WriteLine(1, PlanForm.CheckBox7.Checked)
         ' The count written is RowCount, but only rows 0..RowCount-2 follow. With RowCount 4 that
         ' is 3 rows of 7 values. A cell with no value is written as "".
         WriteLine(1, sh_kot.dg1.RowCount)
@@ -1418,31 +1418,31 @@ L5:
                 End If
             Next
         Next
-        WriteLine(1, plan.TextBox3.Text)
-        WriteLine(1, plan.TextBox4.Text)
-        WriteLine(1, plan.TextBox5.Text)
+        WriteLine(1, PlanForm.TextBox3.Text)
+        WriteLine(1, PlanForm.TextBox4.Text)
+        WriteLine(1, PlanForm.TextBox5.Text)
         WriteLine(1, NynCoef1)
         WriteLine(1, NynCoef2)
         WriteLine(1, NynCoef3)
-        WriteLine(1, rqn.ur1.Text)
-        WriteLine(1, rqn.ur2.Text)
-        WriteLine(1, rqn.ur3.Text)
-        PileForm.ms1.Col = 23
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        WriteLine(1, PileCapacityForm.MenuItem5.Text)
+        WriteLine(1, PileCapacityForm.MenuItem6.Text)
+        WriteLine(1, PileCapacityForm.MenuItem7.Text)
+        BoreholeForm.ExtendedGrid.Col = 23
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
-        PileForm.ms1.Col = 24
+        BoreholeForm.ExtendedGrid.Col = 24
 
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
-        PileForm.ms1.Col = 25
+        BoreholeForm.ExtendedGrid.Col = 25
 
-        For n = 1 To PileForm.ms1.Rows - 1
-            PileForm.ms1.Row = n
-            WriteLine(1, PileForm.ms1.Text)
+        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
+            BoreholeForm.ExtendedGrid.Row = n
+            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
         Next
         WriteLine(1, os.CheckBox111.Checked)
         WriteLine(1, os.CheckBox3.Checked)
@@ -1552,7 +1552,7 @@ L5:
         WriteLine(1, word_form.Label9.Text)
 
         WriteLine(1, os.TextBox9.Text)
-        WriteLine(1, rqn.TextBox1.Text)
+        WriteLine(1, PileCapacityForm.TextBox1.Text)
         WriteLine(1, m_contr_zasch.Checked)
         For p = 1 To PileGrid.Rows - 1
             WriteLine(1, sros(p, 152))
@@ -1576,10 +1576,10 @@ L5:
 
         WriteLine(1, info7)
         WriteLine(1, info8)
-        WriteLine(1, rqn.m_raschet_ai.Checked)
-        WriteLine(1, rqn.m_raschet_ai1.Checked)
+        WriteLine(1, PileCapacityForm.m_raschet_ai.Checked)
+        WriteLine(1, PileCapacityForm.m_raschet_ai1.Checked)
 
-        WriteLine(1, aut.m_hom2.Text)
+        WriteLine(1, MainForm2.HomeMenuItem.Text)
 
         WriteLine(1, m_karst.Checked)
         WriteLine(1, m_karst_d.Text)
@@ -1593,7 +1593,7 @@ L5:
             WriteLine(1, nkif(p, 40))
         Next
         WriteLine(1, m_karst_cil.Checked)
-        WriteLine(1, rqn.m_ush1.Checked)
+        WriteLine(1, PileCapacityForm.FlagThreeMenuItem.Checked)
         WriteLine(1, s_redpaket)
         WriteLine(1, i_skarst)
         For p = 1 To PileGrid.Rows - 1
@@ -1618,8 +1618,8 @@ L5:
         WriteLine(1, m_pr63.Checked)
         WriteLine(1, _Label3_1.Visible)
         WriteLine(1, _Text1_1.Visible)
-        WriteLine(1, arm._Label3_1.Visible)
-        WriteLine(1, arm._Text1_1.Visible)
+        WriteLine(1, MainForm._Label3_1.Visible)
+        WriteLine(1, MainForm._Text1_1.Visible)
         WriteLine(1, info9)
         For n = 1 To PileGrid.Rows - 1
             For m = 9 To 9
@@ -1640,13 +1640,13 @@ L5:
         Ms1ChangeIndex = 0
         WriteLine(1, i_kol_import)
         ' Unlike sh_kot.dg1, every row of plan.dgv1 is written (0..RowCount-1), 7 values each.
-        WriteLine(1, plan.dgv1.RowCount)
-        For n = 0 To plan.dgv1.RowCount - 1
+        WriteLine(1, PlanForm.WellGrid.RowCount)
+        For n = 0 To PlanForm.WellGrid.RowCount - 1
             For m = 0 To 6
-                If plan.dgv1(m, n).Value = Nothing Then
+                If PlanForm.WellGrid(m, n).Value = Nothing Then
                     d = ""
                 Else
-                    d = plan.dgv1(m, n).Value.ToString
+                    d = PlanForm.WellGrid(m, n).Value.ToString
                 End If
                 WriteLine(1, d)
             Next
@@ -1661,7 +1661,7 @@ L5:
         Next
         ' IshFTable1 is written from index 0 up to RowCount inclusive, so RowCount 3 gives 4
         ' values.
-        For p = 0 To plan.dgv1.RowCount
+        For p = 0 To PlanForm.WellGrid.RowCount
             WriteLine(1, IshFTable1(p))
         Next
         For p = 1 To i_kol_import
@@ -1680,7 +1680,7 @@ L5:
         WriteLine(1, sh_f.TextBox1.Text)
         WriteLine(1, ColorTranslator.ToOle(sh_f.Button2.BackColor))
         WriteLine(1, m_moment_plita.Checked)
-        WriteLine(1, rqn.m_yk_fdu.Checked)
+        WriteLine(1, PileCapacityForm.PileCapGlobalItem.Checked)
         If WellCrushMenu.Checked = True Then WriteLine(1, "1") Else WriteLine(1, "0")
 
         For p = 1 To PileGrid.Rows - 1
@@ -1711,7 +1711,7 @@ L5:
         WriteLine(1, s_form4_t1)
         WriteLine(1, s_form4_t3)
         WriteLine(1, s_form4_t4)
-        WriteLine(1, aut.m_podg_tol.Text)
+        WriteLine(1, MainForm2.m_podg_tol.Text)
         WriteLine(1, fact_m.m_podg.Text)
         WriteLine(1, fact_m.m_podl.Text)
         WriteLine(1, fact_m.m_min_zadel.Text)
@@ -1721,7 +1721,7 @@ L5:
                 WriteLine(1, sros(p, o))
             Next
         Next
-        WriteLine(1, rqn.ur7.Checked)
+        WriteLine(1, PileCapacityForm.ur7.Checked)
         WriteLine(1, fact_m.CheckBox1.Checked)
         WriteLine(1, b_open_ispit)
         ' The flag is written first and the ispitan block follows only when it is True, so reading
@@ -1763,8 +1763,8 @@ L5:
                 WriteLine(1, sros(p, o))
             Next
         Next
-        WriteLine(1, aut.m_kategor.Text)
-        For o = 1 To aut.Combo1.Items.Count
+        WriteLine(1, MainForm2.m_kategor.Text)
+        For o = 1 To MainForm2.Combo1.Items.Count
 
             For i = 1 To 6
                 For h = 25 To 48
@@ -1777,7 +1777,7 @@ L5:
             Next
         Next
 
-        For o = 1 To aut.Combo1.Items.Count
+        For o = 1 To MainForm2.Combo1.Items.Count
 
             For i = 1 To 6
                 For h = 1 To 37

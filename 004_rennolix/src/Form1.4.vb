@@ -144,7 +144,7 @@ Partial Friend Class Form1
 
         ' The second plan image is sized to the client area of kust.p1, so its scale ds1 and
         ' height i_zh1 must match that control.
-        Dim p1 As New Bitmap(kust.p1.ClientRectangle.Width, kust.p1.ClientRectangle.Height)
+        Dim p1 As New Bitmap(kust.SchemePicture.ClientRectangle.Width, kust.SchemePicture.ClientRectangle.Height)
         Dim gr1 As Graphics = Graphics.FromImage(p1)
         ' The second image is cleared only in the cases where pile symbols and load labels are
         ' drawn into it later.
@@ -389,7 +389,7 @@ Partial Friend Class Form1
 
             If syscheck = "" Then GoTo 83484
 
-            If _osState = 1 And (os.Check1.CheckState = CheckState.Checked Or os.Check2.CheckState = CheckState.Checked) Or rqn.Check9.CheckState = CheckState.Checked Then
+            If _osState = 1 And (os.Check1.CheckState = CheckState.Checked Or os.Check2.CheckState = CheckState.Checked) Or PileCapacityForm.Check9.CheckState = CheckState.Checked Then
 
                 ia = PileGrid.Row
                 If PileGrid.Rows = 1 Or ia < 1 Then ia = 1
@@ -407,7 +407,7 @@ Partial Friend Class Form1
             ' vertical force, columns 2 and 3 are the moments, and columns 4 and 5 are the shears.
             ' Each moment is carried down by its shear times (pile length + cap height). Example:
             ' M = 10, Q = 2, length 6, height 1.5 gives 10 + 2 x 7.5 = 25.
-            If rqn.Check9.CheckState = CheckState.Checked And i_q = 1 Then
+            If PileCapacityForm.Check9.CheckState = CheckState.Checked And i_q = 1 Then
 
 
                 If b_contr_rasch_plita = False Then
@@ -2499,11 +2499,11 @@ Partial Friend Class Form1
             ' The second image is shown in kust only when it was drawn. If the timer index is 900,
             ' the open window is refreshed instead of shown again.
             If iregs > 0 And _handlingSuspended = 0 And So1bFlag = False And iarm_sva = 0 And iarm = 0 And WrIndex = 0 Then
-                kust.p1.Image = p1
+                kust.SchemePicture.Image = p1
                 If Timer18Index <> 900 And b_kust = False Then
                     kust.Show()
                 End If
-                If Timer18Index = 900 Then kust.p1.Refresh()
+                If Timer18Index = 900 Then kust.SchemePicture.Refresh()
             End If
             If b_ms1_click = True Then Exit Sub
             If bindxx = True Then Call setka1()

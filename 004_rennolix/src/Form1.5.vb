@@ -3,7 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Friend Class Form1
 	Inherits System.Windows.Forms.Form
-	Private Sub Command17_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command17_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command17.Click
 		Dim a As System.Int16
 		Dim hFind12 As Long
 		Dim hFind22 As Long
@@ -295,7 +295,7 @@ label1:
 		' that count when editing a branch.
 		FileOpen(1, stempdir_ & "1.rms", OpenMode.Output)
 		If iarm_sva = 0 And Check3.Checked Then jcy = 1
-		If iarm_sva <> 0 And arm.Option1.Checked = True Then jcy = 1
+		If iarm_sva <> 0 And MainForm.Option1.Checked = True Then jcy = 1
 		Dim jcyi As System.Int16
 		' jcy = 1 writes 14 "#TRUE#" lines with PrintLine, which, unlike WriteLine, adds no
 		' quotes.
@@ -320,8 +320,8 @@ label1:
 		Dim str_kol_can As String
 		str_kol_can = Str(kol_can / 1000)
 		WriteLine(1, str_kol_can)
-		WriteLine(1, arm.Text1(4).Text)
-		WriteLine(1, arm.Combo8.Text)
+		WriteLine(1, MainForm.Text1(4).Text)
+		WriteLine(1, MainForm.Combo8.Text)
 		WriteLine(1, Format(nugol * 1000, "0"))
 		Dim kcf As Single
 		' kcf is 1.4 only when character 77 of sros(row, 93) is 1 and ikolsvv_ exceeds 25,
@@ -350,7 +350,7 @@ label1:
 				WriteLine(1, CType(0, Int32))
 			End If
 		Else
-			If arm.Check2.CheckState = System.Windows.Forms.CheckState.Checked Then
+			If MainForm.Check2.CheckState = System.Windows.Forms.CheckState.Checked Then
 				WriteLine(1, CType(1, Int32))
 			Else
 				WriteLine(1, CType(0, Int32))
@@ -363,13 +363,13 @@ label1:
 		End If
 		If chistizgib.Checked = True And iarm_sva = 0 Then WriteLine(1, CType(1, Int32)) Else WriteLine(1, CType(0, Int32))
 		If iarm_sva = 0 Then WriteLine(1, CType(0, Int32)) Else WriteLine(1, CType(1, Int32))
-		If arm.Check5.CheckState = System.Windows.Forms.CheckState.Checked Then
+		If MainForm.Check5.CheckState = System.Windows.Forms.CheckState.Checked Then
 			WriteLine(1, CType(1, Int32))
 		Else
 			WriteLine(1, CType(0, Int32))
 		End If
 		WriteLine(1, ssvaya15_s)
-		If arm.Check4.CheckState = System.Windows.Forms.CheckState.Checked Then
+		If MainForm.Check4.CheckState = System.Windows.Forms.CheckState.Checked Then
 			WriteLine(1, CType(1, Int32))
 		Else
 			WriteLine(1, CType(0, Int32))
@@ -465,14 +465,14 @@ label1:
 			WriteLine(1, Val(Text2(32).Text) / 10)
 			WriteLine(1, Val(Combo6.Text))
 		Else
-			If (ssesm = "6" And arm.Check3.CheckState = System.Windows.Forms.CheckState.Checked) Then WriteLine(1, "True")
-			If (ssesm = "6" And arm.Check3.CheckState = System.Windows.Forms.CheckState.Unchecked) Then WriteLine(1, "False")
-			If (Not ssesm = "6" And arm.Check3.CheckState = System.Windows.Forms.CheckState.Unchecked) Then WriteLine(1, "False")
-			If (Not ssesm = "6" And arm.Check3.CheckState = System.Windows.Forms.CheckState.Checked) Then WriteLine(1, arm.rfwe.Checked)
-			WriteLine(1, Val(arm.Text2(33).Text) / 10)
-			WriteLine(1, Val(arm.Text2(34).Text) / 10)
-			WriteLine(1, Val(arm.Text2(32).Text) / 10)
-			WriteLine(1, Val(arm.Combo6.Text))
+			If (ssesm = "6" And MainForm.Check3.CheckState = System.Windows.Forms.CheckState.Checked) Then WriteLine(1, "True")
+			If (ssesm = "6" And MainForm.Check3.CheckState = System.Windows.Forms.CheckState.Unchecked) Then WriteLine(1, "False")
+			If (Not ssesm = "6" And MainForm.Check3.CheckState = System.Windows.Forms.CheckState.Unchecked) Then WriteLine(1, "False")
+			If (Not ssesm = "6" And MainForm.Check3.CheckState = System.Windows.Forms.CheckState.Checked) Then WriteLine(1, MainForm.rfwe.Checked)
+			WriteLine(1, Val(MainForm.Text2(33).Text) / 10)
+			WriteLine(1, Val(MainForm.Text2(34).Text) / 10)
+			WriteLine(1, Val(MainForm.Text2(32).Text) / 10)
+			WriteLine(1, Val(MainForm.Combo6.Text))
 		End If
 		If CType(Check3.CheckState, System.Int32) = System.Windows.Forms.CheckState.Checked Then
 			WriteLine(1, CType(Combo7.SelectedIndex, Int32))
@@ -487,22 +487,22 @@ label1:
 				WriteLine(1, CType(-1, Int32))
 			End If
 		Else
-			If arm.Option1.Checked Then
-				WriteLine(1, CType(arm.Combo8.SelectedIndex, Int32))
+			If MainForm.Option1.Checked Then
+				WriteLine(1, CType(MainForm.Combo8.SelectedIndex, Int32))
 			Else
 				WriteLine(1, CType(-1, Int32))
 			End If
 		End If
 
 		If iarm_sva = 0 Then WriteLine(1, Check3.CheckState)
-		If iarm_sva <> 0 And arm.Option1.Checked Then WriteLine(1, CType(1, Int32))
-		If iarm_sva <> 0 And arm.Option1.Checked = False Then WriteLine(1, CType(0, Int32))
+		If iarm_sva <> 0 And MainForm.Option1.Checked Then WriteLine(1, CType(1, Int32))
+		If iarm_sva <> 0 And MainForm.Option1.Checked = False Then WriteLine(1, CType(0, Int32))
 		If iarm_sva = 0 Then
 			WriteLine(1, MksewjiMenuItem1.Text)
 			WriteLine(1, MksewjiMenuItem.Text)
 		Else
-			WriteLine(1, arm.mksewji1.Text)
-			WriteLine(1, arm.mksewji.Text)
+			WriteLine(1, MainForm.mksewji1.Text)
+			WriteLine(1, MainForm.mksewji.Text)
 		End If
 		Dim n_kpprizr As Single
 		' For Combo14 index 5, the value comes from MomentTable column 5 or 85, depending on
@@ -541,8 +541,8 @@ M2:
 			WriteLine(1, Combo4.Text)
 			WriteLine(1, Combo5.Text)
 		Else
-			WriteLine(1, arm.Combo4.Text)
-			WriteLine(1, arm.Combo5.Text)
+			WriteLine(1, MainForm.Combo4.Text)
+			WriteLine(1, MainForm.Combo5.Text)
 		End If
 		Dim c1, c2 As String
 		c2 = ""
@@ -678,7 +678,7 @@ M2:
 			Else
 				WriteLine(1, PrissZ * 2)
 			End If
-			WriteLine(1, arm.Text1(20).Text)
+			WriteLine(1, MainForm.Text1(20).Text)
 			If Not nsvam = 0 Then
 				WriteLine(1, nsvam * 100000 * kcf)
 			Else
@@ -690,18 +690,18 @@ M2:
 				WriteLine(1, "1.0")
 			End If
 			WriteLine(1, Format(nsvaq * 1000 * kcf, "0"))
-			WriteLine(1, arm.Combo2.Text)
-			WriteLine(1, CType(arm.Combo2.SelectedIndex, System.Int32))
-			WriteLine(1, Str(Val(arm.Text2(24).Text) / 10))
-			WriteLine(1, Str(Val(arm.Text2(25).Text) / 10))
+			WriteLine(1, MainForm.Combo2.Text)
+			WriteLine(1, CType(MainForm.Combo2.SelectedIndex, System.Int32))
+			WriteLine(1, Str(Val(MainForm.Text2(24).Text) / 10))
+			WriteLine(1, Str(Val(MainForm.Text2(25).Text) / 10))
 			If Not m_pr63.Checked Then
-				WriteLine(1, arm.Text1(1).Text)
+				WriteLine(1, MainForm.Text1(1).Text)
 			End If
 			If m_pr63.Checked Then
 				WriteLine(1, Str(-1))
 			End If
-			WriteLine(1, arm.Text1(4).Text, arm.Text1(4).Text)
-			WriteLine(1, arm.Text1(3).Text)
+			WriteLine(1, MainForm.Text1(4).Text, MainForm.Text1(4).Text)
+			WriteLine(1, MainForm.Text1(3).Text)
 		End If
 		If ikol_tim > 1 Then
 			If (kolpod.Option2.Checked And CType(kolpod.Check1.CheckState, System.Int32) = System.Windows.Forms.CheckState.Checked) Then
@@ -1096,8 +1096,8 @@ M7:
 				_blState = 0
 				Command24.Enabled = False
 				Command26.Enabled = False
-				arm.Command3.Enabled = False
-				arm.Command26.Enabled = False
+				MainForm.Command3.Enabled = False
+				MainForm.Command26.Enabled = False
 				GoTo point20
 			End If
 			GoTo M10
@@ -1131,8 +1131,8 @@ M11:
 		_blState = 0
 		Command24.Enabled = False
 		Command26.Enabled = False
-		arm.Command3.Enabled = False
-		arm.Command26.Enabled = False
+		MainForm.Command3.Enabled = False
+		MainForm.Command26.Enabled = False
 		Exit Sub
 M11b:
 		' In this mode the module is launched as a process, and Timer1 tracks the run.
@@ -1192,8 +1192,8 @@ err5:
 		_blState = 0
 		Command24.Enabled = False
 		Command26.Enabled = False
-		arm.Command3.Enabled = False
-		arm.Command26.Enabled = False
+		MainForm.Command3.Enabled = False
+		MainForm.Command26.Enabled = False
 		Resume point20
 err6:
 		Resume Next

@@ -10,7 +10,7 @@ Partial Friend Class Form1
 	''' builds the Form3 report. Any input error sets ierror = 1 and exits. Under
 	''' b_contr_rasch_plita the input checks are skipped and the extra loads come from zapom1.
 	''' </summary>
-	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
 		
 		Dim i As Single
 		Dim j, k As Single
@@ -42,12 +42,12 @@ Partial Friend Class Form1
 		If Not b_contr_rasch_plita Then
 			' The pressing check needs at least one source: the ground calculation, the row's
 			' first flag in column 155, or sounding. With all three off, the run is stopped.
-			If (FdMenuOne.Checked Or rqn.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked) And Mid(sros(PileGrid.Row, 155), 1, 1) = "0" And Form44.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked Then
+			If (FdMenuOne.Checked Or PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked) And Mid(sros(PileGrid.Row, 155), 1, 1) = "0" And Form44.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked Then
 				MsgBox("Отключен расчет несущей способности по грунту на прижим, включая зондирование, отключен учет испытаний. Для расчета свайного куста необходимо включить расчеты или учет испытаний.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Исходные данные")
 				ierror = 1
 				Exit Sub
 			End If
-			If (FdMenuTwo.Checked Or rqn.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked) And Mid(sros(PileGrid.Row, 155), 2, 1) = "0" And Form44.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked Then
+			If (FdMenuTwo.Checked Or PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked) And Mid(sros(PileGrid.Row, 155), 2, 1) = "0" And Form44.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked Then
 				MsgBox("Отключен расчет несущей способности по грунту на выдергивание, включая зондирование, отключен учет испытаний. Для расчета свайного куста необходимо включить расчеты или учет испытаний.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Исходные данные")
 				ierror = 1
 				Exit Sub
@@ -209,11 +209,11 @@ Partial Friend Class Form1
         If Not b_contr_rasch_plita Then
 			n_davlen_vody = 0
 			n_davlen_vody_na_m2 = 0
-			If PileForm.Check4.Checked Then
+			If BoreholeForm.Check4.Checked Then
                 iconver = 1
                 conver()
                 priss()
-				yg = Val(PileForm.Text9.Text)
+				yg = Val(BoreholeForm.Text9.Text)
 				If yg > 0 Then
 					' The water level is capped at the grillage height, so displaced volume never
 					' exceeds the grillage.
@@ -459,7 +459,7 @@ Partial Friend Class Form1
         ' branch is skipped.
         If Combo14.SelectedIndex = 5 And Combo10.SelectedIndex > 1 Then
             idoppol_nagr = 2
-            If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then Call nesush()
+            If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then Call nesush()
         Else
 
             ' определяем силу трения - отрицательное трение
@@ -469,8 +469,8 @@ Partial Friend Class Form1
             FiOtr = 0
             If ipoisk = 0 Then
                 _foundationDepth = 0
-                If rqn.argreg1.Checked Then Call otric_uchet()
-                If rqn.m_ush1.Checked And rqn.argreg2.Checked Then
+                If PileCapacityForm.argreg1.Checked Then Call otric_uchet()
+                If PileCapacityForm.FlagThreeMenuItem.Checked And PileCapacityForm.argreg2.Checked Then
                     iconver = 2
                     conver()
                     itsv_os = 0
@@ -500,37 +500,37 @@ Partial Friend Class Form1
                 If Check1.Checked Then Form3.m_rcil.Enabled = False
             End If
 
-            If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Or Form44.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
+            If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Or Form44.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
                 i4 = 0
                 ' The rqn switches and depth text are changed only for the nesush() call and put
                 ' back after it. i4 tells the restore block which set to undo. snag_ and i3 hold
                 ' the saved text and ererea state. The depth is capped at pile length minus field
                 ' 10 and written in millimetres, so 4.2 m gives "4200".
-                If _slopeHeight > 0 And rqn.rgeg54.Checked Then
+                If _slopeHeight > 0 And PileCapacityForm.rgeg54.Checked Then
                     i4 = 1
-                    rqn.rgeg54.Checked = False
-                    rqn.argreg.Checked = True
+                    PileCapacityForm.rgeg54.Checked = False
+                    PileCapacityForm.argreg.Checked = True
                     i3 = 0
-                    If rqn.ererea.Checked Then i3 = 1
-                    rqn.ererea.Checked = True
-                    rqn.erffef.Checked = False
-                    snag_ = rqn.ergewgw.Text
+                    If PileCapacityForm.ererea.Checked Then i3 = 1
+                    PileCapacityForm.ererea.Checked = True
+                    PileCapacityForm.erffef.Checked = False
+                    snag_ = PileCapacityForm.MenuItem22.Text
                     n1 = _slopeHeight
-                    If n1 > _grillageLength - Val(PileForm.Text10.Text) Then n1 = _grillageLength - Val(PileForm.Text10.Text)
-                    rqn.ergewgw.Text = Format(n1 * 1000, "0")
+                    If n1 > _grillageLength - Val(BoreholeForm.Text10.Text) Then n1 = _grillageLength - Val(BoreholeForm.Text10.Text)
+                    PileCapacityForm.MenuItem22.Text = Format(n1 * 1000, "0")
                 End If
-                If fhsl_ > 0 And rqn.argreg2.Checked Then
+                If fhsl_ > 0 And PileCapacityForm.argreg2.Checked Then
                     i4 = 3
-                    rqn.argreg2.Checked = False
-                    rqn.argreg.Checked = True
+                    PileCapacityForm.argreg2.Checked = False
+                    PileCapacityForm.argreg.Checked = True
                     i3 = 0
-                    If rqn.ererea.Checked Then i3 = 1
-                    rqn.ererea.Checked = False
-                    rqn.erffef.Checked = True
-                    snag_ = rqn.ergewgw.Text
+                    If PileCapacityForm.ererea.Checked Then i3 = 1
+                    PileCapacityForm.ererea.Checked = False
+                    PileCapacityForm.erffef.Checked = True
+                    snag_ = PileCapacityForm.MenuItem22.Text
                     n1 = fhsl_
-                    If n1 > _grillageLength - Val(PileForm.Text10.Text) Then n1 = _grillageLength - Val(PileForm.Text10.Text)
-                    rqn.ergewgw.Text = Format(n1 * 1000, "0")
+                    If n1 > _grillageLength - Val(BoreholeForm.Text10.Text) Then n1 = _grillageLength - Val(BoreholeForm.Text10.Text)
+                    PileCapacityForm.MenuItem22.Text = Format(n1 * 1000, "0")
                 End If
 
                 FiOtr = 0
@@ -539,15 +539,15 @@ Partial Friend Class Form1
                 SwellFd = 0
                 FiOtrSwell = 0
                 SwellV = 0
-                If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then Call nesush()
+                If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then Call nesush()
                 If Form44.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then Call nesush_z()
                 ' The larger magnitude of the two negative-friction results is kept.
                 If Math.Abs(FiOtrZ) > Math.Abs(FiOtr) Then FiOtr = FiOtrZ 'принимаем наибольшее отрицательное трение
                 If i4 = 1 Then
-                    rqn.rgeg54.Checked = True
-                    rqn.argreg.Checked = False
-                    If i3 = 0 Then rqn.ererea.Checked = False : rqn.erffef.Checked = True
-                    rqn.ergewgw.Text = snag_
+                    PileCapacityForm.rgeg54.Checked = True
+                    PileCapacityForm.argreg.Checked = False
+                    If i3 = 0 Then PileCapacityForm.ererea.Checked = False : PileCapacityForm.erffef.Checked = True
+                    PileCapacityForm.MenuItem22.Text = snag_
                 End If
                 If i4 = 3 Then
                     ' ossad() is rerun with b_ioch1 and b_rasosa set. fhsl_ and vzv.Text10 are
@@ -556,22 +556,22 @@ Partial Friend Class Form1
                         b_ioch1 = True
                         n1 = fhsl_
                         b_rasosa = True
-                        If b_index Then snag1 = vzv.Text10.Text
+                        If b_index Then snag1 = SoilWeightForm.Text10.Text
                         Call ossad()
                         fhsl_ = n1
-                        If b_index Then vzv.Text10.Text = snag1
+                        If b_index Then SoilWeightForm.Text10.Text = snag1
                         b_rasosa = False
                         b_ioch1 = False
                     End If
-                    rqn.argreg2.Checked = True
-                    rqn.argreg.Checked = False
-                    If i3 = 0 Then rqn.ererea.Checked = False : rqn.erffef.Checked = True
-                    rqn.ergewgw.Text = snag_
+                    PileCapacityForm.argreg2.Checked = True
+                    PileCapacityForm.argreg.Checked = False
+                    If i3 = 0 Then PileCapacityForm.ererea.Checked = False : PileCapacityForm.erffef.Checked = True
+                    PileCapacityForm.MenuItem22.Text = snag_
                 End If
 
                 ' FiOtr is made positive for the sums below, or dropped entirely when rgeg54 is
                 ' checked.
-                If Not rqn.rgeg54.Checked Then FiOtr = Math.Abs(FiOtr) Else FiOtr = 0
+                If Not PileCapacityForm.rgeg54.Checked Then FiOtr = Math.Abs(FiOtr) Else FiOtr = 0
             End If
         End If
 403:
@@ -617,7 +617,7 @@ Partial Friend Class Form1
 
         ' koleb() runs only on the static case-5 pass, with KRatio = -1 and sgrup cleared first.
         ' sgrup is appended to the report.
-        If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked And idoppol_nagr = 1 Then
+        If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked And idoppol_nagr = 1 Then
             KRatio = -1
             sgrup = ""
             Call koleb()
@@ -643,7 +643,7 @@ Partial Friend Class Form1
         End If
 
 
-        If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
+        If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
             If UValue > 1.0# Then
                 HelpText.BackColor = System.Drawing.Color.Red
                 ' Once BackColor is red this test is always true, so flagged lines are written
@@ -686,10 +686,10 @@ Partial Friend Class Form1
         End If
 
         ' Yn is never below 1, and it is exactly 1 when ur7 is off.
-        If nycrryn < 1 Or rqn.ur7.Checked = False Then nycrryn = 1
+        If nycrryn < 1 Or PileCapacityForm.ur7.Checked = False Then nycrryn = 1
         If idoppol_nagr = 1 Then nk1_fom = nycrryn * (nsvanmax - FiOtr)
         If bindxx Then
-            If rqn.ur7.Checked Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yn = " + Format(nycrryn, "0.00#") + vbCrLf
+            If PileCapacityForm.ur7.Checked Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yn = " + Format(nycrryn, "0.00#") + vbCrLf
             If idoppol_nagr = 0 Then
                 HelpText.Text = HelpText.Text + "Yn*Nmax на крайнюю сваю (с учетом Psv*1.1" + s + ") : " + Format(nycrryn * (nsvanmax - FiOtr), "0.000") + "т" & vbCrLf
             Else
@@ -725,11 +725,11 @@ Partial Friend Class Form1
             If Val(snag) <> 0 Then nk_r = nycrryn * nsvanmax / (Val(snag) / IspRValue) Else nk_r = nycrryn * nsvanmax / (0.001 / IspRValue)
             If nk_r > nkirn Then nkirn = nk_r
         End If
-        If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
+        If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
             If Val(sfd) <> 0 And iproc >= 2 And idoppol_nagr < 2 Then
                 ' Without snip, Yn is applied to the load. With snip it is not. Example: 84.475 *
                 ' 1.1 / (140 / 1.4) = 0.93.
-                If rqn.snip.Checked = False Then
+                If PileCapacityForm.SnipStandardItem.Checked = False Then
                     nk_fd = (nsvanmax - FiOtr) * nycrryn / (Val(sfd) / nycrr)
                     If nk_fd > nkifd Then nkifd = nk_fd
                 Else
@@ -740,13 +740,13 @@ Partial Friend Class Form1
             '
             If ssesm = "6" Then s = "" Else s = ",eq"
             ssem_polot = s 'сохраняем 
-            If rqn.snip.Checked = True Then d = "Fd" + s + "/Yk = " Else d = "Fd" + s + "/Yc,g = "
+            If PileCapacityForm.SnipStandardItem.Checked = True Then d = "Fd" + s + "/Yk = " Else d = "Fd" + s + "/Yc,g = "
             nfd_polot = Val(sfd) / nycrr * nycrry0
             If bindxx Then
                 HelpText.Text = HelpText.Text + "Допустимая нагрузка на сваю на прижим " + d + Format(nfd_polot, "0.0##") + "т" & vbCrLf
-                If rqn.snip.Checked = True Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yk = " + Format(nycrr, "0.00#") + vbCrLf
-                If rqn.snip.Checked = False Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yc,g = " + Format(nycrr, "0.00#") + vbCrLf
-                If rqn.snip.Checked = False Then HelpText.Text = HelpText.Text + rqn.otvetsoor.Text + " уровень ответственности" + vbCrLf
+                If PileCapacityForm.SnipStandardItem.Checked = True Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yk = " + Format(nycrr, "0.00#") + vbCrLf
+                If PileCapacityForm.SnipStandardItem.Checked = False Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yc,g = " + Format(nycrr, "0.00#") + vbCrLf
+                If PileCapacityForm.SnipStandardItem.Checked = False Then HelpText.Text = HelpText.Text + PileCapacityForm.otvetsoor.Text + " уровень ответственности" + vbCrLf
             End If
             ' FileMenuArray(1) suppresses only the red flag for Fd. The ratio is still
             ' accumulated.
@@ -770,7 +770,7 @@ Partial Friend Class Form1
         If Form44.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
             ' The sounding check is skipped when Command40's text contains that word, NnZ is 0 and
             ' the ground calculation is on.
-            If InStr(1, Command40.Text, "стойк", CompareMethod.Binary) >= 1 And NnZ = 0 And rqn.Check9.Checked Then GoTo 48762
+            If InStr(1, Command40.Text, "стойк", CompareMethod.Binary) >= 1 And NnZ = 0 And PileCapacityForm.Check9.Checked Then GoTo 48762
             If NnZ <> 0 And iproc >= 2 Then
                 nk_fd = i / NnZ
                 If nk_fd > nkifd Then nkifd = nk_fd
@@ -870,18 +870,18 @@ Partial Friend Class Form1
         j = nsvanmin
         ' Uplift checks on later case-5 passes likewise use the static pass's Nmin.
         If idoppol_nagr > 1 Then j = nk2_fom
-        If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
+        If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
             If Val(sfdu) <> 0 And iproc >= 2 And dnmin + nvessv < 0 And idoppol_nagr < 2 Then
                 nk_fdu = Math.Abs(nsvanmin) * nycrryn / (Val(sfdu) * nycrry0 / nycrr_fdu)
                 If nk_fdu > FduValue Then FduValue = nk_fdu
             End If
             If ssesm = "6" Then s = "" Else s = ",eq"
-            If rqn.snip.Checked = True Then d = "Fdu" + s + "/Yk = " Else d = "Fdu" + s + "/Yc,g = "
+            If PileCapacityForm.SnipStandardItem.Checked = True Then d = "Fdu" + s + "/Yk = " Else d = "Fdu" + s + "/Yc,g = "
             nfdu_polot = Val(sfdu) / nycrr_fdu * nycrry0
             If bindxx Then
                 HelpText.Text = HelpText.Text + "Допустимая нагрузка на сваю на выдергивание " + d + Format(nfdu_polot, "0.0##") + "т" & vbCrLf
-                If rqn.snip.Checked = True Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yk = " + Format(nycrr_fdu, "0.00#") + vbCrLf
-                If rqn.snip.Checked = False Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yc,g = " + Format(nycrr_fdu, "0.00#") + vbCrLf
+                If PileCapacityForm.SnipStandardItem.Checked = True Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yk = " + Format(nycrr_fdu, "0.00#") + vbCrLf
+                If PileCapacityForm.SnipStandardItem.Checked = False Then HelpText.Text = HelpText.Text + "Коэффициент надежности Yc,g = " + Format(nycrr_fdu, "0.00#") + vbCrLf
             End If
             If nsvanmin * nycrryn < -Val(sfdu) / nycrr_fdu * nycrry0 And FileMenuArray(2).Checked = False Then
                 HelpText.BackColor = System.Drawing.Color.Red
@@ -999,14 +999,14 @@ Partial Friend Class Form1
         ' Example: Qx 3 and Qy 4 per pile give 5. With the ground calculation on, the value is
         ' raised to the ground-induced maximum if that is larger.
         nsvaq = dqmax1
-        If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
+        If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
             If dqmax1 < nqmax_sv Then nsvaq = nqmax_sv
         End If
         If bindxx Then
             HelpText.Text = HelpText.Text + "Боковая сила Yn*Qx на оголовок сваи : " + Format(Math.Abs(nycrryn * dqtecx), "0.000") + "т" & vbCrLf
             HelpText.Text = HelpText.Text + "Боковая сила Yn*Qy на оголовок сваи : " + Format(Math.Abs(nycrryn * dqtecy), "0.000") + "т" & vbCrLf
             HelpText.Text = HelpText.Text + "Суммарная боковая сила Yn*Qt на оголовок сваи : " + Format(Math.Abs(nycrryn * dqmax1), "0.000") + "т" & vbCrLf
-            If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
+            If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
                 HelpText.Text = HelpText.Text + "MAX боковая сила Yn*Qг на тело сваи от грунта : " + Format(nycrryn * nqmax_sv, "0.000") + "т" & vbCrLf
             End If
         End If
@@ -1036,7 +1036,7 @@ Partial Friend Class Form1
             End If
         End If
 46:
-        If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
+        If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
             nsvam = nmmax_sv
             If bindxx Then HelpText.Text = HelpText.Text + "Yn*Mmax на тело сваи от грунта : " + Format(nycrryn * nmmax_sv, "0.000") + "тм" & vbCrLf
         End If
@@ -1069,7 +1069,7 @@ Partial Friend Class Form1
         If dmtecx <> 0 Or dmtecy <> 0 Then
             ' A head moment with a pinned connection stops the run. The HelpText is left red and
             ' no report is built.
-            If rqn.Check9.Checked And Not rqn.Check4.Checked Then MsgBox("Задано шарнирное сопряжение сваи с ростверком. При однорядном расположении свай или одиночной свае необходимо задать жесткое сопряжение сваи с ростверком.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Сообщение") : HelpText.BackColor = System.Drawing.Color.Red : Exit Sub
+            If PileCapacityForm.Check9.Checked And Not PileCapacityForm.Check4.Checked Then MsgBox("Задано шарнирное сопряжение сваи с ростверком. При однорядном расположении свай или одиночной свае необходимо задать жесткое сопряжение сваи с ростверком.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Сообщение") : HelpText.BackColor = System.Drawing.Color.Red : Exit Sub
         End If
         If idlit = 1 Then nsvamdl = nsvam
         If bindxx Then
@@ -1124,12 +1124,12 @@ Partial Friend Class Form1
             HelpText.Text = HelpText.Text + "Объемный вес ж/б сваи, т/м3 : " + Str(Val(LayerMenuArray(1).Text)) & vbCrLf
             HelpText.Text = HelpText.Text + "Объемный вес грунта засыпки, т/м3 : " + Format(Val(Text2(30).Text), "0.0##") & vbCrLf
             If Combo14.SelectedIndex <> 1 And Combo14.SelectedIndex <> 2 Then HelpText.Text = HelpText.Text + "Расчетная полезная нагрузка на поверхности, т/м2 : " + Text2(31).Text & vbCrLf
-            If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
+            If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
                 If ssesm = "6" Then s = "" Else s = ",eq"
                 HelpText.Text = HelpText.Text + "Несущая способность сваи по грунту на прижим (Fd" + s + "), т : " + Format(Val(sfd), "0.0##") + vbCrLf
                 HelpText.Text = HelpText.Text + "Несущая способность сваи по грунту на выдергивание (Fdu" + s + "), т : " + Format(Val(sfdu), "0.0##") + vbCrLf
             End If
-            If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked Then
+            If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                 HelpText.Text = HelpText.Text + "Несущая способность по поперечной силе (материал сваи) (Qmax), т : " + Format(dqmax, "0.0##") + vbCrLf
             End If
             If Combo14.SelectedIndex <= 0 Or Combo14.SelectedIndex = 5 Then
@@ -1206,7 +1206,7 @@ Partial Friend Class Form1
         End If
         ' The report is built only when Check1 or the reinforcement option is on, and icheck is
         ' not 1.
-        If (Check1.CheckState = System.Windows.Forms.CheckState.Checked Or ((iarm_sva = 1 Or iarm_sva = 2) And arm.Check2.Checked)) And icheck <> 1 Then
+        If (Check1.CheckState = System.Windows.Forms.CheckState.Checked Or ((iarm_sva = 1 Or iarm_sva = 2) And MainForm.Check2.Checked)) And icheck <> 1 Then
             If PileGrid.Rows > 1 Then d = sros(_currentGridRow, 1) Else d = ""
             If Grid1.Visible = False Then
                 ' The captions and blank lines written here are anchors: the image pastes below
@@ -1385,18 +1385,18 @@ Partial Friend Class Form1
             ' A title ending in "sva )" becomes the same title ending in "rtf )". Any other title
             ' becomes "Отчет".
             If LCase(Strings.Right(Me.Text, 5)) = "sva )" Then Form3.Text = Strings.Left(Me.Text, Len(Me.Text) - 5) + "rtf )" Else Form3.Text = "Отчет"
-            If iarm_sva = 0 Then Form3.eifk.Enabled = False : Form3.armme.Enabled = True Else Form3.eifk.Enabled = True : Form3.armme.Enabled = False
-            If rqn.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then Form3.dfvaf.Enabled = True : Form3.yje6.Enabled = True Else Form3.dfvaf.Enabled = False : Form3.yje6.Enabled = False
+            If iarm_sva = 0 Then Form3.PileReinforcementMenu.Enabled = False : Form3.armme.Enabled = True Else Form3.PileReinforcementMenu.Enabled = True : Form3.armme.Enabled = False
+            If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then Form3.PileCapacityMenu.Enabled = True : Form3.PlaneMxTxItem.Enabled = True Else Form3.PileCapacityMenu.Enabled = False : Form3.PlaneMxTxItem.Enabled = False
             If Form44.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then Form3.m_zondo.Enabled = True Else Form3.m_zondo.Enabled = False
 
             If Val(Text2(22).Text) > 0 Then
-                Form3.mxme.Enabled = True
-                Form3.myme.Enabled = True
-                If Combo14.SelectedIndex = 1 Or Combo14.SelectedIndex = 3 Then Form3.mxme.Enabled = False
-                If Combo14.SelectedIndex = 2 Or Combo14.SelectedIndex = 4 Then Form3.myme.Enabled = False
+                Form3.PedestalMxItem.Enabled = True
+                Form3.PedestalMyItem.Enabled = True
+                If Combo14.SelectedIndex = 1 Or Combo14.SelectedIndex = 3 Then Form3.PedestalMxItem.Enabled = False
+                If Combo14.SelectedIndex = 2 Or Combo14.SelectedIndex = 4 Then Form3.PedestalMyItem.Enabled = False
             Else
-                Form3.mxme.Enabled = False
-                Form3.myme.Enabled = False
+                Form3.PedestalMxItem.Enabled = False
+                Form3.PedestalMyItem.Enabled = False
             End If
             If Combo14.SelectedIndex <= 0 Or Combo14.SelectedIndex > 2 Then Form3.m_podp.Enabled = False
             If Combo14.SelectedIndex = 1 Or Combo14.SelectedIndex = 2 Then Form3.m_podp.Enabled = True
@@ -1408,14 +1408,14 @@ Partial Friend Class Form1
             Form3.RichTextBox1.SaveFile(stempdir_ & "sysrostv.rrr")
             Form3.Frame1.Text = "Ростверк и свайный куст"
             Form3.armme.Enabled = False
-            Form3.efwefw.Enabled = False
+            Form3.CapLoadsItem.Enabled = False
             If idoppol = 1 Then
                 ' efwefw is enabled only after the extra-load report has been saved. A failure
                 ' goes to L20.
                 On Error GoTo L20
                 Call PasteReportImages()
                 polez.Text13.SaveFile(stempdir_ & "sysdopnagruzki.rrr")
-                Form3.efwefw.Enabled = True
+                Form3.CapLoadsItem.Enabled = True
             End If
         End If
         ' This exit keeps the error handlers below from running after a successful pass.

@@ -243,19 +243,19 @@ err_:
 	''' Runs the reinforcement calculation with ityparm = 2, after checking for a grillage mark,
 	''' loads, a selected well and a selected pile concrete class.
 	''' </summary>
-	Private Sub Command24_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command24_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command24.Click
 		If Form11.Visible = True Then Exit Sub
 		
 		Dim hhhu As Single
 		Dim i As Short
 		If PileGrid.Rows <= 1 Then i = MsgBox("Укажите марку ростверка.", vbExclamation, "Расчет") : Exit Sub
 		If Combo10.Items.Count <= 1 Then MsgBox("Не заданы нагрузки.", vbExclamation, "Нагрузки") : Exit Sub
-		If Combo9.Items.Count <> 0 And Combo9.SelectedIndex = - 1 And rqn.Check9.Checked = True Then
+		If Combo9.Items.Count <> 0 And Combo9.SelectedIndex = - 1 And PileCapacityForm.Check9.Checked = True Then
 			
 			MsgBox("Выберите из списка скважину для присвоения текущему ростверку!", vbExclamation, "Скважины")
 			Exit Sub
 		End If
-		If Combo11.Items.Count <> 0 And Combo11.SelectedIndex = - 1 And rqn.Check9.Checked = True Then
+		If Combo11.Items.Count <> 0 And Combo11.SelectedIndex = - 1 And PileCapacityForm.Check9.Checked = True Then
 			
 			MsgBox("Выберите из списка класс бетона сваи для присвоения текущему ростверку!", vbExclamation, "Сваи")
 			Exit Sub
@@ -391,7 +391,7 @@ err_:
 	''' Runs the calculation with ityparm = 3, with none of the input checks or result resets the
 	''' other buttons do.
 	''' </summary>
-	Private Sub Command25_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command25_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command25.Click
 		icheck = 1 'проверка расчета
 		ityparm = 3
 		SysText9 = SysText8
@@ -402,19 +402,19 @@ err_:
 	''' Same flow as Command24_Click, but it runs Command37, uses ityparm = 0 and may ask through
 	''' the lenta form first.
 	''' </summary>
-	Private Sub Command26_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command26_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command26.Click
 		If Form11.Visible = True Then Exit Sub
 		Dim hhhu As Single
 		Dim i As Short
 		If Combo10.Items.Count <= 1 Then MsgBox("Не заданы нагрузки.", vbExclamation, "Нагрузки") : Exit Sub
 		If PileGrid.Rows <= 1 Then i = MsgBox("Укажите марку ростверка.", vbExclamation, "Расчет") : Exit Sub
 		
-		If Combo9.Items.Count <> 0 And Combo9.SelectedIndex = - 1 And rqn.Check9.Checked = True Then
+		If Combo9.Items.Count <> 0 And Combo9.SelectedIndex = - 1 And PileCapacityForm.Check9.Checked = True Then
 			
 			MsgBox("Выберите из списка скважину для присвоения текущему ростверку!", vbExclamation, "Скважины")
 			Exit Sub
 		End If
-		If Combo11.Items.Count <> 0 And Combo11.SelectedIndex = - 1 And rqn.Check9.Checked = True Then
+		If Combo11.Items.Count <> 0 And Combo11.SelectedIndex = - 1 And PileCapacityForm.Check9.Checked = True Then
 			
 			MsgBox("Выберите из списка класс бетона сваи для присвоения текущему ростверку!", vbExclamation, "Сваи")
 			Exit Sub
@@ -571,7 +571,7 @@ ssk:
 	
 	
 	
-	Private Sub Command29_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command29_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command29.Click
 		MsgBox("После успешной регистрации программы локальным ключом необходимо перезагрузить программу.", vbInformation, "Регистрация локальным ключом")
 		S11SysText = SysText6
 		' Keeps the first two and last two characters and reverses the rest, e.g. "ABCDEFG"

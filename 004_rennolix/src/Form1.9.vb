@@ -85,11 +85,11 @@ Partial Friend Class Form1
 
         ' Saves the grid's current row and restores it afterwards, so reading the selected combo
         ' row leaves PileForm.MS3 on the row it was on.
-        gg = PileForm.MS3.Row
-        PileForm.MS3.Row = Combo9.SelectedIndex + 1
-        PileForm.MS3.Col = 1
-        Lx = VB.Val(PileForm.MS3.Text) - (VB.Val(PileForm.Text1.Text) + VB.Val(Text2(48).Text) - VB.Val(Text2(10).Text))
-        PileForm.MS3.Row = gg
+        gg = BoreholeForm.BoreholeGrid.Row
+        BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
+        BoreholeForm.BoreholeGrid.Col = 1
+        Lx = VB.Val(BoreholeForm.BoreholeGrid.Text) - (VB.Val(BoreholeForm.Text1.Text) + VB.Val(Text2(48).Text) - VB.Val(Text2(10).Text))
+        BoreholeForm.BoreholeGrid.Row = gg
 
         ' A positive difference gives l0 = 0, and a negative one gives the free length above
         ' ground. Example: -0.8 gives l0 = 0.8 m.
@@ -151,7 +151,7 @@ Partial Friend Class Form1
 
         ' Check4 unchecked uses formula (92) and checked uses formula (93); the report text below
         ' follows the same switch.
-        If rennolix.rqn.Check4.Checked = False Then
+        If rennolix.PileCapacityForm.Check4.Checked = False Then
             th1c = nf + 2 * pg * Lx * na + pf * ((Lx * na) ^ 2) + ((Lx * na) ^ 3) / 3
         Else
             th1c = nf + 1 / (pf + Lx * na) * (pg * (((Lx * na) ^ 2) - pg) + ((Lx * na) ^ 3) / 3 * (pf + Lx * na / 4))
@@ -162,7 +162,7 @@ Partial Friend Class Form1
         If bindxx = True Then sgrup = sgrup & "По таблице 8а значение коэффициента B0 = " & VB.Format(pg, "0.0##") & vbCrLf
         If bindxx = True Then sgrup = sgrup & "По таблице 8а значение коэффициента C0 = " & VB.Format(pf, "0.0##") & vbCrLf
 
-        If Not rennolix.rqn.Check4.Checked Then
+        If Not rennolix.PileCapacityForm.Check4.Checked Then
             If bindxx = True Then sgrup = sgrup & "По формуле (92):" & vbCrLf
             If bindxx = True Then sgrup = sgrup & "p = A0+2*B0*l0*A+C0*(l0*A)^2+(l0*A)^3/3 = " & VB.Format(th1c, "0.0#####") & vbCrLf
         Else

@@ -118,7 +118,7 @@ Partial Friend Class Form1_
                 _factorIndex(iii) = 0
             Next
         End If
-        If _iter = 0 And Check1.CheckState = System.Windows.Forms.CheckState.Checked Then Form3.r1.Text = ""
+        If _iter = 0 And Check1.CheckState = System.Windows.Forms.CheckState.Checked Then Form3.RichTextBox1.Text = ""
 		raschet()
         If _iter = 0 And Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
             If _iter = 0 Then
@@ -127,7 +127,7 @@ Partial Friend Class Form1_
                 Next
             End If
             If _iter = 0 And Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
-                Form3.r1.Text = ""
+                Form3.RichTextBox1.Text = ""
             End If
             Call raschet()
         End If
@@ -145,7 +145,7 @@ Partial Friend Class Form1_
 4443:
 
         If _iter = 0 And Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
-            Form3.r1.Text = ExtraBox.Text
+            Form3.RichTextBox1.Text = ExtraBox.Text
 
             Call redss()
 
@@ -162,7 +162,7 @@ Partial Friend Class Form1_
             On Error GoTo 33
 
             Dim l As Short
-            l = InStr(1, Form3.r1.Text, "Рисунок. Условные обозначения, принятые в расчете", CompareMethod.Binary)
+            l = InStr(1, Form3.RichTextBox1.Text, "Рисунок. Условные обозначения, принятые в расчете", CompareMethod.Binary)
             If l > 0 Then
                 My.Computer.Clipboard.Clear()
                 My.Computer.Clipboard.SetImage(Image5.Image)
@@ -178,9 +178,9 @@ Partial Friend Class Form1_
                 ' InStr is 1-based and SelectionStart is 0-based, so l - 2 puts the caret one
                 ' character before the caption with nothing selected. The message then inserts the
                 ' clipboard contents there.
-                Form3.r1.SelectionStart = l - 2
-                Form3.r1.SelectionLength = 0
-                SendMessage(Form3.r1.Handle.ToInt32(), 770, 0, 0)
+                Form3.RichTextBox1.SelectionStart = l - 2
+                Form3.RichTextBox1.SelectionLength = 0
+                SendMessage(Form3.RichTextBox1.Handle.ToInt32(), 770, 0, 0)
             End If
 
             ' Form_gr toolbar states are saved here because drawing may change them, and they are
@@ -208,83 +208,83 @@ Partial Friend Class Form1_
                 Loop
 
                 If ccc = 1 Then
-                    l = InStr(1, Form3.r1.Text, "Рисунок. Расчетная схема", CompareMethod.Binary)
+                    l = InStr(1, Form3.RichTextBox1.Text, "Рисунок. Расчетная схема", CompareMethod.Binary)
                     If l > 0 Then
                         My.Computer.Clipboard.Clear()
-                        My.Computer.Clipboard.SetImage(Form_gr.p1.Image)
+                        My.Computer.Clipboard.SetImage(Form_gr.DiagramBox.Image)
 
                         k_bufer = 0
                         Do While k_bufer < 3 And Not My.Computer.Clipboard.ContainsImage()
-                            My.Computer.Clipboard.SetImage(Form_gr.p1.Image)
+                            My.Computer.Clipboard.SetImage(Form_gr.DiagramBox.Image)
                             k_bufer = k_bufer + 1
                             If k_bufer = 3 Then bufer()
                         Loop
 
-                        Form3.r1.SelectionStart = l - 2
-                        Form3.r1.SelectionLength = 0
-                        SendMessage(Form3.r1.Handle.ToInt32(), 770, 0, 0)
+                        Form3.RichTextBox1.SelectionStart = l - 2
+                        Form3.RichTextBox1.SelectionLength = 0
+                        SendMessage(Form3.RichTextBox1.Handle.ToInt32(), 770, 0, 0)
                     End If
 
                 End If
 
                 If ccc = 2 Then
-                    l = InStr(1, Form3.r1.Text, "Рисунок. Схема нагрузок на стену по I группе ПС", CompareMethod.Binary)
+                    l = InStr(1, Form3.RichTextBox1.Text, "Рисунок. Схема нагрузок на стену по I группе ПС", CompareMethod.Binary)
                     If l > 0 Then
                         My.Computer.Clipboard.Clear()
-                        My.Computer.Clipboard.SetImage(Form_gr.p1.Image)
+                        My.Computer.Clipboard.SetImage(Form_gr.DiagramBox.Image)
 
                         k_bufer = 0
                         Do While k_bufer < 3 And Not My.Computer.Clipboard.ContainsImage()
-                            My.Computer.Clipboard.SetImage(Form_gr.p1.Image)
+                            My.Computer.Clipboard.SetImage(Form_gr.DiagramBox.Image)
                             k_bufer = k_bufer + 1
                             If k_bufer = 3 Then bufer()
                         Loop
 
-                        Form3.r1.SelectionStart = l - 2
-                        Form3.r1.SelectionLength = 0
-                        SendMessage(Form3.r1.Handle.ToInt32(), 770, 0, 0)
+                        Form3.RichTextBox1.SelectionStart = l - 2
+                        Form3.RichTextBox1.SelectionLength = 0
+                        SendMessage(Form3.RichTextBox1.Handle.ToInt32(), 770, 0, 0)
 
                     End If
                 End If
 
 
                 If ccc = 3 Then
-                    l = InStr(1, Form3.r1.Text, "Рисунок. Схема нагрузок на стену по II группе ПС", CompareMethod.Binary)
+                    l = InStr(1, Form3.RichTextBox1.Text, "Рисунок. Схема нагрузок на стену по II группе ПС", CompareMethod.Binary)
                     If l > 0 Then
                         My.Computer.Clipboard.Clear()
-                        My.Computer.Clipboard.SetImage(Form_gr.p1.Image)
+                        My.Computer.Clipboard.SetImage(Form_gr.DiagramBox.Image)
 
                         k_bufer = 0
                         Do While k_bufer < 3 And Not My.Computer.Clipboard.ContainsImage()
-                            My.Computer.Clipboard.SetImage(Form_gr.p1.Image)
+                            My.Computer.Clipboard.SetImage(Form_gr.DiagramBox.Image)
                             k_bufer = k_bufer + 1
                             If k_bufer = 3 Then bufer()
                         Loop
 
-                        Form3.r1.SelectionStart = l - 2
-                        Form3.r1.SelectionLength = 0
-                        SendMessage(Form3.r1.Handle.ToInt32(), 770, 0, 0)
+                        Form3.RichTextBox1.SelectionStart = l - 2
+                        Form3.RichTextBox1.SelectionLength = 0
+                        SendMessage(Form3.RichTextBox1.Handle.ToInt32(), 770, 0, 0)
 
                     End If
                 End If
 
                 If ccc = 4 Then
-                    l = InStr(1, Form3.r1.Text, "Рисунок. Усилия в сечениях по I группе ПС", CompareMethod.Binary)
+                    l = InStr(1, Form3.RichTextBox1.Text, "Рисунок. Усилия в сечениях по I группе ПС", CompareMethod.Binary)
                     If l > 0 Then
 
                         My.Computer.Clipboard.Clear()
-                        My.Computer.Clipboard.SetImage(Form_gr.p1.Image)
+                        My.Computer.Clipboard.SetImage(Form_gr.DiagramBox.Image)
 
                         k_bufer = 0
                         Do While k_bufer < 3 And Not My.Computer.Clipboard.ContainsImage()
-                            My.Computer.Clipboard.SetImage(Form_gr.p1.Image)
+                            My.Computer.Clipboard.SetImage(Form_gr.DiagramBox.Image)
                             k_bufer = k_bufer + 1
                             If k_bufer = 3 Then bufer()
                         Loop
 
-                        Form3.r1.SelectionStart = l - 2
-                        Form3.r1.SelectionLength = 0
-                        SendMessage(Form3.r1.Handle.ToInt32(), 770, 0, 0)
+                        Form3.RichTextBox1.SelectionStart = l - 2
+                        Form3.RichTextBox1.SelectionLength = 0
+                        SendMessage(Form3.RichTextBox1.Handle.ToInt32(), 770, 0, 0)
 
                     End If
                 End If
@@ -295,7 +295,7 @@ Partial Friend Class Form1_
             ' toolbar states are still restored.
             On Error GoTo 546
 
-            Form3.r1.SaveFile(stempdir_ & "sys$$$.rrr")
+            Form3.RichTextBox1.SaveFile(stempdir_ & "sys$$$.rrr")
             b_wall = 1
             Form3.Show()
 
@@ -334,8 +334,8 @@ Partial Friend Class Form1_
             On Error GoTo 0
 
             ' The caret goes back to the start so the report opens at the top.
-            Form3.r1.SelectionStart = 1
-            Form3.r1.SelectionLength = 0
+            Form3.RichTextBox1.SelectionStart = 1
+            Form3.RichTextBox1.SelectionLength = 0
 444:
         End If
         Exit Sub
@@ -417,92 +417,92 @@ Partial Friend Class Form1_
 		Else
 			' The inputs go into fixed columns 2 to 36 of the current MS1 row. Flags are stored as
 			' the strings "0" or "1".
-			RosnTable(Form1.MS1.Row, 2) = Text2(0).Text
-			RosnTable(Form1.MS1.Row, 3) = Text3.Text
-			RosnTable(Form1.MS1.Row, 4) = Text4.Text
-			RosnTable(Form1.MS1.Row, 5) = Text5.Text
-			RosnTable(Form1.MS1.Row, 6) = Text6.Text
+			RosnTable(Form1.PileGrid.Row, 2) = Text2(0).Text
+			RosnTable(Form1.PileGrid.Row, 3) = Text3.Text
+			RosnTable(Form1.PileGrid.Row, 4) = Text4.Text
+			RosnTable(Form1.PileGrid.Row, 5) = Text5.Text
+			RosnTable(Form1.PileGrid.Row, 6) = Text6.Text
 			If Check3.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-				RosnTable(Form1.MS1.Row, 7) = "0"
+				RosnTable(Form1.PileGrid.Row, 7) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 7) = "1"
+				RosnTable(Form1.PileGrid.Row, 7) = "1"
 			End If
-			RosnTable(Form1.MS1.Row, 8) = InputBoxes(29).Text
-			RosnTable(Form1.MS1.Row, 9) = InputBoxes(23).Text
-			RosnTable(Form1.MS1.Row, 10) = InputBoxes(5).Text
-			RosnTable(Form1.MS1.Row, 11) = Text20.Text
-			RosnTable(Form1.MS1.Row, 12) = Text21.Text
-			RosnTable(Form1.MS1.Row, 13) = InputBoxes(24).Text
-			RosnTable(Form1.MS1.Row, 14) = InputBoxes(6).Text
+			RosnTable(Form1.PileGrid.Row, 8) = InputBoxes(29).Text
+			RosnTable(Form1.PileGrid.Row, 9) = InputBoxes(23).Text
+			RosnTable(Form1.PileGrid.Row, 10) = InputBoxes(5).Text
+			RosnTable(Form1.PileGrid.Row, 11) = Text20.Text
+			RosnTable(Form1.PileGrid.Row, 12) = Text21.Text
+			RosnTable(Form1.PileGrid.Row, 13) = InputBoxes(24).Text
+			RosnTable(Form1.PileGrid.Row, 14) = InputBoxes(6).Text
 			' Str adds a leading space to non-negative numbers, so index 4 is stored as " 4".
-			RosnTable(Form1.MS1.Row, 15) = Str(Combo3.SelectedIndex)
-			RosnTable(Form1.MS1.Row, 16) = InputBoxes(9).Text
-			RosnTable(Form1.MS1.Row, 17) = InputBoxes(28).Text
-			RosnTable(Form1.MS1.Row, 18) = InputBoxes(27).Text
-			RosnTable(Form1.MS1.Row, 19) = InputBoxes(26).Text
+			RosnTable(Form1.PileGrid.Row, 15) = Str(Combo3.SelectedIndex)
+			RosnTable(Form1.PileGrid.Row, 16) = InputBoxes(9).Text
+			RosnTable(Form1.PileGrid.Row, 17) = InputBoxes(28).Text
+			RosnTable(Form1.PileGrid.Row, 18) = InputBoxes(27).Text
+			RosnTable(Form1.PileGrid.Row, 19) = InputBoxes(26).Text
 			
 			If Check2.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-				RosnTable(Form1.MS1.Row, 20) = "0"
+				RosnTable(Form1.PileGrid.Row, 20) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 20) = "1"
+				RosnTable(Form1.PileGrid.Row, 20) = "1"
 			End If
 			
-			RosnTable(Form1.MS1.Row, 21) = Text2(6).Text
-			RosnTable(Form1.MS1.Row, 22) = Text2(7).Text
-			RosnTable(Form1.MS1.Row, 23) = Text2(8).Text
-			RosnTable(Form1.MS1.Row, 24) = Text2(9).Text
-			RosnTable(Form1.MS1.Row, 25) = Text2(10).Text
+			RosnTable(Form1.PileGrid.Row, 21) = Text2(6).Text
+			RosnTable(Form1.PileGrid.Row, 22) = Text2(7).Text
+			RosnTable(Form1.PileGrid.Row, 23) = Text2(8).Text
+			RosnTable(Form1.PileGrid.Row, 24) = Text2(9).Text
+			RosnTable(Form1.PileGrid.Row, 25) = Text2(10).Text
 			If Not rferfr.Checked Then
-				RosnTable(Form1.MS1.Row, 26) = "0"
+				RosnTable(Form1.PileGrid.Row, 26) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 26) = "1"
+				RosnTable(Form1.PileGrid.Row, 26) = "1"
 			End If
 			If Not SettingsMenuItem.Checked Then
-				RosnTable(Form1.MS1.Row, 27) = "0"
+				RosnTable(Form1.PileGrid.Row, 27) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 27) = "1"
+				RosnTable(Form1.PileGrid.Row, 27) = "1"
 			End If
 			If Not ekdid1.Checked Then
-				RosnTable(Form1.MS1.Row, 28) = "0"
+				RosnTable(Form1.PileGrid.Row, 28) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 28) = "1"
+				RosnTable(Form1.PileGrid.Row, 28) = "1"
 			End If
 			If Not ekdid2.Checked Then
-				RosnTable(Form1.MS1.Row, 29) = "0"
+				RosnTable(Form1.PileGrid.Row, 29) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 29) = "1"
+				RosnTable(Form1.PileGrid.Row, 29) = "1"
 			End If
 			If Not SettingsMenuItemOne.Checked Then
-				RosnTable(Form1.MS1.Row, 30) = "0"
+				RosnTable(Form1.PileGrid.Row, 30) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 30) = "1"
+				RosnTable(Form1.PileGrid.Row, 30) = "1"
 			End If
 			If Not SettingsMenuItemTwo.Checked Then
-				RosnTable(Form1.MS1.Row, 31) = "0"
+				RosnTable(Form1.PileGrid.Row, 31) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 31) = "1"
+				RosnTable(Form1.PileGrid.Row, 31) = "1"
 			End If
 			If Not MenuItemGroup(1).Checked Then
-				RosnTable(Form1.MS1.Row, 32) = "0"
+				RosnTable(Form1.PileGrid.Row, 32) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 32) = "1"
+				RosnTable(Form1.PileGrid.Row, 32) = "1"
 			End If
 			If Not MenuItemGroup(2).Checked Then
-				RosnTable(Form1.MS1.Row, 33) = "0"
+				RosnTable(Form1.PileGrid.Row, 33) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 33) = "1"
+				RosnTable(Form1.PileGrid.Row, 33) = "1"
 			End If
 			If Not MenuItemGroup(3).Checked Then
-				RosnTable(Form1.MS1.Row, 34) = "0"
+				RosnTable(Form1.PileGrid.Row, 34) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 34) = "1"
+				RosnTable(Form1.PileGrid.Row, 34) = "1"
 			End If
 			If Not MenuItemGroup(4).Checked Then
-				RosnTable(Form1.MS1.Row, 35) = "0"
+				RosnTable(Form1.PileGrid.Row, 35) = "0"
 			Else
-				RosnTable(Form1.MS1.Row, 35) = "1"
+				RosnTable(Form1.PileGrid.Row, 35) = "1"
 			End If
-			RosnTable(Form1.MS1.Row, 36) = InputBoxes(3).Text
+			RosnTable(Form1.PileGrid.Row, 36) = InputBoxes(3).Text
 			Form1.Enabled = True
 			Form1.Activate()
 			Me.Visible = False
@@ -541,8 +541,8 @@ Partial Friend Class Form1_
         ' With And, the form is resized only when the width is not 800 and the height is not 600.
         ' A 1920x1080 screen is resized and an 800-wide one is not.
         If ss <> " 800" And ss1 <> " 600" Then
-			Form1.Height = VB6.TwipsToPixelsY(7230)
-			Form1.Width = VB6.TwipsToPixelsX(12840)
+			Me.Height = VB6.TwipsToPixelsY(7230)
+			Me.Width = VB6.TwipsToPixelsX(12840)
         End If
 4:
 	End Sub

@@ -280,7 +280,7 @@ Partial Friend Class Form1_
         ' kpr is read from the default instance of Form1 through My.Forms, not from this form.
         ' My.Forms creates that instance if none exists, and its kpr then holds whatever the new
         ' form starts with.
-        ExtraBox.Text = ExtraBox.Text & "Коэффициент приведения расчетной нагрузки к нормативной Кн = " & Format(Val(My.Forms.Form1.kpr.Text), "0.0##") & NewLine & NewLine
+        ExtraBox.Text = ExtraBox.Text & "Коэффициент приведения расчетной нагрузки к нормативной Кн = " & Format(Val(My.Forms.Form1.KprMenuItem.Text), "0.0##") & NewLine & NewLine
         ExtraBox.Text = ExtraBox.Text & NewLine & "Рисунок. Расчетная схема" & NewLine & NewLine
 
         ExtraBox.Text = ExtraBox.Text & "*** Расчет ***" & NewLine

@@ -288,16 +288,16 @@ Partial Class Form1_
 
         _vb = 0
         ' The three products are identical, so the own weight _p1 is the same in every set.
-        _p1 = Val(InputBoxes(8).Text) * Val(InputBoxes(4).Text) * Val(Form1.vrstv(0).Text)
-        _p1Ref = Val(InputBoxes(8).Text) * Val(InputBoxes(4).Text) * Val(Form1.vrstv(0).Text)
-        dp1tr = Val(InputBoxes(8).Text) * Val(InputBoxes(4).Text) * Val(Form1.vrstv(0).Text)
-        _p2 = Val(InputBoxes(0).Text) * Val(InputBoxes(1).Text) * Val(Form1.vrstv(0).Text)
-        _p2Ref = Val(InputBoxes(0).Text) * Val(InputBoxes(1).Text) * Val(Form1.vrstv(0).Text)
-        dp2tr = Val(InputBoxes(0).Text) * Val(InputBoxes(1).Text) * Val(Form1.vrstv(0).Text)
+        _p1 = Val(InputBoxes(8).Text) * Val(InputBoxes(4).Text) * Val(Form1.LayerMenuArray(0).Text)
+        _p1Ref = Val(InputBoxes(8).Text) * Val(InputBoxes(4).Text) * Val(Form1.LayerMenuArray(0).Text)
+        dp1tr = Val(InputBoxes(8).Text) * Val(InputBoxes(4).Text) * Val(Form1.LayerMenuArray(0).Text)
+        _p2 = Val(InputBoxes(0).Text) * Val(InputBoxes(1).Text) * Val(Form1.LayerMenuArray(0).Text)
+        _p2Ref = Val(InputBoxes(0).Text) * Val(InputBoxes(1).Text) * Val(Form1.LayerMenuArray(0).Text)
+        dp2tr = Val(InputBoxes(0).Text) * Val(InputBoxes(1).Text) * Val(Form1.LayerMenuArray(0).Text)
         _p2 = _p2 + Val(Text2(0).Text)
         ' Group II and Tr surcharges are divided by kpr. Tr also applies the factor from Text2(6).
-        _p2Ref = _p2Ref + Val(Text2(0).Text) / Val(Form1.kpr.Text)
-        dp2tr = dp2tr + Val(Text2(0).Text) * Val(Text2(6).Text) / Val(Form1.kpr.Text)
+        _p2Ref = _p2Ref + Val(Text2(0).Text) / Val(Form1.KprMenuItem.Text)
+        dp2tr = dp2tr + Val(Text2(0).Text) * Val(Text2(6).Text) / Val(Form1.KprMenuItem.Text)
 
         _p3 = Val(InputBoxes(7).Text) * Val(InputBoxes(3).Text) * Val(InputBoxes(25).Text)
         _p3Ref = Val(InputBoxes(7).Text) * Val(InputBoxes(3).Text) * Val(InputBoxes(9).Text)
@@ -305,8 +305,8 @@ Partial Class Form1_
         _p4 = Val(InputBoxes(2).Text) * (Val(InputBoxes(8).Text) - Val(InputBoxes(7).Text) - Val(InputBoxes(0).Text)) * Val(InputBoxes(25).Text)
         _p4Ref = Val(InputBoxes(2).Text) * (Val(InputBoxes(8).Text) - Val(InputBoxes(7).Text) - Val(InputBoxes(0).Text)) * Val(InputBoxes(9).Text)
         _p44 = Val(InputBoxes(5).Text) * (Val(InputBoxes(8).Text) - Val(InputBoxes(7).Text) - Val(InputBoxes(0).Text))
-        _p44Ref = Val(InputBoxes(5).Text) / Val(Form1.kpr.Text) * (Val(InputBoxes(8).Text) - Val(InputBoxes(7).Text) - Val(InputBoxes(0).Text))
-        dp44tr = Val(InputBoxes(5).Text) / Val(Form1.kpr.Text) * Val(InputBoxes(23).Text) * (Val(InputBoxes(8).Text) - Val(InputBoxes(7).Text) - Val(InputBoxes(0).Text))
+        _p44Ref = Val(InputBoxes(5).Text) / Val(Form1.KprMenuItem.Text) * (Val(InputBoxes(8).Text) - Val(InputBoxes(7).Text) - Val(InputBoxes(0).Text))
+        dp44tr = Val(InputBoxes(5).Text) / Val(Form1.KprMenuItem.Text) * Val(InputBoxes(23).Text) * (Val(InputBoxes(8).Text) - Val(InputBoxes(7).Text) - Val(InputBoxes(0).Text))
 
         ' _p33, _p33Ref, _p33Tr, _p33q and _p33qTr are never assigned in this method.
         _p = _p1 + _p2 + _p3 + _p33 + _p4 + _p44
@@ -328,9 +328,9 @@ Partial Class Form1_
         ' The uniform surcharge over the full height is a rectangle with resultant q * Y * height.
         _beta11 = (Val(InputBoxes(5).Text)) * _yy
         _beta11 = (Val(InputBoxes(2).Text) + Val(InputBoxes(4).Text)) * _beta11
-        _beta11Ref = Val(InputBoxes(5).Text) * _yyRef / Val(Form1.kpr.Text)
+        _beta11Ref = Val(InputBoxes(5).Text) * _yyRef / Val(Form1.KprMenuItem.Text)
         _beta11Ref = (Val(InputBoxes(2).Text) + Val(InputBoxes(4).Text)) * _beta11Ref
-        db11tr = Val(InputBoxes(5).Text) * Val(InputBoxes(23).Text) * _yyRef / Val(Form1.kpr.Text)
+        db11tr = Val(InputBoxes(5).Text) * Val(InputBoxes(23).Text) * _yyRef / Val(Form1.KprMenuItem.Text)
         db11tr = (Val(InputBoxes(2).Text) + Val(InputBoxes(4).Text)) * db11tr
 
         'снаружи q2
@@ -341,9 +341,9 @@ Partial Class Form1_
         '   снаружи q22
         _beta22 = (_p33q * _yy)
         _beta22 = _yb1 * _beta22
-        _beta22Ref = _p33qTr * _yyRef / Val(Form1.kpr.Text)
+        _beta22Ref = _p33qTr * _yyRef / Val(Form1.KprMenuItem.Text)
         _beta22Ref = _yb2 * _beta22Ref
-        db22tr = _p33qTr * Val(InputBoxes(24).Text) * _yyRef / Val(Form1.kpr.Text)
+        db22tr = _p33qTr * Val(InputBoxes(24).Text) * _yyRef / Val(Form1.KprMenuItem.Text)
         db22tr = _yb2 * db22tr
 
         _dimension4 = Val(InputBoxes(4).Text)
@@ -359,11 +359,11 @@ Partial Class Form1_
         _mrTr = 0
         _mlTr = 0
         _ml = Val(Text3.Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text5.Text)
-        _mlRef = Val(Text3.Text) / Val(Form1.kpr.Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text5.Text) / Val(Form1.kpr.Text)
-        _mlTr = Val(Text3.Text) * Val(Text2(9).Text) / Val(Form1.kpr.Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text5.Text) * Val(Text2(10).Text) / Val(Form1.kpr.Text)
+        _mlRef = Val(Text3.Text) / Val(Form1.KprMenuItem.Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text5.Text) / Val(Form1.KprMenuItem.Text)
+        _mlTr = Val(Text3.Text) * Val(Text2(9).Text) / Val(Form1.KprMenuItem.Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text5.Text) * Val(Text2(10).Text) / Val(Form1.KprMenuItem.Text)
         _mr = Val(Text4.Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text6.Text)
-        _mrRef = Val(Text4.Text) / Val(Form1.kpr.Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text6.Text) / Val(Form1.kpr.Text)
-        _mrTr = Val(Text4.Text) / Val(Form1.kpr.Text) * Val(Text2(7).Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text6.Text) / Val(Form1.kpr.Text) * Val(Text2(8).Text)
+        _mrRef = Val(Text4.Text) / Val(Form1.KprMenuItem.Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text6.Text) / Val(Form1.KprMenuItem.Text)
+        _mrTr = Val(Text4.Text) / Val(Form1.KprMenuItem.Text) * Val(Text2(7).Text) + (Val(InputBoxes(4).Text) + Val(InputBoxes(1).Text)) * Val(Text6.Text) / Val(Form1.KprMenuItem.Text) * Val(Text2(8).Text)
 92386:
         alf1 = 0
         alf2 = 0
@@ -431,7 +431,7 @@ Partial Class Form1_
 
         n_qwalls = _beta2 + _beta22 - _beta1 - _beta11
         ' Multiplying by kpr undoes the division by kpr made when db22tr and db11tr were formed.
-        n_qwalls_ = _beta2 + db22tr * Val(Form1.kpr.Text) - _beta1 - db11tr * Val(Form1.kpr.Text)
+        n_qwalls_ = _beta2 + db22tr * Val(Form1.KprMenuItem.Text) - _beta1 - db11tr * Val(Form1.KprMenuItem.Text)
 
         _er = _beta2 + _beta22
         derr = _beta2Ref + _beta22Ref

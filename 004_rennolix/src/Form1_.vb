@@ -14,8 +14,8 @@ Partial Friend Class Form1
 
             s1 = Combo5.Text : s1 = Mid(s1, InStr(s1, "("), Len(s1) - InStr(s1, "(") + 1) : WriteLine(1, s1)
 
-            s1 = arm.Combo2.Text : s1 = Mid(s1, InStr(s1, "("), Len(s1) - InStr(s1, "(") + 1) : WriteLine(1, s1)
-            s1 = arm.Combo5.Text : s1 = Mid(s1, InStr(s1, "("), Len(s1) - InStr(s1, "(") + 1) : WriteLine(1, s1)
+            s1 = MainForm.Combo2.Text : s1 = Mid(s1, InStr(s1, "("), Len(s1) - InStr(s1, "(") + 1) : WriteLine(1, s1)
+            s1 = MainForm.Combo5.Text : s1 = Mid(s1, InStr(s1, "("), Len(s1) - InStr(s1, "(") + 1) : WriteLine(1, s1)
             ' s1 starts empty so no separator comes before the first element. Every later element
             ' is preceded by "next" (see 88).
             s1 = "" : FileClose(1)
@@ -30,8 +30,8 @@ Partial Friend Class Form1
 
             li = 1 : vs = sh_f.MS1.Row : sh_f.MS1.Row = CInt(li) : Dim lt As Short = PileGrid.Row
             ' Keeps Max above Min when the grid has a single element row.
-            plan.PB1.Min = 1 : plan.PB1.Value = 1 : If PileGrid.Rows > 2 Then plan.PB1.Max = CSng(PileGrid.Rows - 1) Else plan.PB1.Max = 2
-            plan.PB1.Visible = True : PileGrid.Col = 1
+            PlanForm.ProgressBar.Min = 1 : PlanForm.ProgressBar.Value = 1 : If PileGrid.Rows > 2 Then PlanForm.ProgressBar.Max = CSng(PileGrid.Rows - 1) Else PlanForm.ProgressBar.Max = 2
+            PlanForm.ProgressBar.Visible = True : PileGrid.Col = 1
 
             For k = 1 To PileGrid.Rows - 1
                 If s_torevit_name = "" Then PileGrid.Row = CInt(k)
@@ -40,7 +40,7 @@ Partial Friend Class Form1
 ' Jumps back here for each further MS1 row whose name matches the current grid row (see 97).
 sh_:            sh_f.MS1.Col = 1
                 ' Rows marked with "*" or with a zero value are not exported.
-                If Left(sh_f.MS1.Text, 1) = "*" Or Val(sh_f.MS1.Text) = 0 Then GoTo next_strok
+                If Microsoft.VisualBasic.Left(sh_f.MS1.Text, 1) = "*" Or Val(sh_f.MS1.Text) = 0 Then GoTo next_strok
                 RevIndex = 1
 
                 FileOpen(1, RevitString, OpenMode.Append)
@@ -58,26 +58,26 @@ sh_:            sh_f.MS1.Col = 1
                 s2 = "Бетон " & s2
                 ' Drops the first character of the field. For example, "F150" gives 150, which is
                 ' appended as " F150".
-                s23 = Right(aut.m_f1.Text, Len(aut.m_f1.Text) - 1)
+                s23 = Microsoft.VisualBasic.Right(MainForm2.F1Item.Text, Len(MainForm2.F1Item.Text) - 1)
                 If Val(s23) > 0 Then s2 = s2 & " F" & Format(Val(s23), "0")
-                s23 = Right(aut.m_w1.Text, Len(aut.m_w1.Text) - 1)
+                s23 = Microsoft.VisualBasic.Right(MainForm2.W1Item.Text, Len(MainForm2.W1Item.Text) - 1)
                 If Val(s23) > 0 Then s2 = s2 & " W" & Format(Val(s23), "0")
                 WriteLine(1, s2)
 
                 s2 = ""
                 ' If several are checked, the last checked of m_b(1..3) wins.
                 For l = 1 To 3
-                    If aut.m_b(l).Checked = True Then s2 = aut.m_b(l).Text
+                    If MainForm2.m_b(l).Checked = True Then s2 = MainForm2.m_b(l).Text
                 Next
-                s23 = Right(aut.m_f0.Text, Len(aut.m_f0.Text) - 1)
+                s23 = Microsoft.VisualBasic.Right(MainForm2.F0Item.Text, Len(MainForm2.F0Item.Text) - 1)
                 If Val(s23) > 0 Then s2 = s2 & " F" & Format(Val(s23), "0")
-                s23 = Right(aut.m_w0.Text, Len(aut.m_w0.Text) - 1)
+                s23 = Microsoft.VisualBasic.Right(MainForm2.W0Item.Text, Len(MainForm2.W0Item.Text) - 1)
                 If Val(s23) > 0 Then s2 = s2 & " W" & Format(Val(s23), "0")
                 WriteLine(1, "Бетон " & s2)
 
-                s2 = "" : s23 = Right(aut.m_f2.Text, Len(aut.m_f2.Text) - 1)
+                s2 = "" : s23 = Microsoft.VisualBasic.Right(MainForm2.F2Item.Text, Len(MainForm2.F2Item.Text) - 1)
                 If Val(s23) > 0 Then s2 = s2 & " F" & Format(Val(s23), "0")
-                s23 = Right(aut.m_w2.Text, Len(aut.m_w2.Text) - 1)
+                s23 = Microsoft.VisualBasic.Right(MainForm2.W2Item.Text, Len(MainForm2.W2Item.Text) - 1)
                 If Val(s23) > 0 Then s2 = s2 & " W" & Format(Val(s23), "0")
                 WriteLine(1, "Бетон B7.5" & s2)
 
@@ -107,12 +107,12 @@ next_strok:
                     sh_f.MS1.Row = CInt(li) : sh_f.MS1.Col = 0
                     If sh_f.MS1.Text = PileGrid.Text Then GoTo sh_
                 End If
-                plan.PB1.Value = CSng(k)
-                plan.PB1.Refresh()
+                PlanForm.ProgressBar.Value = CSng(k)
+                PlanForm.ProgressBar.Refresh()
             Next
 
             d3mod.Close()
-            plan.PB1.Visible = False : PileGrid.Row = CInt(lt) : sh_f.MS1.Row = CInt(vs)
+            PlanForm.ProgressBar.Visible = False : PileGrid.Row = CInt(lt) : sh_f.MS1.Row = CInt(vs)
             RevIndex = 0
             FileOpen(1, RevitString, OpenMode.Append)
             WriteLine(1, "end")
@@ -188,8 +188,8 @@ next_strok:
             End If
 
             If WrIndex = 11 Then    '11 арматура итоги
-                Command45_Click(Command45, New System.EventArgs()) : arm.Check2.Checked = True : arm.Timer2.Enabled = True
-                Do While WrIndex = 11 : Application.DoEvents() : Loop : arm.Close() : WrIndex = 0
+                Command45_Click(Command45, New System.EventArgs()) : MainForm.Check2.Checked = True : MainForm.Timer2.Enabled = True
+                Do While WrIndex = 11 : Application.DoEvents() : Loop : MainForm.Close() : WrIndex = 0
             End If
 
             If WrIndex = 12 Then    '12 сечения
@@ -213,7 +213,7 @@ next_strok:
                 If sros(PileGrid.Row, 68) = False Then Command37_Click(Command37, New System.EventArgs())
                 shema_Click(shema, New System.EventArgs())
                 Do While WrIndex = 25 : Application.DoEvents() : Loop
-                plan.Close()
+                PlanForm.Close()
             End If
 
             If WrIndex = 26 Then    '26 бетон по удельным
@@ -226,10 +226,10 @@ next_strok:
                 End If
                 P2_Click(PlotBox, New System.EventArgs())
                 My.Computer.Clipboard.Clear()
-                My.Computer.Clipboard.SetImage(koef.MS6.Picture)
+                My.Computer.Clipboard.SetImage(CoefficientsForm.ResultGrid.Picture)
                 k_bufer = 0
                 Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage() = False
-                    My.Computer.Clipboard.SetImage(koef.MS6.Picture)
+                    My.Computer.Clipboard.SetImage(CoefficientsForm.ResultGrid.Picture)
                     k_bufer += 1 : If k_bufer = 3 Then bufer()
                 Loop
 
@@ -251,15 +251,15 @@ next_strok:
 
                 If barsv_polot = False Then GoTo lp1
                 ' Borrows step 11 so the existing wait applies, then returns to 27.
-                WrIndex = 11 : Command45_Click(Command45, New System.EventArgs()) : arm.Check2.Checked = False : arm.Timer2.Enabled = True
-                Do While WrIndex = 11 : Application.DoEvents() : Loop : arm.Close() : WrIndex = 27
+                WrIndex = 11 : Command45_Click(Command45, New System.EventArgs()) : MainForm.Check2.Checked = False : MainForm.Timer2.Enabled = True
+                Do While WrIndex = 11 : Application.DoEvents() : Loop : MainForm.Close() : WrIndex = 27
 lp1:
                 P2_Click(PlotBox, New System.EventArgs())
                 My.Computer.Clipboard.Clear()
-                My.Computer.Clipboard.SetImage(koef.MS6.Picture)
+                My.Computer.Clipboard.SetImage(CoefficientsForm.ResultGrid.Picture)
                 k_bufer = 0
                 Do While k_bufer < 3 And My.Computer.Clipboard.ContainsImage() = False
-                    My.Computer.Clipboard.SetImage(koef.MS6.Picture)
+                    My.Computer.Clipboard.SetImage(CoefficientsForm.ResultGrid.Picture)
                     k_bufer += 1 : If k_bufer = 3 Then bufer()
                 Loop
                 nmax_polot = nmax_polot1 : nmin_polot = nmin_polot1
@@ -332,7 +332,7 @@ er_os2:
         On Error GoTo 0 : WrIndex = 24
     End Sub
 #End Region
-    Private Sub Check1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub Check1_CheckedChanged(sender As Object, e As EventArgs) Handles Check1.CheckedChanged
     End Sub
     Private Sub m_wrd_Click(sender As Object, e As EventArgs) Handles WordMenu.Click
         ' Guards against re-entry while the export is running.

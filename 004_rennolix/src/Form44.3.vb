@@ -81,17 +81,17 @@ Partial Friend Class Form44
         ' A reduced-friction upper zone is active only when both check boxes are set and its depth
         ' is positive. f_mf multiplies side friction inside the zone: -1 makes those layers
         ' subtract, 0 drops them, or a user value is used.
-        If rqn.argreg.Checked = True And argreg.Checked = True Then
-            b1_prazvo = Val(rqn.ergewgw.Text) / 1000
+        If PileCapacityForm.argreg.Checked = True And argreg.Checked = True Then
+            b1_prazvo = Val(PileCapacityForm.MenuItem22.Text) / 1000
             If b1_prazvo > 0 Then
-                If rqn.erffef.Checked = True Then
+                If PileCapacityForm.erffef.Checked = True Then
                     f_mf = -1
                 End If
-                If rqn.ererea.Checked = True Then
+                If PileCapacityForm.ererea.Checked = True Then
                     f_mf = 0
                 End If
-                If rqn.ererea2.Checked = True Then
-                    f_mf = Val(rqn.ererea1.Text)
+                If PileCapacityForm.ererea2.Checked = True Then
+                    f_mf = Val(PileCapacityForm.ererea1.Text)
                 End If
                 feq = 1
             End If
@@ -613,7 +613,7 @@ Partial Friend Class Form44
             If Tm44Index = 0 Then
                 MsgBox("Расчет не может быть выполнен, так как не заданы точки зондирования на участке, расположенном в пределах одного диаметра d выше и четырех диаметров ниже отметки острия проектируемой сваи (где d - сторона квадратного сечения сваи).", MsgBoxStyle.Exclamation, "Исходные данные")
             End If
-            If Tm44Index = 1 And rqn.Check9.Checked = False And InStr(1, Command40.Text, "стойк") >= 1 Then NnZIndex = 13
+            If Tm44Index = 1 And PileCapacityForm.Check9.Checked = False And InStr(1, Command40.Text, "стойк") >= 1 Then NnZIndex = 13
         End If
 
         If fa = 0 And Option2.Checked = True Then
@@ -622,7 +622,7 @@ Partial Friend Class Form44
             If Tm44Index = 0 Then
                 MsgBox("Расчет не может быть выполнен, так как не заданы точки зондирования на участке, расположенном в пределах одного диаметра d выше и двух диаметров ниже отметки низа проектируемой сваи (где d - диаметр сваи).", MsgBoxStyle.Exclamation, "Исходные данные")
             End If
-            If Tm44Index = 1 And rqn.Check9.Checked = False And InStr(1, Command40.Text, "стойк") >= 1 Then NnZIndex = 13
+            If Tm44Index = 1 And PileCapacityForm.Check9.Checked = False And InStr(1, Command40.Text, "стойк") >= 1 Then NnZIndex = 13
         End If
 5234:
         If InStr(1, Command40.Text, "стойк") >= 1 Then FU = 0

@@ -19,9 +19,9 @@ Partial Friend Class Form44
 			MsgBox("В списке всего одна точка.", MsgBoxStyle.Exclamation, "Зондирование")
 			Exit Sub
 		End If
-		ksf = Form1.MS1.Rows - 1
+		ksf = Form1.PileGrid.Rows - 1
 		' ksf is at least 1, so row 1 is checked even when MS1 has only its header.
-		If Form1.MS1.Rows = 1 Or ksf < 1 Then ksf = 1
+		If Form1.PileGrid.Rows = 1 Or ksf < 1 Then ksf = 1
 		' A point named in column 135 of sros by any pile cap cannot be deleted; the comparison
 		' ignores case.
 		For ik = 1 To ksf
@@ -98,7 +98,7 @@ Partial Friend Class Form44
         ' Leaves only the header row; with no points the table stays empty.
         GridFour.Rows = 1
         If Combo9.Items.Count = 0 Then Exit Sub
-        For i = 1 To Form1.MS1.Rows - 1
+        For i = 1 To Form1.PileGrid.Rows - 1
             If LCase(Combo9.Text) = LCase(sros(i, 135)) Then
                 GridFour.Rows = GridFour.Rows + 1
                 GridFour.Row = GridFour.Rows - 1
@@ -391,7 +391,7 @@ Partial Friend Class Form44
             ' Only when a file is opened through the dialog is every pile cap switched to the
             ' first point in the list.
             MsgBox("Всем ростверкам присвоены первая из списка точка зондирования", MsgBoxStyle.Information, "Загрузка точек зондирования")
-			For k1 = 1 To Form1.MS1.Rows - 1
+			For k1 = 1 To Form1.PileGrid.Rows - 1
 				sros(k1, 135) = StzTable(1, 1)
 			Next k1
 		End If

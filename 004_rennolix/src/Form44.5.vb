@@ -147,7 +147,7 @@ Partial Friend Class Form44
         ReportRichText.SelectionLength = 0
 
         ' The report is written to the temp file only while rqn is hidden.
-        If rqn.Visible = False Then
+        If PileCapacityForm.Visible = False Then
             'UPGRADE_WARNING: Kill has a new behavior.
             On Error GoTo 001
             ' Kill fails when no earlier file exists; 001 resumes with the next statement, so the
@@ -234,17 +234,17 @@ lfrm0:
 
         ' A row below 1, or a grid with a single row, falls back to row 1. Column 135 of sros is
         ' then applied as the Combo13 selection if the list is not empty.
-        K = Form1.MS1.Row
-        If Form1.MS1.Rows = 1 Or K < 1 Then K = 1
+        K = Form1.PileGrid.Row
+        If Form1.PileGrid.Rows = 1 Or K < 1 Then K = 1
         If sros(K, 135) <> "" And Form1.Combo13.Items.Count > 0 Then Form1.Combo13.Text = sros(K, 135)
 
         ' svkv and svkr mirror Option1 and are kept mutually exclusive.
         If Option1.Checked Then
-            Form1.svkv.Checked = True
-            Form1.svkr.Checked = False
+            Form1.DrivenPileItem.Checked = True
+            Form1.BoredPileItem.Checked = False
         Else
-            Form1.svkv.Checked = False
-            Form1.svkr.Checked = True
+            Form1.DrivenPileItem.Checked = False
+            Form1.BoredPileItem.Checked = True
         End If
 
     End Sub
@@ -254,11 +254,11 @@ lfrm0:
 
     Private Sub argreg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles argreg.Click
         ' A checked item is simply cleared. Checking it requires that Combo2, when visible, is not
-        ' "I", and that argreg or argreg2 is already chosen in rqn.
+        ' "I", and that argreg or argreg2 is already chosen in PileCapacityForm.
         If argreg.Checked Then argreg.Checked = False : Exit Sub
         If Combo2.Visible = True And Combo2.Text = "I" Then
             MsgBox("Расчет отрицательного трения недоступен для третьего типа зонда. Расчет отрицательного трения отключен.", MsgBoxStyle.Exclamation, "Отрицательное трение")
-        ElseIf rqn.argreg.Checked = False And rqn.argreg2.Checked = False Then
+        ElseIf PileCapacityForm.argreg.Checked = False And PileCapacityForm.argreg2.Checked = False Then
             MsgBox("Предварительно необходимо выбрать в верхнем меню в окне расчета несущей спсобности сваи по грунту способ учета отрицательной силы трения.", MsgBoxStyle.Exclamation, "Отрицательное трение")
         Else
             argreg.Checked = True
@@ -266,7 +266,7 @@ lfrm0:
 
     End Sub
 
-    Private Sub m_spr1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_spr1.Click
+    Private Sub m_spr1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ParametersMenuItem.Click
         MsgBox("Подробную справку по учету отрицательного трения при расчете несущей способности по результатам статического зондирования смотрите в помощи к программе", MsgBoxStyle.Information, "Справка")
     End Sub
     Private Sub Label7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label7.Click
@@ -313,7 +313,7 @@ lfrm0:
             isvsto = 1
         End If
     End Sub
-    Private Sub m_f_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_f.Click
+    Private Sub m_f_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FileMenuItem.Click
         Combo9_DropDown(Combo9, New System.EventArgs())
     End Sub
 

@@ -76,16 +76,16 @@ Friend Class Form_gr
 		' Fields hold metres; * 1000 turns them into millimetres, the unit every size below is
 		' drawn in. Val gives 0 for empty or non-numeric text, so a blank field draws a zero-size
 		' part instead of raising.
-		i1 = Val(Form1_.t1(8).Text) * 1000
-		i2 = Val(Form1_.t1(7).Text) * 1000
+		i1 = Val(Form1_.InputBoxes(8).Text) * 1000
+		i2 = Val(Form1_.InputBoxes(7).Text) * 1000
 		si = 0
 		s = 0
 		' hei is the height of the upper block (labelled h2 by its ground level), wei the lower
 		' block height (h), i3 the upper block width (b) and i1 the lower block width (B).
-		hei = Val(Form1_.t1(1).Text) * 1000
-		wei = Val(Form1_.t1(4).Text) * 1000
+		hei = Val(Form1_.InputBoxes(1).Text) * 1000
+		wei = Val(Form1_.InputBoxes(4).Text) * 1000
 		yn = 0
-		i3 = Val(Form1_.t1(0).Text) * 1000
+		i3 = Val(Form1_.InputBoxes(0).Text) * 1000
 		' Geometry used throughout: the section is centred vertically at scaleheight / 2 - (hei +
 		' wei + yn) / 2 * zn. The lower block is centred horizontally. The upper block's right
 		' face lies i2 mm left of the lower block's right edge, and its left face lies i3 mm
@@ -111,33 +111,33 @@ Friend Class Form_gr
 		Pen1.Width = 2
 		Pen1.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
 		'форма кладки
-		Graphic1.FillRectangle(Brushes.Green, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, i3 * zn, CInt(hei * zn) + 1)
-		Graphic1.FillRectangle(Brushes.Green, scalewidth / 2 - i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn, i1 * zn, wei * zn)
+		Graphic1.FillRectangle(Brushes.Green, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(i3 * zn), CSng(CInt(hei * zn) + 1))
+		Graphic1.FillRectangle(Brushes.Green, CSng(scalewidth / 2 - i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn), CSng(i1 * zn), CSng(wei * zn))
 		
 		Pen1.Color = Color.Black
 		
 		' left
-		Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn)
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn))
 		' right
-		Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn)
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn))
 		' up
-		Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn)
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn))
 		' down
-		Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn, scalewidth / 2 - i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn)
-		Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn, scalewidth / 2 - i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn)
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn), CSng(scalewidth / 2 - i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn))
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn), CSng(scalewidth / 2 - i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn))
 		' down
-		Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn, scalewidth / 2 + i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn)
-		Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn, scalewidth / 2 + i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn)
-		Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn, scalewidth / 2 + i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn)
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn), CSng(scalewidth / 2 + i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn))
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn), CSng(scalewidth / 2 + i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn))
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn), CSng(scalewidth / 2 + i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn))
 		' up
-		Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn)
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn))
 		
 		Pen1.Width = 2
 		' Left ground line, t1(2) metres above the joint between the upper and lower blocks,
 		' running to the left edge of the box.
-		Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000), 0, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000))
+		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)), CSng(0), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)))
 		
-		y = scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000)
+		y = scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)
 		Pen1.Width = 1
 		' Ground hatching: groups of three short ticks every 200 twips, walking leftwards from one
 		' step left of the upper block to x = 0.
@@ -149,18 +149,18 @@ Friend Class Form_gr
 		
 		Pen1.Width = 2
 		If Form1_.Check3.CheckState = System.Windows.Forms.CheckState.Unchecked Then
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), DiagramBox.ClientRectangle.Width, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(DiagramBox.ClientRectangle.Width), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)))
 		Else
 			cn = DiagramBox.ClientRectangle.Width - (scalewidth / 2 - (i2 - i1 / 2) * zn)
 			' cn is how far, in pixels, the sloped line rises over the remaining width at the
 			' angle t1(29) in degrees (3.1415 approximates pi). Example: 200 px at 10 degrees
 			' gives about 35 px.
-			cn = cn * Math.Tan(Val(Form1_.t1(29).Text) / 180 * 3.1415)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), DiagramBox.ClientRectangle.Width, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - cn)
+			cn = cn * Math.Tan(Val(Form1_.InputBoxes(29).Text) / 180 * 3.1415)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(DiagramBox.ClientRectangle.Width), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - cn))
 		End If
 		
 		Pen1.Width = 1
-		y = scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn)
+		y = scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)
 		If Form1_.Check3.CheckState = System.Windows.Forms.CheckState.Unchecked Then
 			For x = scalewidth / 2 - (i2 - i1 / 2) * zn + VB6.TwipsToPixelsX(200) To DiagramBox.ClientRectangle.Width Step VB6.TwipsToPixelsX(200)
 				Graphic1.DrawLine(Pen1, x - 5, y, x - 5, y + 10)
@@ -183,7 +183,7 @@ Friend Class Form_gr
 		If ToolStripButton1.Checked Then
 			Pen1.Width = 2
 			Pen1.Color = Color.Red
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - 10, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - 10)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - 10), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - 10))
 			
 			Graphic1.DrawString("1", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - 40)
 			Pen1.Color = Color.Black
@@ -205,18 +205,18 @@ Friend Class Form_gr
 			Pen1.Color = Color.Black
 			Pen1.Width = 2
 			'1
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 100, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn, scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX2S / (DispX4S + DispX3S), scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 100), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn), CSng(scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX2S / (DispX4S + DispX3S)), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn))
 			'2
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 100, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn, scalewidth / 2 - i1 / 2 * zn - 100, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 100), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn), CSng(scalewidth / 2 - i1 / 2 * zn - 100), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)))
 			'3
 			If Option1.Checked Then
 				' DispX1S / DispX2S * DispX2S reduces to DispX1S, so the top bar is 50 * DispX1S /
 				' (DispX4S + DispX3S) px wide.
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 100, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000), scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX1S / DispX2S * DispX2S / (DispX4S + DispX3S), scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000))
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX1S / DispX2S * DispX2S / (DispX4S + DispX3S), scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000), scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX2S / (DispX4S + DispX3S), scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 100), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)), CSng(scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX1S / DispX2S * DispX2S / (DispX4S + DispX3S)), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX1S / DispX2S * DispX2S / (DispX4S + DispX3S)), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)), CSng(scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX2S / (DispX4S + DispX3S)), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn))
 			Else
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 100, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000), scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX1SAlt / DispX2SAlt * DispX2SAlt / (DispX4SAlt + DispX3SAlt), scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000))
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX1SAlt / DispX2SAlt * DispX2SAlt / (DispX4SAlt + DispX3SAlt), scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000), scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX2S / (DispX4S + DispX3S), scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 100), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)), CSng(scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX1SAlt / DispX2SAlt * DispX2SAlt / (DispX4SAlt + DispX3SAlt)), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX1SAlt / DispX2SAlt * DispX2SAlt / (DispX4SAlt + DispX3SAlt)), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)), CSng(scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX2S / (DispX4S + DispX3S)), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn))
 			End If
 			
 			' y is the base bar width minus the top bar width in pixels, that is 50 * (DispX2S -
@@ -231,22 +231,22 @@ Friend Class Form_gr
 			End If
 			If DispX1S > 0 Then
 				If Option1.Checked Then
-					Graphic1.DrawString(Format(DispX1S, "0.0##") + "т/м2", MyFont, Brushes.Black, scalewidth / 2 - i1 / 2 * zn - 100 - 50 - 15, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) + 20)
+					Graphic1.DrawString(Format(DispX1S, "0.0##") + "т/м2", MyFont, Brushes.Black, scalewidth / 2 - i1 / 2 * zn - 100 - 50 - 15, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) + 20)
 				End If
 				If Option2.Checked Then
-					Graphic1.DrawString(Format(DispX1SAlt, "0.0##") + "т/м2", MyFont, Brushes.Black, scalewidth / 2 - i1 / 2 * zn - 100 - 50 - 15, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) + 20)
+					Graphic1.DrawString(Format(DispX1SAlt, "0.0##") + "т/м2", MyFont, Brushes.Black, scalewidth / 2 - i1 / 2 * zn - 100 - 50 - 15, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) + 20)
 				End If
 			End If
 			
 			Pen1.Width = 1
 			' Hatching walks upwards (negative step) from the base of the lower block to the left
 			' ground level; cn / t is the fraction of that height covered so far.
-			For x = scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn To scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) Step -VB6.TwipsToPixelsX(200)
+			For x = scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn To scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) Step -VB6.TwipsToPixelsX(200)
 				cn = scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - x
-				t = scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000))
+				t = scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000))
 				sng = cn / t
 				ss = y * sng
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 100, x, scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX2S / (DispX4S + DispX3S) + ss, x)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 100), CSng(x), CSng(scalewidth / 2 - i1 / 2 * zn - 100 - 50 * DispX2S / (DispX4S + DispX3S) + ss), CSng(x))
 			Next x
 			
 			If Option1.Checked Then
@@ -260,10 +260,10 @@ Friend Class Form_gr
 			
 			Pen1.Width = 2
 			'4
-			Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 + dl31, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn, scalewidth / 2 + i1 / 2 * zn + 50 + 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 + dl31), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn), CSng(scalewidth / 2 + i1 / 2 * zn + 50 + 50), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn))
 			'5
-			Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 + dl31, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn, scalewidth / 2 + i1 / 2 * zn + 50 + dl31, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn))
-			Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 + dl31, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), scalewidth / 2 + i1 / 2 * zn + 50 + 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 + dl31), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn), CSng(scalewidth / 2 + i1 / 2 * zn + 50 + dl31), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 + dl31), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(scalewidth / 2 + i1 / 2 * zn + 50 + 50), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn))
 			
 			' y is the triangle's base width, 50 - dl31 px; the hatching below shrinks it to zero
 			' at the ground level.
@@ -276,9 +276,9 @@ Friend Class Form_gr
 			End If
 			
 			Pen1.Width = 1
-			For x = scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn To scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) Step -VB6.TwipsToPixelsX(200)
-				ss = y * (scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - x) / (scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn)))
-				Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 + dl31, x, scalewidth / 2 + i1 / 2 * zn + 50 + 50 - ss, x)
+			For x = scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn To scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) Step -VB6.TwipsToPixelsX(200)
+				ss = y * (scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - x) / (scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 + dl31), CSng(x), CSng(scalewidth / 2 + i1 / 2 * zn + 50 + 50 - ss), CSng(x))
 			Next x
 			
 			If DispX3S > 0 Then
@@ -287,27 +287,27 @@ Friend Class Form_gr
 					' Heights here are millimetres measured up from the base of the lower block.
 					' The strip spans from yas up to yb3, so it is dybs (or dybs_) thick, and its
 					' top lies dyas (or dyas_) below the right ground level.
-					yas = Val(Form1_.t1(3).Text) * 1000 - dyas - dybs + wei
-					yb3 = Val(Form1_.t1(3).Text) * 1000 - dyas + wei
+					yas = Val(Form1_.InputBoxes(3).Text) * 1000 - dyas - dybs + wei
+					yb3 = Val(Form1_.InputBoxes(3).Text) * 1000 - dyas + wei
 				Else
-					yas = Val(Form1_.t1(3).Text) * 1000 - dyas_ - dybs_ + wei
-					yb3 = Val(Form1_.t1(3).Text) * 1000 - dyas_ + wei
+					yas = Val(Form1_.InputBoxes(3).Text) * 1000 - dyas_ - dybs_ + wei
+					yb3 = Val(Form1_.InputBoxes(3).Text) * 1000 - dyas_ + wei
 				End If
-				Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn), scalewidth / 2 + i1 / 2 * zn + 50 + dl31, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn))
-				Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn), scalewidth / 2 + i1 / 2 * zn + 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn))
-				Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn), scalewidth / 2 + i1 / 2 * zn + 50 + dl31, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn)), CSng(scalewidth / 2 + i1 / 2 * zn + 50 + dl31), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn)))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn)), CSng(scalewidth / 2 + i1 / 2 * zn + 50), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn)))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn)), CSng(scalewidth / 2 + i1 / 2 * zn + 50 + dl31), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn)))
 				
 				Pen1.Width = 1
 				' Dimension marks for Ya and Yb are drawn only while dyas lies above the base of
 				' the lower block. The test uses the first-group dyas for both groups.
-				If dyas < Val(Form1_.t1(3).Text) * 1000 + wei Then
-					Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn), scalewidth / 2 + i1 / 2 * zn + 50 - 30, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn))
-					Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 - 30, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn) - 5, scalewidth / 2 + i1 / 2 * zn + 50 - 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn) + 5)
-					Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn), scalewidth / 2 + i1 / 2 * zn + 50 - 30, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn))
-					Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 - 30, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn) - 5, scalewidth / 2 + i1 / 2 * zn + 50 - 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn) + 5)
-					Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 - 25, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn) + 5, scalewidth / 2 + i1 / 2 * zn + 50 - 25, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 5)
-					Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), scalewidth / 2 + i1 / 2 * zn + 50 - 30, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn))
-					Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50 - 30, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 5, scalewidth / 2 + i1 / 2 * zn + 50 - 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + 5)
+				If dyas < Val(Form1_.InputBoxes(3).Text) * 1000 + wei Then
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn)), CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 30), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn)))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 30), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn) - 5), CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn) + 5))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn)), CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 30), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn)))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 30), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn) - 5), CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn) + 5))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 25), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn) + 5), CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 25), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 5))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 30), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 30), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 5), CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + 5))
 					
 					If Option1.Checked Then
 						Graphic1.DrawString("Yb", MyFont, Brushes.Black, scalewidth / 2 + i1 / 2 * zn + 50 - 55, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn) + 20)
@@ -317,10 +317,10 @@ Friend Class Form_gr
 					End If
 					If dyas > 0 Then
 						If Option1.Checked Then
-							Graphic1.DrawString("Ya", MyFont, Brushes.Black, scalewidth / 2 + i1 / 2 * zn + 50 - 55, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + 20)
+							Graphic1.DrawString("Ya", MyFont, Brushes.Black, scalewidth / 2 + i1 / 2 * zn + 50 - 55, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + 20)
 						End If
 						If Option2.Checked Then
-							Graphic1.DrawString("Ya'", MyFont, Brushes.Black, scalewidth / 2 + i1 / 2 * zn + 50 - 55, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + 20)
+							Graphic1.DrawString("Ya'", MyFont, Brushes.Black, scalewidth / 2 + i1 / 2 * zn + 50 - 55, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + 20)
 						End If
 					End If
 				End If
@@ -334,7 +334,7 @@ Friend Class Form_gr
 				
 				Pen1.Width = 1
 				For x = scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yas * zn) To scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - (yb3 * zn) Step -VB6.TwipsToPixelsX(200)
-					Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn + 50, x, scalewidth / 2 + i1 / 2 * zn + 50 + dl31, x)
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn + 50), CSng(x), CSng(scalewidth / 2 + i1 / 2 * zn + 50 + dl31), CSng(x))
 				Next x
 			End If
 			
@@ -350,71 +350,71 @@ Friend Class Form_gr
 		
 		If ToolStripButton4.Checked Then
 			' Load strips are drawn only for positive loads; zero or blank fields draw nothing.
-			If Val(Form1_.t1(5).Text) > 0 Then
+			If Val(Form1_.InputBoxes(5).Text) > 0 Then
 				Pen1.Width = 2
-				Graphic1.DrawRectangle(Pen1, 0, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) - 30, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, 30)
+				Graphic1.DrawRectangle(Pen1, CSng(0), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) - 30), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(30))
 				
 				If Option1.Checked Then
-					Graphic1.DrawString("Q1=" + Form1_.t1(5).Text + "т/м2", MyFont, Brushes.Black, 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) - 50)
+					Graphic1.DrawString("Q1=" + Form1_.InputBoxes(5).Text + "т/м2", MyFont, Brushes.Black, 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) - 50)
 				End If
 				If Option2.Checked Then
-					' The second group shows the entered load divided by Form1.kpr.
-					Graphic1.DrawString("Q1=" + Format(Val(Form1_.t1(5).Text) / Val(Form1.kpr.Text), "0.0##") + "т/м2", MyFont, Brushes.Black, 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) - 50)
+					' The second group shows the entered load divided by Form1.KprMenuItem.
+					Graphic1.DrawString("Q1=" + Format(Val(Form1_.InputBoxes(5).Text) / Val(Form1.KprMenuItem.Text), "0.0##") + "т/м2", MyFont, Brushes.Black, 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) - 50)
 				End If
 				
 				For x = scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - VB6.TwipsToPixelsX(200) To 0 Step -VB6.TwipsToPixelsX(200)
 					Pen1.Width = 1
-					Graphic1.DrawLine(Pen1, x, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000), x, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) - 30)
+					Graphic1.DrawLine(Pen1, CSng(x), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)), CSng(x), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) - 30))
 					
 					Pen1.Width = 2
-					Graphic1.DrawLine(Pen1, x, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000), x - 7, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) - 7)
-					Graphic1.DrawLine(Pen1, x, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000), x + 7, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) - 7)
+					Graphic1.DrawLine(Pen1, CSng(x), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)), CSng(x - 7), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) - 7))
+					Graphic1.DrawLine(Pen1, CSng(x), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)), CSng(x + 7), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) - 7))
 				Next x
 			End If
 			
-			If Val(Form1_.t1(6).Text) > 0 Then
+			If Val(Form1_.InputBoxes(6).Text) > 0 Then
 				If Form1_.Check3.CheckState = System.Windows.Forms.CheckState.Unchecked Then
 					Pen1.Width = 2
 					' Text20 is the load's offset in metres from the upper block's right face, and
 					' Text21 its width b0 in metres.
-					Graphic1.DrawRectangle(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 30, Val(Form1_.Text21.Text) * 1000 * zn, 30)
+					Graphic1.DrawRectangle(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 30), CSng(Val(Form1_.Text21.Text) * 1000 * zn), CSng(30))
 					
 					If Option1.Checked Then
-						Graphic1.DrawString("Q2=" + Form1_.t1(6).Text + "т/м2  (b0=" + Format(Val(Form1_.Text21.Text), "0.0##") + "м)", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 55)
+						Graphic1.DrawString("Q2=" + Form1_.InputBoxes(6).Text + "т/м2  (b0=" + Format(Val(Form1_.Text21.Text), "0.0##") + "м)", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 55)
 					End If
 					If Option2.Checked Then
-						Graphic1.DrawString("Q2=" + Format(Val(Form1_.t1(6).Text) / Val(Form1.kpr.Text), "0.0##") + "т/м2  (b0=" + Format(Val(Form1_.Text21.Text), "0.0##") + "м)", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 55)
+						Graphic1.DrawString("Q2=" + Format(Val(Form1_.InputBoxes(6).Text) / Val(Form1.KprMenuItem.Text), "0.0##") + "т/м2  (b0=" + Format(Val(Form1_.Text21.Text), "0.0##") + "м)", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 55)
 					End If
 					
 					' Downward arrows are drawn every 200 twips across the strip width; a strip
 					' narrower than one step gets no arrows.
 					For x = scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + VB6.TwipsToPixelsX(200) To scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn Step VB6.TwipsToPixelsX(200)
 						Pen1.Width = 1
-						Graphic1.DrawLine(Pen1, x, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), x, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 30)
+						Graphic1.DrawLine(Pen1, CSng(x), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(x), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 30))
 						Pen1.Width = 2
-						Graphic1.DrawLine(Pen1, x, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), x - 7, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 7)
-						Graphic1.DrawLine(Pen1, x, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), x + 7, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 7)
+						Graphic1.DrawLine(Pen1, CSng(x), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(x - 7), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 7))
+						Graphic1.DrawLine(Pen1, CSng(x), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(x + 7), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 7))
 					Next x
 					
 					Pen1.Width = 1
 					
 					If Val(Form1_.Text20.Text) > 0 Then
-						Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 5, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 65)
-						Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 30 - 5, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 65)
-						Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 55, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 55)
-						Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 50, scalewidth / 2 - (i2 - i1 / 2) * zn + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 60)
-						Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 50, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 60)
+						Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 5), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 65))
+						Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 30 - 5), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 65))
+						Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 55), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 55))
+						Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 50), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 60))
+						Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 50), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 60))
 						
-						Graphic1.DrawString(Format(Val(Form1_.Text20.Text) * 1000, "0"), MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 75)
+						Graphic1.DrawString(Format(Val(Form1_.Text20.Text) * 1000, "0"), MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 75)
 					End If
 					
 				Else
 					' Same slope rise cn as for the ground line, so the sloped load line stays 30
 					' px above it.
 					cn = DiagramBox.ClientRectangle.Width - (scalewidth / 2 - (i2 - i1 / 2) * zn)
-					cn = cn * Math.Tan(Val(Form1_.t1(29).Text) / 180 * 3.1415)
-					Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 30, DiagramBox.ClientRectangle.Width, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - cn - 30)
-					y = scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn)
+					cn = cn * Math.Tan(Val(Form1_.InputBoxes(29).Text) / 180 * 3.1415)
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 30), CSng(DiagramBox.ClientRectangle.Width), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - cn - 30))
+					y = scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)
 					Pen1.Width = 2
 					For x = scalewidth / 2 - (i2 - i1 / 2) * zn To DiagramBox.ClientRectangle.Width Step VB6.TwipsToPixelsX(200)
 						v1 = cn * ((x - 5) - (scalewidth / 2 - (i2 - i1 / 2) * zn + 20)) / (DiagramBox.ClientRectangle.Width - (scalewidth / 2 - (i2 - i1 / 2) * zn + 20))
@@ -430,71 +430,71 @@ Friend Class Form_gr
 						If Pen1.Width = 2 Then Pen1.Width = 1 Else Pen1.Width = 2 : Graphic1.DrawLine(Pen1, x, y + 30 - v - 30, x - 7, y + 30 - v - 30 - 7) : Graphic1.DrawLine(Pen1, x, y + 30 - v - 30, x + 7, y + 30 - v - 30 - 7) : Pen1.Width = 1
 					Next
 					
-					Graphic1.DrawString("Q2=" + Form1_.t1(6).Text + "т/м2", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) - 60)
+					Graphic1.DrawString("Q2=" + Form1_.InputBoxes(6).Text + "т/м2", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - 60)
 				End If
 			End If
 		End If
 		
 		If ToolStripButton5.Checked Then
 			Pen1.Width = 1
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 45, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 35)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 45, scalewidth / 2 - (i2 - i1 / 2) * zn + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 35)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 60, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 40, scalewidth / 2 - (i2 - i1 / 2) * zn + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 40)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 45), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 35))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 45), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 35))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 60), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 40), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 40))
 			
 			Graphic1.DrawString(Str(i3) + "(b)", MyFont, Brushes.Black, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 70, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 20)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + yn * zn, scalewidth / 2 + i1 / 2 * zn + 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + yn * zn)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + yn * zn), CSng(scalewidth / 2 + i1 / 2 * zn + 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + yn * zn))
 			
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + 10 + yn * zn, scalewidth / 2 - i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 - 30 + yn * zn)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + 10 + yn * zn, scalewidth / 2 + i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 - 30 + yn * zn)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + 10 + yn * zn), CSng(scalewidth / 2 - i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 - 30 + yn * zn))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + 10 + yn * zn), CSng(scalewidth / 2 + i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 - 30 + yn * zn))
 			
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + 5 + yn * zn, scalewidth / 2 - i1 / 2 * zn + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 - 5 + yn * zn)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 + i1 / 2 * zn - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + 5 + yn * zn, scalewidth / 2 + i1 / 2 * zn + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 - 5 + yn * zn)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + 5 + yn * zn), CSng(scalewidth / 2 - i1 / 2 * zn + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 - 5 + yn * zn))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 + 5 + yn * zn), CSng(scalewidth / 2 + i1 / 2 * zn + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 - 5 + yn * zn))
 			Graphic1.DrawString(Str(i1) + "(B)", MyFont, Brushes.Black, scalewidth / 2 + i1 / 2 * zn - 75, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 35 - 20 + yn * zn)
 			If i1 - i2 - i3 > 0 Then
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 10 - wei * zn, scalewidth / 2 - i1 / 2 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 30)
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 45, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn + 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20)
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20 + 5, scalewidth / 2 - i1 / 2 * zn + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20 - 5)
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20 + 5, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20 - 5)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 10 - wei * zn), CSng(scalewidth / 2 - i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 30))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 45), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn + 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20 + 5), CSng(scalewidth / 2 - i1 / 2 * zn + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20 - 5))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20 + 5), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 20 - 5))
 				Graphic1.DrawString(Str(i1 - i2 - i3), MyFont, Brushes.Black, scalewidth / 2 - i1 / 2 * zn - 45, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - wei * zn - 40)
 			End If
 			
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn, scalewidth / 2 - i1 / 2 * zn - 70, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 57, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 10, scalewidth / 2 - i1 / 2 * zn - 57, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn), CSng(scalewidth / 2 - i1 / 2 * zn - 70), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 57), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 10), CSng(scalewidth / 2 - i1 / 2 * zn - 57), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10))
 			
 			m = 0
 			If ToolStripButton6.Checked And Not (Val(Form1_.Text5.Text) + Val(Form1_.Text6.Text) = 0) Then
 				m = 500
 			End If
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 10 - m, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - i1 / 2 * zn - 70, scaleheight / 2 - (hei + wei + yn) / 2 * zn)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 10 - m), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - i1 / 2 * zn - 70), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn))
 			
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 57 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 5, scalewidth / 2 - i1 / 2 * zn - 57 + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 5)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 57 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) - 5, scalewidth / 2 - i1 / 2 * zn - 57 + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) + 5)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - i1 / 2 * zn - 57 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5, scalewidth / 2 - i1 / 2 * zn - 57 + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 5)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 57 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 5), CSng(scalewidth / 2 - i1 / 2 * zn - 57 + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 5))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 57 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) - 5), CSng(scalewidth / 2 - i1 / 2 * zn - 57 + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) + 5))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - i1 / 2 * zn - 57 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5), CSng(scalewidth / 2 - i1 / 2 * zn - 57 + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 5))
 			
 			' Labels are in millimetres: the first is the height from the lower block's base to
 			' the left ground line, the second the rest of the upper block above it.
-			Graphic1.DrawString(Format(Val(Form1_.t1(2).Text) * 1000 + wei, "0"), MyFont, Brushes.Black, scalewidth / 2 - i1 / 2 * zn - 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 30)
-			Graphic1.DrawString(Format(hei - Val(Form1_.t1(2).Text) * 1000, "0"), MyFont, Brushes.Black, scalewidth / 2 - i1 / 2 * zn - 50, (scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(2).Text) * zn * 1000) + (scaleheight / 2 - (hei + wei + yn) / 2 * zn)) / 2)
+			Graphic1.DrawString(Format(Val(Form1_.InputBoxes(2).Text) * 1000 + wei, "0"), MyFont, Brushes.Black, scalewidth / 2 - i1 / 2 * zn - 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 30)
+			Graphic1.DrawString(Format(hei - Val(Form1_.InputBoxes(2).Text) * 1000, "0"), MyFont, Brushes.Black, scalewidth / 2 - i1 / 2 * zn - 50, (scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000) + (scaleheight / 2 - (hei + wei + yn) / 2 * zn)) / 2)
 			
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 10 + yn * zn, scalewidth / 2 - (i2 - i1 / 2) * zn + 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 5, scalewidth / 2 - (i2 - i1 / 2) * zn + 20 + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 5)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - 5, scalewidth / 2 - (i2 - i1 / 2) * zn + 20 + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn + 5)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5, scalewidth / 2 - (i2 - i1 / 2) * zn + 20 + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 5)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 10 + yn * zn), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 5), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20 + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 5))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - 5), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20 + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn + 5))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20 + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 5))
 			If yn > 0 Then
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 5 + yn * zn, scalewidth / 2 - (i2 - i1 / 2) * zn + 20 + 5, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 5 + yn * zn)
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + yn * zn, scalewidth / 2 - (s + si - i1 / 2) * zn - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + yn * zn)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 5 + yn * zn), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20 + 5), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + 5 + yn * zn))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + 20 - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + yn * zn), CSng(scalewidth / 2 - (s + si - i1 / 2) * zn - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn + yn * zn))
 				Graphic1.DrawString(Str(yn), MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + 30, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - 5 + yn * zn + 5)
 			End If
 			Graphic1.DrawString(Str(wei) + "(h)", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + 30, (scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn + scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn) / 2 - 10)
-			Graphic1.DrawString(Format(Val(Form1_.t1(3).Text) * 1000, "0") + "(h2)", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + 30, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + 30)
+			Graphic1.DrawString(Format(Val(Form1_.InputBoxes(3).Text) * 1000, "0") + "(h2)", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + 30, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + 30)
 			' The dotted horizontal and the angle label p are drawn only for a sloped ground with
 			' a positive angle.
-			If Form1_.Check3.CheckState = System.Windows.Forms.CheckState.Checked And Val(Form1_.t1(29).Text) > 0 Then
+			If Form1_.Check3.CheckState = System.Windows.Forms.CheckState.Checked And Val(Form1_.InputBoxes(29).Text) > 0 Then
 				Pen1.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), DiagramBox.ClientRectangle.Width, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn))
-				Graphic1.DrawString("p=" + Format(Val(Form1_.t1(29).Text), "0.0##"), MyFont, Brushes.Black, DiagramBox.ClientRectangle.Width - 70, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + 5)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(DiagramBox.ClientRectangle.Width), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)))
+				Graphic1.DrawString("p=" + Format(Val(Form1_.InputBoxes(29).Text), "0.0##"), MyFont, Brushes.Black, DiagramBox.ClientRectangle.Width - 70, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + 5)
 				Pen1.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
-				Graphic1.DrawEllipse(Pen1, DiagramBox.ClientRectangle.Width - 70 + 40, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + 5, 4, 4)
+				Graphic1.DrawEllipse(Pen1, CSng(DiagramBox.ClientRectangle.Width - 70 + 40), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + 5), CSng(4), CSng(4))
 			End If
 		End If
 		
@@ -506,15 +506,15 @@ Friend Class Form_gr
 			' A positive vertical force gets its arrowhead at the top face (pointing down); a
 			' negative one gets it at the far end (pointing up). Zero draws no arrow and no label.
 			If Val(Form1_.Text2(0).Text) > 0 Then
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50)
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10)
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10))
 			End If
 			
 			If Val(Form1_.Text2(0).Text) < 0 Then
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50)
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50 + 10)
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50 + 10)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50 + 10))
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 50 + 10))
 			End If
 			
 			If Not Val(Form1_.Text2(0).Text) = 0 Then
@@ -522,7 +522,7 @@ Friend Class Form_gr
 				If Option1.Checked Then
 					Graphic1.DrawString("Pд = " + Format(System.Math.Abs(Val(Form1_.Text2(0).Text)), "0.0##") + "т", MyFontb, Brushes.Black, 5, 5)
 				Else
-					Graphic1.DrawString("Pд = " + Format(System.Math.Abs(Val(Form1_.Text2(0).Text)) / Val(Form1.kpr.Text), "0.0##") + "т", MyFontb, Brushes.Black, 5, 5)
+					Graphic1.DrawString("Pд = " + Format(System.Math.Abs(Val(Form1_.Text2(0).Text)) / Val(Form1.KprMenuItem.Text), "0.0##") + "т", MyFontb, Brushes.Black, 5, 5)
 				End If
 			End If
 			
@@ -530,55 +530,55 @@ Friend Class Form_gr
 			' the arrow direction.
 			If Not Val(Form1_.Text5.Text) - Val(Form1_.Text6.Text) = 0 Then
 				'ЛЕВЫЙ КР УГОЛ
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 50), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn))
 				
 				If Val(Form1_.Text5.Text) - Val(Form1_.Text6.Text) > 0 Then
-					Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10)
-					Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 10)
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 10))
 				Else
-					Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 40, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 10)
-					Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 40, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10)
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 50), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 40), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + 10))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 50), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn), CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 40), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10))
 				End If
 				
 				Graphic1.DrawString("Qд", MyFontb, Brushes.Black, scalewidth / 2 - (i2 + i3 - i1 / 2) * zn - 50, scaleheight / 2 - (hei + wei + yn) / 2 * zn + 10)
 				If Option1.Checked Then
 					Graphic1.DrawString("Qд = " + Format(System.Math.Abs(Val(Form1_.Text5.Text) - Val(Form1_.Text6.Text)), "0.0##") + "т", MyFontb, Brushes.Black, 5, 25)
 				Else
-					Graphic1.DrawString("Qд = " + Format(System.Math.Abs(Val(Form1_.Text5.Text) - Val(Form1_.Text6.Text)) / Val(Form1.kpr.Text), "0.0##") + "т", MyFontb, Brushes.Black, 5, 25)
+					Graphic1.DrawString("Qд = " + Format(System.Math.Abs(Val(Form1_.Text5.Text) - Val(Form1_.Text6.Text)) / Val(Form1.KprMenuItem.Text), "0.0##") + "т", MyFontb, Brushes.Black, 5, 25)
 				End If
 			End If
 			
 			If Not Val(Form1_.Text3.Text) - Val(Form1_.Text4.Text) = 0 Then
 				' Upper half-circle of radius i3 over the upper block's centre; the sign of Text3
 				' - Text4 picks which end carries the arrowhead.
-				Graphic1.DrawArc(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5 - i3 * zn, 2 * i3 * zn, 2 * i3 * zn, 1, -180)
+				Graphic1.DrawArc(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5 - i3 * zn), CSng(2 * i3 * zn), CSng(2 * i3 * zn), CSng(1), CSng(-180))
 				
 				If Val(Form1_.Text3.Text) - Val(Form1_.Text4.Text) < 0 Then
-					Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10 - 5)
-					Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10 - 5)
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10 - 5))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn + 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10 - 5))
 				Else
-					Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + i3 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + i3 * zn - 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10 - 5)
-					Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + i3 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + i3 * zn + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10 - 5)
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + i3 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + i3 * zn - 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10 - 5))
+					Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + i3 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5), CSng(scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn + i3 * zn + 10), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn - 10 - 5))
 				End If
 				Graphic1.DrawString("Мд", MyFontb, Brushes.Black, scalewidth / 2 - (i2 + i3 / 2 - i1 / 2) * zn - i3 * zn - 20, scaleheight / 2 - (hei + wei + yn) / 2 * zn - 5 - 40)
 				If Option1.Checked Then
 					Graphic1.DrawString("Mд = " + Format(System.Math.Abs(Val(Form1_.Text3.Text) - Val(Form1_.Text4.Text)), "0.0##") + "тм", MyFontb, Brushes.Black, 5, 45)
 				Else
-					Graphic1.DrawString("Mд = " + Format(System.Math.Abs(Val(Form1_.Text3.Text) - Val(Form1_.Text4.Text)) / Val(Form1.kpr.Text), "0.0##") + "тм", MyFontb, Brushes.Black, 5, 45)
+					Graphic1.DrawString("Mд = " + Format(System.Math.Abs(Val(Form1_.Text3.Text) - Val(Form1_.Text4.Text)) / Val(Form1.KprMenuItem.Text), "0.0##") + "тм", MyFontb, Brushes.Black, 5, 45)
 				End If
 			End If
 		End If
 		
-		If ToolStripButton7.Checked And Val(Form1_.t1(6).Text) > 0 Then
+		If ToolStripButton7.Checked And Val(Form1_.InputBoxes(6).Text) > 0 Then
 			Pen1.Color = Color.Black
 			Pen1.Width = 1
 			Pen1.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
-			l = (Val(Form1_.t1(3).Text) * 1000 + wei) * zn
+			l = (Val(Form1_.InputBoxes(3).Text) * 1000 + wei) * zn
 			' l is a line's vertical length in pixels and k its horizontal run for an angle in
 			' radians. Example: l = 100 px at 0.5236 rad (30 degrees) gives k of about 58 px.
 			k = System.Math.Tan(deeg) * l
 			
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), scalewidth / 2 - (i2 - i1 / 2) * zn + k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l))
 			
 			If Option1.Checked Then
 				l = dyas * zn
@@ -586,7 +586,7 @@ Friend Class Form_gr
 				l = dyas_ * zn
 			End If
 			k = System.Math.Tan(deeg) * l
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), scalewidth / 2 - (i2 - i1 / 2) * zn + k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l))
 			
 			If Option1.Checked Then
 				l = dyas * zn + 50
@@ -597,7 +597,7 @@ Friend Class Form_gr
 				l = dyas_ * zn + 50
 				k = System.Math.Tan(deegs2) * l
 			End If
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l))
 			
 			If Option1.Checked Then
 				l = dyas * zn
@@ -606,14 +606,14 @@ Friend Class Form_gr
 				l = dyas_ * zn
 				k = System.Math.Tan(deegs2) * l
 			End If
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l + 50)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l + 50))
 			
-			Graphic1.DrawString("E", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l + 50 - 10)
+			Graphic1.DrawString("E", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k + 10, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l + 50 - 10)
 			If Option1.Checked Then
-				Graphic1.DrawString("Э0'", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k + 10 - 45, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l + 50 - 10)
+				Graphic1.DrawString("Э0'", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k + 10 - 45, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l + 50 - 10)
 			Else
-				Graphic1.DrawString("Э0''", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k + 10 - 45, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l + 50 - 10)
+				Graphic1.DrawString("Э0''", MyFont, Brushes.Black, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k + 10 - 45, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l + 50 - 10)
 			End If
 			
 			' deeg, deegs1 and deegs2 are in radians and are converted to degrees only for
@@ -625,12 +625,12 @@ Friend Class Form_gr
 				Graphic1.DrawString("Э0'' = " + Format(deegs2 * 180 / 3.141592654, "0.0##") + "(градус)", MyFontb, Brushes.Black, 5, 55)
 			End If
 			
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn), scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l)
-			Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l)
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l))
+			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn - k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l))
 			
 			' And binds tighter than Or, so this reads as (first group and its check) or (second
 			' group and its check). The +1 mm lets the lower edge sit at most 1 mm above the base.
-			If Option1.Checked And dyas + dybs + 1 <= wei + Val(Form1_.t1(3).Text) * 1000 Or Option2.Checked And dyas_ + dybs_ + 1 <= wei + Val(Form1_.t1(3).Text) * 1000 Then
+			If Option1.Checked And dyas + dybs + 1 <= wei + Val(Form1_.InputBoxes(3).Text) * 1000 Or Option2.Checked And dyas_ + dybs_ + 1 <= wei + Val(Form1_.InputBoxes(3).Text) * 1000 Then
 				If Option1.Checked Then
 					j = dybs * zn
 					i = System.Math.Tan(deegs1) * j
@@ -639,10 +639,10 @@ Friend Class Form_gr
 					i = System.Math.Tan(deegs2) * j
 				End If
 				
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k - i, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l + j)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k - i), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l + j))
 				' Joins the lower edge of the load spread to the Ya mark beside the lower block,
 				' which is drawn 35 px left of the pressure strip.
-				Graphic1.DrawLine(Pen1, scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k - i, scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.t1(3).Text) * 1000 * zn) + l + j, scalewidth / 2 + i1 / 2 * zn + 50 - 35, scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - yas * zn)
+				Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn + Val(Form1_.Text20.Text) * 1000 * zn + Val(Form1_.Text21.Text) * 1000 * zn + k - i), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) + l + j), CSng(scalewidth / 2 + i1 / 2 * zn + 50 - 35), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + (hei + wei) * zn - yas * zn))
 			End If
 		End If
 		
@@ -825,7 +825,7 @@ e1:
 		ris()
 	End Sub
 	
-	Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
+	Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
 		ris()
 	End Sub
 	

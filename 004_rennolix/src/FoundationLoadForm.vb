@@ -47,7 +47,7 @@ Partial Public Class FoundationLoadForm
 
 
 #Region "Static load"
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' The message says the static load is the total load from the weight of the machine and
         ' its parts, referred to the centre of the foundation's top face at top-of-foundation
         ' level.
@@ -88,6 +88,10 @@ Partial Public Class FoundationLoadForm
             TextBox6.Visible = True
         End If
 
+    End Sub
+
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+        UpdateFieldVisibility()
     End Sub
 
 #End Region

@@ -33,6 +33,11 @@ Partial Friend Class MainForm
     Friend WithEvents menuSeparator As ToolStripSeparator
     Friend WithEvents menuThirdItem As ToolStripMenuItem
     Friend WithEvents MainMenu1 As MenuStrip
+    Friend WithEvents hkhjd As ToolStripMenuItem
+    Friend WithEvents mksewji1 As ToolStripMenuItem
+    Friend WithEvents mksewji As ToolStripMenuItem
+    Friend WithEvents erfer As ToolStripSeparator
+    Friend WithEvents rfwe As ToolStripMenuItem
 
     ''' <summary>
     ''' Declared with Dim at class level, these fields are private to the form and start as Nothing,

@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports Microsoft.VisualBasic.Compatibility
-Imports System.Windows
 Partial Friend Class MainForm2
 	Inherits System.Windows.Forms.Form
 

@@ -5,13 +5,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Class MainForm2
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Public WithEvents SectionHeightMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents HeightMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Dim _boltCode As Short, v1_trans As Single, c7_trans As Short, _buttonIndexB As Short
-    Dim _pendingCommands As String, vsho As Single
-    Dim _drawWidth As Integer, _drawHeight As Integer
-    Dim ii_trans1 As Short, ii_trans As Short
     'Рисование показаний ершей визуально
     Private Sub risshpor()
         Dim ms_, d_ As Short, ms, i, ik, k, l As Short
@@ -167,7 +160,7 @@ Partial Class MainForm2
         UlString += " (list (+ x1 " & Format(KTable5(CfIndex, i) / VscValue + VshValue4, "0") & ") (+ y1 " & Format(HTable(CfIndex, i) / VscValue, "0") & ")) _c" & UkString
     End Sub
 
-    Private Sub bolt_DropDownOpened(ByVal sender As Object, ByVal e As EventArgs) Handles MenuBolt.DropDownOpened
+    Private Sub bolt_DropDownOpened(ByVal sender As Object, ByVal e As EventArgs) Handles BoltMenu.DropDownOpened
         Dim per As String
         'от клавы
         If CbIndex = 0 Then

@@ -594,119 +594,119 @@ ByVal lpsz2 As String) As Int32
 
     Function fom_err() As Boolean
         fom_err = False
-        If Val(LoadsForm._Text1_5.Text) < 0 Then
+        If Val(FoundationLoadForm._Text1_5.Text) < 0 Then
             MsgBox("Значение вертикальной расчетной статической нагрузки должно быть положительным.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm._Text1_5.Text) = 0 And Val(LoadsForm._Text1_6.Text) = 0 And Val(LoadsForm._Text1_7.Text) = 0 And Val(LoadsForm._Text1_8.Text) = 0 And Val(LoadsForm._Text1_9.Text) = 0 Then
+        If Val(FoundationLoadForm._Text1_5.Text) = 0 And Val(FoundationLoadForm._Text1_6.Text) = 0 And Val(FoundationLoadForm._Text1_7.Text) = 0 And Val(FoundationLoadForm._Text1_8.Text) = 0 And Val(FoundationLoadForm._Text1_9.Text) = 0 Then
             MsgBox("Не заданы расчетные статические нагрузки.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm._Text1_6.Text) = 0 And Val(LoadsForm._Text1_7.Text) = 0 And Val(LoadsForm._Text1_8.Text) = 0 And Val(LoadsForm._Text1_9.Text) = 0 Then
+        If Val(FoundationLoadForm._Text1_6.Text) = 0 And Val(FoundationLoadForm._Text1_7.Text) = 0 And Val(FoundationLoadForm._Text1_8.Text) = 0 And Val(FoundationLoadForm._Text1_9.Text) = 0 Then
             MsgBox("Не заданы расчетные статические нагрузки (T,M).", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox9.Text) < 1 Then
+        If Val(FoundationLoadForm.TextBox9.Text) < 1 Then
             MsgBox("Некорректно задан коэффициент надежности для расчетных статических нагрузок.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox20.Text) = 0 And Val(LoadsForm.TextBox21.Text) = 0 And Val(LoadsForm.TextBox22.Text) = 0 And Val(LoadsForm.TextBox23.Text) = 0 And Val(LoadsForm.TextBox24.Text) = 0 Then
+        If Val(FoundationLoadForm.TextBox20.Text) = 0 And Val(FoundationLoadForm.TextBox21.Text) = 0 And Val(FoundationLoadForm.TextBox22.Text) = 0 And Val(FoundationLoadForm.TextBox23.Text) = 0 And Val(FoundationLoadForm.TextBox24.Text) = 0 Then
             MsgBox("Не заданы расчетные эквивалентные статические нагрузки (сочетание 1).", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox21.Text) = 0 And Val(LoadsForm.TextBox22.Text) = 0 And Val(LoadsForm.TextBox23.Text) = 0 And Val(LoadsForm.TextBox24.Text) = 0 Then
+        If Val(FoundationLoadForm.TextBox21.Text) = 0 And Val(FoundationLoadForm.TextBox22.Text) = 0 And Val(FoundationLoadForm.TextBox23.Text) = 0 And Val(FoundationLoadForm.TextBox24.Text) = 0 Then
             MsgBox("Не заданы расчетные эквивалентные статические нагрузки (T,M) (сочетание 1).", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox15.Text) = 0 And Val(LoadsForm.TextBox16.Text) = 0 And Val(LoadsForm.TextBox17.Text) = 0 And Val(LoadsForm.TextBox18.Text) = 0 And Val(LoadsForm.TextBox19.Text) = 0 Then
+        If Val(FoundationLoadForm.TextBox15.Text) = 0 And Val(FoundationLoadForm.TextBox16.Text) = 0 And Val(FoundationLoadForm.TextBox17.Text) = 0 And Val(FoundationLoadForm.TextBox18.Text) = 0 And Val(FoundationLoadForm.TextBox19.Text) = 0 Then
         Else
-            If Val(LoadsForm.TextBox16.Text) = 0 And Val(LoadsForm.TextBox17.Text) = 0 And Val(LoadsForm.TextBox18.Text) = 0 And Val(LoadsForm.TextBox19.Text) = 0 Then
+            If Val(FoundationLoadForm.TextBox16.Text) = 0 And Val(FoundationLoadForm.TextBox17.Text) = 0 And Val(FoundationLoadForm.TextBox18.Text) = 0 And Val(FoundationLoadForm.TextBox19.Text) = 0 Then
                 MsgBox("Не заданы расчетные эквивалентные статические нагрузки (T,M) (сочетание 2).", 48, "Нагрузки")
                 fom_err = True
                 Exit Function
             End If
         End If
-        If Val(LoadsForm.TextBox25.Text) < 1 Then
+        If Val(FoundationLoadForm.TextBox25.Text) < 1 Then
             MsgBox("Некорректно задан коэффициент надежности для расчетной эквивалентной статической нагрузки Р.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox26.Text) < 1 Then
+        If Val(FoundationLoadForm.TextBox26.Text) < 1 Then
             MsgBox("Некорректно задан коэффициент надежности для расчетной эквивалентной статической нагрузки Ма.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox27.Text) < 1 Then
+        If Val(FoundationLoadForm.TextBox27.Text) < 1 Then
             MsgBox("Некорректно задан коэффициент надежности для расчетной эквивалентной статической нагрузки Mb.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox28.Text) < 1 Then
+        If Val(FoundationLoadForm.TextBox28.Text) < 1 Then
             MsgBox("Некорректно задан коэффициент надежности для расчетной эквивалентной статической нагрузки Та.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox29.Text) < 1 Then
+        If Val(FoundationLoadForm.TextBox29.Text) < 1 Then
             MsgBox("Некорректно задан коэффициент надежности для расчетной эквивалентной статической нагрузки Tb.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If LoadsForm.RadioButton3.Checked = False And LoadsForm.RadioButton4.Checked = False Then
+        If FoundationLoadForm.RadioButton3.Checked = False And FoundationLoadForm.RadioButton4.Checked = False Then
             MsgBox("Укажите единицу измерения.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If LoadsForm.ComboBox1.SelectedIndex < 0 Then
+        If FoundationLoadForm.ComboBox1.SelectedIndex < 0 Then
             MsgBox("Выберите вид машины.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox6.Text) = 0 Then
+        If Val(FoundationLoadForm.TextBox6.Text) = 0 Then
             MsgBox("Задайте количество оборотов в минуту.", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox6.Text) > 1000 Then
+        If Val(FoundationLoadForm.TextBox6.Text) > 1000 Then
             Exit Function
         End If
-        If Val(LoadsForm.TextBox1.Text) = 0 And Val(LoadsForm.TextBox2.Text) = 0 And Val(LoadsForm.TextBox3.Text) = 0 And Val(LoadsForm.TextBox4.Text) = 0 And Val(LoadsForm.TextBox5.Text) = 0 Then
+        If Val(FoundationLoadForm.TextBox1.Text) = 0 And Val(FoundationLoadForm.TextBox2.Text) = 0 And Val(FoundationLoadForm.TextBox3.Text) = 0 And Val(FoundationLoadForm.TextBox4.Text) = 0 And Val(FoundationLoadForm.TextBox5.Text) = 0 Then
             MsgBox("Не заданы нормативные динамические нагрузки (сочетание 1).", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox2.Text) = 0 And Val(LoadsForm.TextBox3.Text) = 0 And Val(LoadsForm.TextBox4.Text) = 0 And Val(LoadsForm.TextBox5.Text) = 0 Then
+        If Val(FoundationLoadForm.TextBox2.Text) = 0 And Val(FoundationLoadForm.TextBox3.Text) = 0 And Val(FoundationLoadForm.TextBox4.Text) = 0 And Val(FoundationLoadForm.TextBox5.Text) = 0 Then
             MsgBox("Не заданы нормативные динамические нагрузки (T,M) (сочетание 1).", 48, "Нагрузки")
             fom_err = True
             Exit Function
         End If
-        If Val(LoadsForm.TextBox10.Text) = 0 And Val(LoadsForm.TextBox11.Text) = 0 And Val(LoadsForm.TextBox12.Text) = 0 And Val(LoadsForm.TextBox13.Text) = 0 And Val(LoadsForm.TextBox14.Text) = 0 Then
+        If Val(FoundationLoadForm.TextBox10.Text) = 0 And Val(FoundationLoadForm.TextBox11.Text) = 0 And Val(FoundationLoadForm.TextBox12.Text) = 0 And Val(FoundationLoadForm.TextBox13.Text) = 0 And Val(FoundationLoadForm.TextBox14.Text) = 0 Then
         Else
-            If Val(LoadsForm.TextBox11.Text) = 0 And Val(LoadsForm.TextBox12.Text) = 0 And Val(LoadsForm.TextBox13.Text) = 0 And Val(LoadsForm.TextBox14.Text) = 0 Then
+            If Val(FoundationLoadForm.TextBox11.Text) = 0 And Val(FoundationLoadForm.TextBox12.Text) = 0 And Val(FoundationLoadForm.TextBox13.Text) = 0 And Val(FoundationLoadForm.TextBox14.Text) = 0 Then
                 MsgBox("Не заданы нормативные динамические нагрузки (T,M) (сочетание 2).", 48, "Нагрузки")
                 fom_err = True
                 Exit Function
             End If
         End If
-        If LoadsForm.RadioButton5.Checked = False And LoadsForm.RadioButton6.Checked = False Then
+        If FoundationLoadForm.RadioButton5.Checked = False And FoundationLoadForm.RadioButton6.Checked = False Then
             MsgBox("Укажите расположение плоскости колебаний", 48, "Плоскость колебаний")
             fom_err = True
             Exit Function
         End If
 
-        If LoadsForm.RadioButton5.Checked = True Then
-            If Val(LoadsForm.TextBox5.Text) = 0 And Val(LoadsForm.TextBox14.Text) = 0 And Val(LoadsForm.TextBox3.Text) = 0 And Val(LoadsForm.TextBox12.Text) = 0 Then
+        If FoundationLoadForm.RadioButton5.Checked = True Then
+            If Val(FoundationLoadForm.TextBox5.Text) = 0 And Val(FoundationLoadForm.TextBox14.Text) = 0 And Val(FoundationLoadForm.TextBox3.Text) = 0 And Val(FoundationLoadForm.TextBox12.Text) = 0 Then
                 MsgBox("Не заданы нормативные динамические нагрузки Tb, Mb.", 48, "Нагрузки")
                 fom_err = True
                 Exit Function
             End If
         Else
-            If Val(LoadsForm.TextBox4.Text) = 0 And Val(LoadsForm.TextBox13.Text) = 0 And Val(LoadsForm.TextBox2.Text) = 0 And Val(LoadsForm.TextBox11.Text) = 0 Then
+            If Val(FoundationLoadForm.TextBox4.Text) = 0 And Val(FoundationLoadForm.TextBox13.Text) = 0 And Val(FoundationLoadForm.TextBox2.Text) = 0 And Val(FoundationLoadForm.TextBox11.Text) = 0 Then
                 MsgBox("Не заданы нормативные динамические нагрузки Ta, Ma.", 48, "Нагрузки")
                 fom_err = True
                 Exit Function
@@ -716,10 +716,10 @@ ByVal lpsz2 As String) As Int32
         Dim x_obor As Single
         x_obor = 0
         For i_col = 0 To con_dg1rowcount - 1
-            If LoadsForm.dg1.Item(0, i_col).Value = Nothing Then
-                LoadsForm.dg1.Item(0, i_col).Value = ""
+            If FoundationLoadForm.LoadGrid.Item(0, i_col).Value = Nothing Then
+                FoundationLoadForm.LoadGrid.Item(0, i_col).Value = ""
             End If
-            x_obor = x_obor + Val(Replace(LoadsForm.dg1.Item(0, i_col).Value.ToString, ",", ".", , , ))
+            x_obor = x_obor + Val(Replace(FoundationLoadForm.LoadGrid.Item(0, i_col).Value.ToString, ",", ".", , , ))
         Next
         If x_obor = 0 Then
             MsgBox("Задайте как минимум один элемент оборудования.", 48, "Нагрузки")
@@ -727,10 +727,10 @@ ByVal lpsz2 As String) As Int32
             Exit Function
         End If
         For i_col = 0 To con_dg1rowcount - 1
-            If LoadsForm.dg1.Item(3, i_col).Value = Nothing Then
-                LoadsForm.dg1.Item(3, i_col).Value = ""
+            If FoundationLoadForm.LoadGrid.Item(3, i_col).Value = Nothing Then
+                FoundationLoadForm.LoadGrid.Item(3, i_col).Value = ""
             End If
-            x_obor = Val(Replace(LoadsForm.dg1.Item(3, i_col).Value.ToString, ",", ".", , , ))
+            x_obor = Val(Replace(FoundationLoadForm.LoadGrid.Item(3, i_col).Value.ToString, ",", ".", , , ))
             If x_obor < 0 Then
                 MsgBox("Координата Z элемента оборудования не может быть отрицательной.", 48, "Координата Z")
                 fom_err = True
@@ -740,12 +740,12 @@ ByVal lpsz2 As String) As Int32
 
         x_obor = 0
         For i_col = 0 To con_dg1rowcount - 1
-            If LoadsForm.dg1.Item(4, i_col).Value = Nothing Then
-                LoadsForm.dg1.Item(4, i_col).Value = ""
+            If FoundationLoadForm.LoadGrid.Item(4, i_col).Value = Nothing Then
+                FoundationLoadForm.LoadGrid.Item(4, i_col).Value = ""
             End If
-            x_obor = Val(Replace(LoadsForm.dg1.Item(4, i_col).Value.ToString, ",", ".", , , ))
+            x_obor = Val(Replace(FoundationLoadForm.LoadGrid.Item(4, i_col).Value.ToString, ",", ".", , , ))
             If x_obor > 0 Then
-                x_obor = Val(Replace(LoadsForm.dg1.Item(4, i_col).Value.ToString, ",", ".", , , ))
+                x_obor = Val(Replace(FoundationLoadForm.LoadGrid.Item(4, i_col).Value.ToString, ",", ".", , , ))
                 If x_obor = 0 Then
                     MsgBox("Для элемента оборудования необходимо задать значение Sф.", 48, "Момент инерции")
                     fom_err = True
@@ -995,21 +995,21 @@ ByVal lpsz2 As String) As Int32
     Sub make_plans()
         Dim isp, i, ikol As Short
         Dim si As Integer
-        isp = PileForm.MS3.Row
-        PileForm.MS3.Col = 1
-        For i = 1 To PileForm.MS3.Rows - 2
-            PileForm.MS3.Row = i
-            If i = 1 Then fplans = Val(PileForm.MS3.Text)
-            If fplans < Val(PileForm.MS3.Text) Then fplans = Val(PileForm.MS3.Text)
+        isp = BoreholeForm.BoreholeGrid.Row
+        BoreholeForm.BoreholeGrid.Col = 1
+        For i = 1 To BoreholeForm.BoreholeGrid.Rows - 2
+            BoreholeForm.BoreholeGrid.Row = i
+            If i = 1 Then fplans = Val(BoreholeForm.BoreholeGrid.Text)
+            If fplans < Val(BoreholeForm.BoreholeGrid.Text) Then fplans = Val(BoreholeForm.BoreholeGrid.Text)
             si = 0
             For ikol = 1 To LskvTable(i, 1)
                 si = si + LskvTable(i, 31 + ikol)
             Next
             If i = 1 Then fplans1 = fplans - si / 1000
-            If fplans1 > Val(PileForm.MS3.Text) - si / 1000 Then fplans1 = Val(PileForm.MS3.Text) - si / 1000
+            If fplans1 > Val(BoreholeForm.BoreholeGrid.Text) - si / 1000 Then fplans1 = Val(BoreholeForm.BoreholeGrid.Text) - si / 1000
         Next
-        If PileForm.MS3.Rows > 0 Then
-            PileForm.MS3.Row = isp
+        If BoreholeForm.BoreholeGrid.Rows > 0 Then
+            BoreholeForm.BoreholeGrid.Row = isp
         End If
     End Sub
 

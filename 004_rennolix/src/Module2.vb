@@ -11,17 +11,17 @@ Module Module2
     Public Graf_ As Graphics = Graphics.FromImage(img_)
 
 
-    Public P2Bitmap As Bitmap = New Bitmap(Form1.P2.ClientRectangle.Width, Form1.P2.ClientRectangle.Height)
+    Public P2Bitmap As Bitmap = New Bitmap(Form1.PlotBox.ClientRectangle.Width, Form1.PlotBox.ClientRectangle.Height)
     Public Graf20 As Graphics = Graphics.FromImage(P2Bitmap)
-    Public RqnPic0Bitmap As Bitmap = New Bitmap([rqn]._Pic1_0.ClientRectangle.Width, [rqn]._Pic1_0.ClientRectangle.Height)
+    Public RqnPic0Bitmap As Bitmap = New Bitmap([PileCapacityForm]._Pic1_0.ClientRectangle.Width, [PileCapacityForm]._Pic1_0.ClientRectangle.Height)
     Public Graf0 As Graphics = Graphics.FromImage(RqnPic0Bitmap)
-    Public RqnPic1Bitmap As Bitmap = New Bitmap([rqn]._Pic1_1.ClientRectangle.Width, [rqn]._Pic1_1.ClientRectangle.Height)
+    Public RqnPic1Bitmap As Bitmap = New Bitmap([PileCapacityForm]._Pic1_1.ClientRectangle.Width, [PileCapacityForm]._Pic1_1.ClientRectangle.Height)
     Public Graf1 As Graphics = Graphics.FromImage(RqnPic1Bitmap)
-    Public RqnPic2Bitmap As Bitmap = New Bitmap([rqn]._Pic1_2.ClientRectangle.Width, [rqn]._Pic1_2.ClientRectangle.Height)
+    Public RqnPic2Bitmap As Bitmap = New Bitmap([PileCapacityForm].DiagramPicture2.ClientRectangle.Width, [PileCapacityForm].DiagramPicture2.ClientRectangle.Height)
     Public Graf2 As Graphics = Graphics.FromImage(RqnPic2Bitmap)
-    Public RqnPic3Bitmap As Bitmap = New Bitmap([rqn]._Pic1_3.ClientRectangle.Width, [rqn]._Pic1_3.ClientRectangle.Height)
+    Public RqnPic3Bitmap As Bitmap = New Bitmap([PileCapacityForm]._Pic1_3.ClientRectangle.Width, [PileCapacityForm]._Pic1_3.ClientRectangle.Height)
     Public Graf3 As Graphics = Graphics.FromImage(RqnPic3Bitmap)
-    Public BackgroundImage As Bitmap = New Bitmap([rqn].p1.ClientRectangle.Width, [rqn].p1.ClientRectangle.Height)
+    Public BackgroundImage As Bitmap = New Bitmap([PileCapacityForm].DiagramPicture.ClientRectangle.Width, [PileCapacityForm].DiagramPicture.ClientRectangle.Height)
     Public Graf As Graphics = Graphics.FromImage(BackgroundImage)
     Public PolezP1Bitmap As Bitmap = New Bitmap(polez.p1.ClientRectangle.Width, polez.p1.ClientRectangle.Height)
     Public Graf11 As Graphics = Graphics.FromImage(PolezP1Bitmap)
@@ -30,7 +30,7 @@ Module Module2
     ''' </summary>
     Public LargeBitmap As Bitmap = New Bitmap(2000, 2000)
     Public Graf10 As Graphics = Graphics.FromImage(LargeBitmap)
-    Public AutPictureBitmap As Bitmap = New Bitmap(aut.Picture1.ClientRectangle.Width, aut.Picture1.ClientRectangle.Height)
+    Public AutPictureBitmap As Bitmap = New Bitmap(MainForm2.Picture1.ClientRectangle.Width, MainForm2.Picture1.ClientRectangle.Height)
     Public Graf111 As Graphics = Graphics.FromImage(AutPictureBitmap)
 
     ''' <summary>

@@ -5,7 +5,7 @@ Public Class Nmax_min
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        ib_nmax = 1
+        ib_nmax = 2
         Me.Close()
     End Sub
 

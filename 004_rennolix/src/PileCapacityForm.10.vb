@@ -177,7 +177,7 @@ Partial Friend Class PileCapacityForm
     ''' The form is hidden and the close is cancelled unless Form1.Text18 reads "end", so the same
     ''' instance is reused.
     ''' </summary>
-    Private Sub rqn_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub rqn_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Me.Visible = False
 
         If Form1.Text18.Text <> "end" Then
@@ -194,36 +194,37 @@ Partial Friend Class PileCapacityForm
         CopyInputsToMainForm()
     End Sub
 
-    Private Sub rqn_Load(sender As Object, e As EventArgs)
+    Private Sub rqn_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         _clientWidthPic1 = DiagramPicture.ClientRectangle.Width
         _clientHeightPic1 = DiagramPicture.ClientRectangle.Height
         _clientWidthPic2 = DiagramPicture2.ClientRectangle.Width
         _clientHeightPic2 = DiagramPicture2.ClientRectangle.Height
+        ndsv_tabl()
         IsInitializing = True
     End Sub
 
-    Private Sub Command9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Command9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command9.Click
         Frame21.Visible = False
         Frame2.Visible = True
     End Sub
-    Private Sub m_ush1_Click(sender As Object, e As EventArgs)
+    Private Sub m_ush1_Click(sender As Object, e As EventArgs) Handles FlagThreeMenuItem.Click
         If FlagThreeMenuItem.Checked = True Then FlagThreeMenuItem.Checked = False Else FlagThreeMenuItem.Checked = True
     End Sub
-    Private Sub m_ush_Click(sender As Object, e As EventArgs)
+    Private Sub m_ush_Click(sender As Object, e As EventArgs) Handles FlagOneMenuItem.Click
         If FlagOneMenuItem.Checked = True Then FlagOneMenuItem.Checked = False Else FlagOneMenuItem.Checked = True
     End Sub
-    Private Sub m_uchb_Click(sender As Object, e As EventArgs)
+    Private Sub m_uchb_Click(sender As Object, e As EventArgs) Handles FlagTwoMenuItem.Click
         If FlagTwoMenuItem.Checked = True Then FlagTwoMenuItem.Checked = False Else FlagTwoMenuItem.Checked = True
     End Sub
-    Private Sub m_vmr1_Click(sender As Object, e As EventArgs) Handles m_vmr1.Click
-        If Form1.kl.Visible = True Then MsgBox("В демо-режиме недоступно.", MsgBoxStyle.Exclamation, "Расчет температурного коэффициента") : Exit Sub
+    Private Sub m_vmr1_Click(sender As Object, e As EventArgs) Handles MenuItem31.Click
+        If Form1.KeyMenuItem.Visible = True Then MsgBox("В демо-режиме недоступно.", MsgBoxStyle.Exclamation, "Расчет температурного коэффициента") : Exit Sub
         r_temp.Show()
         r_temp.Activate()
     End Sub
-    Private Sub _Text2_13_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub _Text2_13_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _Text2_13.TextChanged
     End Sub
 
-    Private Sub kolsvvkuste_Click(sender As Object, e As EventArgs)
+    Private Sub kolsvvkuste_Click(sender As Object, e As EventArgs) Handles PileCountItem.Click
         Dim nkol As String
         nkol = InputBox("Задайте количество свай в свайном кусте :" & vbCrLf & "P.S. При расчете свайного куста определяется автоматически.", "Сваи в кусте", "")
         ' Cancel, empty or non-numeric input leaves the caption unchanged. Format "0" rounds
@@ -232,13 +233,13 @@ Partial Friend Class PileCapacityForm
         PileCountItem.Text = Format(Val(nkol), "0") & " - количество свай в кусте, шт."
     End Sub
 
-    Private Sub m_shagsv_Click(sender As Object, e As EventArgs)
+    Private Sub m_shagsv_Click(sender As Object, e As EventArgs) Handles m_shagsv.Click
         Dim nshag As String
         nshag = InputBox("Задайте шаг свай в свайном кусте, мм :" & vbCrLf & "P.S. При расчете свайного куста определяется автоматически.", "Сваи в кусте", "")
         If Val(nshag) = 0 Then Exit Sub
         m_shagsv.Text = Format(Val(nshag), "0") & " - шаг свай в кусте, мм"
     End Sub
-    Private Sub ur4_Click(sender As Object, e As EventArgs)
+    Private Sub ur4_Click(sender As Object, e As EventArgs) Handles ur4.Click
         NynCoef1 = 1.2
         NynCoef2 = 1.15
         NynCoef3 = 1.1
@@ -251,7 +252,7 @@ Partial Friend Class PileCapacityForm
     ''' Each prompt is checked on its own. A value below its bound, or a cancelled prompt (Val of ""
     ''' is 0), exits with the earlier coefficients already changed.
     ''' </summary>
-    Private Sub ur5_Click(sender As Object, e As EventArgs)
+    Private Sub ur5_Click(sender As Object, e As EventArgs) Handles ur5.Click
         Dim ni As Short
         Dim ns As String
         ns = InputBox("Введите для повышенного уровня ответсвенности значение коэффициента надежности по ответственности Yn:", "Коэффициент Yn")
@@ -286,7 +287,7 @@ Partial Friend Class PileCapacityForm
     End Sub
 
 
-    Private Sub ur6_Click(sender As Object, e As EventArgs)
+    Private Sub ur6_Click(sender As Object, e As EventArgs) Handles ur6.Click
         NynCoef1 = 1.1
         NynCoef2 = 1
         NynCoef3 = 0.8
@@ -294,18 +295,18 @@ Partial Friend Class PileCapacityForm
     End Sub
 
 
-    Private Sub Check1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub Check1_CheckedChanged(sender As Object, e As EventArgs) Handles Check1.CheckedChanged
 
     End Sub
 
     ''' <summary>
     ''' Only typed keys clear Check1. Changes made in code do not.
     ''' </summary>
-    Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress
         Check1.CheckState = 0
     End Sub
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
         Dim nsr As String
         Dim na As Short
         nsr = TextBox1.Text
@@ -325,7 +326,7 @@ Partial Friend Class PileCapacityForm
 
     End Sub
 
-    Private Sub m_minrast_Click(sender As Object, e As EventArgs)
+    Private Sub m_minrast_Click(sender As Object, e As EventArgs) Handles m_minrast.Click
         Dim nmrast As String
         nmrast = InputBox("Задайте минимальное расстояние между осями свай в свайном кусте, мм :" & vbCrLf & "P.S. При расчете свайного куста определяется автоматически.", "Сваи в кусте", "")
         If Val(nmrast) = 0 Then Exit Sub
@@ -333,15 +334,15 @@ Partial Friend Class PileCapacityForm
     End Sub
 
 
-    Private Sub m_raschet_ai_Click(sender As Object, e As EventArgs)
+    Private Sub m_raschet_ai_Click(sender As Object, e As EventArgs) Handles m_raschet_ai.Click
         If m_raschet_ai.Checked = True Then m_raschet_ai.Checked = False Else m_raschet_ai.Checked = True
     End Sub
 
-    Private Sub m_raschet_ai1_Click(sender As Object, e As EventArgs)
+    Private Sub m_raschet_ai1_Click(sender As Object, e As EventArgs) Handles m_raschet_ai1.Click
         If m_raschet_ai1.Checked = True Then m_raschet_ai1.Checked = False Else m_raschet_ai1.Checked = True
     End Sub
 
-    Private Sub Label29_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Label29_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label29.Click
         ' SetImage throws when picbox1.Image is Nothing or the clipboard is busy, and both land on
         ' the message.
         On Error GoTo 1
@@ -353,7 +354,7 @@ Partial Friend Class PileCapacityForm
         On Error GoTo 0
     End Sub
 
-    Private Sub _Option1_0_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub _Option1_0_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _Option1_0.CheckedChanged
         Dim nsmess As String
         nsmess = "Контакт с грунтом: "
         Form1.Command40.Text = nsmess & "Сваи висячие"
@@ -361,17 +362,17 @@ Partial Friend Class PileCapacityForm
         isvsto = 0
     End Sub
 
-    Private Sub _Option1_1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub _Option1_1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _Option1_1.CheckedChanged
         Dim nsmess As String
         nsmess = "Контакт с грунтом: "
         Form1.Command40.Text = nsmess & "Сваи - стойки"
         isvsto = 1
     End Sub
 
-    Private Sub _Text2_4_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub _Text2_4_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _Text2_4.TextChanged
     End Sub
 
-    Private Sub m_yk_fdu_Click(sender As Object, e As EventArgs)
+    Private Sub m_yk_fdu_Click(sender As Object, e As EventArgs) Handles PileCapGlobalItem.Click
         If PileCapGlobalItem.Checked = True Then PileCapGlobalItem.Checked = False Else PileCapGlobalItem.Checked = True
         MsgBox("Внимание! Заданный параметр действует для всех ростверков одновременно.", vbInformation, "Коэффициент")
     End Sub

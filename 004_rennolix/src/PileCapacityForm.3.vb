@@ -9,7 +9,7 @@ Partial Class PileCapacityForm
     ''' = 0 it writes the report and shows messages; otherwise it computes quietly. Refusals
     ''' leave a code in info and exit.
     ''' </summary>
-    Private Sub Command1_Click(eventSender As System.Object, eventArgs As System.EventArgs)
+    Private Sub Command1_Click(eventSender As System.Object, eventArgs As System.EventArgs) Handles Command1.Click
         Dim kiuo1 As Single
         Dim n_c As Single
         Dim n_fi As Single
@@ -69,6 +69,13 @@ Partial Class PileCapacityForm
         ' is how the second pass knows hd.
         Dim nhd As Single = 0
 
+        ' The other standard runs this same procedure through CalculatePileCapacity, which
+        ' sets _spCalc and calls back here.
+        If Not SnipStandardItem.Checked And Not _spCalc Then
+            CalculatePileCapacity()
+            Exit Sub
+        End If
+
         ' Permafrost (MrzIndex = 1) is refused under SNiP. Otherwise it needs a nonzero
         ' temperature coefficient in MenuItem30. Both checks stop before anything is computed.
         If MrzIndex = 1 And SnipStandardItem.Checked Then
@@ -106,13 +113,6 @@ Partial Class PileCapacityForm
         info = 0
         info2 = 0
         info11 = 0
-
-        ' Only the SNiP path continues past here; the other standard is handled entirely by
-        ' CalculatePileCapacity.
-        If Not SnipStandardItem.Checked Then
-            CalculatePileCapacity()
-            Exit Sub
-        End If
 
         ' Twelve columns, indices 0–11, addressed by number below: 0 depth from the reference
         ' level, 1 design depth, 2 hi, 3 fi, 4 Fi, 5 Yeq2, 6 Fi,eq, 7 K, 8 YI, 9 ФI, 10 CI, 11
@@ -165,7 +165,7 @@ L0:
             System.Windows.Forms.Application.DoEvents()
         Loop
 
-        n_skvaj_Text10_Text = Val(PileForm.Text10.Text)
+        n_skvaj_Text10_Text = Val(BoreholeForm.Text10.Text)
         Label4.Text = ""
         priss()
         DrawPile()
@@ -213,9 +213,9 @@ L0:
             ncumDepth = ncumDepth + Val(Form1.MS7.Text)
             If ii > 1 Then _lValue2 = ncumDepth - Val(Form1.MS7.Text)
 
-            ' _designLoad − L0 (PileForm.Text10) is the embedded length throughout.
+            ' _designLoad − L0 (BoreholeForm.Text10) is the embedded length throughout.
             ' _designLoad is reported as the pile length hсв and Text10 as the free length L0.
-            If _designLoad - Val(PileForm.Text10.Text) < ncumDepth Then
+            If _designLoad - Val(BoreholeForm.Text10.Text) < ncumDepth Then
                 Form1.MS7.Col = 5
                 isoilType = CShort(Val(Form1.MS7.Text))
                 ' Yc starts at 1. For Option4 piles, type 13 gives 0.8, and types 5, 6, 7, 10,
@@ -255,11 +255,11 @@ L0:
                     ' 0.5 m or more, and 4 otherwise.
                     Form1.MS7.Col = 5
                     If CShort(Val(Form1.MS7.Text)) = 8 Then
-                        If _designLoad - _lValue2 - Val(PileForm.Text10.Text) >= 0.5 Then
+                        If _designLoad - _lValue2 - Val(BoreholeForm.Text10.Text) >= 0.5 Then
                             itsv = 3
                             _ldValue = _designLoad - _lValue2
                         End If
-                        If _designLoad - _lValue2 - Val(PileForm.Text10.Text) < 0.5 Then
+                        If _designLoad - _lValue2 - Val(BoreholeForm.Text10.Text) < 0.5 Then
                             itsv = 4
                         End If
                     End If
@@ -271,7 +271,7 @@ L0:
 
         ' Reaching here means no layer bottom lies below the tip, so the embedded length is at
         ' least the borehole depth. Both cases stop with info 6.
-        If _designLoad - Val(PileForm.Text10.Text) > ncumDepth Then
+        If _designLoad - Val(BoreholeForm.Text10.Text) > ncumDepth Then
             If irasfd = 0 Then MsgBox("Длина сваи превысила глубину скважины.", vbCritical, "Ошибка")
             info = 6
             Exit Sub
@@ -284,7 +284,7 @@ L0:
 L1:
         ' Depth left between the pile tip and the borehole bottom. Below 5 m only a warning is
         ' shown. Example: a 15 m borehole and 11 m embedded leave 4 m.
-        n_dlinsv = ntotalDepth - (_designLoad - Val(PileForm.Text10.Text))
+        n_dlinsv = ntotalDepth - (_designLoad - Val(BoreholeForm.Text10.Text))
 
         If n_dlinsv < 5 Then
             If irasfd = 0 Then MsgBox("Расстояние от низа сваи до дна скважины " & Format(n_dlinsv, "0.000") & "м. " &
@@ -302,7 +302,7 @@ L1:
         End If
 
         ' Distance from the top of the tip layer down to the tip.
-        nrast1 = _designLoad - Val(PileForm.Text10.Text) - _lValue2
+        nrast1 = _designLoad - Val(BoreholeForm.Text10.Text) - _lValue2
 
         ' Forcing a friction pile is refused when the tip case is 1, 3 or 4 (info 7).
         ' Otherwise itsv is reset to 0, so the tip classification is ignored.
@@ -342,13 +342,15 @@ L1:
         End If
 
         If irasfd = 0 Then ReportText = ReportText & "<< Расчет несущей способности сваи по грунту" & NewLine
-        If irasfd = 0 Then ReportText = ReportText & "по СНиП 2.02.03-85 раздел 4 >>" & NewLine & NewLine
+        If irasfd = 0 Then ReportText = ReportText & IIf(_spCalc, "по СП 24.13330.2021 раздел 7 >>", "по СНиП 2.02.03-85 раздел 4 >>") & NewLine & NewLine
 
         ' Seismicity ises1 is 6–9 from Option7(0–3), and repeatability i_rep is 1–3 from
         ' Option8. A seismicity of 6 means no seismic reductions.
         For ii = 0 To 3
             If Option7(ii).Checked = True Then ises1 = 6 + ii
         Next ii
+        ' CalculateCoefficient and CalculateSpecialCoefficient read the seismicity as SoilIndex.
+        SoilIndex = ises1
 
         For ii = 0 To 2
             If Option8(ii).Checked = True Then i_rep = 1 + ii
@@ -356,7 +358,7 @@ L1:
 
         ' Warning only: above 6 points the embedded length must be at least 4 m. info 10 is
         ' set, but the run continues. nhd = 0 limits the warning to the first pass.
-        If nhd = 0 And ises1 <> 6 And _designLoad - Val(PileForm.Text10.Text) < 4 Then
+        If nhd = 0 And ises1 <> 6 And _designLoad - Val(BoreholeForm.Text10.Text) < 4 Then
             If irasfd = 0 Then MsgBox("Внимание! Согласно требований п.11.11 СНиП 2.02.03-85 при сейсмике заглубление сваи в грунт " &
                 "должно быть не менее 4м.", vbCritical, "Заглубление свай")
             info = 10
@@ -379,7 +381,7 @@ L1:
 
         If Option2.Checked Then
             If irasfd = 0 Then ReportText = ReportText & NewLine & NewLine & "Свая забивная сечением " & Text2(3).Text & "x" & Text2(3).Text & "мм" & NewLine
-            If irasfd = 0 And Form1.m_svkv_vdavl.Checked Then ReportText = ReportText & "Погружение сваи вдавливанием" & NewLine
+            If irasfd = 0 And Form1.WellCrushMenu.Checked Then ReportText = ReportText & "Погружение сваи вдавливанием" & NewLine
         Else
             If irasfd = 0 Then ReportText = ReportText & NewLine & "Свая " & Combo1.Text & NewLine
             If Combo1.SelectedIndex >= 2 Then
@@ -396,7 +398,7 @@ L1:
         If irasfd = 0 Then ReportText = ReportText & NewLine & "Длина сваи hсв = " & Format(_designLoad, "0.0##") & "м" & NewLine
 
         If irasfd = 0 Then ReportText = ReportText & "Длина выступающей части сваи из грунта L0 = " &
-            Format(Val(PileForm.Text10.Text), "0.0##") & "м" & NewLine
+            Format(Val(BoreholeForm.Text10.Text), "0.0##") & "м" & NewLine
 
         If Option1(2).Checked Then
             If irasfd = 0 Then ReportText = ReportText & NewLine & "Согласно требований п.2.2 по условиям взаимодействия с грунтом " & NewLine
@@ -539,11 +541,11 @@ L4:
 
         ' MS3 row Combo9+1, column 1, minus Text1 and FL gives Hz1, the fill above the raft
         ' base. MS3.Row is saved and restored around the read.
-        isaveRow = CShort(PileForm.MS3.Row)
-        PileForm.MS3.Row = Combo9.SelectedIndex + 1
-        PileForm.MS3.Col = 1
+        isaveRow = CShort(BoreholeForm.BoreholeGrid.Row)
+        BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
+        BoreholeForm.BoreholeGrid.Col = 1
 
-        nhz1 = Val(PileForm.MS3.Text) - Val(PileForm.Text1.Text) - nfl
+        nhz1 = Val(BoreholeForm.BoreholeGrid.Text) - Val(BoreholeForm.Text1.Text) - nfl
 
         ' A negative Hz1 means the surface lies below FL, which counts as no fill above.
         If nhz1 < 0 Then nhz1 = 0
@@ -555,7 +557,7 @@ L4:
         ' Hz1 is capped at LastHChangeIndex, which is in mm.
         If LastHChangeIndex / 1000 < nhz1 Then nhz1 = LastHChangeIndex / 1000
 
-        PileForm.MS3.Row = isaveRow
+        BoreholeForm.BoreholeGrid.Row = isaveRow
 
         nhz = nhz + nhz1
 
@@ -582,35 +584,35 @@ L5:
             otric_uchet()
         End If
 
-        isaveRow = CShort(PileForm.MS3.Row)
-        PileForm.MS3.Row = Combo9.SelectedIndex + 1
-        PileForm.MS3.Col = 1
+        isaveRow = CShort(BoreholeForm.BoreholeGrid.Row)
+        BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
+        BoreholeForm.BoreholeGrid.Col = 1
 
         ' Hsr is the natural ground cut down to the raft base; a negative value is treated as
         ' no cut.
-        nhsr = Val(PileForm.MS3.Text) - Val(PileForm.Text1.Text) - nfl
+        nhsr = Val(BoreholeForm.BoreholeGrid.Text) - Val(BoreholeForm.Text1.Text) - nfl
 
         If irasfd = 0 And nhsr > 0 Then ReportText = ReportText & "Срезка грунта до низа подошвы ростверка Hsr = " & Format(nhsr, "0.00#") & NewLine
 
         If nhsr < 0 Then nhsr = 0
 
-        PileForm.MS3.Row = isaveRow
+        BoreholeForm.BoreholeGrid.Row = isaveRow
 
 L6:
         If nhz = 0 Then
-            isaveRow = CShort(PileForm.MS3.Row)
-            PileForm.MS3.Row = Combo9.SelectedIndex + 1
-            PileForm.MS3.Col = 1
-            nfn = Val(PileForm.MS3.Text) - Val(PileForm.Text1.Text)
+            isaveRow = CShort(BoreholeForm.BoreholeGrid.Row)
+            BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
+            BoreholeForm.BoreholeGrid.Col = 1
+            nfn = Val(BoreholeForm.BoreholeGrid.Text) - Val(BoreholeForm.Text1.Text)
             If irasfd = 0 Then ReportText = ReportText & "Отметка природного рельефа FN = " & Format(nfn, "0.00#") & NewLine
-            PileForm.MS3.Row = isaveRow
+            BoreholeForm.BoreholeGrid.Row = isaveRow
         Else
-            isaveRow = CShort(PileForm.MS3.Row)
-            PileForm.MS3.Row = Combo9.SelectedIndex + 1
-            PileForm.MS3.Col = 1
-            nfn = Val(PileForm.MS3.Text) - Val(PileForm.Text1.Text)
+            isaveRow = CShort(BoreholeForm.BoreholeGrid.Row)
+            BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
+            BoreholeForm.BoreholeGrid.Col = 1
+            nfn = Val(BoreholeForm.BoreholeGrid.Text) - Val(BoreholeForm.Text1.Text)
             If irasfd = 0 Then ReportText = ReportText & "Отметка верха планировки DL = " & Format(nfn, "0.00#") & NewLine
-            PileForm.MS3.Row = isaveRow
+            BoreholeForm.BoreholeGrid.Row = isaveRow
         End If
 
         ' nshift converts depth below FL into design depth: design depth = depth below FL +
@@ -656,17 +658,17 @@ L6:
         If nhz < 3 And nhz <> 0 Then
             If irasfd = 0 Then ReportText = ReportText & "При искусственной отсыпке (Hz+Hz1) менее 3м расчетную" & NewLine
             If irasfd = 0 And nfillFlag = 0 Then ReportText = ReportText & "глубину погружения сваи берем от отметки DL-Hz-Hz1 = " &
-                Format(nfl - nhz + nhz1 - Val(PileForm.Text10.Text), "0.00#") & NewLine
+                Format(nfl - nhz + nhz1 - Val(BoreholeForm.Text10.Text), "0.00#") & NewLine
             If irasfd = 0 And nfillFlag = 1 Then ReportText = ReportText & "глубину погружения сваи берем от отметки отметки DL-Hz1 = " &
-                Format(nfn - nhz - Val(PileForm.Text10.Text), "0.00#") & NewLine
+                Format(nfn - nhz - Val(BoreholeForm.Text10.Text), "0.00#") & NewLine
         End If
 
         If nhz >= 3 Then
             If irasfd = 0 Then ReportText = ReportText & "При искусственной отсыпке (Hz+Hz1)= 3м и более расчетную" & NewLine
             If irasfd = 0 And nfillFlag = 0 Then ReportText = ReportText & "глубину погружения сваи берем от отметки DL-3м = " &
-                Format(nfl - 3 + nhz1 - Val(PileForm.Text10.Text), "0.00#") & NewLine
+                Format(nfl - 3 + nhz1 - Val(BoreholeForm.Text10.Text), "0.00#") & NewLine
             If irasfd = 0 And nfillFlag = 1 Then ReportText = ReportText & "глубину погружения сваи берем от отметки DL-3м = " &
-                Format(nfn - 3 - Val(PileForm.Text10.Text), "0.00#") & NewLine
+                Format(nfn - 3 - Val(BoreholeForm.Text10.Text), "0.00#") & NewLine
         End If
 
         If nshift = 3 And nhsr >= 3 Then
@@ -681,7 +683,7 @@ L6:
 
         ' With a free length L0, the first column is labelled from DL for a fill top layer and
         ' from FN otherwise.
-        If Val(PileForm.Text10.Text) > 0 Then
+        If Val(BoreholeForm.Text10.Text) > 0 Then
             MS1.Col = 0
             MS1.Row = 0
             Form1.MS7.Col = 5
@@ -848,9 +850,9 @@ L27:
                             ' The last piece is trimmed so the running length nkpar never
                             ' passes the embedded length hсв − L0. The trimmed piece is
                             ' checked again through L27 before it is accepted.
-                            If nkpar + k1 > _designLoad - Val(PileForm.Text10.Text) + 0.00001 Then
-                                _fillThickness = _fillThickness - (nkpar + k1 - (_designLoad - Val(PileForm.Text10.Text)))
-                                k1 = k1 - (nkpar + k1 - (_designLoad - Val(PileForm.Text10.Text)))
+                            If nkpar + k1 > _designLoad - Val(BoreholeForm.Text10.Text) + 0.00001 Then
+                                _fillThickness = _fillThickness - (nkpar + k1 - (_designLoad - Val(BoreholeForm.Text10.Text)))
+                                k1 = k1 - (nkpar + k1 - (_designLoad - Val(BoreholeForm.Text10.Text)))
                             Else
                                 ' Reaching here accepts the piece; nkpar is the embedded
                                 ' length tabulated so far.
@@ -910,15 +912,15 @@ L27:
 
                                 If dsys55 <> 5 Then GoTo L0
 
-                                If _iValue1 <> 0 Then CalculateCoefficient()
+                                If _iValue1 <> 0 Then If _spCalc Then CalculateSpecialCoefficient() Else CalculateCoefficient()
 
                                 nk = 0
-                                nkprop_pr()
+                                nkprop_pr_sp()
                                 nk = nkprop_
 
 L7:
                                 If _iValue1 = 0 Then
-                                    sessugl()
+                                    If _spCalc Then sessugl_sp() Else sessugl()
                                 End If
 
                                 iil1 = 0
@@ -1287,7 +1289,7 @@ L7:
                                 ' Once the tabulated length reaches the embedded length, the
                                 ' tip has been reached. The 0.0001 m tolerance absorbs
                                 ' rounding in the running sum.
-                                If nkpar + 0.0001 >= _designLoad - Val(PileForm.Text10.Text) Then GoTo L8
+                                If nkpar + 0.0001 >= _designLoad - Val(BoreholeForm.Text10.Text) Then GoTo L8
 
                                 If Not (k2 > 0) Then Continue For
 
@@ -1550,7 +1552,7 @@ L8:
         ktext = ktext & "Приведенную длину сваи вычисляем по формуле (7) приложения 1: " & NewLine
 
         ' L1 = (hсв − L0)·Ae; 10 m embedded with Ae = 0.69 gives 6.9.
-        _loadValue = (_designLoad - Val(PileForm.Text10.Text)) * _aeValue
+        _loadValue = (_designLoad - Val(BoreholeForm.Text10.Text)) * _aeValue
 
         ktext = ktext & "L1 = (hсв-L0)*Ae = " & Format(_loadValue, "0.0##") & NewLine
 
@@ -1853,7 +1855,7 @@ L10:
             Form1.MS7.Col = 13
 
             If Not (Form1.MS7.Text = "сред.плотн." And _pileIndex2 = 1 And nhd = 0 And ises1 <> 6 _
-                And _designLoad - Val(PileForm.Text10.Text) < 8) Then GoTo L14
+                And _designLoad - Val(BoreholeForm.Text10.Text) < 8) Then GoTo L14
 
             Form1.MS7.Col = 5
 
@@ -2039,7 +2041,7 @@ L17:
         If irasfd = 0 Then ReportText = ReportText & NewLine & "<< Расчет несущей способности сваи по грунту на отрыв >>" & NewLine
 
         ' Uplift Yc is 0.6 for embedment under 4 m and 0.8 otherwise.
-        If _designLoad - Val(PileForm.Text10.Text) < 4 Then
+        If _designLoad - Val(BoreholeForm.Text10.Text) < 4 Then
             If irasfd = 0 Then ReportText = ReportText & NewLine & "Коэффициент условий работы сваи в грунте Yc = 0.6" & NewLine
             nyc_n = 0.6
         Else
@@ -2243,7 +2245,7 @@ L26:
         ef = False
 
         ' liep is a depth in mm. Text2(19) gets liep/1000 − L0 in metres.
-        For liep = CInt(Val(PileForm.Text10.Text) * 1000) To CInt((_designLoad - Val(PileForm.Text10.Text)) * 1000) Step i_Text2_18_Text
+        For liep = CInt(Val(BoreholeForm.Text10.Text) * 1000) To CInt((_designLoad - Val(BoreholeForm.Text10.Text)) * 1000) Step i_Text2_18_Text
 
             ' Control of the depth sweep runs through labels. Each step jumps to L21, which
             ' works out the forces; in sweep mode it then saves liep in liepNext and jumps
@@ -2255,7 +2257,7 @@ L26:
             End If
 
 L19:
-            Text2(19).Text = Str(liep / 1000 - Val(PileForm.Text10.Text))
+            Text2(19).Text = Str(liep / 1000 - Val(BoreholeForm.Text10.Text))
 
             ncet1 = 0
             nzet1 = 0
@@ -2267,7 +2269,7 @@ L19:
 L20:
             ' At the first step the previous values are the head loads. The first segment
             ' starts at M + _mfOutValue and Q, and at 6 points the seismic pair is 0.
-            If liep = Val(PileForm.Text10.Text) * 1000 Then
+            If liep = Val(BoreholeForm.Text10.Text) * 1000 Then
                 ncet1 = n_Text2_14_Text + _mfOutValue
                 nzet1 = n_Text2_15_Text
                 If ises1 <> 6 Then
@@ -2280,12 +2282,12 @@ L20:
                 End If
             End If
 
-            If liep = Val(PileForm.Text10.Text) * 1000 Then
+            If liep = Val(BoreholeForm.Text10.Text) * 1000 Then
                 nzel = nzet1
                 ncel = ncet1
                 nmomentotriseveq = nmomentotrisv
                 nkonsoltiseveq = nkonsoltisv
-                liepl = CInt(Val(PileForm.Text10.Text) * 1000)
+                liepl = CInt(Val(BoreholeForm.Text10.Text) * 1000)
             End If
 
             ' _typeCode 0–3 hands ris2() the current and previous values of Q, M, Q,eq and
@@ -2436,11 +2438,11 @@ L21:
         Else
             en = 2
             If CalculationMode = 0 Then
-                If irasfd = 0 Then ReportText = ReportText & "Приведенная длина сваи L1<=2.5м - расчет ведем для глубины z = (hsv-L0)/3 = " & Format((_designLoad - Val(PileForm.Text10.Text)) / 3, "0.0##") & "м" &
+                If irasfd = 0 Then ReportText = ReportText & "Приведенная длина сваи L1<=2.5м - расчет ведем для глубины z = (hsv-L0)/3 = " & Format((_designLoad - Val(BoreholeForm.Text10.Text)) / 3, "0.0##") & "м" &
                     NewLine
             End If
             If CalculationMode = 0 Then
-                If irasfd = 0 Then ReportText = ReportText & "и для глубины hsv-L0 = " & Format(_designLoad - Val(PileForm.Text10.Text), "0.0##") & "м" &
+                If irasfd = 0 Then ReportText = ReportText & "и для глубины hsv-L0 = " & Format(_designLoad - Val(BoreholeForm.Text10.Text), "0.0##") & "м" &
                     NewLine & NewLine
             End If
         End If
@@ -2489,14 +2491,14 @@ L21:
             End If
 
             If en = 2 And (ii = 1 Or ii = 3) Then
-                nz = (_designLoad - Val(PileForm.Text10.Text)) / 3
-                If CalculationMode = 0 And irasfd = 0 Then ReportText = ReportText & "[ Расчет для глубины z = (hsv-L0)/3 = " & Format((_designLoad - Val(PileForm.Text10.Text)) / 3, "0.0##") & "м ]" &
+                nz = (_designLoad - Val(BoreholeForm.Text10.Text)) / 3
+                If CalculationMode = 0 And irasfd = 0 Then ReportText = ReportText & "[ Расчет для глубины z = (hsv-L0)/3 = " & Format((_designLoad - Val(BoreholeForm.Text10.Text)) / 3, "0.0##") & "м ]" &
                     NewLine & NewLine
             End If
 
             If en = 2 And (ii = 2 Or ii = 4) Then
-                nz = _designLoad - Val(PileForm.Text10.Text)
-                If CalculationMode = 0 And irasfd = 0 Then ReportText = ReportText & NewLine & "[ Расчет для глубины z = hsv-L0 = " & Format(_designLoad - Val(PileForm.Text10.Text), "0.0##") & "м ]" &
+                nz = _designLoad - Val(BoreholeForm.Text10.Text)
+                If CalculationMode = 0 And irasfd = 0 Then ReportText = ReportText & NewLine & "[ Расчет для глубины z = hsv-L0 = " & Format(_designLoad - Val(BoreholeForm.Text10.Text), "0.0##") & "м ]" &
                     NewLine & NewLine
             End If
 
@@ -2629,7 +2631,7 @@ L21:
             End If
 
             If Check4.CheckState = Windows.Forms.CheckState.Checked Then
-                If Val(PileForm.Text10.Text) = 0 Then
+                If Val(BoreholeForm.Text10.Text) = 0 Then
                     If CalculationMode = 0 And irasfd = 0 Then ReportText = ReportText & "Mf = -Eмн*Q" & _emText & "/Eмм = " & Format(_mfValue, "0.0###") &
                         "тм" & NewLine
                 Else
@@ -2643,13 +2645,13 @@ L21:
 
             ' With a free length L0, the moment at ground level adds Q·L0. Q = 2 t and L0 =
             ' 1.5 m add 3 tm.
-            If Val(PileForm.Text10.Text) > 0 And itypr = 0 Then
-                n_qmf_l0 = n_Text2_8_Text * Val(PileForm.Text10.Text)
+            If Val(BoreholeForm.Text10.Text) > 0 And itypr = 0 Then
+                n_qmf_l0 = n_Text2_8_Text * Val(BoreholeForm.Text10.Text)
                 s_qmf_l0 = "+Q,eq*L0"
             End If
 
-            If Val(PileForm.Text10.Text) > 0 And itypr <> 0 Then
-                n_qmf_l0 = n_Text2_15_Text * Val(PileForm.Text10.Text)
+            If Val(BoreholeForm.Text10.Text) > 0 And itypr <> 0 Then
+                n_qmf_l0 = n_Text2_15_Text * Val(BoreholeForm.Text10.Text)
                 s_qmf_l0 = "+Q*L0"
             End If
 
@@ -2987,7 +2989,7 @@ L23:
         DiagramPicture2.Image = RqnPic2Bitmap
         _Pic1_3.Image = RqnPic3Bitmap
 
-        inpic1()
+        inpic()
 
         ShowWarnings()
 

@@ -384,11 +384,11 @@ Partial Friend Class PileCapacityForm
     ''' Explains the seismic setting: the intensity comes from the load combinations, and the user
     ''' must set the recurrence.
     ''' </summary>
-    Private Sub Command10_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command10_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command10.Click
         MsgBox("При включенной настройке выполнения расчета по несущей способности сваи по грунту и устойчивости основания при расчете свайного куста количество баллов выставляется программой автоматически (по заданным комбинации нагрузок), а повторямость должна быть задана пользователем.", MsgBoxStyle.Information, "Сейсмика")
     End Sub
 
-    Private Sub Command11_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command11_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command11.Click
         ' The message names the building code chosen by SnipStandardItem: SNiP 2.02.03-85 when it
         ' is checked, SP 24.13330.2021 otherwise.
         If SnipStandardItem.Checked Then

@@ -19,7 +19,7 @@ Partial Friend Class PileCapacityForm
 	Public WithEvents TextBox1 As System.Windows.Forms.TextBox
 	Public WithEvents Label29 As System.Windows.Forms.Label
 
-	Private Sub Command12_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command12_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command12.Click
 		Dim font1 As New Font("Arial", 7, FontStyle.Regular)
 		Dim font2 As New Font("Arial", 7, FontStyle.Bold)
 		Dim ustim As Short = 500
@@ -64,13 +64,13 @@ Partial Friend Class PileCapacityForm
 
 			' Grid positions are saved so the exits below can put them back after this routine
 			' moves the cursors.
-			p1 = PileForm.ms1.Row
-			p2 = PileForm.ms1.Col
-			p3 = PileForm.MS3.Row
-			p4 = PileForm.MS3.Col
+			p1 = BoreholeForm.ExtendedGrid.Row
+			p2 = BoreholeForm.ExtendedGrid.Col
+			p3 = BoreholeForm.BoreholeGrid.Row
+			p4 = BoreholeForm.BoreholeGrid.Col
 
-			PileForm.MS3.Row = Combo9.SelectedIndex + 1
-			If PileForm.MS3.Row = PileForm.MS3.Rows - 1 Then Exit Sub
+			BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
+			If BoreholeForm.BoreholeGrid.Row = BoreholeForm.BoreholeGrid.Rows - 1 Then Exit Sub
 			'=============================================================================
 			xmx = picbox1.ClientRectangle.Width : ymx = picbox1.ClientRectangle.Height
 			' The axes take 90% of the width and 85% of the height, centred. For example, a
@@ -98,11 +98,11 @@ Partial Friend Class PileCapacityForm
 			sumd = 0
 			d = Val(_hrText)
 			l = Val(Text2(48).Text)
-			PileForm.MS3.Col = 1
-			skv = Val(PileForm.MS3.Text)
+			BoreholeForm.BoreholeGrid.Col = 1
+			skv = Val(BoreholeForm.BoreholeGrid.Text)
 			ee = _designLoad
-			ee = Val(PileForm.Text1.Text) + l - d - ee
-			d = Val(PileForm.Text1.Text) + l - d
+			ee = Val(BoreholeForm.Text1.Text) + l - d - ee
+			d = Val(BoreholeForm.Text1.Text) + l - d
 			l = ee
 			' ee ends as 1000 * _designLoad, the full length in mm, because ee held d minus that
 			' length. Example: Text1 10, Text2(48) 0, _hrText 0 and _designLoad 12 give l = -2 and
@@ -112,20 +112,20 @@ Partial Friend Class PileCapacityForm
 			' is out of soil. With skv 8 in the example, ee drops to 10000 and Text10 becomes 2.
 			If d > skv Then
 				ee = ee - (d - skv) * 1000
-				PileForm.Text10.Text = Str(d - skv)
-				n_skvaj_Text10_Text = Val(PileForm.Text10.Text)
+				BoreholeForm.Text10.Text = Str(d - skv)
+				n_skvaj_Text10_Text = Val(BoreholeForm.Text10.Text)
 			Else
-				PileForm.Text10.Text = "0"
+				BoreholeForm.Text10.Text = "0"
 				n_skvaj_Text10_Text = 0
 			End If
 
 			If ee <= 0 Then
 				MsgBox("Свая за пределами грунтового массива.", MsgBoxStyle.Critical, "График")
 5:
-				PileForm.ms1.Row = p1
-				PileForm.ms1.Col = p2
-				PileForm.MS3.Row = p3
-				PileForm.MS3.Col = p4
+				BoreholeForm.ExtendedGrid.Row = p1
+				BoreholeForm.ExtendedGrid.Col = p2
+				BoreholeForm.BoreholeGrid.Row = p3
+				BoreholeForm.BoreholeGrid.Col = p4
 				GoTo 1
 			End If
 2:
@@ -160,23 +160,23 @@ Partial Friend Class PileCapacityForm
 
 			' LskvTable(row,1) is the layer count. Column i+31 holds the layer thickness in mm,
 			' and column i+1 the ms1 row with the layer name. sumd accumulates depth below skv.
-			For i = 1 To LskvTable(PileForm.MS3.Row, 1)
-				sumd = sumd + LskvTable(PileForm.MS3.Row, i + 31)
+			For i = 1 To LskvTable(BoreholeForm.BoreholeGrid.Row, 1)
+				sumd = sumd + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
 				' A boundary is drawn only where a layer bottom falls strictly inside the pile's
 				' length in soil.
 				If (skv - (sumd / 1000) < l + (ee / 1000) And skv - (sumd / 1000) > l) Then
 					no9 = (l * 1000 + ee - (skv * 1000 - sumd)) 'mm!
 					g.DrawLine(_graphPen, CInt((no1 - nn1) / 2) + 4, CInt((no - mo1) / 2 + (no9 * dl)), CInt((no1 - nn1) / 2 + nn1), CInt((no - mo1) / 2 + (no9 * dl)))
 
-					PileForm.ms1.Col = 1
-					PileForm.ms1.Row = LskvTable(PileForm.MS3.Row, i + 1)
-					g.DrawString(" " & PileForm.ms1.Text, font1, Brushes.Black, (no1 - nn1) / 2 + 5, (no - mo1) / 2 + (no9 * dl) - 15)
+					BoreholeForm.ExtendedGrid.Col = 1
+					BoreholeForm.ExtendedGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
+					g.DrawString(" " & BoreholeForm.ExtendedGrid.Text, font1, Brushes.Black, (no1 - nn1) / 2 + 5, (no - mo1) / 2 + (no9 * dl) - 15)
 					'=============
-					If i + 1 <= LskvTable(PileForm.MS3.Row, 1) Then
-						If skv - (sumd + LskvTable(PileForm.MS3.Row, i + 31 + 1)) / 1000 < l Then
-							PileForm.ms1.Col = 1
-							PileForm.ms1.Row = LskvTable(PileForm.MS3.Row, i + 2)
-							g.DrawString(" " & PileForm.ms1.Text, font1, Brushes.Black, (no1 - nn1) / 2 + 5, (no - mo1) / 2 + (no9 * dl) + 5)
+					If i + 1 <= LskvTable(BoreholeForm.BoreholeGrid.Row, 1) Then
+						If skv - (sumd + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31 + 1)) / 1000 < l Then
+							BoreholeForm.ExtendedGrid.Col = 1
+							BoreholeForm.ExtendedGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 2)
+							g.DrawString(" " & BoreholeForm.ExtendedGrid.Text, font1, Brushes.Black, (no1 - nn1) / 2 + 5, (no - mo1) / 2 + (no9 * dl) + 5)
 						End If
 					End If
 					'=============
@@ -208,7 +208,7 @@ Partial Friend Class PileCapacityForm
 34:
 				' _designLoad is overwritten here with the out-of-soil length on every step. The
 				' full length is kept in nnk and restored after the loop.
-				_designLoad = Val(PileForm.Text10.Text)
+				_designLoad = Val(BoreholeForm.Text10.Text)
 				LoadProgress.Refresh()
 				i = i + 1
 				'--------------------------------------
@@ -237,10 +237,10 @@ Partial Friend Class PileCapacityForm
 			'--------------------------------------
 			If sumd <= 0 Then
 				MsgBox("Получены нулевые значения несущей способности.", MsgBoxStyle.Critical, "График")
-				PileForm.ms1.Row = p1
-				PileForm.ms1.Col = p2
-				PileForm.MS3.Row = p3
-				PileForm.MS3.Col = p4
+				BoreholeForm.ExtendedGrid.Row = p1
+				BoreholeForm.ExtendedGrid.Col = p2
+				BoreholeForm.BoreholeGrid.Row = p3
+				BoreholeForm.BoreholeGrid.Col = p4
 				GoTo 1
 			End If
 			' The peak is rounded to tens and 10 is added, so the force axis always exceeds every
@@ -334,10 +334,10 @@ Partial Friend Class PileCapacityForm
 			Command1_Click(Command1, New System.EventArgs())
 			picbox1.Visible = True
 			LoadProgress.Visible = False
-			PileForm.ms1.Row = p1
-			PileForm.ms1.Col = p2
-			PileForm.MS3.Row = p3
-			PileForm.MS3.Col = p4
+			BoreholeForm.ExtendedGrid.Row = p1
+			BoreholeForm.ExtendedGrid.Col = p2
+			BoreholeForm.BoreholeGrid.Row = p3
+			BoreholeForm.BoreholeGrid.Col = p4
 			picbox1.Image = bmp
 		Else
 1:
@@ -368,7 +368,7 @@ Partial Friend Class PileCapacityForm
 
 	End Sub
 
-	Private Sub Command13_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command13_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command13.Click
 		Dim yfnm, ygnm As Single
 		Dim fd, fdu, eq As Single
 		Dim gh As Single
@@ -455,17 +455,17 @@ Partial Friend Class PileCapacityForm
 		End If
 	End Sub
 
-	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
 		MsgBox("При отключенной настройке расчет устойчивости основания выполняется только для распорных сооружений и на особое сочетание (сейсмика).", MsgBoxStyle.Information, "Параметры расчета")
 	End Sub
 
 
-	Private Sub Command3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command3.Click
 		MsgBox("При включенной настройке при расчете (подборе) свайного куста программа производит расчет несущей способности сваи по грунту и устойчивости основания. Расчет устойчивости основания выполняется всегда на особые нагрузки и для распорных сооружений, для остальных случаев только при включенной выше настройке. Куст подбирается с учетом выполненных расчетов и проверок.", MsgBoxStyle.Information, "Параметры расчета")
 	End Sub
 
 
-	Private Sub Command4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command4.Click
 		MsgBox("При включенной настройке выполнения расчета по несущей способности сваи по грунту и устойчивости основания при расчете свайного куста настройка включается автоматически (при расчете куста) для ростверков со сваями в один ряд.", MsgBoxStyle.Information, "Тип сооружения")
 	End Sub
 

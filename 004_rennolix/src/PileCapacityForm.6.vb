@@ -6,7 +6,7 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class PileCapacityForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub Command5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command5.Click
         ' Theme:  Snip Or Sp 24
         Dim otvetsoor As String
         ' The local otvetsoor hides the form member of the same name, which sp24_Click and
@@ -34,12 +34,12 @@ Partial Friend Class PileCapacityForm
         End If
     End Sub
 
-    Private Sub Command6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command6.Click
         MsgBox("Относительная отметка верха ростверка в метрах.", MsgBoxStyle.Information, "Отметка ростверка")
     End Sub
 
 
-    Private Sub Command7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command7.Click
         If SnipStandardItem.Checked Then
             MsgBox("При заданном значении больше нуля программа вычисляет значения Gz, Qz и Mz для заданной глубины, при этом проверка устойчивости не производиться. При нулевом значении и при расчете ростверка глубина z принимаются автоматически согласно требований п.13 приложения 1 СНиП 2.02.03-85.", MsgBoxStyle.Information, "Глубина z")
         Else
@@ -47,7 +47,7 @@ Partial Friend Class PileCapacityForm
         End If
     End Sub
 
-    Private Sub Command8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command8.Click
         ' With MrzIndex = 1, Frame21 is never shown. The same MrzIndex check also limits seismic
         ' options in Option7_CheckedChanged.
         If MrzIndex = 1 Then
@@ -125,11 +125,11 @@ Partial Friend Class PileCapacityForm
     End Sub
 
 
-    Public Sub ergtwdf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ergtwdf.Click
+    Public Sub ergtwdf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MenuItem20.Click
         MsgBox("При включенной настройке автоматического учета отрицательной силы трения при просадочных грунтах II типа значение глубины учета (hsl) вычисляется автоматически при расчете свайного куста. Значения fi принимаются нулевыми. Для автоматического учета должен быть включен расчет просадки (по СП50-101-2004 или СП 22.13330.2016) и заданы просадочные грунты II типа. При автоматическом учете при планировании территории подсыпкой зона учета принимается до низа нижнего слоя торфа толщиной более 30см в пределах длины сваи. Более подробную информацию смотрите помощь по работе с программой.", MsgBoxStyle.Information, "Отрицательное трение")
     End Sub
 
-    Private Sub rqn_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub rqn_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
         ' While load_f is set, activation does not redraw the pile.
         If load_f Then Exit Sub
         Label4.BorderStyle = System.Windows.Forms.BorderStyle.None
@@ -150,11 +150,11 @@ Partial Friend Class PileCapacityForm
         Form1.Text2(3).Text = myStr
         Form1.Text2(10).Text = Text2(10).Text
         If Option2.Checked Then
-            Form1.svkv.Checked = True
-            Form1.svkr.Checked = False
+            Form1.DrivenPileItem.Checked = True
+            Form1.BoredPileItem.Checked = False
         Else
-            Form1.svkv.Checked = False
-            Form1.svkr.Checked = True
+            Form1.DrivenPileItem.Checked = False
+            Form1.BoredPileItem.Checked = True
         End If
         ' Items are copied before SelectedIndex is set. Setting an index on the emptied list would
         ' be out of range.
@@ -167,7 +167,7 @@ Partial Friend Class PileCapacityForm
         Form1.Combo11.SelectedIndex = Combo11.SelectedIndex
     End Sub
 
-    Private Sub Label15_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Label15_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label15.Click
         On Error GoTo Erret
         My.Computer.Clipboard.Clear()
         My.Computer.Clipboard.SetImage(DiagramPicture.Image)
@@ -186,11 +186,11 @@ Erret:
         MsgBox("Ошибка копирования в буфер обмена.", vbExclamation, "Копирование")
         On Error GoTo 0
     End Sub
-    Private Sub kolsvvkuste1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kolsvvkuste1.Click
+    Private Sub kolsvvkuste1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
 
     End Sub
 
-    Private Sub ur7_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ur7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ur7.Click
         ' Like the other option handlers here, this one acts only while IsInitializing is True.
         If IsInitializing = False Then Exit Sub
         If ur7.Checked = True Then
@@ -269,7 +269,7 @@ Erret:
         ' user's settings.
         Command1_Click(Command1, New System.EventArgs())
     End Sub
-    Private Sub Label22_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Label22_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label22.Click
         On Error GoTo Erret
         My.Computer.Clipboard.Clear()
 
@@ -287,7 +287,7 @@ Erret:
     End Sub
 
 
-    Private Sub Label24_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Label24_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label24.Click
         On Error GoTo Erret
         My.Computer.Clipboard.Clear()
         If Option9.Checked Then
@@ -396,7 +396,7 @@ Erret:
         MsgBox("Внимание! Заданный параметр действует для всех ростверков одновременно.", MsgBoxStyle.Information, "Коэффициент")
     End Sub
 
-    Private Sub Option10_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Option10_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option10.CheckedChanged
         If IsInitializing = False Then Exit Sub
         ' CheckedChanged fires for the button being cleared as well as the one being set, so only
         ' the newly checked one acts. eventSender.Checked is late-bound under Option Strict Off.
@@ -412,7 +412,7 @@ Erret:
         End If
     End Sub
 
-    Private Sub Option11_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Option11_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option11.CheckedChanged
         If IsInitializing = False Then Exit Sub
         If eventSender.Checked Then
             Dim Index As Short = Option11.GetIndex(eventSender)
@@ -421,35 +421,35 @@ Erret:
         End If
     End Sub
 
-    Private Sub Option2_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Option2_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option2.CheckedChanged
         If IsInitializing = False Then Exit Sub
         If eventSender.Checked Then
             Frame22.Enabled = False
         End If
     End Sub
 
-    Private Sub Option3_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Option3_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option3.CheckedChanged
         If IsInitializing = False Then Exit Sub
         If eventSender.Checked Then
             Call DrawPile()
         End If
     End Sub
 
-    Private Sub Option4_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Option4_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option4.CheckedChanged
         If IsInitializing = False Then Exit Sub
         If eventSender.Checked Then
             Frame22.Enabled = True
         End If
     End Sub
 
-    Private Sub Option5_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Option5_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option5.CheckedChanged
         If IsInitializing = False Then Exit Sub
         If eventSender.Checked Then
             Call DrawPile()
         End If
     End Sub
 
-    Private Sub Option7_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Option7_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option7.CheckedChanged
         If IsInitializing = False Then Exit Sub
         If eventSender.Checked Then
             Dim Index As Short = Option7.GetIndex(eventSender)
@@ -463,7 +463,7 @@ Erret:
     End Sub
 
 
-    Private Sub Option9_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Option9_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option9.CheckedChanged
         If IsInitializing = False Then Exit Sub
         If eventSender.Checked Then
             If Option9.Checked Then
@@ -512,7 +512,7 @@ Erret:
         m_tolsh_podsip.Enabled = False
     End Sub
 
-    Public Sub snip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub snip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SnipStandardItem.Click
         ' snip_Click and sp24_Click set the same captions for the two standards, so a control
         ' changed in one needs its counterpart in the other. Label6 is set only here.
         teoria.Text = "Расчет Fd и Fdu (" & SnipStandardItem.Text & ")"
@@ -556,7 +556,7 @@ Erret:
         ' Frame6 is shown only under SNiP.
         Frame6.Visible = False
     End Sub
-    Private Sub Text2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Text2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text2.TextChanged
         ' b_rqn_text2_change suppresses this handler while text is set in code. Every Text
         ' assignment below raises it again while that flag is off.
         If IsInitializing = False Or b_rqn_text2_change Then Exit Sub

@@ -19,7 +19,7 @@ Partial Friend Class PileCapacityForm
     ''' One-shot timer. It is disabled first so the replayed click handlers cannot make it fire
     ''' again.
     ''' </summary>
-    Private Sub Timer2_Tick(eventSender As Object, eventArgs As EventArgs)
+    Private Sub Timer2_Tick(eventSender As Object, eventArgs As EventArgs) Handles Timer2.Tick
         Timer2.Enabled = False
         If b_red = True Then
             ' Indexes 0 to 3 replay a fixed menu item. Index 4 replays whichever of the four items
@@ -41,7 +41,7 @@ Partial Friend Class PileCapacityForm
     ''' <summary>
     ''' One-shot notice. Style 48 is the exclamation icon, and the button result is not used.
     ''' </summary>
-    Private Sub Timer3_Tick(eventSender As Object, eventArgs As EventArgs)
+    Private Sub Timer3_Tick(eventSender As Object, eventArgs As EventArgs) Handles Timer3.Tick
         Dim i As Int16
         Timer3.Enabled = False
         i = MsgBox("Вы работаете с демонстрационной версией программы !", 48, "Сообщение программы")
@@ -73,15 +73,15 @@ Partial Friend Class PileCapacityForm
         On Error GoTo ox
         ' The ms1 and MS3 cursors are moved to read cells, so their positions are saved here and
         ' put back at the end.
-        i_r1 = PileForm.ms1.Row
-        i_r2 = PileForm.ms1.Col
-        i_x = PileForm.MS3.Row
-        i_y = PileForm.MS3.Col
+        i_r1 = BoreholeForm.ExtendedGrid.Row
+        i_r2 = BoreholeForm.ExtendedGrid.Col
+        i_x = BoreholeForm.BoreholeGrid.Row
+        i_y = BoreholeForm.BoreholeGrid.Col
 
         Graf.Clear(Color.White)
-        PileForm.MS3.Row = (Combo9.SelectedIndex) + 1
+        BoreholeForm.BoreholeGrid.Row = (Combo9.SelectedIndex) + 1
         ' Selecting the last MS3 row draws nothing beyond the cleared canvas.
-        If PileForm.MS3.Row = PileForm.MS3.Rows - 1 Then
+        If BoreholeForm.BoreholeGrid.Row = BoreholeForm.BoreholeGrid.Rows - 1 Then
             Exit Sub
         End If
         ' The column is 20% of the picture width and 90% of its height, centred. For example, 400
@@ -95,14 +95,14 @@ Partial Friend Class PileCapacityForm
         _graphPen.Width = 2
         _graphPen.Color = Color.Black
         Graf.DrawRectangle(_graphPen, CInt((s - i_w) / 2), CInt((t - i_h) / 2), i_w, i_h)
-        PileForm.MS3.Col = 0
-        Graf.DrawString("Скв. " + PileForm.MS3.Text, Font2, Brushes.Black, 10, t - 20)
+        BoreholeForm.BoreholeGrid.Col = 0
+        Graf.DrawString("Скв. " + BoreholeForm.BoreholeGrid.Text, Font2, Brushes.Black, 10, t - 20)
         summa1 = 0
         maxh = 0
         ' Sums all layer thicknesses, which the scale below needs.
-        For i = 1 To LskvTable(PileForm.MS3.Row, 1)
-            summa1 = summa1 + LskvTable(PileForm.MS3.Row, i + 31)
-            If maxh < LskvTable(PileForm.MS3.Row, i + 31) And i <> LskvTable(PileForm.MS3.Row, 1) Then maxh = LskvTable(PileForm.MS3.Row, i + 31)
+        For i = 1 To LskvTable(BoreholeForm.BoreholeGrid.Row, 1)
+            summa1 = summa1 + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
+            If maxh < LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31) And i <> LskvTable(BoreholeForm.BoreholeGrid.Row, 1) Then maxh = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
         Next i
         vse = summa1
         ' ni is pixels per thickness unit. With i_h = 360 and a total of 12000, ni = 0.03, so a
@@ -111,86 +111,86 @@ Partial Friend Class PileCapacityForm
         summa1 = 0
         _graphPen.Width = 2
         ' Draws each layer's lower boundary and labels it with the soil name from ms1 column 1.
-        For i = 1 To LskvTable(PileForm.MS3.Row, 1)
-            summa1 = summa1 + LskvTable(PileForm.MS3.Row, i + 31)
-            If i = LskvTable(PileForm.MS3.Row, 1) Then
+        For i = 1 To LskvTable(BoreholeForm.BoreholeGrid.Row, 1)
+            summa1 = summa1 + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
+            If i = LskvTable(BoreholeForm.BoreholeGrid.Row, 1) Then
                 summa1 = vse
             End If
             Graf.DrawLine(_graphPen, CInt((s - i_w) / 2), CInt(((t - i_h) / 2) + summa1 * ni), CInt(((s - i_w) / 2) + i_w), CInt(((t - i_h) / 2) + summa1 * ni))
-            PileForm.ms1.Col = 1
-            PileForm.ms1.Row = LskvTable(PileForm.MS3.Row, i + 1)
-            Graf.DrawString(" " + PileForm.ms1.Text, Font2, Brushes.Black, ((s - i_w) / 2) + i_w, ((t - i_h) / 2) + summa1 * ni - 10)
+            BoreholeForm.ExtendedGrid.Col = 1
+            BoreholeForm.ExtendedGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
+            Graf.DrawString(" " + BoreholeForm.ExtendedGrid.Text, Font2, Brushes.Black, ((s - i_w) / 2) + i_w, ((t - i_h) / 2) + summa1 * ni - 10)
         Next i
         _graphPen.Width = 1
         osadka = 0
-        PileForm.MS3.Col = 1
+        BoreholeForm.BoreholeGrid.Col = 1
         ' Column 1 is the top elevation of the borehole. Columns 2 and 3 are the levels marked
         ' "УГВ" and "ВУ".
-        zsvaj_trak = Val(PileForm.MS3.Text)
-        PileForm.MS3.Col = 2
-        zsvaj = Val(PileForm.MS3.Text)
-        PileForm.MS3.Col = 3
-        osadka = Val(PileForm.MS3.Text)
+        zsvaj_trak = Val(BoreholeForm.BoreholeGrid.Text)
+        BoreholeForm.BoreholeGrid.Col = 2
+        zsvaj = Val(BoreholeForm.BoreholeGrid.Text)
+        BoreholeForm.BoreholeGrid.Col = 3
+        osadka = Val(BoreholeForm.BoreholeGrid.Text)
         summa1 = 0
         ' Walks the layer tops from the surface down. Each top gets a tick and its elevation:
-        ' absolute with Option3, or minus PileForm.Text1 with Option5.
-        For i = 1 To LskvTable(PileForm.MS3.Row, 1)
+        ' absolute with Option3, or minus BoreholeForm.Text1 with Option5.
+        For i = 1 To LskvTable(BoreholeForm.BoreholeGrid.Row, 1)
             Graf.DrawLine(_graphPen, 0, CInt(((t - i_h) / 2) + summa1 * ni), 10, CInt(((t - i_h) / 2) + summa1 * ni))
             If Option3.Checked = True Then
                 Graf.DrawString(Format(zsvaj_trak, "0.0##"), Font2, Brushes.Black, 23, ((t - i_h) / 2) + summa1 * ni - 10)
             End If
             If Option5.Checked = True Then
-                Graf.DrawString(Format(zsvaj_trak - Val(PileForm.Text1.Text), "0.0##"), Font2, Brushes.Black, 23, ((t - i_h) / 2) + summa1 * ni - 10)
+                Graf.DrawString(Format(zsvaj_trak - Val(BoreholeForm.Text1.Text), "0.0##"), Font2, Brushes.Black, 23, ((t - i_h) / 2) + summa1 * ni - 10)
             End If
-            ' A level is marked only where it matches a layer top within 0.001 and PileForm.Check4
+            ' A level is marked only where it matches a layer top within 0.001 and BoreholeForm.Check4
             ' is ticked. A level inside a layer or at the bottom gets no mark.
-            If Math.Abs(zsvaj - zsvaj_trak) < 0.001 And PileForm.Check4.CheckState = CheckState.Checked Then Graf.DrawString("УГВ", Font2, Brushes.Black, 0, ((t - i_h) / 2) + summa1 * ni - 10)
-            If Math.Abs(osadka - zsvaj_trak) < 0.001 And PileForm.Check4.CheckState = CheckState.Checked Then Graf.DrawString("ВУ", Font2, Brushes.Black, 0, ((t - i_h) / 2) + summa1 * ni - 10)
-            summa1 = summa1 + LskvTable(PileForm.MS3.Row, i + 31)
+            If Math.Abs(zsvaj - zsvaj_trak) < 0.001 And BoreholeForm.Check4.CheckState = CheckState.Checked Then Graf.DrawString("УГВ", Font2, Brushes.Black, 0, ((t - i_h) / 2) + summa1 * ni - 10)
+            If Math.Abs(osadka - zsvaj_trak) < 0.001 And BoreholeForm.Check4.CheckState = CheckState.Checked Then Graf.DrawString("ВУ", Font2, Brushes.Black, 0, ((t - i_h) / 2) + summa1 * ni - 10)
+            summa1 = summa1 + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
             ' Keeps the tick's elevation in step with summa1 by converting the thickness back to
             ' elevation units.
-            zsvaj_trak = zsvaj_trak - (LskvTable(PileForm.MS3.Row, i + 31) / 1000)
+            zsvaj_trak = zsvaj_trak - (LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31) / 1000)
         Next i
         summa1 = 0
         son_sum = 0
         _graphPen.Width = 1
-        For i = 1 To LskvTable(PileForm.MS3.Row, 1)
-            summa1 = summa1 + LskvTable(PileForm.MS3.Row, i + 31)
-            If i = LskvTable(PileForm.MS3.Row, 1) Then
+        For i = 1 To LskvTable(BoreholeForm.BoreholeGrid.Row, 1)
+            summa1 = summa1 + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
+            If i = LskvTable(BoreholeForm.BoreholeGrid.Row, 1) Then
                 summa1 = vse
             End If
             ' ms1 column 9 is the hatch code. Columns 8, 21 and 23-25 set the colour.
-            PileForm.ms1.Col = 9
-            PileForm.ms1.Row = LskvTable(PileForm.MS3.Row, i + 1)
-            ngr = Val(PileForm.ms1.Text)
+            BoreholeForm.ExtendedGrid.Col = 9
+            BoreholeForm.ExtendedGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
+            ngr = Val(BoreholeForm.ExtendedGrid.Text)
             ' The colour checks run in this order and each one overrides the one before. Red is
             ' replaced by cyan, and any positive value in columns 23-25 ends green.
-            PileForm.ms1.Col = 8
-            If PileForm.ms1.Text = "Да" Then
+            BoreholeForm.ExtendedGrid.Col = 8
+            If BoreholeForm.ExtendedGrid.Text = "Да" Then
                 _fillBrush.Color = Color.Red
                 DiagramPicture.ForeColor = Color.MediumOrchid
                 _graphPen.Color = Color.Red
             End If
-            PileForm.ms1.Col = 21
-            If PileForm.ms1.Text <> "Нет" Then
+            BoreholeForm.ExtendedGrid.Col = 21
+            If BoreholeForm.ExtendedGrid.Text <> "Нет" Then
                 DiagramPicture.ForeColor = Color.Cyan
                 _fillBrush.Color = Color.Cyan
                 _graphPen.Color = Color.Cyan
             End If
-            PileForm.ms1.Col = 23
-            If Val(PileForm.ms1.Text) > 0 Then
+            BoreholeForm.ExtendedGrid.Col = 23
+            If Val(BoreholeForm.ExtendedGrid.Text) > 0 Then
                 DiagramPicture.ForeColor = Color.Orange
                 _fillBrush.Color = Color.SpringGreen
                 _graphPen.Color = Color.SpringGreen
             End If
-            PileForm.ms1.Col = 24
-            If Val(PileForm.ms1.Text) > 0 Then
+            BoreholeForm.ExtendedGrid.Col = 24
+            If Val(BoreholeForm.ExtendedGrid.Text) > 0 Then
                 DiagramPicture.ForeColor = Color.Orange
                 _fillBrush.Color = Color.SpringGreen
                 _graphPen.Color = Color.SpringGreen
             End If
-            PileForm.ms1.Col = 25
-            If Val(PileForm.ms1.Text) > 0 Then
+            BoreholeForm.ExtendedGrid.Col = 25
+            If Val(BoreholeForm.ExtendedGrid.Text) > 0 Then
                 DiagramPicture.ForeColor = Color.Orange
                 _fillBrush.Color = Color.SpringGreen
                 _graphPen.Color = Color.SpringGreen
@@ -282,14 +282,14 @@ Partial Friend Class PileCapacityForm
             priss()
             prid = Val(_hrText)
             ht = Val(Text2(48).Text)
-            PileForm.MS3.Col = 1
-            d_sla = Val(PileForm.MS3.Text)
+            BoreholeForm.BoreholeGrid.Col = 1
+            d_sla = Val(BoreholeForm.BoreholeGrid.Text)
             osadka = _designLoad
             ' Tip elevation is the foot elevation minus _designLoad. With Text1 98.0, Text2(48)
             ' 0.5, _hrText 1.5 and _designLoad 12, the foot is at 97.0 and the tip at 85.0.
-            osadka = (Val(PileForm.Text1.Text) + ht - prid - osadka)
+            osadka = (Val(BoreholeForm.Text1.Text) + ht - prid - osadka)
             osadka = 1000 * (d_sla - osadka)
-            prid = (Val(PileForm.Text1.Text) + ht - prid)
+            prid = (Val(BoreholeForm.Text1.Text) + ht - prid)
             ' Depth of the foot below the top of the borehole. With top 100.0 and foot 97.0 this
             ' is 3000.
             prid = 1000 * (d_sla - prid)
@@ -299,10 +299,10 @@ Partial Friend Class PileCapacityForm
                 Graf.DrawLine(_graphPen, 0, CInt(((t - i_h) / 2) + prid * ni), s, CInt(((t - i_h) / 2) + prid * ni))
                 If Option3.Checked = True Then
                     ' d_sla - prid/1000 recovers the foot elevation, 97.0 in the example above.
-                    Graf.DrawString("Подошва                  " + Format(Val(PileForm.MS3.Text) - (prid / 1000), "0.0##"), Font2, Brushes.Black, 10, CInt(((t - i_h) / 2) + prid * ni) - 10)
+                    Graf.DrawString("Подошва                  " + Format(Val(BoreholeForm.BoreholeGrid.Text) - (prid / 1000), "0.0##"), Font2, Brushes.Black, 10, CInt(((t - i_h) / 2) + prid * ni) - 10)
                 End If
                 If Option5.Checked = True Then
-                    Graf.DrawString("Подошва                  " + Format(Val(PileForm.MS3.Text) - (prid / 1000) - Val(PileForm.Text1.Text), "0.0##"), Font2, Brushes.Black, 10, CInt(((t - i_h) / 2) + prid * ni) - 10)
+                    Graf.DrawString("Подошва                  " + Format(Val(BoreholeForm.BoreholeGrid.Text) - (prid / 1000) - Val(BoreholeForm.Text1.Text), "0.0##"), Font2, Brushes.Black, 10, CInt(((t - i_h) / 2) + prid * ni) - 10)
                 End If
             End If
             ' A foot above the borehole top would plot above the column, so the line is pinned at
@@ -310,10 +310,10 @@ Partial Friend Class PileCapacityForm
             If prid < 0 Then
                 Graf.DrawLine(_graphPen, 0, 20, s, 20)
                 If Option3.Checked = True Then
-                    Graf.DrawString("Подошва                  " + Format(Val(PileForm.MS3.Text) - (prid / 1000), "0.0##"), Font2, Brushes.Black, 10, 0)
+                    Graf.DrawString("Подошва                  " + Format(Val(BoreholeForm.BoreholeGrid.Text) - (prid / 1000), "0.0##"), Font2, Brushes.Black, 10, 0)
                 End If
                 If Option5.Checked = True Then
-                    Graf.DrawString("Подошва                  " + Format(Val(PileForm.MS3.Text) - (prid / 1000) - Val(PileForm.Text1.Text), "0.0##"), Font2, Brushes.Black, 10, 0)
+                    Graf.DrawString("Подошва                  " + Format(Val(BoreholeForm.BoreholeGrid.Text) - (prid / 1000) - Val(BoreholeForm.Text1.Text), "0.0##"), Font2, Brushes.Black, 10, 0)
                 End If
 
             End If
@@ -321,17 +321,17 @@ Partial Friend Class PileCapacityForm
             Graf.DrawLine(_graphPen, 0, CInt(((t - i_h) / 2) + osadka * ni), s, CInt(((t - i_h) / 2) + osadka * ni))
 
             If Option3.Checked = True Then
-                Graf.DrawString("Низ сваи                 " + Format(Val(PileForm.MS3.Text) - (osadka / 1000), "0.0##"), Font2, Brushes.Black, 10, CInt(((t - i_h) / 2) + osadka * ni) - 10)
+                Graf.DrawString("Низ сваи                 " + Format(Val(BoreholeForm.BoreholeGrid.Text) - (osadka / 1000), "0.0##"), Font2, Brushes.Black, 10, CInt(((t - i_h) / 2) + osadka * ni) - 10)
             End If
             If Option5.Checked = True Then
-                Graf.DrawString("Низ сваи                 " + Format(Val(PileForm.MS3.Text) - (osadka / 1000) - Val(PileForm.Text1.Text), "0.0##"), Font2, Brushes.Black, 10, CInt(((t - i_h) / 2) + osadka * ni) - 10)
+                Graf.DrawString("Низ сваи                 " + Format(Val(BoreholeForm.BoreholeGrid.Text) - (osadka / 1000) - Val(BoreholeForm.Text1.Text), "0.0##"), Font2, Brushes.Black, 10, CInt(((t - i_h) / 2) + osadka * ni) - 10)
             End If
         End If
 
-        PileForm.ms1.Row = i_r1
-        PileForm.ms1.Col = i_r2
-        PileForm.MS3.Row = i_x
-        PileForm.MS3.Col = i_y
+        BoreholeForm.ExtendedGrid.Row = i_r1
+        BoreholeForm.ExtendedGrid.Col = i_r2
+        BoreholeForm.BoreholeGrid.Row = i_x
+        BoreholeForm.BoreholeGrid.Col = i_y
 
         DiagramPicture.Image = Module2.BackgroundImage
         Exit Sub
@@ -369,7 +369,7 @@ ox:
         _pileTypeText = szr
         _designLoad = Val(n_sdl)
     End Sub
-    Private Sub Text2_Enter(eventSender As Object, eventArgs As EventArgs)
+    Private Sub Text2_Enter(eventSender As Object, eventArgs As EventArgs) Handles Text2.Enter
         ' Help is shown only for the seismic load fields 8, 9, 11-15 and 35. Entering any other
         ' field leaves the current help text in place.
         Dim index As Short = Text2.GetIndex(eventSender)
@@ -394,7 +394,7 @@ ox:
             End If
         End If
     End Sub
-    Private Sub Text2_KeyPress(eventSender As Object, eventArgs As KeyPressEventArgs)
+    Private Sub Text2_KeyPress(eventSender As Object, eventArgs As KeyPressEventArgs) Handles Text2.KeyPress
         Dim KeyAscii As Short = CShort(Asc(eventArgs.KeyChar))
         Dim index As Short = Text2.GetIndex(eventSender)
         ' Any key typed in fields 4, 2 or 16, including Backspace, unticks Check3, Check1 or

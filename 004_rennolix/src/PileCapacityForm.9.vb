@@ -97,7 +97,7 @@ Partial Friend Class PileCapacityForm
     ''' Disables itself first, so each enable gives only one run. Timer1IndexAlt is 1 only while the
     ''' Command1_Click call made here runs.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
         Timer1.Enabled = False
         Timer1IndexAlt = 1
         Me.Command1_Click(Command1, New System.EventArgs())

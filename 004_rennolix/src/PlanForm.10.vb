@@ -16,7 +16,7 @@ Partial Friend Class PlanForm
         Dim bcolors As OpenTK.Graphics.Color4
         ' Alpha falls as TrackBar8 rises: a value of 40 gives 255 - 102 = 153. Type-1 records
         ' overwrite all four channels.
-        bcolors = System.Drawing.Color.FromArgb(255 - 255 * TrackBar8.Value / 100, PileForm.ms1.CellBackColor.R, PileForm.ms1.CellBackColor.G, PileForm.ms1.CellBackColor.B)
+        bcolors = System.Drawing.Color.FromArgb(255 - 255 * TrackBar8.Value / 100, BoreholeForm.ExtendedGrid.CellBackColor.R, BoreholeForm.ExtendedGrid.CellBackColor.G, BoreholeForm.ExtendedGrid.CellBackColor.B)
         Dim alast_x, alast_y, aline_n As Short
         Dim bborder, aparam_sobs As Single
         Dim sline1, sline2 As String
@@ -32,6 +32,8 @@ Partial Friend Class PlanForm
         file_kr = My.Computer.FileSystem.OpenTextFileReader(stempdir_ & "3dgm.3k$")
         On Error GoTo 88844
 44:     ab_ = file_kr.ReadLine
+        ' Past the end of the file there is no line: a read error, as the file lacks its trailer.
+        If ab_ Is Nothing Then GoTo 88844
         ' b_par starts at 1, so the first "end" line only moves it to 2. The header is read after
         ' the second "end" line, and every other line loops back to label 44.
         If ab_ = "end" And b_par = 0 Then
@@ -74,6 +76,8 @@ Partial Friend Class PlanForm
         file_r = My.Computer.FileSystem.OpenTextFileReader(stempdir_ & "3dgm.d$$")
         On Error GoTo 88842
 95:     ab_ = file_r.ReadLine
+        ' The version line at the head of the file is no record.
+        If InStr(ab_, "ver") >= 1 Then GoTo 95
         If ab_ = "end" Then
             On Error GoTo 0
             file_r.Close()
@@ -118,6 +122,8 @@ Partial Friend Class PlanForm
             aline1 = file_r.ReadLine
             aline_n = Val(aline1)
             aline1 = file_r.ReadLine
+            ' A layer record ends with the name of its soil.
+            If aline1 <> "f" Then sline2 = file_r.ReadLine
             ' Records whose type or last line ends in "-", or whose last line is "f", are skipped
             ' without being stored.
             If Strings.Right(sline1, 1) = "-" Or Strings.Right(aline1, 1) = "-" Or aline1 = "f" Then
@@ -327,7 +333,7 @@ Partial Friend Class PlanForm
         _isCotDwg = True
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox1.CheckedChanged
         ' The handler acts only while IsInitializing1 is True. A checked ToolStripButton31 is
         ' re-applied before ris redraws.
         If IsInitializing1 = False Then Exit Sub

@@ -12,7 +12,7 @@ Partial Friend Class PlanForm
     ''' This method loads a saved soil-mass file. It either draws its bodies or, when _autoAnswer is
     ''' set, writes box and prism geometry with a colour legend to file_g.
     ''' </summary>
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         Dim b0 As Boolean = False
         Dim sfile As String
         Dim text3d As String
@@ -110,7 +110,7 @@ Partial Friend Class PlanForm
         End If
         ' This is the default colour. Alpha falls as TrackBar8 rises: a value of 40 gives 255 -
         ' 102 = 153. Each body record overwrites it.
-        colors = Color.FromArgb(255 - 255 * TrackBar8.Value / 100, PileForm.ms1.CellBackColor.R, PileForm.ms1.CellBackColor.G, PileForm.ms1.CellBackColor.B)
+        colors = Color.FromArgb(255 - 255 * TrackBar8.Value / 100, BoreholeForm.ExtendedGrid.CellBackColor.R, BoreholeForm.ExtendedGrid.CellBackColor.G, BoreholeForm.ExtendedGrid.CellBackColor.B)
         ' b_err reports to the caller that no model file exists.
         If Not System.IO.File.Exists(sfile) Then
             b_err = True

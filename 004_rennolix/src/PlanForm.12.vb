@@ -8,7 +8,7 @@ Partial Class PlanForm
     Public WithEvents CheckBox8 As System.Windows.Forms.CheckBox
     Public WithEvents Timer2 As System.Windows.Forms.Timer
 
-    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         Dim stemp1 As String
 
         getfileOpen.Title = "Cохранение файла"
@@ -32,7 +32,7 @@ Partial Class PlanForm
         On Error GoTo 0
     End Sub
 
-    Private Sub Button1_Click_1(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click_1(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Dim stemp1 As String
         Dim ds As Single = 0
         On Error GoTo 1
@@ -69,11 +69,11 @@ Partial Class PlanForm
     End Sub
 
 
-    Private Sub TrackBar5_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TrackBar5_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles TrackBar5.MouseMove
 
     End Sub
 
-    Private Sub TrackBar5_Scroll(sender As System.Object, e As System.EventArgs)
+    Private Sub TrackBar5_Scroll(sender As System.Object, e As System.EventArgs) Handles TrackBar5.Scroll
 
     End Sub
 
@@ -83,7 +83,7 @@ Partial Class PlanForm
         FiguresGrid.CurrentCell = FiguresGrid.Item(0, FiguresGrid.CurrentCell.RowIndex)
     End Sub
 
-    Private Sub dg1_CellDoubleClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dg1_CellDoubleClick1(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FiguresGrid.CellDoubleClick
         If GlControl1.Visible = False Then Exit Sub
         If FiguresGrid.CurrentCell.ColumnIndex = 1 Then
             If FiguresGrid.CurrentCell.Value.ToString = "Да" Then
@@ -134,17 +134,17 @@ Partial Class PlanForm
             '5 цвет
             Dim tmp1, tmp2 As Int16
 
-            tmp1 = PileForm.ms1.Row
-            tmp2 = PileForm.ms1.Col
+            tmp1 = BoreholeForm.ExtendedGrid.Row
+            tmp2 = BoreholeForm.ExtendedGrid.Col
 
-            PileForm.ms1.Col = 13
+            BoreholeForm.ExtendedGrid.Col = 13
             ' ms1 rows are offset by one from grid rows. Row and Col are saved and restored
             ' because the cell is addressed through the cursor.
-            PileForm.ms1.Row = FiguresGrid.CurrentCell.RowIndex + 1
-            PileForm.ms1.CellBackColor = FiguresGrid.CurrentCell.Style.BackColor
+            BoreholeForm.ExtendedGrid.Row = FiguresGrid.CurrentCell.RowIndex + 1
+            BoreholeForm.ExtendedGrid.CellBackColor = FiguresGrid.CurrentCell.Style.BackColor
 
-            PileForm.ms1.Row = tmp1
-            PileForm.ms1.Col = tmp2
+            BoreholeForm.ExtendedGrid.Row = tmp1
+            BoreholeForm.ExtendedGrid.Col = tmp2
 
             Dim fig As ThreeDlib.Figures.Figure
 
@@ -169,7 +169,7 @@ Partial Class PlanForm
         FiguresGrid.CurrentCell = FiguresGrid.Item(0, FiguresGrid.CurrentCell.RowIndex)
     End Sub
 
-    Private Sub CheckBox8_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox8.CheckedChanged
         ' The figures are changed only while IsInitializing1 is True.
         If IsInitializing1 = False Then Exit Sub
         Dim fig As ThreeDlib.Figures.Figure
@@ -192,7 +192,7 @@ Partial Class PlanForm
 
     End Sub
 
-    Private Sub ToolStripButton501_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton501_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton501.Click
 
         ' _isCot is True only while ris() runs.
         _isCot = True
@@ -202,7 +202,7 @@ Partial Class PlanForm
         _isCot = False
     End Sub
 
-    Private Sub Button5_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
         Dim stemp1 As String
 
         'выбор и открытие файла
@@ -229,7 +229,7 @@ Partial Class PlanForm
 
     End Sub
 
-    Private Sub Button4_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
         Dim stemp1 As String
 
         getfileOpen.Title = "Cохранение файла"
@@ -255,7 +255,7 @@ Partial Class PlanForm
     ''' <summary>
     ''' The timer is one-shot and is disabled before any work, so a slow save cannot retrigger it.
     ''' </summary>
-    Private Sub Timer2_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timer2_Tick(sender As System.Object, e As System.EventArgs) Handles Timer2.Tick
         Timer2.Enabled = False
         ToolStripButton23_Click(ToolStripButton23, New System.EventArgs)
 
@@ -331,7 +331,7 @@ Partial Class PlanForm
     End Function
 
 
-    Private Sub ToolStripButton48_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton48_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton48.Click
         Dim i, y As Int16
         Dim nom As Int16
         Dim b_load1 As Boolean = False
@@ -441,7 +441,7 @@ j43:
 j456:
 
             'ростверки
-            If Form1.MS1.Rows - 1 = 0 Then
+            If Form1.PileGrid.Rows - 1 = 0 Then
                 MsgBox("Не заданы ростверки.", 32, "Экспорт в Revit")
                 Exit Sub
             End If
@@ -489,44 +489,44 @@ j456:
         If ir1 > 1 Then sh_f.MS1.Row = ir1
 
         Ms1ChangeIndex = 1
-        Form1.MS1.Col = 0
-        y = Form1.MS1.Row
+        Form1.PileGrid.Col = 0
+        y = Form1.PileGrid.Row
         If i_torevitstr_ms1 <> -1 Then
-            Form1.MS1.Row = i_torevitstr_ms1
+            Form1.PileGrid.Row = i_torevitstr_ms1
             i = i_torevitstr_ms1
-            If InStr(Form1.MS1.Text, "!") > 0 And check_name(Form1.MS1.Text) = False Then b_stena1 = True
+            If InStr(Form1.PileGrid.Text, "!") > 0 And check_name(Form1.PileGrid.Text) = False Then b_stena1 = True
 
             ' A two-character code at position 67 of column 93 greater than 2 marks a strip cap.
             ' The notice is shown once.
-            If Val(Mid(sros(Form1.MS1.Row, 93), 67, 2)) > 2 And b_load1 = False Then
+            If Val(Mid(sros(Form1.PileGrid.Row, 93), 67, 2)) > 2 And b_load1 = False Then
                 'ленточный ростверк
                 MsgBox("Экспорт в Revit ленточных ростверков выполняется без армирования ростверка.", 64, "Экспорт в Revit")
                 b_load1 = True
             End If
 
-            If InStr(Form1.MS1.Text, "/") > 0 Or InStr(Form1.MS1.Text, "\") > 0 Or InStr(Form1.MS1.Text, "*") > 0 Or InStr(Form1.MS1.Text, "|") > 0 Then  'недопустимые символы
-                MsgBox("В названии марки" + Form1.MS1.Text + " присутствуют недопустимые символы: /|\*.", 48, "Экспорт в Revit")
+            If InStr(Form1.PileGrid.Text, "/") > 0 Or InStr(Form1.PileGrid.Text, "\") > 0 Or InStr(Form1.PileGrid.Text, "*") > 0 Or InStr(Form1.PileGrid.Text, "|") > 0 Then  'недопустимые символы
+                MsgBox("В названии марки" + Form1.PileGrid.Text + " присутствуют недопустимые символы: /|\*.", 48, "Экспорт в Revit")
                 Exit Sub
             End If
 
         Else
 
-            For i = 1 To Form1.MS1.Rows - 1
-                Form1.MS1.Row = i
-                If InStr(Form1.MS1.Text, "!") > 0 And check_name(Form1.MS1.Text) = False Then
+            For i = 1 To Form1.PileGrid.Rows - 1
+                Form1.PileGrid.Row = i
+                If InStr(Form1.PileGrid.Text, "!") > 0 And check_name(Form1.PileGrid.Text) = False Then
                     b_stena1 = True
                     Exit For
                 End If
-                If InStr(Form1.MS1.Text, "/") > 0 Or InStr(Form1.MS1.Text, "\") > 0 Or InStr(Form1.MS1.Text, "*") > 0 Or InStr(Form1.MS1.Text, "|") > 0 Then  'недопустимые символы
-                    MsgBox("В названии марки" + Form1.MS1.Text + " присутствуют недопустимые символы: /|\*.", 48, "Экспорт в Revit")
+                If InStr(Form1.PileGrid.Text, "/") > 0 Or InStr(Form1.PileGrid.Text, "\") > 0 Or InStr(Form1.PileGrid.Text, "*") > 0 Or InStr(Form1.PileGrid.Text, "|") > 0 Then  'недопустимые символы
+                    MsgBox("В названии марки" + Form1.PileGrid.Text + " присутствуют недопустимые символы: /|\*.", 48, "Экспорт в Revit")
                     Exit Sub
                 End If
             Next i
         End If
-        Form1.MS1.Col = 1
+        Form1.PileGrid.Col = 1
 
         Ms1ChangeIndex = 0
-        If y > 0 Then Form1.MS1.Row = y
+        If y > 0 Then Form1.PileGrid.Row = y
         If b_stena1 = True Then
             ' i is the row where the search stopped, so the message names the cap that failed.
             MsgBox("Не выполнен расчет ростверка " + sros(i, 1) + " на все комбинации нагрузок.", 48, "Экспорт в Revit")
@@ -534,33 +534,33 @@ j456:
         End If
 
         Ms1ChangeIndex = 1
-        y = Form1.MS1.Row
-        Form1.MS1.Col = 1
+        y = Form1.PileGrid.Row
+        Form1.PileGrid.Col = 1
         ' When i_torevitstr_ms1 is set, i is forced to that row, and the loop exits after that
         ' single pass.
-        For i = 1 To Form1.MS1.Rows - 1
+        For i = 1 To Form1.PileGrid.Rows - 1
             If i_torevitstr_ms1 >= 0 Then
                 i = i_torevitstr_ms1
             End If
-            Form1.MS1.Row = i
-            If Val(Mid(sros(Form1.MS1.Row, 93), 67, 2)) > 2 Then  'ленточный ростверк()
+            Form1.PileGrid.Row = i
+            If Val(Mid(sros(Form1.PileGrid.Row, 93), 67, 2)) > 2 Then  'ленточный ростверк()
                 GoTo jj123
             End If
             DbkIndex = IsfmTable(i, 4)
             idak = IsfmTable(i, 2)
             DbpkIndex = IsfmTable(i, 12)
             idapk = IsfmTable(i, 10)
-            DaIndex = IsfmTable(Form1.MS1.Row, 1)
-            DbIndex = IsfmTable(Form1.MS1.Row, 3)
-            idap = IsfmTable(Form1.MS1.Row, 9)
-            DbpIndex = IsfmTable(Form1.MS1.Row, 11)
+            DaIndex = IsfmTable(Form1.PileGrid.Row, 1)
+            DbIndex = IsfmTable(Form1.PileGrid.Row, 3)
+            idap = IsfmTable(Form1.PileGrid.Row, 9)
+            DbpIndex = IsfmTable(Form1.PileGrid.Row, 11)
             ' Marks listed in MarkComboBox and exports with negative i_revit skip the
             ' reinforcement checks.
-            If check_name(Form1.MS1.Text) = True Then GoTo j77
+            If check_name(Form1.PileGrid.Text) = True Then GoTo j77
             If i_revit < 0 Then GoTo j77
             ' Pedestal reinforcement is required only when column 44 of sros holds a value above
             ' 0.
-            If (DbkIndex <= 0 Or idak <= 0 Or DaIndex <= 0 Or DbIndex <= 0) And Val(sros(Form1.MS1.Row, 44)) > 0 Then
+            If (DbkIndex <= 0 Or idak <= 0 Or DaIndex <= 0 Or DbIndex <= 0) And Val(sros(Form1.PileGrid.Row, 44)) > 0 Then
                 MsgBox("Не выполнен расчет армирования подколонника в ростверке " + sros(i, 1), 48, "Экспорт в Revit")
                 Exit Sub
             End If
@@ -575,7 +575,7 @@ j77:
             End If
         Next i
 
-        If y > 0 Then Form1.MS1.Row = y
+        If y > 0 Then Form1.PileGrid.Row = y
         Ms1ChangeIndex = 0
 
         getfileOpen.Title = "Cохранение файла"
@@ -614,7 +614,7 @@ j77:
     End Sub
 
 
-    Private Sub dg1_CellContentClick_1(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dg1_CellContentClick_1(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FiguresGrid.CellContentClick
 
     End Sub
 

@@ -4,7 +4,7 @@ Friend Partial Class PlanForm
 
     Public WithEvents CheckBox4 As System.Windows.Forms.CheckBox
 
-    Private Sub CheckBox9_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox9_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox9.CheckedChanged
 
         ' Runs only once IsInitializing1 is set, and returns at once while _isChannel49 is raised,
         ' which blocks re-entry during the CheckBox4 change below.
@@ -40,7 +40,7 @@ Friend Partial Class PlanForm
 
     End Sub
 
-    Private Sub CheckBox10_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox10_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox10.CheckedChanged
 
         If Not IsInitializing1 Then Exit Sub
 
@@ -50,7 +50,7 @@ Friend Partial Class PlanForm
 
     End Sub
 
-    Private Sub Timer3_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
 
         ' One-shot: disabled first so the DoEvents loop and the modal boxes below cannot start a
         ' second tick.
@@ -62,7 +62,7 @@ Friend Partial Class PlanForm
             If Not ToolStripButton27.Checked Then ToolStripButton27.Checked = 1
             If ToolStripButton27.Checked Then
 
-                If PileForm.MS3.Rows > 1001 Then
+                If BoreholeForm.BoreholeGrid.Rows > 1001 Then
                     MsgBox("Количесиво скважин не более 1000", MsgBoxStyle.Critical, "Скважины")
                     ToolStripButton27.Checked = 0
                     Exit Sub
@@ -136,7 +136,7 @@ Friend Partial Class PlanForm
 
             For ir = 1 To plan_skv.dgv1.RowCount
 
-                If PileForm.MS3.Rows > 1001 Then
+                If BoreholeForm.BoreholeGrid.Rows > 1001 Then
                     MsgBox("Количество скважин не более 1000", MsgBoxStyle.Critical, "Скважины")
                     ToolStripButton27.Checked = 0
                     DrawingPanel.Cursor = Cursors.Default
@@ -256,7 +256,7 @@ m1:
 
     End Sub
 
-    Private Sub CheckBox11_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox11_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox11.CheckedChanged
 
         If Not IsInitializing1 Then Exit Sub
 
@@ -265,7 +265,7 @@ m1:
 
     End Sub
 
-    Private Sub P1_ParentChanged(sender As Object, e As EventArgs)
+    Private Sub P1_ParentChanged(sender As Object, e As EventArgs) Handles DrawingPanel.ParentChanged
 
     End Sub
 End Class

@@ -9,7 +9,7 @@ Partial Friend Class PlanForm
     ''' artificial borehole. When ToolStripButton28 is checked, it draws the soil section along the
     ''' line between boreholes.
     ''' </summary>
-    Private Sub P1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub P1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DrawingPanel.Click
         Dim LL1 As Integer
         Dim hk As Integer
         Dim yy As Single
@@ -34,7 +34,7 @@ Partial Friend Class PlanForm
         If DrawingPanel.Cursor Is Cursors.Cross And irabzone = 0 Then
             ' The grid loops run over rows 1 to Rows − 2, so the header and a trailing row are not
             ' boreholes. Rows > 1001 therefore means 1000 boreholes already exist.
-            If PileForm.MS3.Rows > 1001 Then MsgBox("Количесиво скважин не более 1000", MsgBoxStyle.Critical, "Скважины") : ToolStripButton27.Checked = False : DrawingPanel.Cursor = Cursors.Default : Exit Sub
+            If BoreholeForm.BoreholeGrid.Rows > 1001 Then MsgBox("Количесиво скважин не более 1000", MsgBoxStyle.Critical, "Скважины") : ToolStripButton27.Checked = False : DrawingPanel.Cursor = Cursors.Default : Exit Sub
 
             ' Projects the click onto the line between the two boreholes: with d1 and d2 the
             ' distances to each borehole and d3 between them, the offset from the first is (d1² −
@@ -49,10 +49,10 @@ Partial Friend Class PlanForm
                 hk1 = 1
 3213:           SsString = spre1 & " [" & Format(hk1, "0") & "]*"
                 If spre2 <> "" Then SsString = spre1 & "-" & spre2 & " [" & Format(hk1, "0") & "]*"
-                PileForm.MS3.Col = 0
-                For k = 1 To PileForm.MS3.Rows - 2
-                    PileForm.MS3.Row = k
-                    If SsString = PileForm.MS3.Text Then hk1 = hk1 + 1 : GoTo 3213
+                BoreholeForm.BoreholeGrid.Col = 0
+                For k = 1 To BoreholeForm.BoreholeGrid.Rows - 2
+                    BoreholeForm.BoreholeGrid.Row = k
+                    If SsString = BoreholeForm.BoreholeGrid.Text Then hk1 = hk1 + 1 : GoTo 3213
                 Next
             Else
                 SsString = InputBox("Задайте номер или имя скважины (к имени(номеру) будет добавлен символ *) :", "Скважина")
@@ -63,25 +63,25 @@ Partial Friend Class PlanForm
                 ' The suffix is added before the duplicate check so it compares against the stored
                 ' form.
                 SsString = SsString & "*"
-                PileForm.MS3.Col = 0
-                For k = 1 To PileForm.MS3.Rows - 2
-                    PileForm.MS3.Row = k
-                    If SsString = PileForm.MS3.Text Then MsgBox("Скважина с именем (номером) " & SsString & " уже существует", MsgBoxStyle.Information, "Скважина") : GoTo 321
+                BoreholeForm.BoreholeGrid.Col = 0
+                For k = 1 To BoreholeForm.BoreholeGrid.Rows - 2
+                    BoreholeForm.BoreholeGrid.Row = k
+                    If SsString = BoreholeForm.BoreholeGrid.Text Then MsgBox("Скважина с именем (номером) " & SsString & " уже существует", MsgBoxStyle.Information, "Скважина") : GoTo 321
                 Next
             End If
             ' The new entry goes into Rows − 2, keeping the trailing row last.
-            PileForm.MS3.Rows = PileForm.MS3.Rows + 1
-            PileForm.MS3.Row = PileForm.MS3.Rows - 2
-            PileForm.MS3.Text = SsString
-            PileForm.MS3.Col = 1
-            PileForm.MS3.Text = SlskviString
-            PileForm.MS3.Col = 2
-            PileForm.MS3.Text = SlskviString1
+            BoreholeForm.BoreholeGrid.Rows = BoreholeForm.BoreholeGrid.Rows + 1
+            BoreholeForm.BoreholeGrid.Row = BoreholeForm.BoreholeGrid.Rows - 2
+            BoreholeForm.BoreholeGrid.Text = SsString
+            BoreholeForm.BoreholeGrid.Col = 1
+            BoreholeForm.BoreholeGrid.Text = SlskviString
+            BoreholeForm.BoreholeGrid.Col = 2
+            BoreholeForm.BoreholeGrid.Text = SlskviString1
 
-            ' In LskviValues, index 1 is the layer count, 2–31 are PileForm.ms1 rows for the soil
+            ' In LskviValues, index 1 is the layer count, 2–31 are BoreholeForm.ExtendedGrid rows for the soil
             ' colour, and 32–61 are layer thicknesses in mm, as the section loop reads them.
             For hk1 = 1 To 61
-                LskvTable(PileForm.MS3.Row, hk1) = LskviValues(hk1)
+                LskvTable(BoreholeForm.BoreholeGrid.Row, hk1) = LskviValues(hk1)
             Next
 
             sh_skv.MS1.Rows = sh_skv.MS1.Rows + 1
@@ -129,10 +129,10 @@ Partial Friend Class PlanForm
 
 
             ' hkk saves the selected row, which is restored after the scan.
-            hmax = 0 : hmin = 0 : yy2 = 0 : hkk = PileForm.MS3.Row
-            For k = 1 To PileForm.MS3.Rows - 2
-                PileForm.MS3.Row = k : PileForm.MS3.Col = 1
-                yy2 = Val(PileForm.MS3.Text) : LL1 = 0
+            hmax = 0 : hmin = 0 : yy2 = 0 : hkk = BoreholeForm.BoreholeGrid.Row
+            For k = 1 To BoreholeForm.BoreholeGrid.Rows - 2
+                BoreholeForm.BoreholeGrid.Row = k : BoreholeForm.BoreholeGrid.Col = 1
+                yy2 = Val(BoreholeForm.BoreholeGrid.Text) : LL1 = 0
                 For hk1 = 1 To LskvTable(k, 1)
                     LL1 = LL1 + LskvTable(k, 31 + hk1)
                 Next
@@ -153,7 +153,7 @@ Partial Friend Class PlanForm
             ' Keeps each column at least 3 px wide by widening the step, then recomputes fitScale,
             ' which depends on liplans.
             If liplans * _scale <= 3 And _scale <> 0 Then liplans = 3 / _scale + 1 : GoTo 3
-            PileForm.MS3.Row = hkk
+            BoreholeForm.BoreholeGrid.Row = hkk
 
             DrawingPanel.ForeColor = Color.Black : _drawPen.Width = 1 : _drawPen.Color = Color.Black
 
@@ -178,8 +178,8 @@ Partial Friend Class PlanForm
                 hk = hk + (hk2 * CInt(liplans * _scale)) : hk2 = hk2 + 1
                 For k = 1 To LskviValues(1)
                     hk1 = hk1 + 1
-                    PileForm.ms1.Row = LskviValues(hk1 - 30) : PileForm.ms1.Col = 13
-                    Dim sbr As New SolidBrush(PileForm.ms1.CellBackColor)
+                    BoreholeForm.ExtendedGrid.Row = LskviValues(hk1 - 30) : BoreholeForm.ExtendedGrid.Col = 13
+                    Dim sbr As New SolidBrush(BoreholeForm.ExtendedGrid.CellBackColor)
 
                     DrawingPanel.ForeColor = Color.Black : _drawPen.Color = Color.Black
                     ' Each layer starts where the previous one ended; /1000*1000 cancels, so the
@@ -189,8 +189,8 @@ Partial Friend Class PlanForm
                     ' Soil names are written only beside the last column.
                     If hkk1 = _thirdDistance Then
                         If LskviValues(hk1) <> 0 Then
-                            PileForm.ms1.Col = 1
-                            Graf10.DrawString(PileForm.ms1.Text, drawFont1, Brushes.Black, hk + (liplans * _scale / 2) + 10, 50 + ((hmax - yy1 + (LskviValues(hk1) / 1000)) * 1000 * yhod) - 20)
+                            BoreholeForm.ExtendedGrid.Col = 1
+                            Graf10.DrawString(BoreholeForm.ExtendedGrid.Text, drawFont1, Brushes.Black, hk + (liplans * _scale / 2) + 10, 50 + ((hmax - yy1 + (LskviValues(hk1) / 1000)) * 1000 * yhod) - 20)
                         End If
                     End If
                     yy1 = yy1 - LskviValues(hk1) / 1000
@@ -198,11 +198,11 @@ Partial Friend Class PlanForm
             Next
 
             hk = CInt(DrawingPanel.ClientRectangle.Width / 2 - (_thirdDistance / 2) - CInt(liplans * _scale) - 75)
-            ' A line every metre from hmax down. The left label is relative to PileForm.Text1, the
+            ' A line every metre from hmax down. The left label is relative to BoreholeForm.Text1, the
             ' right one absolute.
             For yy = hmax To hmin Step -1
                 Graf10.DrawLine(_drawPen, CInt(DrawingPanel.ClientRectangle.Width / 2 + (_thirdDistance / 2) + CInt(liplans * _scale) + 75), CInt(50 + ((hmax - yy) * 1000 * yhod)), hk, CInt(50 + ((hmax - yy) * 1000 * yhod)))
-                Graf10.DrawString(Format(yy - Val(PileForm.Text1.Text), "0.000"), drawFont1, Brushes.Black, hk, CInt(50 + ((hmax - yy) * 1000 * yhod)) - 10)
+                Graf10.DrawString(Format(yy - Val(BoreholeForm.Text1.Text), "0.000"), drawFont1, Brushes.Black, hk, CInt(50 + ((hmax - yy) * 1000 * yhod)) - 10)
                 Graf10.DrawString(Format(yy, "0.000"), drawFont1, Brushes.Black, CInt(DrawingPanel.ClientRectangle.Width / 2 + (_thirdDistance / 2) + CInt(liplans * _scale) + 75) - 20, CInt(50 + ((hmax - yy) * 1000 * yhod)) - 10)
             Next
 
@@ -251,50 +251,50 @@ Partial Friend Class PlanForm
                             ' the string is shorter, Mid returns "", Val gives 0, and the single
                             ' outline is drawn.
                             If Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 0 Or Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 2 Then
-                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + isogsx * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
-                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + isogsx * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + isogsx * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + isogsx * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
                             End If
                             If Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 1 Or Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 3 Then
-                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 127)) / 2) * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
-                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 127)) / 2) * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 127)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 127)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
 
-                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 127)) / 2) * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
-                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 127)) / 2) * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 127)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 127)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
                             End If
 
                             Dim b_sh1 As New SolidBrush(ColorTranslator.FromOle(likisp(IshFTable(k), 1)))
 
-                            ' Vertical positions use hmax minus PileForm.Text1 minus column 5, the
+                            ' Vertical positions use hmax minus BoreholeForm.Text1 minus column 5, the
                             ' same offset as the relative scale.
-                            Graf10.FillRectangle(b_sh1, CInt(hk - Val(sros(IshFTable(k), 3)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(sros(IshFTable(k), 44))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 3)) * 1000 * _scale), CInt((-Val(sros(IshFTable(k), 44)) + Val(shr)) * 1000 * yhod))
-                            Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 3)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(sros(IshFTable(k), 44))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 3)) * 1000 * _scale), CInt((-Val(sros(IshFTable(k), 44)) + Val(shr)) * 1000 * yhod))
+                            Graf10.FillRectangle(b_sh1, CInt(hk - Val(sros(IshFTable(k), 3)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(sros(IshFTable(k), 44))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 3)) * 1000 * _scale), CInt((-Val(sros(IshFTable(k), 44)) + Val(shr)) * 1000 * yhod))
+                            Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 3)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(sros(IshFTable(k), 44))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 3)) * 1000 * _scale), CInt((-Val(sros(IshFTable(k), 44)) + Val(shr)) * 1000 * yhod))
 
                         Else
                             If Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 0 Or Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 1 Then
-                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 43)) * 1000 * _scale / 2 + isogsy * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 43)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
-                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 43)) * 1000 * _scale / 2 + isogsy * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 43)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 43)) * 1000 * _scale / 2 + isogsy * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 43)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 43)) * 1000 * _scale / 2 + isogsy * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 43)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
                             End If
 
                             If Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 2 Or Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 3 Then
-                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
-                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
 
-                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
-                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
 
                             End If
 
                             Dim b_sh1 As New SolidBrush(ColorTranslator.FromOle(likisp(IshFTable(k), 1)))
 
-                            Graf10.FillRectangle(b_sh1, CInt(hk - Val(sros(IshFTable(k), 4)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(sros(IshFTable(k), 44))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 4)) * 1000 * _scale), CInt((-Val(sros(IshFTable(k), 44)) + Val(shr)) * 1000 * yhod))
-                            Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 4)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(sros(IshFTable(k), 44))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 4)) * 1000 * _scale), CInt((-Val(sros(IshFTable(k), 44)) + Val(shr)) * 1000 * yhod))
+                            Graf10.FillRectangle(b_sh1, CInt(hk - Val(sros(IshFTable(k), 4)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(sros(IshFTable(k), 44))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 4)) * 1000 * _scale), CInt((-Val(sros(IshFTable(k), 44)) + Val(shr)) * 1000 * yhod))
+                            Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 4)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(sros(IshFTable(k), 44))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 4)) * 1000 * _scale), CInt((-Val(sros(IshFTable(k), 44)) + Val(shr)) * 1000 * yhod))
                         End If
 
                         Dim b_r As New SolidBrush(ColorTranslator.FromOle(likisp(IshFTable(k), 3)))
 
                         ' The pile rectangle starts at the cap bottom (plus shr) and is sdl long.
-                        Graf10.FillRectangle(b_r, CInt(hk - Val(sros(IshFTable(k), 7)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(shr)) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 7)) * 1000 * _scale), CInt(Val(sdl) * 1000 * yhod))
-                        Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 7)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(PileForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(shr)) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 7)) * 1000 * _scale), CInt(Val(sdl) * 1000 * yhod))
+                        Graf10.FillRectangle(b_r, CInt(hk - Val(sros(IshFTable(k), 7)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(shr)) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 7)) * 1000 * _scale), CInt(Val(sdl) * 1000 * yhod))
+                        Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 7)) * 1000 * _scale / 2), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5)) + Val(shr)) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 7)) * 1000 * _scale), CInt(Val(sdl) * 1000 * yhod))
 
                         Graf10.DrawString("Ростверк " & sros(IshFTable(k), 1) & " (верх " & Format(Val(sros(IshFTable(k), 5)), "0.0##") & ", низ " & Format(Val(sros(IshFTable(k), 5)) - Val(shr), "0.0##") & ")", drawFont1, Brushes.Black, 10, DrawingPanel.ClientRectangle.Height - 15)
                         sh_f.MS1.Row = hkk

@@ -7,7 +7,7 @@ Partial Friend Class PlanForm
     Public WithEvents ChannelCheck2 As System.Windows.Forms.CheckBox
     Public WithEvents Timer1 As System.Windows.Forms.Timer
 
-    Private Sub P1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub P1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles DrawingPanel.MouseMove
         Dim ri6, ire6, sire6, stmp6 As String
         Dim i6 As Short
 
@@ -281,7 +281,7 @@ Partial Friend Class PlanForm
 455:    b_mouse = False
 
     End Sub
-    Private Sub P1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub P1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles DrawingPanel.MouseUp
         'Managed Processing of: DrawingPanel.MouseUp
         Dim Button As Short = eventArgs.Button \ &H100000
         ' This local Shift shadows the field that MouseMove reads.
@@ -310,7 +310,7 @@ Partial Friend Class PlanForm
 
     End Sub
 
-    Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
         ' The timer is disabled first, so each enable produces exactly one redraw.
         Timer1.Enabled = False
         ris()

@@ -19,7 +19,7 @@ Partial Friend Class PlanForm
             _xMaxLimit = lymax1_f
             lxmin1_f = lymin1_f
         End If
-        For i = 1 To Form1.MS1.Rows - 1
+        For i = 1 To Form1.PileGrid.Rows - 1
 
             If i = 1 Then
 
@@ -72,7 +72,7 @@ Partial Friend Class PlanForm
                 End If
                 If Not (DwgDIndex > 0) Then
 
-                    i_b = Val(sros(IshFTable(_selectedIndex), 5)) * 1000 - Val(sros(IshFTable(_selectedIndex), 32)) * 1000 + Val(PileForm.Text1.Text) * 1000
+                    i_b = Val(sros(IshFTable(_selectedIndex), 5)) * 1000 - Val(sros(IshFTable(_selectedIndex), 32)) * 1000 + Val(BoreholeForm.Text1.Text) * 1000
                 End If
 
                 ' The box height is column 32 minus column 44, times 1000.

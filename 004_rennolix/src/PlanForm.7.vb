@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class PlanForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton25_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton25_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton25.Click
 
 
         Dim sotv2, El As String
@@ -31,7 +31,7 @@ Partial Friend Class PlanForm
 
         ' When fplans equals 333.333, it is reset to the base elevation, so the default offered
         ' below is 0.0.
-        If fplans = 333.333 Then fplans = Val(PileForm.Text1.Text)
+        If fplans = 333.333 Then fplans = Val(BoreholeForm.Text1.Text)
 
         Dim iz As Short = 0
         If So1bFlag = False Then
@@ -44,9 +44,9 @@ Partial Friend Class PlanForm
                 GoTo lv
             End If
         End If
-        ' The elevation is entered relative to PileForm.Text1, and fplans keeps the absolute
+        ' The elevation is entered relative to BoreholeForm.Text1, and fplans keeps the absolute
         ' value. With a base of 120.5 and an input of -3.2, fplans becomes 117.3.
-        El = InputBox("Задайте относительную отметку в метрах, на уровне которой показать грунтовые слои :", "Отметка", Format(fplans - Val(PileForm.Text1.Text), "0.0##"))
+        El = InputBox("Задайте относительную отметку в метрах, на уровне которой показать грунтовые слои :", "Отметка", Format(fplans - Val(BoreholeForm.Text1.Text), "0.0##"))
         If El = "" Then Exit Sub
         sotv2 = El
 
@@ -58,7 +58,7 @@ Partial Friend Class PlanForm
             El = sotv2
         End If
 lv:
-        fplans = Val(El) + Val(PileForm.Text1.Text)
+        fplans = Val(El) + Val(BoreholeForm.Text1.Text)
 
         ' ris runs twice: first with iplan = -1, then with the section mode (2, or 20 for pile
         ' tips). iplan is left at 0 afterwards.
@@ -79,7 +79,7 @@ lv:
 
     End Sub
 
-    Private Sub ToolStripButton26_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton26_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton26.Click
         Dim sotv2, El As String
 
         Dim s As Short
@@ -101,7 +101,7 @@ lv:
         liplans = Val(sotv2)
 
 
-        If fplans = 333.333 Then fplans = Val(PileForm.Text1.Text)
+        If fplans = 333.333 Then fplans = Val(BoreholeForm.Text1.Text)
 
         Dim iz As Short = 0
         If So1bFlag = False Then
@@ -112,7 +112,7 @@ lv:
                 GoTo lv
             End If
         End If
-        El = InputBox("Задайте относительную отметку в метрах, на уровне которой показать грунтовые слои :", "Отметка", Format(fplans - Val(PileForm.Text1.Text), "0.0##"))
+        El = InputBox("Задайте относительную отметку в метрах, на уровне которой показать грунтовые слои :", "Отметка", Format(fplans - Val(BoreholeForm.Text1.Text), "0.0##"))
         If El = "" Then Exit Sub
         sotv2 = El
 
@@ -122,7 +122,7 @@ lv:
             El = sotv2
         End If
 lv:
-        fplans = Val(El) + Val(PileForm.Text1.Text)
+        fplans = Val(El) + Val(BoreholeForm.Text1.Text)
         iuvel = 1
         iplan = -1
         Call ris()
@@ -141,7 +141,7 @@ lv:
 
     End Sub
 
-    Private Sub ToolStripButton27_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton27_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton27.Click
 
         iuvcheck = 0
         i_err = 0
@@ -164,7 +164,7 @@ lv:
 
     End Sub
 
-    Private Sub ToolStripButton28_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton28_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton28.Click
         iuvcheck = 0
         i_err = 0
         Call checking()
@@ -194,7 +194,7 @@ lv:
 
     End Sub
 
-    Private Sub ToolStripButton30_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton30_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton30.Click
         iuvcheck = 0
         i_err = 0
         Call checking()
@@ -328,7 +328,7 @@ lv:
         End If
     End Sub
 
-    Private Sub ToolStripButton31_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton31_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton31.Click
         'определение отметки в точке
         iuvcheck = 0
         i_err = 0
@@ -355,7 +355,7 @@ lv:
             iive = 0
         End If
     End Sub
-    Private Sub ToolStripButton32_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton32_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton32.Click
         iuvcheck = 0
         i_err = 0
         Call checking()
@@ -373,7 +373,7 @@ lv:
             ris()
         End If
     End Sub
-    Private Sub ToolStripButton33_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton33_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton33.Click
         iuvcheck = 0
         i_err = 0
         Call checking()
@@ -389,7 +389,7 @@ lv:
         End If
 
     End Sub
-    Private Sub ToolStripButton34_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton34_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton34.Click
         Dim iz As Short
         iuvcheck = 0
         i_err = 0
@@ -421,7 +421,7 @@ lv:
     End Sub
 
 
-    Private Sub ToolStripButton36_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton36_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton36.Click
         iuvcheck = 0
         i_err = 0
         Call checking()
@@ -441,7 +441,7 @@ lv:
         End If
     End Sub
 
-    Private Sub ToolStripButton37_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton37_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton37.Click
         iuvcheck = 0
         i_err = 0
         Call checking()
@@ -459,7 +459,7 @@ lv:
             ris()
         End If
     End Sub
-    Private Sub ToolStripButton47_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton47_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton47.Click
         iuvcheck = 0
         i_err = 0
         Call checking()

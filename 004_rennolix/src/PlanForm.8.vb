@@ -15,9 +15,9 @@ Partial Friend Class PlanForm
     Public WithEvents CheckBox11 As System.Windows.Forms.CheckBox
     Public WithEvents CheckBox13 As System.Windows.Forms.CheckBox
 
-    Private Sub ToolStripButton410_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton410_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton410.Click
         ' Row 0 is the header, so without pile rows there is nothing to build.
-        If Form1.MS1.Rows <= 1 Then Exit Sub
+        If Form1.PileGrid.Rows <= 1 Then Exit Sub
         Dim d As Short, dd As Short, iotvet As Short, i As Short, j As Short
         Dim f1 As Single
         Dim izm As Integer, izm1 As Integer
@@ -49,7 +49,7 @@ Partial Friend Class PlanForm
             End If
         End If
 
-        If Form1.kl.Visible = True Then
+        If Form1.KeyMenuItem.Visible = True Then
             MsgBox("В деморежиме отображение грунтового массива в трехмерной визуализации недоступно.", MsgBoxStyle.Exclamation, "3D Модель")
             Exit Sub
         End If
@@ -72,6 +72,9 @@ Partial Friend Class PlanForm
         ' changes.
         Call checking()
         If i_err <> 0 Then Exit Sub
+        ' A pit is built when its outline is taken from the caps (CheckBox5) or from the pits of
+        ' sh_kot (CheckBox6).
+        _isMarked = CheckBox5.Checked Or CheckBox6.Checked
         If _isMarked = False Then
             ToolStripButton32_Click(ToolBar.Items(32), New System.EventArgs)
         End If
@@ -79,7 +82,7 @@ Partial Friend Class PlanForm
         ' Z limits are in millimetres: column 5 is a level in metres and column 32 is taken off
         ' below it. Example: level 2.5, column 32 of 12 and TextBox5 of 500 give a max of 2500 and
         ' a min of -10000. The TextBox5 margin is applied to the first row only.
-        For d = 1 To Form1.MS1.Rows - 1
+        For d = 1 To Form1.PileGrid.Rows - 1
             If d = 1 Then
                 _limit3DZMax = Val(sros(d, 5)) * 1000
                 _limit3DZMin = _limit3DZMax - Val(sros(d, 32)) * 1000 - Val(TextBox5.Text)
@@ -111,7 +114,7 @@ Partial Friend Class PlanForm
 939:        If sfplans = "" Then
                 ' The default offered is the current absolute level made relative by subtracting
                 ' the base level.
-                sfplans = Format(fplans - Val(PileForm.Text1.Text), "0.0##")
+                sfplans = Format(fplans - Val(BoreholeForm.Text1.Text), "0.0##")
             End If
             nomp = InputBox("Задайте относительную отметку в метрах, с которой начать построение грунтового массива:", "Отметка", sfplans)
             ' InputBox also returns an empty string on Cancel, so this prompt repeats until a
@@ -122,13 +125,13 @@ Partial Friend Class PlanForm
             _inputIndex = InStr(1, dss, ",", CompareMethod.Text)
             If _inputIndex > 0 Then
                 ' Val reads only a dot as the decimal separator, so the first comma becomes a dot:
-                ' "-2,5" turns into "-2.5". With a base level of 150 in PileForm.Text1 the
+                ' "-2,5" turns into "-2.5". With a base level of 150 in BoreholeForm.Text1 the
                 ' absolute fplans is then 147.5.
                 dss = Microsoft.VisualBasic.Left(dss, _inputIndex - 1) + "." + Microsoft.VisualBasic.Right(dss, Len(dss) - _inputIndex)
                 nomp = dss
             End If
             sfplans = nomp
-            fplans = Val(nomp) + Val(PileForm.Text1.Text)
+            fplans = Val(nomp) + Val(BoreholeForm.Text1.Text)
 
             ZtmFlag = True
 
@@ -167,9 +170,9 @@ Partial Friend Class PlanForm
                     If sh_f.MS1.Text = "*" Then
                         _markedCount = _markedCount + 1
                     Else
-                        ' Level in metres: column 5 plus the base level in PileForm.Text1, minus
+                        ' Level in metres: column 5 plus the base level in BoreholeForm.Text1, minus
                         ' column 32 and the TextBox5 margin converted from millimetres.
-                        f1 = Val(sros(IshFTable(d), 5)) + Val(PileForm.Text1.Text) - Val(sros(IshFTable(d), 32))
+                        f1 = Val(sros(IshFTable(d), 5)) + Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(d), 32))
                         f1 = f1 - Val(TextBox5.Text) / 1000
                         ' liplansh drops to the smallest of column 3 or column 4 in millimetres
                         ' plus twice TextBox2; 0.8 and 300 give 1400.
@@ -199,8 +202,8 @@ Partial Friend Class PlanForm
                 ' Stops one short of RowCount, so the last grid row is not read. If neither radio
                 ' button is checked, f1 keeps its previous value.
                 For d = 0 To sh_kot.dg1.RowCount - 2
-                    If sh_kot.RadioButton1.Checked = True Then f1 = Val(PileForm.Text1.Text) + Val(sh_kot.dg1.Item(6, d).Value)
-                    If sh_kot.RadioButton2.Checked = True Then f1 = Val(PileForm.Text1.Text) + Val(sh_kot.dg1.Item(7, d).Value)
+                    If sh_kot.RadioButton1.Checked = True Then f1 = Val(BoreholeForm.Text1.Text) + Val(sh_kot.dg1.Item(6, d).Value)
+                    If sh_kot.RadioButton2.Checked = True Then f1 = Val(BoreholeForm.Text1.Text) + Val(sh_kot.dg1.Item(7, d).Value)
                     _markedCount = _markedCount + 1
                     _markedLevels(_markedCount) = f1
 

@@ -23,7 +23,7 @@ Partial Class PlanForm
         Dim col3D As OpenTK.Graphics.Color4
         ' Alpha falls as TrackBar8 rises, so a value of 40 gives 255 - 102 = 153. Each model
         ' record read below overwrites this colour.
-        col3D = CType(Drawing.Color.FromArgb(CInt(255 - 255 * TrackBar8.Value / 100), CInt(PileForm.ms1.CellBackColor.R), CInt(PileForm.ms1.CellBackColor.G), CInt(PileForm.ms1.CellBackColor.B)), OpenTK.Graphics.Color4)
+        col3D = CType(Drawing.Color.FromArgb(CInt(255 - 255 * TrackBar8.Value / 100), CInt(BoreholeForm.ExtendedGrid.CellBackColor.R), CInt(BoreholeForm.ExtendedGrid.CellBackColor.G), CInt(BoreholeForm.ExtendedGrid.CellBackColor.B)), OpenTK.Graphics.Color4)
         Dim vip3D As Boolean
         Dim xs3d, ys3d, zs3d, li3D As Single
         Dim lx_, li3Dr As Single
@@ -72,6 +72,8 @@ Partial Class PlanForm
         If x10 <= 1 Then
 
 43:             str1 = file_kr.ReadLine
+            ' Past the end of the file there is no line: a read error, as the file lacks its "end".
+            If str1 Is Nothing Then GoTo 8885
             ' On the first read only header lines ending in "w" start a record and other lines
             ' are skipped. The rewritten file has no "w" suffix, so with i_nd0 True every line
             ' other than "end" is taken as a header.

@@ -25,7 +25,7 @@ Friend Class SoilWeightForm
 			Form1.Text2(30).Text = Format(f, "0.0##") & "/" & tt
 		End If
 		If SecondSoilGrid.Visible = True Then 
-			PileForm.Text8.Text = Format(f, "0.0##")
+			BoreholeForm.Text8.Text = Format(f, "0.0##")
 		End If
 	End Sub
 	''' <summary>
@@ -186,9 +186,9 @@ Friend Class SoilWeightForm
             Exit Sub
 1:
 
-            ' The groundwater check is skipped when Label5 is not positive or PileForm.Check4 is
+            ' The groundwater check is skipped when Label5 is not positive or BoreholeForm.Check4 is
             ' unchecked.
-            If Not Val(Label5.Text) > 0 Or PileForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then GoTo 2
+            If Not Val(Label5.Text) > 0 Or BoreholeForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then GoTo 2
             FirstSoilGrid.Col = 1 : FirstSoilGrid.Row = 1
             s = Val(Label3.Text)
             For j = 1 To FirstSoilGrid.Rows - 2
@@ -224,7 +224,7 @@ Friend Class SoilWeightForm
                 ' The 0.005 tolerance keeps a layer whose bottom sits at the groundwater level in
                 ' the above-water branch. Above water, columns 2 and 3 are not used and the
                 ' entered unit weight in column 4 is weighted by height.
-                If s + 0.005 > Val(Label5.Text) Or Val(Label5.Text) <= 0 Or PileForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then
+                If s + 0.005 > Val(Label5.Text) Or Val(Label5.Text) <= 0 Or BoreholeForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                     For i = 1 To 5
                         FirstSoilGrid.Col = i : FirstSoilGrid.Row = j
                         FirstSoilGrid.CellBackColor = ColorTranslator.FromOle(RGB(255, 255, 192))
@@ -297,7 +297,7 @@ Friend Class SoilWeightForm
 			If Int(s * 1000) = Math.Abs(Int(1000 * Val(Label3.Text))) Or Math.Abs(s * 1000 - Math.Abs(1000 * Val(Label3.Text))) < 1 Then Exit For
 		Next i
 
-		If Not Val(Label5.Text) > 0 Or PileForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then GoTo 2
+		If Not Val(Label5.Text) > 0 Or BoreholeForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then GoTo 2
 		SecondSoilGrid.Col = 1 : SecondSoilGrid.Row = 1
 		s = Val(Label3.Text)
 		For i = 1 To SecondSoilGrid.Rows - 2
@@ -326,7 +326,7 @@ Friend Class SoilWeightForm
             SecondSoilGrid.Col = 1
             SecondSoilGrid.Row = i
             s = s - Val(SecondSoilGrid.Text)
-            If s + 0.005 > Val(Label5.Text) Or Val(Label5.Text) <= 0 Or PileForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then
+            If s + 0.005 > Val(Label5.Text) Or Val(Label5.Text) <= 0 Or BoreholeForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then
                 For j = 1 To 5
                     SecondSoilGrid.Col = j : SecondSoilGrid.Row = i
                     SecondSoilGrid.CellBackColor = ColorTranslator.FromOle(RGB(255, 255, 192))

@@ -49,7 +49,7 @@ Partial Friend Class fact_m
 		' Mode 2 reuses the marks already in SfmTable. All other modes first renumber the
 		' pile-group marks in column 2, then the foundation marks in column 1.
 		If _colorIndex <> 2 Then
-			Progress1.Max = Form1.MS1.Rows - 1
+			Progress1.Max = Form1.PileGrid.Rows - 1
 			Progress1.Value = 1
 			Label4.Text = "Выполнение вычислений: 0%"
 
@@ -73,21 +73,21 @@ Partial Friend Class fact_m
 			kss_prob = 0
 			ReDim Preserve ms_fix(kss_prob)
 
-			For i = 1 To Form1.MS1.Rows - 1
+			For i = 1 To Form1.PileGrid.Rows - 1
 				' A mark containing "!" is fixed. Its number is the text after the prefix length,
 				' read by Val up to the "!", and that number is reserved so new marks skip it.
 				If InStr(1, SfmTable(i, 2), "!") > 0 Then kss_prob = kss_prob + 1 : ReDim Preserve ms_fix(kss_prob) : ms_fix(kss_prob) = Val(Microsoft.VisualBasic.Right(SfmTable(i, 2), Len(SfmTable(i, 2)) - Len(Text4.Text)))
 			Next i
 
 			izs = Val(Text5.Text)
-			For ik = 1 To Form1.MS1.Rows - 1
+			For ik = 1 To Form1.PileGrid.Rows - 1
 				' This pass drives the bar over its upper half and the next pass over the lower
 				' half. For example, with 10 rows and ik = 4, the bar is at 7 of 10 and the label
 				' reads 70%.
-				ixn = ik / 2 + (Form1.MS1.Rows - 1) / 2
-				If ixn > Form1.MS1.Rows - 1 Then ixn = (Form1.MS1.Rows - 1)
+				ixn = ik / 2 + (Form1.PileGrid.Rows - 1) / 2
+				If ixn > Form1.PileGrid.Rows - 1 Then ixn = (Form1.PileGrid.Rows - 1)
 				Progress1.Value = ixn
-				Label4.Text = "Выполнение вычислений: " & Format(50 + (ik / (Form1.MS1.Rows - 1)) * 100 / 2, "0") & "%"
+				Label4.Text = "Выполнение вычислений: " & Format(50 + (ik / (Form1.PileGrid.Rows - 1)) * 100 / 2, "0") & "%"
 				Label4.Refresh()
 
 				' A fixed row keeps its mark unchanged.
@@ -109,7 +109,7 @@ izv1:			For iz = 1 To kss_prob
 					If sros(ik, 1) = sros(ik - 1, 1) Then SfmTable(ik, 2) = SfmTable(ik - 1, 2) : GoTo gl67
 				End If
 
-				For i_ch = 1 To Form1.MS1.Rows - 1
+				For i_ch = 1 To Form1.PileGrid.Rows - 1
 					If i_ch = ik Then GoTo gl65
 					' The only candidates are earlier rows, which this pass has already marked,
 					' and fixed rows anywhere. Later unfixed rows still hold marks from the
@@ -153,7 +153,7 @@ izv1:			For iz = 1 To kss_prob
 							' For example, n = 4 gives 12 bars.
 							sm_kol1 = 2 * (IsfmTable(ik, 14) - 2) + IsfmTable(ik, 14) * 2
 						Else
-							sm_kol = Val(VB6.GetItemString(arm.Combo8, Val(Microsoft.VisualBasic.Left(sros(ik, 114), 2))))
+							sm_kol = Val(VB6.GetItemString(MainForm.Combo8, Val(Microsoft.VisualBasic.Left(sros(ik, 114), 2))))
 							sm_kol1 = Val(sros(ik, 113))
 						End If
 
@@ -161,7 +161,7 @@ izv1:			For iz = 1 To kss_prob
 							sm_kolb = IsfmTable(i_ch, 13)
 							sm_kol1b = 2 * (IsfmTable(i_ch, 14) - 2) + IsfmTable(ik, 14) * 2
 						Else
-							sm_kolb = Val(VB6.GetItemString(arm.Combo8, Val(Microsoft.VisualBasic.Left(sros(i_ch, 114), 2))))
+							sm_kolb = Val(VB6.GetItemString(MainForm.Combo8, Val(Microsoft.VisualBasic.Left(sros(i_ch, 114), 2))))
 							sm_kol1b = Val(sros(i_ch, 113))
 						End If
 						If sm_kol <> sm_kolb Then GoTo gl65
@@ -196,14 +196,14 @@ gl67:		Next ik
 			kss_prob = 0
 			ReDim Preserve ms_fix(kss_prob)
 
-			For i = 1 To Form1.MS1.Rows - 1
+			For i = 1 To Form1.PileGrid.Rows - 1
 				If InStr(1, SfmTable(i, 1), "!") > 0 Then kss_prob = kss_prob + 1 : ReDim Preserve ms_fix(kss_prob) : ms_fix(kss_prob) = Val(Microsoft.VisualBasic.Right(SfmTable(i, 1), Len(SfmTable(i, 1)) - Len(Text2.Text)))
 			Next i
 
 			izs = Val(Text1.Text)
-			For ik = 1 To Form1.MS1.Rows - 1
+			For ik = 1 To Form1.PileGrid.Rows - 1
 				Progress1.Value = ik / 2
-				Label4.Text = "Выполнение вычислений: " & Format((ik / (Form1.MS1.Rows - 1)) * 100 / 2, "0") & "%"
+				Label4.Text = "Выполнение вычислений: " & Format((ik / (Form1.PileGrid.Rows - 1)) * 100 / 2, "0") & "%"
 				Label4.Refresh()
 				If InStr(1, SfmTable(ik, 1), "!") > 0 Then GoTo gl70
 izv2:			For iz = 1 To kss_prob
@@ -215,7 +215,7 @@ izv2:			For iz = 1 To kss_prob
 				If ik > 1 Then
 					If sros(ik, 1) = sros(ik - 1, 1) Then SfmTable(ik, 1) = SfmTable(ik - 1, 1) : GoTo gl70
 				End If
-				For i_ch = 1 To Form1.MS1.Rows - 1
+				For i_ch = 1 To Form1.PileGrid.Rows - 1
 					If i_ch = ik Then GoTo gl71
 					If i_ch > ik And InStr(1, SfmTable(i_ch, 1), "!") = 0 Then GoTo gl71
 					' With CheckBox1 set, foundations share a mark only if their pile-group marks,
@@ -327,7 +327,7 @@ gl70:		Next ik
 		is_v = ""
 		sum_v = 0 : sum_vsv = 0
 
-		For ik = 1 To Form1.MS1.Rows - 1
+		For ik = 1 To Form1.PileGrid.Rows - 1
 			If is_v = sros(ik, 1) Then GoTo gl69
 			If _colorIndex > 1 Then
 				If Val(Mid(sros(ik, 93), 67, 2)) = 1 Or Val(Mid(sros(ik, 93), 67, 2)) = 2 Then
@@ -379,7 +379,7 @@ gl70:		Next ik
 				id_bs = IsfmTable(ik, 11)
 
 				'д подколоннка
-				If Val(Mid(sros(ik, 93), 67, 2)) = 1 Or Val(Mid(sros(ik, 93), 67, 2)) = 2 Then idpk = Val(aut.m_um2.Text) Else idpk = 0
+				If Val(Mid(sros(ik, 93), 67, 2)) = 1 Or Val(Mid(sros(ik, 93), 67, 2)) = 2 Then idpk = Val(MainForm2.DistributionBarDiameterItem.Text) Else idpk = 0
 
 				sm_kol = IsfmTable(ik, 7)
 				sm_kol1 = IsfmTable(ik, 8)
@@ -404,8 +404,8 @@ gl70:		Next ik
 				DaIndex = IsfmTable(ik, 1)
 				DbIndex = IsfmTable(ik, 3)
 
-				If Val(Mid(sros(ik, 93), 67, 2)) = 1 Then DbIndex = Val(aut.m_um1.Text)
-				If Val(Mid(sros(ik, 93), 67, 2)) = 2 Then DaIndex = Val(aut.m_um1.Text)
+				If Val(Mid(sros(ik, 93), 67, 2)) = 1 Then DbIndex = Val(MainForm2.UmFirstMenuItem.Text)
+				If Val(Mid(sros(ik, 93), 67, 2)) = 2 Then DaIndex = Val(MainForm2.UmFirstMenuItem.Text)
 
 				If Check1(6).CheckState = System.Windows.Forms.CheckState.Checked And DaIndex > 0 And DbIndex > 0 And Val(Mid(sros(ik, 93), 67, 2)) <= 0 Then
 					If DaIndex > DbIndex Then
@@ -417,9 +417,9 @@ gl70:		Next ik
 
 				d = IsfmTable(ik, 13)
 
-				' Bar lengths are in mm. For example, column 32 = 1.5 and aut.m_um = 50 give sd =
+				' Bar lengths are in mm. For example, column 32 = 1.5 and MainForm2.StraightBarLengthItem = 50 give sd =
 				' 1450. A zero column 44 gives no length for these bars.
-				sd = Val(sros(ik, 32)) * 1000 - Val(aut.m_um.Text)
+				sd = Val(sros(ik, 32)) * 1000 - Val(MainForm2.StraightBarLengthItem.Text)
 
 				If Val(sros(ik, 44)) = 0 Then sd = 0
 
@@ -428,8 +428,8 @@ gl70:		Next ik
 				If Val(Mid(sros(ik, 93), 67, 2)) = 1 Then sd1 = Val(sros(ik, 3)) * 1000
 				If Val(Mid(sros(ik, 93), 67, 2)) = 2 Then sd1 = Val(sros(ik, 4)) * 1000
 
-				sd_ss = Val(sros(ik, 4)) * 1000 - Val(aut.m_um.Text)
-				ss_sd = Val(sros(ik, 3)) * 1000 - Val(aut.m_um.Text)
+				sd_ss = Val(sros(ik, 4)) * 1000 - Val(MainForm2.StraightBarLengthItem.Text)
+				ss_sd = Val(sros(ik, 3)) * 1000 - Val(MainForm2.StraightBarLengthItem.Text)
 
 				ipris = (ik)
 				priss()
@@ -718,7 +718,7 @@ gl32:			sh_f.MS1.Row = id_sb
 					' Under Option Strict Off the two characters are compared as a number. A
 					' negative index skips the lookup.
 					If Microsoft.VisualBasic.Left(sros(ik, 114), 2) < 0 Then GoTo L138
-					sm_kol = Val(VB6.GetItemString(arm.Combo8, Val(Microsoft.VisualBasic.Left(sros(ik, 114), 2))))
+					sm_kol = Val(VB6.GetItemString(MainForm.Combo8, Val(Microsoft.VisualBasic.Left(sros(ik, 114), 2))))
 					IsfmTable(ik, 13) = sm_kol
 					Grid1.Text = "d" & Format(sm_kol, "0") & "-" & Format(Val(sros(ik, 113)), "0") & "шт"
 				End If
@@ -863,8 +863,8 @@ L138:		Grid1.Col = 10
 					If Val(Mid(sros(ik, 93), 67, 2)) = 2 Then id_a1 = 0
 					If Val(Mid(sros(ik, 93), 67, 2)) = 1 Then id_a2 = 0
 					Grid1.Text = "d" & Format(IsfmTable(ik, 3), "0") & "-" & Format(id_a2, "0") & "шт/d" & Format(IsfmTable(ik, 1), "0") & "-" & Format(id_a1, "0") & "шт"
-					If Val(Mid(sros(ik, 93), 67, 2)) = 2 Then Grid1.Text = "d" & Format(IsfmTable(ik, 3), "0") & "-" & Format(id_a2, "0") & "шт/d" & Format((Val(aut.m_um1.Text)), "0") & "-" & Format(id_a2, "0") & "шт"
-					If Val(Mid(sros(ik, 93), 67, 2)) = 1 Then Grid1.Text = "d" & Format(IsfmTable(ik, 1), "0") & "-" & Format(id_a1, "0") & "шт/d" & Format((Val(aut.m_um1.Text)), "0") & "-" & Format(id_a1, "0") & "шт"
+					If Val(Mid(sros(ik, 93), 67, 2)) = 2 Then Grid1.Text = "d" & Format(IsfmTable(ik, 3), "0") & "-" & Format(id_a2, "0") & "шт/d" & Format((Val(MainForm2.UmFirstMenuItem.Text)), "0") & "-" & Format(id_a2, "0") & "шт"
+					If Val(Mid(sros(ik, 93), 67, 2)) = 1 Then Grid1.Text = "d" & Format(IsfmTable(ik, 1), "0") & "-" & Format(id_a1, "0") & "шт/d" & Format((Val(MainForm2.UmFirstMenuItem.Text)), "0") & "-" & Format(id_a1, "0") & "шт"
 				Else
 					' Counts of 1 or less skip the spacing text, which would otherwise divide by
 					' zero.
@@ -874,8 +874,8 @@ L138:		Grid1.Col = 10
 					' Spacing is (size in mm - column 60*20)/(count-1). For example, (1800-40)/8 =
 					' 220.
 					Grid1.Text = "d" & Format(IsfmTable(ik, 3), "0") & "-ш" & Format(((Val(sros(ik, 43)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 4) - 1)), "0") & "/d" & Format(IsfmTable(ik, 1), "0") & "-ш" & Format(((Val(sros(ik, 42)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 2) - 1)), "0")
-					If Val(Mid(sros(ik, 93), 67, 2)) = 2 Then Grid1.Text = "d" & Format(IsfmTable(ik, 3), "0") & "-ш" & Format(((Val(sros(ik, 43)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 4) - 1)), "0") & "/d" & Format((Val(aut.m_um1.Text)), "0") & "-ш" & Format(((Val(sros(ik, 43)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 4) - 1)), "0")
-					If Val(Mid(sros(ik, 93), 67, 2)) = 1 Then Grid1.Text = "d" & Format(IsfmTable(ik, 1), "0") & "-ш" & Format(((Val(sros(ik, 42)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 2) - 1)), "0") & "/d" & Format((Val(aut.m_um1.Text)), "0") & "-ш" & Format(((Val(sros(ik, 42)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 2) - 1)), "0")
+					If Val(Mid(sros(ik, 93), 67, 2)) = 2 Then Grid1.Text = "d" & Format(IsfmTable(ik, 3), "0") & "-ш" & Format(((Val(sros(ik, 43)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 4) - 1)), "0") & "/d" & Format((Val(MainForm2.UmFirstMenuItem.Text)), "0") & "-ш" & Format(((Val(sros(ik, 43)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 4) - 1)), "0")
+					If Val(Mid(sros(ik, 93), 67, 2)) = 1 Then Grid1.Text = "d" & Format(IsfmTable(ik, 1), "0") & "-ш" & Format(((Val(sros(ik, 42)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 2) - 1)), "0") & "/d" & Format((Val(MainForm2.UmFirstMenuItem.Text)), "0") & "-ш" & Format(((Val(sros(ik, 42)) * 1000 - Val(sros(ik, 60)) * 20) / (IsfmTable(ik, 2) - 1)), "0")
 				End If
 				If Val(sros(ik, 44)) = 0 Then Grid1.Text = " -"
 			End If
@@ -971,10 +971,10 @@ gl69:	Next ik
 			' holds the matching count at the same index, so the two must always be changed
 			' together.
 			ik = 0
-			For i_ch = 1 To Form1.MS1.Rows - 1
+			For i_ch = 1 To Form1.PileGrid.Rows - 1
 				' Under Option Strict Off the text in columns 79 and 80 is converted to Boolean,
 				' so any text other than "True" or "False" throws.
-				If sros(i_ch, 79) Then zsl = arm.Combo3.Items(Val(Mid(sros(i_ch, 114), 5, 3))).ToString
+				If sros(i_ch, 79) Then zsl = MainForm.Combo3.Items(Val(Mid(sros(i_ch, 114), 5, 3))).ToString
 				If sros(i_ch, 80) Then zsl = "D" & sros(i_ch, 7)
 				ipris = (ik)
 				priss()
@@ -990,12 +990,12 @@ gl69:	Next ik
 					End If
 					zsl = zsl & " L" & _dataLine
 				End If
-				zsl = zsl & " " & arm.Combo1.Items(Val(sros(i_ch, 91))).ToString
+				zsl = zsl & " " & MainForm.Combo1.Items(Val(sros(i_ch, 91))).ToString
 
 				If sros(i_ch, 79) Then
 					sm_kol = 2 * (IsfmTable(i_ch, 14) - 2) + IsfmTable(i_ch, 14) * 2
 				Else
-					If Microsoft.VisualBasic.Left(sros(i_ch, 114), 2) < 0 Then sm_kol = 0 Else sm_kol = Val(VB6.GetItemString(arm.Combo8, Val(Microsoft.VisualBasic.Left(sros(i_ch, 114), 2))))
+					If Microsoft.VisualBasic.Left(sros(i_ch, 114), 2) < 0 Then sm_kol = 0 Else sm_kol = Val(VB6.GetItemString(MainForm.Combo8, Val(Microsoft.VisualBasic.Left(sros(i_ch, 114), 2))))
 					zsl = zsl & " d" & Format(sm_kol, "0") & "-" & Format(Val(sros(i_ch, 113)), "0") & "шт"
 				End If
 

@@ -22,10 +22,10 @@ Partial Friend Class fact_m
             MsgBox("Для экспорта марок в DWG Конструктор следует задать как минимум одну анкерную базу.", vbExclamation + vbOKOnly, "DWG Конструктор")
         Else
             ' 02.03.2023
-            Call ob()
+            Call Form1.InitializeTables()
 
             j2r = 0
-            For r = 1 To Form1.MS1.Rows - 1
+            For r = 1 To Form1.PileGrid.Rows - 1
                 ' Rows whose two-digit value at characters 67–68 of column 93 is above 2 are
                 ' skipped here and in the mark list below.
                 If Val(Mid(sros(r, 93), 67, 2)) > 2 Then GoTo pm
@@ -45,7 +45,7 @@ pm:         Next
             Combo1.Items.Clear()
             b = InStr(1, SfmTable(1, 1), Text2.Text, CompareMethod.Binary) : zc1 = Val(VB.Right(SfmTable(1, 1), Len(SfmTable(1, 1)) - Len(Text2.Text)))
             If Val(Mid(sros(1, 93), 67, 2)) <= 2 Then Me.Combo1.Items.Add(VB.Format(zc1, "00000"))
-            For r = 2 To Form1.MS1.Rows - 1
+            For r = 2 To Form1.PileGrid.Rows - 1
                 If Val(Mid(sros(r, 93), 67, 2)) > 2 Then GoTo pm3
                 b = InStr(1, SfmTable(r, 1), Text2.Text, CompareMethod.Binary) : zc1 = Val(VB.Right(SfmTable(r, 1), Len(SfmTable(r, 1)) - Len(Text2.Text)))
                 ' Marks are compared as five-digit text (12 becomes "00012"). Combo1 therefore
@@ -95,16 +95,16 @@ pm4:            Grid1.Row = x : Grid1.Col = y
             ' Ms1ChangeIndex stays at 1 only while MS1's current cell is moved. The row is
             ' restored afterwards if it was above 0.
             Ms1ChangeIndex = 1
-            ii = Form1.MS1.Row
-            If InStr(nzz, ",", CompareMethod.Binary) > 1 Or Val(nzz) = 0 Then Form1.MS1.Col = 0
-            For r = 1 To Form1.MS1.Rows - 1
-                Form1.MS1.Row = r
+            ii = Form1.PileGrid.Row
+            If InStr(nzz, ",", CompareMethod.Binary) > 1 Or Val(nzz) = 0 Then Form1.PileGrid.Col = 0
+            For r = 1 To Form1.PileGrid.Rows - 1
+                Form1.PileGrid.Row = r
                 ' A "!" in column 0 blocks the export. For a list, any such row counts. For a
                 ' single mark, only the row whose column 1 equals ss_ counts.
-                If InStr(Form1.MS1.Text, "!") > 0 And (InStr(nzz, ",", CompareMethod.Binary) > 1 Or Val(nzz) = 0) Then otv_c = True : GoTo exxp
-                If InStr(nzz, ",", CompareMethod.Binary) <= 0 And Val(nzz) <> 0 Then Form1.MS1.Col = 1 : sk = Form1.MS1.Text : Form1.MS1.Col = 0 : If InStr(Form1.MS1.Text, "!") > 0 And InStr(nzz, ",", CompareMethod.Binary) <= 0 And Val(nzz) <> 0 And sk = ss_ Then otv_c = True : GoTo exxp
+                If InStr(Form1.PileGrid.Text, "!") > 0 And (InStr(nzz, ",", CompareMethod.Binary) > 1 Or Val(nzz) = 0) Then otv_c = True : GoTo exxp
+                If InStr(nzz, ",", CompareMethod.Binary) <= 0 And Val(nzz) <> 0 Then Form1.PileGrid.Col = 1 : sk = Form1.PileGrid.Text : Form1.PileGrid.Col = 0 : If InStr(Form1.PileGrid.Text, "!") > 0 And InStr(nzz, ",", CompareMethod.Binary) <= 0 And Val(nzz) <> 0 And sk = ss_ Then otv_c = True : GoTo exxp
             Next r
-exxp:       Form1.MS1.Col = 1 : Ms1ChangeIndex = 0 : If ii > 0 Then Form1.MS1.Row = ii
+exxp:       Form1.PileGrid.Col = 1 : Ms1ChangeIndex = 0 : If ii > 0 Then Form1.PileGrid.Row = ii
 
             If otv_c = True And (InStr(nzz, ",", CompareMethod.Binary) > 1 Or Val(nzz) = 0) Then
                 MsgBox("Внимание! В списке присутствую ростверки, расчет которых не выполнен на все комбинации нагрузок.", vbExclamation + vbOKOnly, "DWG Конструктор")
@@ -140,8 +140,8 @@ exxp:       Form1.MS1.Col = 1 : Ms1ChangeIndex = 0 : If ii > 0 Then Form1.MS1.Ro
             End If
 
             ' 05.07.2021
-            If RevIndex = 0 Then aut.Combo1.Items.Clear()
-            If RevIndex = 0 Then aut.Combo4.Items.Clear()
+            If RevIndex = 0 Then MainForm2.Combo1.Items.Clear()
+            If RevIndex = 0 Then MainForm2.Combo4.Items.Clear()
             ' In list mode, marks that are not in idim are skipped. Listed numbers that match no
             ' mark are ignored. If nothing matches, the message at the end is shown.
             For ic = 1 To Combo1.Items.Count
@@ -153,17 +153,17 @@ exxp:       Form1.MS1.Col = 1 : Ms1ChangeIndex = 0 : If ii > 0 Then Form1.MS1.Ro
                 End If
 pm5:
                 If RevIndex >= 1 Then GoTo pm6
-                aut.Combo1.Items.Add(Text2.Text + VB.Format(Val(VB.Compatibility.VB6.Support.GetItemString(Combo1, ic - 1)), "0"))
+                MainForm2.Combo1.Items.Add(Text2.Text + VB.Format(Val(VB.Compatibility.VB6.Support.GetItemString(Combo1, ic - 1)), "0"))
                 ' The first MS1 row with this mark number supplies all the geometry.
-                For i01 = 1 To Form1.MS1.Rows - 1
+                For i01 = 1 To Form1.PileGrid.Rows - 1
                     zc1 = Val(VB.Right(SfmTable(i01, 1), Len(SfmTable(i01, 1)) - Len(Text2.Text)))
                     If zc1 = Val(VB.Compatibility.VB6.Support.GetItemString(Combo1, ic - 1)) Then jj = i01 : GoTo pm7
                 Next
                 GoTo pm6
-pm7:            aut.Combo4.Items.Add(Str(Val(Mid(sros(jj, 93), 55, 4))))
-                ' Tables are indexed by position in aut.Combo1, starting at 1, so adding the item
+pm7:            MainForm2.Combo4.Items.Add(Str(Val(Mid(sros(jj, 93), 55, 4))))
+                ' Tables are indexed by position in MainForm2.Combo1, starting at 1, so adding the item
                 ' must come first.
-                i = aut.Combo1.Items.Count
+                i = MainForm2.Combo1.Items.Count
 
                 ' Source values are multiplied by 1000; for example, 2.4 becomes 2400.
                 SxTable(i, 1) = Val(sros(jj, 3)) * 1000
@@ -329,25 +329,25 @@ pm6:        Next ic
             Else
                 ' 05.07.2021
                 CplIndex = 11
-                aut.Command11.Image = System.Drawing.Image.FromFile(sdir_ + "arw05rt.ico")
+                MainForm2.Command11.Image = System.Drawing.Image.FromFile(sdir_ + "arw05rt.ico")
 
                 ' 06.03.2023
-                aut.Combo3.Items.Clear()
-                ' aut.Combo3 is refilled from Form1.Combo12(0) in the same order.
+                MainForm2.Combo3.Items.Clear()
+                ' MainForm2.Combo3 is refilled from Form1.Combo12(0) in the same order.
                 i = Form1.Combo12(0).Items.Count
 
                 For r = 1 To i
-                    aut.Combo3.Items.Add(VB.Compatibility.VB6.Support.GetItemString(Form1.Combo12(0), r - 1))
+                    MainForm2.Combo3.Items.Add(VB.Compatibility.VB6.Support.GetItemString(Form1.Combo12(0), r - 1))
                 Next
 
                 ' 05.07.2021
-                If aut.Combo1.Items.Count = 0 Then
+                If MainForm2.Combo1.Items.Count = 0 Then
                     MsgBox("Неверно заданы номера марок.", vbExclamation + vbOKOnly, "DWG Конструктор")
                 Else
-                    aut.Show()
+                    MainForm2.Show()
                     ' This form is hidden, not closed, while aut is open.
                     Me.Visible = False
-                    aut.Frame1.Text = "Марки фундаментов - " & Str(aut.Combo1.Items.Count)
+                    MainForm2.Frame1.Text = "Марки фундаментов - " & Str(MainForm2.Combo1.Items.Count)
                 End If
             End If
         End If

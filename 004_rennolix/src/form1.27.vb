@@ -46,7 +46,7 @@ Partial Class Form1
             End If
         End If
         i_ivibor_ = 1
-        Form3.sdfsdf.Enabled = False
+        Form3.ConditionalFoundationItem.Enabled = False
         ' And binds tighter than Or: this exits when _osState is not 1, or when both settlement
         ' and tilt are off.
         If _osState <> 1 Or os.Check1.CheckState = CheckState.Unchecked And os.Check2.CheckState = CheckState.Unchecked Then Exit Sub
@@ -78,7 +78,7 @@ Partial Class Form1
         If iunos = -1 Then iunos = 0
         ' This case jumps to the full path with ioss_ts = 1. The request mode becomes "3" and ipz
         ' = 1, so the reply handling zeroes the results and leaves the method.
-        If ioss_ms = 1 And rqn.Check9.Checked And rqn.argreg2.Checked Then
+        If ioss_ms = 1 And PileCapacityForm.Check9.Checked And PileCapacityForm.argreg2.Checked Then
             ioss_ts = 1
             ioss_ms = 1
             GoTo 872672
@@ -341,21 +341,21 @@ Partial Class Form1
                             End If
                         Else
 
-                            If Check1.CheckState = CheckState.Checked And Val(PileForm.Text9.Text) - Val(PileForm.Text10.Text) = 0 Then s$ = s$ & "Уровень грунтовых воды совпадет с отметкой подошвы ростверка" & vbCrLf & vbCrLf
-                            If Check1.CheckState = CheckState.Checked And Val(PileForm.Text9.Text) - Val(PileForm.Text10.Text) > 0 Then s$ = s$ & "Грунтовые воды выше уровня подошвы ростверка на " & Format(Abs(Val(PileForm.Text9.Text) - Val(PileForm.Text10.Text)), "0.0##") & "м" & vbCrLf & vbCrLf
-                            If Check1.CheckState = CheckState.Checked And Val(PileForm.Text9.Text) - Val(PileForm.Text10.Text) < 0 Then s$ = s$ & "Грунтовые воды ниже уровня подошвы ростверка на " & Format(Abs(Val(PileForm.Text9.Text) - Val(PileForm.Text10.Text)), "0.0##") & "м" & vbCrLf & vbCrLf
+                            If Check1.CheckState = CheckState.Checked And Val(BoreholeForm.Text9.Text) - Val(BoreholeForm.Text10.Text) = 0 Then s$ = s$ & "Уровень грунтовых воды совпадет с отметкой подошвы ростверка" & vbCrLf & vbCrLf
+                            If Check1.CheckState = CheckState.Checked And Val(BoreholeForm.Text9.Text) - Val(BoreholeForm.Text10.Text) > 0 Then s$ = s$ & "Грунтовые воды выше уровня подошвы ростверка на " & Format(Abs(Val(BoreholeForm.Text9.Text) - Val(BoreholeForm.Text10.Text)), "0.0##") & "м" & vbCrLf & vbCrLf
+                            If Check1.CheckState = CheckState.Checked And Val(BoreholeForm.Text9.Text) - Val(BoreholeForm.Text10.Text) < 0 Then s$ = s$ & "Грунтовые воды ниже уровня подошвы ростверка на " & Format(Abs(Val(BoreholeForm.Text9.Text) - Val(BoreholeForm.Text10.Text)), "0.0##") & "м" & vbCrLf & vbCrLf
                             ' The water column is added only when the aquitard lies below the
                             ' grillage base but above the pile tips. ig1 is built with Str so that
                             ' Val reads it back in any locale.
-                            If Val(PileForm.Text6.Text) - Val(PileForm.Text10.Text) < 0 And _grillageLength + Val(PileForm.Text6.Text) - Val(PileForm.Text10.Text) > 0 Then
+                            If Val(BoreholeForm.Text6.Text) - Val(BoreholeForm.Text10.Text) < 0 And _grillageLength + Val(BoreholeForm.Text6.Text) - Val(BoreholeForm.Text10.Text) > 0 Then
                                 If Check1.CheckState = CheckState.Checked Then
-                                    s$ = s$ & "Водоупор ниже подошвы ростверка на " & Format(Abs(Val(PileForm.Text6.Text) - Val(PileForm.Text10.Text)), "0.0##") & "м" & vbCrLf
+                                    s$ = s$ & "Водоупор ниже подошвы ростверка на " & Format(Abs(Val(BoreholeForm.Text6.Text) - Val(BoreholeForm.Text10.Text)), "0.0##") & "м" & vbCrLf
                                 End If
                                 If Check1.CheckState = CheckState.Checked Then
-                                    s$ = s$ & "Дополнительно учитываем вес водяного столба Nв.с. = " & Format(Val(PileForm.Text9.Text) - Val(PileForm.Text6.Text), "0.0##") & "т" & vbCrLf & vbCrLf
+                                    s$ = s$ & "Дополнительно учитываем вес водяного столба Nв.с. = " & Format(Val(BoreholeForm.Text9.Text) - Val(BoreholeForm.Text6.Text), "0.0##") & "т" & vbCrLf & vbCrLf
                                 End If
                                 w_gr1$ = "+Nв.с."
-                                ig1 = Str(Val(PileForm.Text9.Text) - Val(PileForm.Text6.Text))
+                                ig1 = Str(Val(BoreholeForm.Text9.Text) - Val(BoreholeForm.Text6.Text))
                             End If
                         End If
                         If Check1.CheckState = CheckState.Checked Then
@@ -405,7 +405,7 @@ Partial Class Form1
                     'выдаем соответствующее сообщение
 
                     If os.Check13.CheckState = CheckState.Checked And Val(os.Text6(4).Text) = 0 And ichsoob1 <> 1 And Val(os.Text6(10).Text) >= 2 And Check4_4.CheckState = CheckState.Checked Then
-                        If Val(PileForm.Text9.Text) > _grillageLength Then
+                        If Val(BoreholeForm.Text9.Text) > _grillageLength Then
                             MsgBox("При УГВ выше уровня подошвы ростверка объемный вес засыпки в окне настроек по расчету осадки должен быть задан с учетом взвешивающего действия воды. Проверьте правильность исходных данных.", vbInformation, "Объемный вес засыпки")
                             ichsoob1 = 1
                         End If
@@ -574,8 +574,8 @@ Partial Class Form1
                         Call conver()
                         'Вычисляем среднее значение удельного веса грунта от дна воды до отметки глубины погружения сваи
 
-                        w1_ = PileForm.Text8.Text
-                        hage = PileForm.Text7.Text
+                        w1_ = BoreholeForm.Text8.Text
+                        hage = BoreholeForm.Text7.Text
 
                     End If
                     ' Rгр is computed only when none was entered and no earlier check failed. An
@@ -713,8 +713,8 @@ Partial Class Form1
                         Exit For
                     End If
                 Next i_jjjjj
-                w2_ = PileForm.Text8.Text
-                hage2 = PileForm.Text7.Text
+                w2_ = BoreholeForm.Text8.Text
+                hage2 = BoreholeForm.Text7.Text
                 If _osState = 1 And (os.Check1.CheckState = CheckState.Checked Or os.Check2.CheckState = CheckState.Checked) Then
                     If i_k = 2 Then
                         fhs = fhc_ini_
@@ -776,23 +776,23 @@ Partial Class Form1
 
                     ipz = 0
                     'Если не задано расчет годных свай, то передаем ноль
-                    If rqn.Check9.Checked = False Then
+                    If PileCapacityForm.Check9.Checked = False Then
                         t = t & "0" & s2
                     Else
                         'Если задан расчет свай по деформациям при просадке грунтов 1 типа,
-                        If rqn.rgeg54.Checked Then
+                        If PileCapacityForm.rgeg54.Checked Then
                             t = t & "1" & s2
                         Else
-                            If rqn.rgeg54.Checked = False And rqn.argreg2.Checked = False And b_ioch1 = False Then t = t & "0" & s2
-                            If rqn.rgeg54.Checked = False And rqn.argreg2.Checked = False And b_ioch1 Then t = t & "00" & s2
+                            If PileCapacityForm.rgeg54.Checked = False And PileCapacityForm.argreg2.Checked = False And b_ioch1 = False Then t = t & "0" & s2
+                            If PileCapacityForm.rgeg54.Checked = False And PileCapacityForm.argreg2.Checked = False And b_ioch1 Then t = t & "00" & s2
                             'Если задан расчет свай по деформациям на просадочных грунтах и забивка выполняется путем подмыва свай
                             If os.Check15.Checked = True Then
-                                If rqn.argreg2.Checked = True And ioss_ts = 0 Then t = t & "-2" & s2
+                                If PileCapacityForm.argreg2.Checked = True And ioss_ts = 0 Then t = t & "-2" & s2
                             Else
                                 'Если задан расчет свай по деформациям на просадочных грунтах 2 типа
-                                If rqn.argreg2.Checked = True And ioss_ts = 0 Then t = t & "2" & s2
+                                If PileCapacityForm.argreg2.Checked = True And ioss_ts = 0 Then t = t & "2" & s2
                             End If
-                            If rqn.argreg2.Checked = True And ioss_ts = 1 Then
+                            If PileCapacityForm.argreg2.Checked = True And ioss_ts = 1 Then
                                 t = t & "3" & s2
                                 ipz = 1
                             End If
@@ -811,7 +811,7 @@ Partial Class Form1
                             If niz <> 3 Then
                                 If niz = 1 Then s_test = os.ms1.Text
                                 t = t & os.ms1.Text & s2
-                                If rqn.rgeg54.Checked Then
+                                If PileCapacityForm.rgeg54.Checked Then
                                     If niz = 8 And Val(os.ms1.Text) = 0 Then
                                         MsgBox("Задан расчет отрицательной силы трения при просадочных грунтах II типа. Для грунта " & s_test & " не задано расчетное значение угла внутреннего трения, определенного по методу консолидированного дренированного среза.", vbCritical, "Ошибка в исходных данных")
                                     End If
@@ -883,52 +883,52 @@ Partial Class Form1
                 End If
                 'Передаем допускаемую относительную разность осадок
 
-                If i_k = 1 And rqn.rgeg54.Checked = False And rqn.argreg2.Checked = False Then t = t & "10.0" & s2
-                If i_k = 1 And rqn.rgeg54.Checked Then
-                    t = t & "10" & "/" & Format(Val(PileForm.Text7.Text) * Val(PileForm.Text8.Text), "0.0##") & s2
-                    t32 = Val(PileForm.Text7.Text) * Val(PileForm.Text8.Text)
+                If i_k = 1 And PileCapacityForm.rgeg54.Checked = False And PileCapacityForm.argreg2.Checked = False Then t = t & "10.0" & s2
+                If i_k = 1 And PileCapacityForm.rgeg54.Checked Then
+                    t = t & "10" & "/" & Format(Val(BoreholeForm.Text7.Text) * Val(BoreholeForm.Text8.Text), "0.0##") & s2
+                    t32 = Val(BoreholeForm.Text7.Text) * Val(BoreholeForm.Text8.Text)
                 End If
-                If i_k = 1 And rqn.argreg2.Checked And ipz = 0 Then t = t & "10" & s2
+                If i_k = 1 And PileCapacityForm.argreg2.Checked And ipz = 0 Then t = t & "10" & s2
                 'Передаем значение среднего удельного веса грунта и давление под подошвой условного фундамента
                 If os.Option6.Checked = False Then
-                    If i_k = 2 And rqn.rgeg54.Checked = False And rqn.argreg2.Checked = False Then t = t & Format(Val(hage) * Val(w1_) + Val(ig1), "0.0##") & s2
-                    If i_k = 2 And rqn.rgeg54.Checked Then t = t & Format(Val(hage) * Val(w1_) + Val(ig1), "0.0##") & "/" & Format(t32, "0.0##") & s2
+                    If i_k = 2 And PileCapacityForm.rgeg54.Checked = False And PileCapacityForm.argreg2.Checked = False Then t = t & Format(Val(hage) * Val(w1_) + Val(ig1), "0.0##") & s2
+                    If i_k = 2 And PileCapacityForm.rgeg54.Checked Then t = t & Format(Val(hage) * Val(w1_) + Val(ig1), "0.0##") & "/" & Format(t32, "0.0##") & s2
                     ' And binds tighter than Or, so with ipz = 1 this field is written on either
                     ' pass.
-                    If i_k = 2 And rqn.argreg2.Checked Or ipz = 1 Then t = t & Format(Val(hage) * Val(w1_) + Val(ig1), "0.0##") & "/" & Format(nzasip_p01, "0.0##") & "/" & Format(nzasip_g01, "0.0##") & "/" & Format(nzasip_h01, "0.0##") & s2
+                    If i_k = 2 And PileCapacityForm.argreg2.Checked Or ipz = 1 Then t = t & Format(Val(hage) * Val(w1_) + Val(ig1), "0.0##") & "/" & Format(nzasip_p01, "0.0##") & "/" & Format(nzasip_g01, "0.0##") & "/" & Format(nzasip_h01, "0.0##") & s2
                 Else
                     If os.CheckBox7.Checked = True Then
-                        If i_k = 2 And rqn.rgeg54.Checked = False And rqn.argreg2.Checked = False Then t = t & Format(Val(hage2) * Val(w2_), "0.0##") & s2
-                        If i_k = 2 And rqn.rgeg54.Checked Then t = t & Format(Val(hage2) * Val(w2_), "0.0##") & "/" & Format(t32, "0.0##") & s2
-                        If i_k = 2 And rqn.argreg2.Checked Or ipz = 1 Then t = t & Format(Val(hage2) * Val(w2_), "0.0##") & "/" & Format(nzasip_p01, "0.0##") & "/" & Format(nzasip_g01, "0.0##") & "/" & Format(nzasip_h01, "0.0##") & s2
+                        If i_k = 2 And PileCapacityForm.rgeg54.Checked = False And PileCapacityForm.argreg2.Checked = False Then t = t & Format(Val(hage2) * Val(w2_), "0.0##") & s2
+                        If i_k = 2 And PileCapacityForm.rgeg54.Checked Then t = t & Format(Val(hage2) * Val(w2_), "0.0##") & "/" & Format(t32, "0.0##") & s2
+                        If i_k = 2 And PileCapacityForm.argreg2.Checked Or ipz = 1 Then t = t & Format(Val(hage2) * Val(w2_), "0.0##") & "/" & Format(nzasip_p01, "0.0##") & "/" & Format(nzasip_g01, "0.0##") & "/" & Format(nzasip_h01, "0.0##") & s2
                     Else
-                        If i_k = 2 And rqn.rgeg54.Checked = False And rqn.argreg2.Checked = False Then t = t & Format(0, "0.0##") & s2
-                        If i_k = 2 And rqn.rgeg54.Checked Then t = t & Format(0, "0.0##") & "/" & Format(t32, "0.0##") & s2
-                        If i_k = 2 And rqn.argreg2.Checked Or ipz = 1 Then t = t & Format(0, "0.0##") & "/" & Format(nzasip_p01, "0.0##") & "/" & Format(nzasip_g01, "0.0##") & "/" & Format(nzasip_h01, "0.0##") & s2
+                        If i_k = 2 And PileCapacityForm.rgeg54.Checked = False And PileCapacityForm.argreg2.Checked = False Then t = t & Format(0, "0.0##") & s2
+                        If i_k = 2 And PileCapacityForm.rgeg54.Checked Then t = t & Format(0, "0.0##") & "/" & Format(t32, "0.0##") & s2
+                        If i_k = 2 And PileCapacityForm.argreg2.Checked Or ipz = 1 Then t = t & Format(0, "0.0##") & "/" & Format(nzasip_p01, "0.0##") & "/" & Format(nzasip_g01, "0.0##") & "/" & Format(nzasip_h01, "0.0##") & s2
                     End If
                 End If
 
                 'Передаем удельный вес грунта засыпки
 
                 r1g = Format(Val(hage) * Val(w1_) + Val(ig1), "0.0##") & "/" & Format(nzasip_p01, "0.0##") & "/" & Format(nzasip_g01, "0.0##") & "/" & Format(nzasip_h01, "0.0##") & s2
-                If i_k = 1 And rqn.rgeg54.Checked = False And rqn.argreg2.Checked = False Then t = t & "0.1" & s2
-                If i_k = 1 And rqn.rgeg54.Checked Then t = t & "0.1" & "/0" & s2
-                If i_k = 1 And rqn.argreg2.Checked And ipz = 0 Then t = t & "0.1" & s2
+                If i_k = 1 And PileCapacityForm.rgeg54.Checked = False And PileCapacityForm.argreg2.Checked = False Then t = t & "0.1" & s2
+                If i_k = 1 And PileCapacityForm.rgeg54.Checked Then t = t & "0.1" & "/0" & s2
+                If i_k = 1 And PileCapacityForm.argreg2.Checked And ipz = 0 Then t = t & "0.1" & s2
                 ' The additional pressure qg_ch minus the natural pressure is sent only when it is
                 ' positive and the base does not separate; otherwise 0.01 goes. With ipz = 1 the
                 ' jump appends the 0.01 form with its extra values.
                 If t3 >= 0 And t4 >= 0 And (qg_ch - i_ivibor_ * (Val(hage) * Val(w1_) + Val(ig1))) > 0 And e_x >= 0 And e_y >= 0 Then
-                    If i_k = 2 And rqn.rgeg54.Checked = False And rqn.argreg2.Checked = False Then t = t & Format(qg_ch - i_ivibor_ * (Val(hage) * Val(w1_) + Val(ig1)), "0.0##") & s2
-                    If i_k = 2 And rqn.rgeg54.Checked Then t = t & Format(qg_ch - i_ivibor_ * (Val(hage) * Val(w1_) + Val(ig1)), "0.0##") & "/0" & s2
-                    If i_k = 2 And rqn.argreg2.Checked And ipz = 0 Then t = t & Format(qg_ch - i_ivibor_ * (Val(hage) * Val(w1_) + Val(ig1)), "0.0##") & "/" & Format(nzasip_p02, "0.0##") & "/" & Format(nzasip_h02, "0.0##") & "/" & Format(Val(Text2(31).Text), "0.0##") & s2
-                    If rqn.argreg2.Checked And ipz = 1 Then GoTo 393023
+                    If i_k = 2 And PileCapacityForm.rgeg54.Checked = False And PileCapacityForm.argreg2.Checked = False Then t = t & Format(qg_ch - i_ivibor_ * (Val(hage) * Val(w1_) + Val(ig1)), "0.0##") & s2
+                    If i_k = 2 And PileCapacityForm.rgeg54.Checked Then t = t & Format(qg_ch - i_ivibor_ * (Val(hage) * Val(w1_) + Val(ig1)), "0.0##") & "/0" & s2
+                    If i_k = 2 And PileCapacityForm.argreg2.Checked And ipz = 0 Then t = t & Format(qg_ch - i_ivibor_ * (Val(hage) * Val(w1_) + Val(ig1)), "0.0##") & "/" & Format(nzasip_p02, "0.0##") & "/" & Format(nzasip_h02, "0.0##") & "/" & Format(Val(Text2(31).Text), "0.0##") & s2
+                    If PileCapacityForm.argreg2.Checked And ipz = 1 Then GoTo 393023
                     GoTo 15
                 Else
-                    If i_k = 2 And rqn.rgeg54.Checked = False And rqn.argreg2.Checked = False Then t = t & Format(0.01, "0.0##") & s2
-                    If i_k = 2 And rqn.rgeg54.Checked Then t = t & Format(0.01, "0.0##") & "/0" & s2
+                    If i_k = 2 And PileCapacityForm.rgeg54.Checked = False And PileCapacityForm.argreg2.Checked = False Then t = t & Format(0.01, "0.0##") & s2
+                    If i_k = 2 And PileCapacityForm.rgeg54.Checked Then t = t & Format(0.01, "0.0##") & "/0" & s2
                 End If
 393023:
-                If i_k = 2 And rqn.argreg2.Checked Or ipz = 1 Then t = t & Format(0.01, "0.0##") & "/" & Format(nzasip_p02, "0.0##") & "/" & Format(nzasip_h02, "0.0##") & "/" & Format(Val(Text2(31).Text), "0.0##") & s2
+                If i_k = 2 And PileCapacityForm.argreg2.Checked Or ipz = 1 Then t = t & Format(0.01, "0.0##") & "/" & Format(nzasip_p02, "0.0##") & "/" & Format(nzasip_h02, "0.0##") & "/" & Format(Val(Text2(31).Text), "0.0##") & s2
 15:
                 If ipz = 0 Then s1_reg = Format(qg_ch - i_ivibor_ * (Val(hage) * Val(w1_) + Val(ig1)), "0.0##") & "/" & Format(nzasip_p02, "0.0##") & "/" & Format(nzasip_h02, "0.0##") & "/" & Format(Val(Text2(31).Text), "0.0##") & s2
                 If ipz = 1 Then s1_reg = Format(0.01, "0.0##") & "/" & Format(nzasip_p02, "0.0##") & "/" & Format(nzasip_h02, "0.0##") & "/" & Format(Val(Text2(31).Text), "0.0##") & s2
@@ -947,11 +947,11 @@ Partial Class Form1
                 t = t & Format(0, "0.0##") & s2
                 'Передаем высоту от подошвы ростверка до отметки подошвы условного фундамента
                 t = t & Format(fhc_ini_s - _grillageLength, "0.0##") & s2
-                t = t & PileForm.Text9.Text & s2
+                t = t & BoreholeForm.Text9.Text & s2
 
-                t = t & Format(_grillageLength - Val(PileForm.Text10.Text), "0.0##") & "/"
+                t = t & Format(_grillageLength - Val(BoreholeForm.Text10.Text), "0.0##") & "/"
 
-                If rqn.m_ush.Checked = False Or ioss_ts = 1 Or itsv_os > 0 Then
+                If PileCapacityForm.FlagOneMenuItem.Checked = False Or ioss_ts = 1 Or itsv_os > 0 Then
                     t = t & sros(PileGrid.Row, 125) & s2
                 Else
                     t = t & sros(PileGrid.Row, 125) & "-" & s2
@@ -1016,7 +1016,7 @@ Partial Class Form1
                 Else
                     t = t & "1" & s2
                 End If
-                t = t & PileForm.Text6.Text & s2
+                t = t & BoreholeForm.Text6.Text & s2
                 If os.Check9.CheckState = CheckState.Checked Then
                     t = t & "1" & s2
                 Else
@@ -1066,14 +1066,14 @@ Partial Class Form1
                         iyic = iyic + CenterY
                     End If
                     'Проверяем сваю в расчетной схеме и условном фунтаменте
-                    If plan.dgv1.RowCount = 0 Then GoTo 4
-                    For i_jj = 1 To plan.dgv1.RowCount
-                        t00_ = plan.dgv1.Item(0, i_jj - 1).Value.ToString
+                    If PlanForm.WellGrid.RowCount = 0 Then GoTo 4
+                    For i_jj = 1 To PlanForm.WellGrid.RowCount
+                        t00_ = PlanForm.WellGrid.Item(0, i_jj - 1).Value.ToString
                         If PileFloatTable(IshFTable1(i_jj), 13) < 0 Then GoTo 43021
                         'Проверяем свайное поле в расчетной схеме и условном фунтаменте
-                        If plan.dgv1.Item(1, i_jj - 1).Value = Nothing Then GoTo 43021
-                        If plan.dgv1.Item(1, i_jj - 1).Value.ToString = "" Or plan.dgv1.Item(1, i_jj - 1).Value.ToString = "*" Then GoTo 43021
-                        sh_bt.MS1.Row = Val(plan.dgv1.Item(1, i_jj - 1).Value.ToString)
+                        If PlanForm.WellGrid.Item(1, i_jj - 1).Value = Nothing Then GoTo 43021
+                        If PlanForm.WellGrid.Item(1, i_jj - 1).Value.ToString = "" Or PlanForm.WellGrid.Item(1, i_jj - 1).Value.ToString = "*" Then GoTo 43021
+                        sh_bt.MS1.Row = Val(PlanForm.WellGrid.Item(1, i_jj - 1).Value.ToString)
                         sh_bt.MS1.Col = 1
                         CenterX = Val(sh_bt.MS1.Text)
                         sh_bt.MS1.Col = 2
@@ -1081,8 +1081,8 @@ Partial Class Form1
                         sh_bt.MS1.Col = 4
                         AngleNaL = 0
                         AngleNaL = Val(sh_bt.MS1.Text)
-                        ixi = Val(plan.dgv1.Item(2, i_jj - 1).Value.ToString)
-                        iyi = Val(plan.dgv1.Item(3, i_jj - 1).Value.ToString)
+                        ixi = Val(PlanForm.WellGrid.Item(2, i_jj - 1).Value.ToString)
+                        iyi = Val(PlanForm.WellGrid.Item(3, i_jj - 1).Value.ToString)
                         If AngleNaL <> 0 Then
                             iparr(0) = New System.Drawing.Point(CenterX + ixi, CenterY + iyi)
                             BugpCount = 1
@@ -1313,7 +1313,7 @@ Partial Class Form1
                 t = t & sros(PileGrid.Row, 141) & s2
                 t = t & sros(PileGrid.Row, 143) & s2
                 If sros(PileGrid.Row, 148) = "1" Then
-                    t = t & Format(-1000 * (Val(PileForm.Text9.Text) + Val(sros(PileGrid.Row, 149))), "0") & s2
+                    t = t & Format(-1000 * (Val(BoreholeForm.Text9.Text) + Val(sros(PileGrid.Row, 149))), "0") & s2
                 Else
                     t = t & Str(1000 * (Val(_Text2_48.Text) - Val(_Text2_10.Text) - Val(sros(PileGrid.Row, 144)))) & s2
                 End If
@@ -1359,7 +1359,7 @@ Partial Class Form1
                 s2 = t
                 t1 = s2
                 If ivi_ = ivi1_ + ivibor - 1 Or ivibor = -1 Then
-                    vzv.Text10.Text = t1
+                    SoilWeightForm.Text10.Text = t1
                 End If
                 ' hssrslss starts at -1000 so the handler can tell which call failed. If FileLen
                 ' fails (no reply file yet), the handler resumes past it, and the Kill that
@@ -1575,11 +1575,11 @@ Partial Class Form1
                     'Рисуем картинки условного фундамента и деформации сваи
 
                     If i_k = 2 Then tutu1()
-                    Form3.sdfsdf.Enabled = True
+                    Form3.ConditionalFoundationItem.Enabled = True
                     ' Zero sizes force i_k to 2. On the first pass this makes it the last pass of
                     ' the inner loop, so the stress check never runs with zero sizes.
                     If fhc_ini_ = 0 Or fhc_ini = 0 Then
-                        Form3.sdfsdf.Enabled = False
+                        Form3.ConditionalFoundationItem.Enabled = False
                         i_k = 2
                     End If
                     ' The first pass ends here. Only the values read from the reply carry into the

@@ -97,7 +97,7 @@ Public Class karst
             yp1 = yp2 + likb + yinb
         End If
         ' srosk holds pile coordinates for the cap in row nc: x at column 2k and y at 2k+1.
-        Dim nc As Short = Form1.MS1.Row
+        Dim nc As Short = Form1.PileGrid.Row
         For k = 1 To Form1.Grid1.Rows - 1
             Form1.Grid1.Row = k
             'Присукутсвие свай в контуре карстовой деформации

@@ -196,9 +196,9 @@ tm6:
             sstr = sstr & "0|"
         End If
         sstr = sstr & stempdir_ & "|"
-        sstr = sstr & Form1.mksewji1.Text & "|"
-        sstr = sstr & Form1.mksewji.Text & "|"
-        If Form1.tyjt.Checked = True Then
+        sstr = sstr & Form1.MksewjiMenuItem1.Text & "|"
+        sstr = sstr & Form1.MksewjiMenuItem.Text & "|"
+        If Form1.DetailMenuItem.Checked = True Then
             sstr = sstr & "1|"
         Else
             sstr = sstr & "0|"
@@ -237,7 +237,7 @@ tm5:
         For i = 1 To nkp
             st = st & Chr(Asc(Mid(rlk, i, 1)) + 3)
         Next i
-        arm.txtKey.Text = st
+        MainForm.txtKey.Text = st
         st = ""
         rlk = "rxrsdlqnns"
         nkp = Len(rlk)
@@ -376,25 +376,25 @@ nwfl:
             Case "HKEY_CLASSES_ROOT"
                 Form1.lblValue.Text = GetRegKeyValue( _
                     HKEY_CLASSES_ROOT, _
-                    arm.txtKey.Text, sender.Text)
+                    MainForm.txtKey.Text, sender.Text)
             Case "HKEY_CURRENT_CONFIG"
                 Form1.lblValue.Text = GetRegKeyValue( _
                     HKEY_CURRENT_CONFIG, _
-                    arm.txtKey.Text, sender.Text)
+                    MainForm.txtKey.Text, sender.Text)
             Case "HKEY_CURRENT_USER"
                 Form1.lblValue.Text = GetRegKeyValue( _
                     HKEY_CURRENT_USER, _
-                     arm.txtKey.Text, sender.Text)
+                     MainForm.txtKey.Text, sender.Text)
             Case "HKEY_LOCAL_MACHINE"
                 Form1.lblValue.Text = GetRegKeyValue( _
                     HKEY_LOCAL_MACHINE, _
-                    arm.txtKey.Text, _
+                    MainForm.txtKey.Text, _
                     Form1.txtSubkey.Text)
 
             Case "HKEY_USERS"
                 Form1.lblValue.Text = GetRegKeyValue( _
                     HKEY_USERS, _
-                   arm.txtKey.Text, _
+                   MainForm.txtKey.Text, _
                     Form1.txtSubkey.Text)
         End Select
         Exit Sub

@@ -134,6 +134,7 @@ Partial Class plan_skv
         Me.dgv1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgv1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column1, Me.Column2, Me.Column3})
         Me.dgv1.Location = New System.Drawing.Point(281, 19)
+        Me.dgv1.AllowUserToAddRows = False
         Me.dgv1.Name = "dgv1"
         Me.dgv1.RowHeadersVisible = False
         Me.dgv1.Size = New System.Drawing.Size(649, 445)

@@ -18,10 +18,10 @@ Public Class plan_skv
     End Sub
 
     Private Sub plan_skv_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        plan.Enabled = True
-        plan.Activate()
+        PlanForm.Enabled = True
+        PlanForm.Activate()
         ' Load resets i_trans_plan to 0, so closing without choosing a mode does not start Timer3.
-        If i_trans_plan <> 0 Then plan.Timer3.Enabled = True
+        If i_trans_plan <> 0 Then PlanForm.Timer3.Enabled = True
         s_public_plan_skv_tb1 = TextBox1.Text
     End Sub
 
@@ -186,8 +186,8 @@ l1:
         i_trans_plan = 2
         ' The form is hidden, not closed, so FormClosing does not run and plan is re-enabled here.
         Me.Visible = False
-        plan.Enabled = True : plan.Activate()
-        plan.Timer3.Enabled = True
+        PlanForm.Enabled = True : PlanForm.Activate()
+        PlanForm.Timer3.Enabled = True
     End Sub
 
     Private Sub dgv1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgv1.CellClick

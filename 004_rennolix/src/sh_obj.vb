@@ -70,14 +70,14 @@ Friend Class sh_obj
         Me.Visible = False
         If Form1.Text18.Text <> "exit" Then
             e.Cancel = True
-            plan.Activate()
+            PlanForm.Activate()
         End If
-        plan.Enabled = True
+        PlanForm.Enabled = True
     End Sub
 
     Private Sub Command1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command1.Click
-        ' Apply only enables plan.Timer1. Nothing in this form draws the plan itself.
-        plan.Timer1.Enabled = True
+        ' Apply only enables PlanForm.Timer1. Nothing in this form draws the plan itself.
+        PlanForm.Timer1.Enabled = True
     End Sub
     Private Sub Command3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command3.Click
         Dim m1 As Short

@@ -154,17 +154,17 @@ Public Class table_k
         col_arm.Sorted = True
         col_arm.ReadOnly = False
         'заполняем значения марок на схеме
-        i_lp = Form1.MS1.Row
-        Form1.MS1.Col = 1
+        i_lp = Form1.PileGrid.Row
+        Form1.PileGrid.Col = 1
         Ms1ChangeIndex = 1
-        For i = 1 To Form1.MS1.Rows - 1
-            Form1.MS1.Row = i
+        For i = 1 To Form1.PileGrid.Rows - 1
+            Form1.PileGrid.Row = i
             ' Only rows whose two characters at position 67 of sros(i, 93) read as 0 are offered
             ' as prototypes.
-            If Val(Mid(sros(i, 93), 67, 2)) = 0 Then col_arm.Items.Add(Form1.MS1.Text)
+            If Val(Mid(sros(i, 93), 67, 2)) = 0 Then col_arm.Items.Add(Form1.PileGrid.Text)
         Next i
 
-        If i_lp > 0 Then Form1.MS1.Row = i_lp
+        If i_lp > 0 Then Form1.PileGrid.Row = i_lp
         Ms1ChangeIndex = 0
         NodeGrid.Columns.Insert(3, col_arm)
         'восстанавливаем выбор
@@ -439,22 +439,22 @@ yes2:
                     b_err = True
                 End If
                 'запоминаем строку таблицы базовой точки
-                i_row1 = Form1.MS1.Row
+                i_row1 = Form1.PileGrid.Row
                 'нет ли уже на схеме марки с таким названием... в таблице на схеме
-                Form1.MS1.Col = 1
+                Form1.PileGrid.Col = 1
                 Ms1ChangeIndex = 1
-                For i1_bt = 1 To Form1.MS1.Rows - 1
-                    Form1.MS1.Row = i1_bt
+                For i1_bt = 1 To Form1.PileGrid.Rows - 1
+                    Form1.PileGrid.Row = i1_bt
                     ' With "[1]", the node name must not already be a mark in column 1 of
-                    ' Form1.MS1.
-                    If Form1.MS1.Text = NodeGrid(0, i_lp).Value.ToString Then
-                        NodeGrid(8, i_lp).Value = "марка " & Form1.MS1.Text & " уже существует"
+                    ' Form1.PileGrid.
+                    If Form1.PileGrid.Text = NodeGrid(0, i_lp).Value.ToString Then
+                        NodeGrid(8, i_lp).Value = "марка " & Form1.PileGrid.Text & " уже существует"
                         NodeGrid(8, i_lp).Style.BackColor = Color.Coral
                         b_err = True
                         Exit For
                     End If
                 Next i1_bt
-                If i_row1 > 0 Then Form1.MS1.Row = i_row1
+                If i_row1 > 0 Then Form1.PileGrid.Row = i_row1
                 Ms1ChangeIndex = 0
             Else
                 'проверяем наличие марки в спецификации по названию здания

@@ -1,0 +1,118 @@
+Imports System.Collections.Generic
+Imports System.Linq
+Imports System.Reflection
+Imports System.Threading
+
+' Starts the program once, as its own start does (Sub Main → My.Application → Form1), on one
+' thread with its message loop, and runs the tests' steps on that thread, where the program's
+' default form instances live. Dialogs that a step opens (MsgBox, InputBox) are answered.
+Friend Module Ui
+    Private main As Form1
+
+    ' The exceptions that reached the program's message loop (Windows Forms would show them in
+    ' its error dialog and go on); a test that expects none checks this list.
+    Friend ReadOnly Errors As New List(Of Exception)
+
+    Friend ReadOnly Property MainWindow As Form1
+        Get
+            If main Is Nothing Then Start()
+            Return main
+        End Get
+    End Property
+
+    Private Sub Start()
+        Dim t As New Thread(Sub()
+                                AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception)
+                                rennolix.My.MyApplication.Main(New String() {})
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Dim sw = Stopwatch.StartNew()
+        Do While main Is Nothing AndAlso sw.ElapsedMilliseconds < 60000
+            main = Application.OpenForms.OfType(Of Form1)().FirstOrDefault()
+            Thread.Sleep(50)
+        Loop
+        If main Is Nothing Then Throw New TimeoutException("the main window did not open")
+        WaitFor(Function() main.IsHandleCreated AndAlso main.Visible)
+        ' When the tests end, the program is closed as a user closes it, not saving the data.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Answering(Sub() main.Close(), "No", "No", "No")
+    End Sub
+
+    ' Runs f on the program's thread and returns its value; an exception there is thrown here.
+    Friend Function Run(Of T)(f As Func(Of T)) As T
+        Dim r As T
+        Dim ex As Exception = Nothing
+        MainWindow.Invoke(CType(Sub()
+                                    Try
+                                        r = f()
+                                    Catch e As Exception
+                                        ex = e
+                                    End Try
+                                End Sub, MethodInvoker))
+        If ex IsNot Nothing Then Throw New InvalidOperationException("On the program's thread: " & ex.Message, ex)
+        Return r
+    End Function
+
+    Friend Sub Run(a As Action)
+        Run(Function()
+                a()
+                Return 0
+            End Function)
+    End Sub
+
+    ' Runs a on the program's thread, answering each dialog it opens with the next answer: a
+    ' button's caption presses that button, other text is typed into the dialog's box before OK,
+    ' and with no answer left the dialog's first button is pressed. Returns what each dialog said.
+    Friend Function Answering(a As Action, ParamArray answers As String()) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim q As New Queue(Of String)(answers)
+        Run(Sub()
+                Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+                AddHandler timer.Tick,
+                    Sub()
+                        Dim dlg = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                        If dlg Is Nothing Then Exit Sub
+                        Dim controls = All(dlg).ToList()
+                        Dim texts = dlg.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).
+                            Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(dlg)))
+                        seen.Add(dlg.Text & ": " & String.Join(" ", controls.OfType(Of Label)().Select(Function(l) l.Text).Concat(texts)))
+                        Dim ans As String = If(q.Count > 0, q.Dequeue(), Nothing)
+                        Dim btn = controls.OfType(Of Button)().FirstOrDefault(Function(b) ans IsNot Nothing AndAlso b.Text.Replace("&", "") = ans)
+                        If btn Is Nothing Then
+                            Dim box = controls.OfType(Of TextBox)().FirstOrDefault()
+                            If box IsNot Nothing AndAlso ans IsNot Nothing Then box.Text = ans
+                            btn = If(TryCast(dlg.AcceptButton, Button), controls.OfType(Of Button)().First())
+                        End If
+                        btn.PerformClick()
+                    End Sub
+                timer.Start()
+                Try
+                    a()
+                Finally
+                    timer.Stop()
+                    timer.Dispose()
+                End Try
+            End Sub)
+        Return seen
+    End Function
+
+    Private Iterator Function All(c As Control) As IEnumerable(Of Control)
+        For Each x As Control In c.Controls
+            Yield x
+            For Each y In All(x)
+                Yield y
+            Next
+        Next
+    End Function
+
+    ' Waits, the program's loop running, until cond holds on the program's thread.
+    Friend Function WaitFor(cond As Func(Of Boolean), Optional ms As Integer = 20000) As Boolean
+        Dim sw = Stopwatch.StartNew()
+        Do While sw.ElapsedMilliseconds < ms
+            If Run(cond) Then Return True
+            Thread.Sleep(50)
+        Loop
+        Return False
+    End Function
+End Module
