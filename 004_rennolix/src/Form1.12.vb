@@ -134,7 +134,7 @@ k2m18:
         If Grid1.Text = "-" Then
             sv9 = MsgBox("Свая исключена из набора !", MsgBoxStyle.Exclamation, "Корректировка координат")
         Else
-            If KeyMenuItem.Visible = True Then
+            If KeyMenuItem.Available = True Then
                 Timer3.Enabled = True
             Else
                 nfl1 = Grid1.Col : nc2 = Grid1.Row

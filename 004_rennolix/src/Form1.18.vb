@@ -48,13 +48,13 @@ Partial Friend Class Form1
             ' below are skipped.
             If _handlingSuspended = 1 Then GoTo 1
             ' Str(1.5) gives " 1.5" with a leading space. Val reads it back as 1.5.
-            If Val(Text2(6).Text) > 1.5 And KeyMenuItem.Visible = True Then
+            If Val(Text2(6).Text) > 1.5 And KeyMenuItem.Available = True Then
                 Text2(6).Text = Str(1.5)
                 Timer3.Enabled = True
             End If
             SysText9 = SysText8
 
-            If Val(Text2(5).Text) > 1.5 And KeyMenuItem.Visible = True Then
+            If Val(Text2(5).Text) > 1.5 And KeyMenuItem.Available = True Then
                 Text2(5).Text = Str(1.5)
                 Timer3.Enabled = True
             End If
@@ -130,7 +130,7 @@ Partial Friend Class Form1
                 _grillageHeight = Val(i_simv1)
                 _grillageDepth = Val(i_simv2)
                 _grillageLength = Val(i_simv3)
-                If _grillageLength > 5 And KeyMenuItem.Visible = True Then
+                If _grillageLength > 5 And KeyMenuItem.Available = True Then
                     Text2(10).Text = Format(_grillageHeight, "0.0##") & "/" & Format(_grillageDepth, "0.0##") & "/5"
                     ' Format can produce a locale decimal comma, so it is put back to a point.
                     Text2(10).Text = Replace(Text2(10).Text, ",", ".")

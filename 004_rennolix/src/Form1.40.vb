@@ -148,7 +148,7 @@ Partial Friend Class Form1
 	''' date up to which the licence holds.
 	''' </summary>
 	Private Sub m_info_lic_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_info_lic.Click
-		If KeyMenuItem.Visible Then
+		If KeyMenuItem.Available Then
 			MsgBox("Вы работаете с демонстрационной версией программы." & vbCrLf & "Размеры ростверка ограничены (не более 1.5 м).", MsgBoxStyle.Information, "Информация о лицензии")
 		ElseIf b_licenz_napomin1 Then
 			MsgBox("Лицензия действует до " & d_licenz_napomin.ToString("d"), MsgBoxStyle.Information, "Информация о лицензии")

@@ -362,7 +362,7 @@ er_os2:
         Dim a, b As Integer, c1, c2 As String, c3 As Integer = 0, c As String = ""
         Timer33.Enabled = False
         ' No check is made while KeyMenuItem is shown.
-        If KeyMenuItem.Visible = True Then Exit Sub
+        If KeyMenuItem.Available = True Then Exit Sub
         ' The licence file is named after the processor ID, so it only matches on the same
         ' machine. The key also mixes in the temp directory path.
         c2 = GetProcessorID() : c1 = c2 & "SV_6.20.1" & stempdir_

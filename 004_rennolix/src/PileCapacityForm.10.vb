@@ -217,7 +217,7 @@ Partial Friend Class PileCapacityForm
         If FlagTwoMenuItem.Checked = True Then FlagTwoMenuItem.Checked = False Else FlagTwoMenuItem.Checked = True
     End Sub
     Private Sub m_vmr1_Click(sender As Object, e As EventArgs) Handles MenuItem31.Click
-        If Form1.KeyMenuItem.Visible = True Then MsgBox("В демо-режиме недоступно.", MsgBoxStyle.Exclamation, "Расчет температурного коэффициента") : Exit Sub
+        If Form1.KeyMenuItem.Available = True Then MsgBox("В демо-режиме недоступно.", MsgBoxStyle.Exclamation, "Расчет температурного коэффициента") : Exit Sub
         r_temp.Show()
         r_temp.Activate()
     End Sub

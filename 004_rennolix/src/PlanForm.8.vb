@@ -49,7 +49,7 @@ Partial Friend Class PlanForm
             End If
         End If
 
-        If Form1.KeyMenuItem.Visible = True Then
+        If Form1.KeyMenuItem.Available = True Then
             MsgBox("В деморежиме отображение грунтового массива в трехмерной визуализации недоступно.", MsgBoxStyle.Exclamation, "3D Модель")
             Exit Sub
         End If

@@ -9,7 +9,7 @@ Public Class StartTests
         Assert.True(Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f))
         Assert.True(Ui.Run(Function() f.Visible AndAlso f.MainMenu1.Items.Count > 0))
         ' Unregistered: the key menu stays shown.
-        Assert.True(Ui.Run(Function() f.KeyMenuItem.Visible))
+        Assert.True(Ui.Run(Function() f.KeyMenuItem.Available))
         Assert.Empty(Ui.Errors)
     End Sub
 
