@@ -98,8 +98,11 @@ Public Class Parallel
     Public Overrides Sub Draw()
         If Not IsEnable Then Exit Sub
 
-        Dim b() As Vector4 = {P1, P2, P3, P4}
-        Dim t() As Vector4 = Top()
+        ' The corners come as left-bottom, right-bottom, left-top, right-top of the cell in plan
+        ' (the .3d$ file's order): drawn round the cell they are 1, 2, 4, 3.
+        Dim b() As Vector4 = {P1, P2, P4, P3}
+        Dim tops() As Vector4 = Top()
+        Dim t() As Vector4 = {tops(0), tops(1), tops(3), tops(2)}
 
         GL.Enable(EnableCap.Blend)
         GL.BlendFunc(BlendingFactor.SrcAlpha, BlendingFactor.OneMinusSrcAlpha)

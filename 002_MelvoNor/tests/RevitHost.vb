@@ -1,3 +1,4 @@
+Imports MelvoNor
 Imports System.Reflection
 Imports Autodesk.Revit.DB
 Imports Autodesk.Revit.UI

@@ -374,28 +374,78 @@ Partial Friend Class Form1
 	''' <summary>
 	''' "3D": export of the current cap to Revit. A click asks for the .rtr file and runs the
 	''' export of this cap alone (Timer19, as the plan window does for all caps). Called by
-	''' Timer19 during an export (RevIndex = 1), it adds the reinforcement of the cap built by the
-	''' drawing constructor (MainForm2) at the cap's place on the plan and reports it done.
+	''' Timer19 during an export (RevIndex = 1), it writes what the reader (002) takes after the
+	''' cap's name and type: the centre on the plan (mm), the turn of its base point and the rebar
+	''' flag (-1: none); the bodies (piles, bedding, slab, pedestal: corner or centre x, y, z,
+	''' sizes and height in mm, z absolute); with the rebar the bottom mesh of the slab and the
+	''' pedestal's ties built by the drawing constructor (MainForm2). Then it reports it done.
 	''' </summary>
 	Private Sub btn1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btn1.Click
-		Dim i As Short
+		Dim i, r As Short
+		Dim ang As Single
+		Dim iv, lx, ly, hs, lp, d, c, x, y As Integer
 		If RevIndex = 1 Then
-			CoordX = 0 : CoordY = 0
-			If sh_f.MS1.Row >= 1 And sh_f.MS1.Row <= sh_f.MS1.Rows - 1 Then
-				sh_f.MS1.Col = 2 : CoordX = Val(sh_f.MS1.Text) * 1000
-				sh_f.MS1.Col = 3 : CoordY = Val(sh_f.MS1.Text) * 1000
-				sh_f.MS1.Col = 0
+			' The centre: the base point (sh_bt) plus the offsets (sh_f), turned about the base point
+			' as plan_skv does.
+			CenterX = 0 : CenterY = 0 : ang = 0
+			sh_f.MS1.Col = 1
+			If Val(sh_f.MS1.Text) >= 1 And Val(sh_f.MS1.Text) <= sh_bt.MS1.Rows - 1 Then
+				sh_bt.MS1.Row = Val(sh_f.MS1.Text)
+				sh_bt.MS1.Col = 1 : CenterX = Val(sh_bt.MS1.Text)
+				sh_bt.MS1.Col = 2 : CenterY = Val(sh_bt.MS1.Text)
+				sh_bt.MS1.Col = 4 : ang = Val(sh_bt.MS1.Text)
 			End If
-			CoordZ = (Val(BoreholeForm.Text1.Text) + Val(Text2(48).Text) - Val(Text2(10).Text)) * 1000
+			sh_f.MS1.Col = 2 : iparr(0).X = CenterX + Val(sh_f.MS1.Text)
+			sh_f.MS1.Col = 3 : iparr(0).Y = CenterY + Val(sh_f.MS1.Text)
+			sh_f.MS1.Col = 0
+			If ang <> 0 Then
+				AngleNaL = ang : BugpCount = 4 : BugpFlag = True : BugpyFlag = True
+				Call ugol_povorot()
+				BugpyFlag = False
+			End If
+			CoordX = iparr(0).X : CoordY = iparr(0).Y
+			Call priss()
+			r = PileGrid.Row
+			CoordZ = (Val(BoreholeForm.Text1.Text) + Val(Text2(48).Text) - _grillageHeight) * 1000
+			lx = Val(Text2(6).Text) * 1000 : ly = Val(Text2(5).Text) * 1000 : hs = (_grillageHeight - nh_podkol) * 1000
+			lp = _grillageLength * 1000 : d = Val(Text2(3).Text) * 1000
+			If i_revit < 0 Or Combo14.SelectedIndex > 2 Or IsfmTable(r, 12) <= 0 Then iv = -1 Else iv = 1
 			d3mod.Show()
 			d3mod.Refresh()
-			ToRevString = ""
-			MainForm2.GetType().GetMethod("risog", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(MainForm2, Nothing)
-			If ToRevString <> "" Then
-				FileOpen(1, RevitString, OpenMode.Append)
-				Print(1, ToRevString)
-				FileClose(1)
+			FileOpen(1, RevitString, OpenMode.Append)
+			WriteLine(1, CoordX, CoordY, ang, iv)
+			' The piles from their table (srosk, m from the cap's centre; a pit ends in "-"), their
+			' heads in the slab by Text2(23).
+			For i = 1 To Val(srosk(r, 1))
+				If VB.Right(srosk(r, i * 2), 1) = "-" Or VB.Right(srosk(r, i * 2 + 1), 1) = "-" Then Continue For
+				x = CoordX + Val(srosk(r, i * 2)) * 1000 : y = CoordY + Val(srosk(r, i * 2 + 1)) * 1000
+				c = CoordZ + Val(Text2(23).Text) * 1000 - lp
+				If BoredPileItem.Checked Then WriteLine(1, "sv", "100", x, y, c, d, 0, lp) Else WriteLine(1, "sv", "1", x - d \ 2, y - d \ 2, c, d, d, lp)
+			Next i
+			' The bedding as the drawing constructor draws it: m_podg_tol thick, 100 mm wider.
+			c = Val(MainForm2.m_podg_tol.Text)
+			If MainForm2.Check3.CheckState = CheckState.Checked And c > 0 Then WriteLine(1, "podg", "1", CoordX - lx \ 2 - 100, CoordY - ly \ 2 - 100, CoordZ - c, lx + 200, ly + 200, c)
+			WriteLine(1, "pl1", "1", CoordX - lx \ 2, CoordY - ly \ 2, CoordZ, lx, ly, hs)
+			If nh_podkol > 0 Then WriteLine(1, "podk", "1", CoordX + _gridSpacingX - CInt(nx_podkol * 500), CoordY + isogsy - CInt(ny_podkol * 500), CoordZ + hs, CInt(nx_podkol * 1000), CInt(ny_podkol * 1000), CInt(nh_podkol * 1000))
+			If iv >= 0 Then
+				' The bottom mesh: bars along Y spread over X (IsfmTable 11, 12), then along X spread
+				' over Y (9, 10), their middle at the cover or above the pile heads (h0 of Form1.22).
+				c = Val(Text1(20).Text) * 10
+				x = Math.Max(c, Val(Text2(23).Text) * 1000 + IsfmTable(r, 11) + IsfmTable(r, 9))
+				WriteLine(1, "arm", "1", IsfmTable(r, 11), IsfmTable(r, 12), ly - 2 * c, CoordX - lx \ 2 + c, CoordY - ly \ 2 + c, CoordZ + x - IsfmTable(r, 11) \ 2, CoordY + ly \ 2 - c, lx - 2 * c)
+				WriteLine(1, "arm", "2", IsfmTable(r, 9), IsfmTable(r, 10), lx - 2 * c, CoordX - lx \ 2 + c, CoordY - ly \ 2 + c, CoordZ + x + IsfmTable(r, 9) \ 2, CoordX + lx \ 2 - c, ly - 2 * c)
+				If nh_podkol > 0 Then
+					' The pedestal's ties ("8"-"13") from the drawing constructor, which takes the Y
+					' offset negated.
+					DaIndex = IsfmTable(r, 1) : idak = IsfmTable(r, 2) : DbIndex = IsfmTable(r, 3) : DbkIndex = IsfmTable(r, 4)
+					IsogsX1Index = nx_podkol * 1000 : isogsy1_ = ny_podkol * 1000 : IsogsXIndex = _gridSpacingX : isogsy_ = -isogsy
+					ShrString = Text2(10).Text
+					ToRevString = ""
+					MainForm2.GetType().GetMethod("risog", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(MainForm2, Nothing)
+					Print(1, ToRevString)
+				End If
 			End If
+			FileClose(1)
 			RevIndex = 2
 			Exit Sub
 		End If
@@ -413,6 +463,7 @@ Partial Friend Class Form1
 			If sh_f.MS1.Text = PileGrid.Text Then i_torevitstr_sh = i : Exit For
 		Next i
 		RevitString = getfileSave.FileName
+		i_revit = 0
 		WrIndex = 1000
 		RevIndex = 1
 		Timer19.Enabled = True
@@ -426,6 +477,9 @@ Partial Friend Class Form1
 		s_torevit_name = ""
 		i_torevitstr_ms1 = -1
 		i_torevitstr_sh = -1
+		' The families the import loads, beside the file (as the plan window's export copies them).
+		FileCopy(sdir_ & "torevit2019_sv.rfa", IO.Path.GetDirectoryName(RevitString) & "\torevit.rfa")
+		FileCopy(sdir_ & "torevit2019_77.rfa", IO.Path.GetDirectoryName(RevitString) & "\torevit_77.rfa")
 	End Sub
 
 	''' <summary>

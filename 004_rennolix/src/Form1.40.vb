@@ -8,7 +8,7 @@ Partial Friend Class Form1
 	''' <summary>
 	''' Switches a calculation option kept as the check mark of its menu item.
 	''' </summary>
-	Private Sub OptionItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chistizgib.Click, ererw.Click, m_contr_zadel.Click, m_contr_zasch.Click, m_moment_plita.Click, m_pr63.Click, m_karst.Click, m_karst_cil.Click
+	Private Sub OptionItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chistizgib.Click, ererw.Click, m_contr_zadel.Click, m_contr_zasch.Click, m_moment_plita.Click, m_pr63.Click
 		Dim it As ToolStripMenuItem = CType(eventSender, ToolStripMenuItem)
 		it.Checked = Not it.Checked
 	End Sub
@@ -26,42 +26,31 @@ Partial Friend Class Form1
 	End Sub
 
 	''' <summary>
-	''' Size of the karst deformation area used when piles are chosen with karst: the value goes
-	''' in front of the caption, as the other values of the menus.
+	''' The karst items of the selection menu: the diameter of the karst area, the distance of the
+	''' piles from it and the soil cylinder check are set in the karst form, and the option itself
+	''' opens it when it is turned on, for the variants of the area; closing the form writes them
+	''' back (the captions of m_karst_d and m_karst_r, b_karst_ch, skarst).
 	''' </summary>
-	Private Sub m_karst_d_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_karst_d.Click
-		Dim bg As String = AskValue("Задайте диаметр участка карстовой деформации, м", "Карст", "0.0#")
-		If bg = "" Then Exit Sub
-		m_karst_d.Text = bg & " - Диаметр участка карстовой деформации, м"
-	End Sub
-
-	Private Sub m_karst_r_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_karst_r.Click
-		Dim bg As String = AskValue("Задайте минимальное расстояние от края сваи до границы участка карстовой деформации, м", "Карст", "0.0#")
-		If bg = "" Then Exit Sub
-		m_karst_r.Text = bg & " - Минимальное расстояние от края свая до границы участка, м"
+	Private Sub m_karst_d_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_karst_d.Click, m_karst_r.Click, m_karst_cil.Click, m_karst.Click
+		If eventSender Is m_karst Then
+			m_karst.Checked = Not m_karst.Checked
+			If Not m_karst.Checked Then Exit Sub
+		End If
+		Me.Enabled = False
+		karst.Show()
+		karst.Activate()
 	End Sub
 
 	''' <summary>
 	''' Number of backup copies kept when a project is saved (read by _of_3_Click from the caption).
 	''' </summary>
 	Private Sub rezrv_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles rezrv.Click
-		Dim bg As String = AskValue("Задайте количество резервных копий при сохранении файлов с расчетом (0...9)", "Резервные копии", "0")
-		If bg = "" Then Exit Sub
-		If Val(bg) > 9 Then bg = "9"
+		Dim bg As String = Trim(InputBox("Задайте количество резервных копий при сохранении файлов с расчетом (0...9)", "Резервные копии"))
+		If bg = "" Or Val(bg) < 0 Then Exit Sub
+		bg = Format(Math.Min(Int(Val(bg)), 9), "0")
 		rezrv.Text = bg & " - количество резервных копирований при сохранении файлов с расчетом (*.sv#)"
 		If irezerv > Val(bg) Or irezerv < 1 Then irezerv = 1
 	End Sub
-
-	''' <summary>
-	''' Input of a number for a menu caption: a comma is taken as the point; a cancelled, empty or
-	''' zero entry gives "".
-	''' </summary>
-	Private Function AskValue(ByVal prompt As String, ByVal title As String, ByVal fmt As String) As String
-		Dim bg As String = InputBox(prompt, title)
-		bg = Replace(bg, ",", ".")
-		If Val(bg) <= 0 Then Return ""
-		Return Replace(Format(Val(bg), fmt), ",", ".")
-	End Function
 
 	''' <summary>
 	''' "Резервные копии": lists the copies .sv0 (first state of the day) to .sv9 of the open project

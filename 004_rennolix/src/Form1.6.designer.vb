@@ -242,6 +242,7 @@ Partial Class Form1
         Me.PileGrid.OcxState = CType(resources.GetObject("MS1.OcxState"), System.Windows.Forms.AxHost.State)
         Me.PileGrid.Size = New System.Drawing.Size(206, 159)
         Me.PileGrid.TabIndex = 212
+        Me.PileGrid.Rows = 1
         Me.Combo13.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.Combo13.Cursor = System.Windows.Forms.Cursors.Default
         Me.Combo13.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList

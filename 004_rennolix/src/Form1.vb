@@ -400,13 +400,9 @@
 
     Dim b_text2_change As Boolean
 
-    ''' <summary>
-    ''' zapom1 and zapom2 are Nothing until assigned, and reading an element before then throws
-    ''' NullReferenceException.
-    ''' </summary>
-    Dim zapom1 As Single()
+    Dim zapom1(23) As Single
 
-    Dim zapom2 As Single()
+    Dim zapom2(8) As Single
 
     Dim b_contr_rasch_plita As Boolean
 
@@ -431,7 +427,7 @@
     ''' Pen, Font and SolidBrush wrap GDI+ objects and implement IDisposable. Whichever code assigns
     ''' a new one to these fields owns disposing of the one it replaces.
     ''' </summary>
-    Dim OutlinePen As System.Drawing.Pen
+    Dim OutlinePen As New System.Drawing.Pen(Color.Black)
     Dim _linePen As System.Drawing.Pen
 
     Dim info6 As Short
@@ -529,7 +525,7 @@
     Dim _canvasHeight As Single
     Dim i_zh1 As Single
 
-    Dim FillBrush As System.Drawing.SolidBrush
+    Dim FillBrush As New System.Drawing.SolidBrush(Color.LightGray)
 
     Dim dmx_smk, dmy_smk, dmx_smk_, dmy_smk_ As Single
 

@@ -93,6 +93,16 @@ Partial Friend Class PileCapacityForm
             info = 26
             Exit Sub
         End If
+        ' Глубины (м от подошвы ростверка), по которым делятся слои: низ лидерной скважины (0 в
+        ' меню - hсв-1м) и заданная глубина учета отрицательного трения (argreg). Зону от
+        ' подсыпки и торфа (argreg1) задает otric_uchet позже.
+        _hldrValue = 0
+        If Option2.Checked And MenuItem10.Checked Then
+            _hldrValue = Val(MenuItem13.Text) / 1000
+            If _hldrValue = 0 Then _hldrValue = _designLoad - n_skvaj_Text10_Text - 1
+        End If
+        nhotri = 0
+        If argreg.Checked Then nhotri = Val(MenuItem22.Text) / 1000
         ' Отметки скважины: столбец 1 - устье, столбец 2 - УГВ; голова сваи - низ ростверка.
         i_r = BoreholeForm.BoreholeGrid.Row
         i_c = BoreholeForm.BoreholeGrid.Col

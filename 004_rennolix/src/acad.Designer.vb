@@ -744,9 +744,8 @@ Partial Class acad
         Me._Command1_0.Name = "_Command1_0"
         Me._Command1_0.Size = New System.Drawing.Size(80, 25)
         Me._Command1_0.TabIndex = 30
-        Me._Command1_0.Text = ""
+        Me._Command1_0.Text = "План"
         Me._Command1_0.UseVisualStyleBackColor = True
-        Me._Command1_0.Visible = False
         '
         '_Command1_3
         '
@@ -755,9 +754,8 @@ Partial Class acad
         Me._Command1_3.Name = "_Command1_3"
         Me._Command1_3.Size = New System.Drawing.Size(80, 25)
         Me._Command1_3.TabIndex = 31
-        Me._Command1_3.Text = ""
+        Me._Command1_3.Text = "Разрез X"
         Me._Command1_3.UseVisualStyleBackColor = True
-        Me._Command1_3.Visible = False
         '
         '_Command1_4
         '
@@ -766,9 +764,8 @@ Partial Class acad
         Me._Command1_4.Name = "_Command1_4"
         Me._Command1_4.Size = New System.Drawing.Size(80, 25)
         Me._Command1_4.TabIndex = 32
-        Me._Command1_4.Text = ""
+        Me._Command1_4.Text = "Разрез Y"
         Me._Command1_4.UseVisualStyleBackColor = True
-        Me._Command1_4.Visible = False
         '
         'Frame6
         '

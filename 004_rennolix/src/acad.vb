@@ -71,4 +71,14 @@ Public Class acad
         End If
     End Sub
 
+    ''' <summary>
+    ''' The plan's AutoCAD drawing: the plan, the section along X or along Y (PlanForm.acad_plan).
+    ''' </summary>
+    Private Sub Command1_Click(sender As Object, e As EventArgs) Handles Command1.Click
+        Select Case Command1.GetIndex(CType(sender, Button))
+            Case 0 : PlanForm.acad_plan(1)
+            Case 3 : PlanForm.acad_plan(2)
+            Case 4 : PlanForm.acad_plan(3)
+        End Select
+    End Sub
 End Class

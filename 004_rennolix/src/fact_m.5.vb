@@ -109,10 +109,10 @@ ERR_:
 		MsgBox("Не удалось скопировать таблицу.", MsgBoxStyle.Exclamation, "Таблица")
 	End Sub
 
-	' Ведомость кустов: фактическая марка куста, количество ростверков с ней, свай в кусте,
-	' сечение сваи - текстом через табуляцию
+	' Ведомость кустов: фактическая марка куста, количество кустов с ней на схеме (строки sh_f,
+	' кроме "*", как в расчете расхода), свай в кусте, сечение сваи - текстом через табуляцию
 	Private Sub m_ved_kust_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_ved_kust.Click
-		Dim r, i, k, n, ks As Short
+		Dim r, i, k, n, ks, id_sb As Short
 		Dim s, mk As String
 		Dim done As String = "|"
 		If Form1.PileGrid.Rows <= 1 Then MsgBox("Нет ростверков.", MsgBoxStyle.Exclamation, "Ведомость кустов") : Exit Sub
@@ -122,9 +122,21 @@ ERR_:
 			If mk = "" Or InStr(1, done, "|" & mk & "|") > 0 Then Continue For
 			done = done & mk & "|"
 			n = 0
+			id_sb = sh_f.MS1.Row
 			For i = 1 To Form1.PileGrid.Rows - 1
-				If Replace(SfmTable(i, 2), "!", "") = mk Then n = n + 1
+				If Replace(SfmTable(i, 2), "!", "") <> mk Then Continue For
+				' строки одного ростверка идут подряд, его размещения считаются один раз
+				If i > 1 Then If sros(i, 1) = sros(i - 1, 1) Then Continue For
+				For k = 1 To sh_f.MS1.Rows - 1
+					sh_f.MS1.Row = k
+					sh_f.MS1.Col = 0
+					If sh_f.MS1.Text = sros(i, 1) Then
+						sh_f.MS1.Col = 1
+						If sh_f.MS1.Text <> "*" Then n = n + 1
+					End If
+				Next k
 			Next i
+			sh_f.MS1.Row = id_sb
 			ks = 0
 			For k = 1 To Val(srosk(r, 1))
 				If VB.Right(srosk(r, k * 2), 1) <> "-" And VB.Right(srosk(r, k * 2 + 1), 1) <> "-" Then ks = ks + 1

@@ -364,7 +364,9 @@ nwfl:
     ''' and active again.
     ''' </summary>
     Private Sub lenta_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-
+        ' Closed without a choice (the window's close box or an export path): the waiting
+        ' calculation in Form1 ends, as after Timer1.
+        If ilenta = 0 Then ilenta = 2
         Form1.Enabled = True
         Form1.Activate()
     End Sub

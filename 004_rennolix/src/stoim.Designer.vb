@@ -226,6 +226,8 @@ Partial Class stoim
 		Me._MS1_8.Location = New System.Drawing.Point(9, 19)
 		Me._MS1_8.Name = "_MS1_8"
 		Me._MS1_8.OcxState = CType(resources.GetObject("_MS1_8.OcxState"), System.Windows.Forms.AxHost.State)
+		Me._MS1_8.Rows = 9
+		Me._MS1_8.Cols = 4
 		Me._MS1_8.Size = New System.Drawing.Size(390, 165)
 		Me._MS1_8.TabIndex = 55
 		'
@@ -885,6 +887,8 @@ Partial Class stoim
 		Me._MS1_2.Location = New System.Drawing.Point(9, 19)
 		Me._MS1_2.Name = "_MS1_2"
 		Me._MS1_2.OcxState = CType(resources.GetObject("_MS1_2.OcxState"), System.Windows.Forms.AxHost.State)
+		Me._MS1_2.Rows = 2
+		Me._MS1_2.Cols = 4
 		Me._MS1_2.Size = New System.Drawing.Size(220, 44)
 		Me._MS1_2.TabIndex = 16
 		'
@@ -908,6 +912,8 @@ Partial Class stoim
 		Me._MS1_7.Location = New System.Drawing.Point(32, 19)
 		Me._MS1_7.Name = "_MS1_7"
 		Me._MS1_7.OcxState = CType(resources.GetObject("_MS1_7.OcxState"), System.Windows.Forms.AxHost.State)
+		Me._MS1_7.Rows = 2
+		Me._MS1_7.Cols = 7
 		Me._MS1_7.Size = New System.Drawing.Size(898, 44)
 		Me._MS1_7.TabIndex = 14
 		'
@@ -931,6 +937,8 @@ Partial Class stoim
 		Me._MS1_6.Location = New System.Drawing.Point(9, 19)
 		Me._MS1_6.Name = "_MS1_6"
 		Me._MS1_6.OcxState = CType(resources.GetObject("_MS1_6.OcxState"), System.Windows.Forms.AxHost.State)
+		Me._MS1_6.Rows = 2
+		Me._MS1_6.Cols = 5
 		Me._MS1_6.Size = New System.Drawing.Size(299, 44)
 		Me._MS1_6.TabIndex = 12
 		'
@@ -955,6 +963,8 @@ Partial Class stoim
 		Me._MS1_5.Location = New System.Drawing.Point(9, 19)
 		Me._MS1_5.Name = "_MS1_5"
 		Me._MS1_5.OcxState = CType(resources.GetObject("_MS1_5.OcxState"), System.Windows.Forms.AxHost.State)
+		Me._MS1_5.Rows = 9
+		Me._MS1_5.Cols = 5
 		Me._MS1_5.Size = New System.Drawing.Size(387, 165)
 		Me._MS1_5.TabIndex = 8
 		'
@@ -978,6 +988,8 @@ Partial Class stoim
 		Me._MS1_3.Location = New System.Drawing.Point(9, 19)
 		Me._MS1_3.Name = "_MS1_3"
 		Me._MS1_3.OcxState = CType(resources.GetObject("_MS1_3.OcxState"), System.Windows.Forms.AxHost.State)
+		Me._MS1_3.Rows = 9
+		Me._MS1_3.Cols = 5
 		Me._MS1_3.Size = New System.Drawing.Size(390, 165)
 		Me._MS1_3.TabIndex = 6
 		'
@@ -1001,6 +1013,8 @@ Partial Class stoim
 		Me._MS1_4.Location = New System.Drawing.Point(9, 19)
 		Me._MS1_4.Name = "_MS1_4"
 		Me._MS1_4.OcxState = CType(resources.GetObject("_MS1_4.OcxState"), System.Windows.Forms.AxHost.State)
+		Me._MS1_4.Rows = 2
+		Me._MS1_4.Cols = 13
 		Me._MS1_4.Size = New System.Drawing.Size(480, 45)
 		Me._MS1_4.TabIndex = 10
 		'
@@ -1024,6 +1038,8 @@ Partial Class stoim
 		Me._MS1_1.Location = New System.Drawing.Point(9, 19)
 		Me._MS1_1.Name = "_MS1_1"
 		Me._MS1_1.OcxState = CType(resources.GetObject("_MS1_1.OcxState"), System.Windows.Forms.AxHost.State)
+		Me._MS1_1.Rows = 4
+		Me._MS1_1.Cols = 5
 		Me._MS1_1.Size = New System.Drawing.Size(337, 80)
 		Me._MS1_1.TabIndex = 4
 		'
@@ -1047,6 +1063,8 @@ Partial Class stoim
 		Me._MS1_0.Location = New System.Drawing.Point(9, 19)
 		Me._MS1_0.Name = "_MS1_0"
 		Me._MS1_0.OcxState = CType(resources.GetObject("_MS1_0.OcxState"), System.Windows.Forms.AxHost.State)
+		Me._MS1_0.Rows = 9
+		Me._MS1_0.Cols = 2
 		Me._MS1_0.Size = New System.Drawing.Size(149, 166)
 		Me._MS1_0.TabIndex = 2
 		'
