@@ -983,7 +983,7 @@
 
     Dim dmtrmpxn, dmtrmpxv, _momentMaxX, _momentMaxY, dmtrmpyv, dmtrmpyn As Single
 
-    Dim stext2() As String
+    Dim stext2(50) As String
 
     Dim dsrog As Single
 
@@ -1059,29 +1059,28 @@
     Dim ifns3, ifns1, ifns2, ifns4, iproc As Short
 
     ''' <summary>
-    ''' These arrays are Nothing until they are sized. Each is sized separately, so nothing in the
-    ''' declarations keeps their lengths equal.
+    ''' Per row and per pile of the layout, indexed from 1 like the cap tables.
     ''' </summary>
-    Dim _verticalPileLoads() As Single
-    Dim _northPileLoads() As Single
-    Dim _leftPileLoads() As Single
-    Dim _pilePressures() As Single
-    Dim dcv1_mp() As Single
-    Dim dcn1_mp() As Single
-    Dim dcl1_mp() As Single
-    Dim dcp1_mp() As Single
+    Dim _verticalPileLoads(1000) As Single
+    Dim _northPileLoads(1000) As Single
+    Dim _leftPileLoads(1000) As Single
+    Dim _pilePressures(1000) As Single
+    Dim dcv1_mp(1000) As Single
+    Dim dcn1_mp(1000) As Single
+    Dim dcl1_mp(1000) As Single
+    Dim dcp1_mp(1000) As Single
 
-    Dim _momentRadiusX() As Single
-    Dim _momentRadiusY() As Single
+    Dim _momentRadiusX(1000) As Single
+    Dim _momentRadiusY(1000) As Single
 
-    Dim dcvp1() As Single
-    Dim dcnp1() As Single
-    Dim dclp1() As Single
-    Dim dcpp1() As Single
-    Dim dcvp1_mp() As Single
-    Dim dcnp1_mp() As Single
-    Dim dclp1_mp() As Single
-    Dim dcpp1_mp() As Single
+    Dim dcvp1(1000) As Single
+    Dim dcnp1(1000) As Single
+    Dim dclp1(1000) As Single
+    Dim dcpp1(1000) As Single
+    Dim dcvp1_mp(1000) As Single
+    Dim dcnp1_mp(1000) As Single
+    Dim dclp1_mp(1000) As Single
+    Dim dcpp1_mp(1000) As Single
 
     Dim IsInitializing As Boolean
 
@@ -1103,13 +1102,13 @@
 
     Dim bpole1 As Boolean
 
-    Dim coorx1() As Single
+    Dim coorx1(1000) As Single
 
-    Dim coory1() As Single
+    Dim coory1(1000) As Single
 
     Dim iksvcoor As Short
 
-    Dim coorp() As Single
+    Dim coorp(1000) As Single
 
     Dim drbt, dbi As Double
 

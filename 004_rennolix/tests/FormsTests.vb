@@ -4,6 +4,7 @@ Imports System.Reflection
 Imports System.Linq
 Imports System.Text
 Imports System.Collections.Generic
+Namespace FormsGroup
 
 ' The forms that callers show and read (issue 5), each opened the way its caller opens it.
 Public MustInherit Class FormsTestSteps
@@ -354,3 +355,4 @@ Public Class MainWindowFormsTests
         End Try
     End Sub
 End Class
+End Namespace

@@ -1,8 +1,9 @@
 Imports System.Drawing
 Imports System.Linq
 Imports System.Reflection
-Imports rennolix.Tests.PlanProject
-Imports rennolix.Tests.PlanMouse
+Imports rennolix.Tests.PlanGroup.PlanProject
+Imports rennolix.Tests.PlanGroup.PlanMouse
+Namespace PlanGroup
 
 ''' <summary>
 ''' A small project as the program keeps it: two caps (Form1's grid and sros, cap 1 typed into
@@ -496,3 +497,4 @@ Public Class PlanReportPictureTests
         End Try
     End Sub
 End Class
+End Namespace

@@ -1,7 +1,9 @@
 Imports System.Drawing
 Imports System.Linq
 Imports System.Reflection
-Imports rennolix.Tests.SoilMassFile
+Imports rennolix.Tests.SoilMass3DGroup.SoilMassFile
+Imports rennolix.Tests.PlanGroup
+Namespace SoilMass3DGroup
 
 ''' <summary>
 ''' A small soil-mass file in the layout the plan's 3D build writes (3dgm.3d$, saved as .3dg):
@@ -206,3 +208,4 @@ Public Class SoilMassBuildTests
         End Try
     End Sub
 End Class
+End Namespace

@@ -1,3 +1,4 @@
+Namespace StartGroup
 ' The program's start: Sub Main → My.Application → Form1, and its first activation.
 Public Class StartTests
 
@@ -24,3 +25,4 @@ Public Class StartTests
                            End Function))
     End Sub
 End Class
+End Namespace
