@@ -3,6 +3,7 @@ Imports System.Linq
 Imports System.Reflection
 Imports rennolix.Tests.PlanGroup.PlanProject
 Imports rennolix.Tests.PlanGroup.PlanMouse
+Imports rennolix.Tests.SoilMass3DGroup
 Namespace PlanGroup
 
 ''' <summary>
