@@ -344,6 +344,9 @@ man1:
 			Case 4
 				' выход
 				sfk_Click()
+			Case 6
+				' назначение фактических марок и расход материалов
+				fact_m.Show()
 		End Select
 	End Sub
 End Class

@@ -313,5 +313,12 @@ Public Class ActualMarksTests
         Assert.Contains("Неверно заданы номера марок.", said.Last())
         Assert.False(Ui.Run(Function() F.MainForm2.Visible))
     End Sub
+
+    <Fact>
+    Public Sub TheMainWindowsMarksMenuOpensTheActualMarks()
+        Ui.Run(Sub() Ui.MainWindow.OfSixthMenuItem.PerformClick())
+        Assert.True(Ui.Run(Function() F.fact_m.Visible))
+        Ui.Run(Sub() F.fact_m.Hide())
+    End Sub
 End Class
 End Namespace
