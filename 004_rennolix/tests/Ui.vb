@@ -36,7 +36,14 @@ Friend Module Ui
         If main Is Nothing Then Throw New TimeoutException("the main window did not open")
         WaitFor(Function() main.IsHandleCreated AndAlso main.Visible)
         ' When the tests end, the program is closed as a user closes it, not saving the data.
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Answering(Sub() main.Close(), "No", "No", "No")
+        ' A program that no longer answers does not hold the test run.
+        AddHandler AppDomain.CurrentDomain.ProcessExit,
+            Sub()
+                Dim closer As New Thread(Sub() Answering(Sub() main.Close(), "No", "No", "No"))
+                closer.IsBackground = True
+                closer.Start()
+                closer.Join(20000)
+            End Sub
     End Sub
 
     ' Runs f on the program's thread and returns its value; an exception there is thrown here.
