@@ -513,7 +513,8 @@ Partial Friend Class Form1
 		stempdir = IO.Path.Combine(IO.Path.GetTempPath(), "zenmetro_sv")
 		If Not IO.Directory.Exists(stempdir) Then IO.Directory.CreateDirectory(stempdir)
 		stempdir_ = stempdir & IO.Path.DirectorySeparatorChar
-		stempdir_common = stempdir_
+		stempdir_common = IO.Path.Combine(IO.Path.GetTempPath(), "zenmetro") & IO.Path.DirectorySeparatorChar
+		If Not IO.Directory.Exists(stempdir_common) Then IO.Directory.CreateDirectory(stempdir_common)
 		Text14.Text = stempdir_
 		Call load1()
 		' Settings kept between sessions: the colour scheme (written at exit) and the proxy.

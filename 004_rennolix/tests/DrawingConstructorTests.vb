@@ -16,21 +16,20 @@ Public Class DrawingConstructorTests
         End Get
     End Property
 
-    Private ReadOnly _common As String = IO.Path.Combine(IO.Path.GetTempPath(), "rsm_common_" & Guid.NewGuid().ToString("N")) & "/"
-    Private ReadOnly _oldCommon As String
+    Private ReadOnly _common As String
 
     ''' <summary>
     ''' The small project's marks exported from fact_m into the constructor, and the program's
-    ''' common folder (its own, apart from the work folder) holding the line types of linetype.txt.
+    ''' common folder (its own, apart from the work folder) holding the line types of linetype.txt,
+    ''' as AutoCAD's side writes them there.
     ''' </summary>
     Public Sub New()
         CapsProject.Open()
         CapsProject.ShowMarks()
         CapsProject.ExportAll()
-        IO.Directory.CreateDirectory(_common)
+        _common = Ui.Run(Function() stempdir_common)
+        Assert.NotEqual(Ui.Run(Function() stempdir_), _common)
         IO.File.WriteAllLines(_common & "linetype.txt", {"CONTINUOUS", "DASHED", "CENTER", "HIDDEN"})
-        _oldCommon = Ui.Run(Function() stempdir_common)
-        Ui.Run(Sub() stempdir_common = _common)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -41,10 +40,10 @@ Public Class DrawingConstructorTests
                    Next
                    F.MainForm2.Enabled = True
                    F.MainForm2.Text1(22).Text = ""
-                   stempdir_common = _oldCommon
                End Sub)
         CapsProject.Close()
-        IO.Directory.Delete(_common, True)
+        IO.File.Delete(_common & "linetype.txt")
+        IO.File.Delete(_common & "rsm.lsp")
     End Sub
 
     ''' <summary>The graphics settings with the first line type in each list.</summary>

@@ -35,6 +35,9 @@ Friend Module Ui
         Loop
         If main Is Nothing Then Throw New TimeoutException("the main window did not open")
         WaitFor(Function() main.IsHandleCreated AndAlso main.Visible)
+        ' The main window's first activation (kaktiv = 1) prepares its pictures and windows; the
+        ' steps begin after it, as a user's do.
+        WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000)
         ' When the tests end, the program is closed as a user closes it, not saving the data.
         ' A program that no longer answers does not hold the test run.
         AddHandler AppDomain.CurrentDomain.ProcessExit,
