@@ -860,7 +860,7 @@ L27:
 
                                 ' Ycf is 1, except for driven piles with the piece bottom at
                                 ' or above _hldrValue. There MenuItem11 gives 0.5 and
-                                ' MenuItem12 gives 0.6.
+                                ' MenuItem12 gives 0.6. Bored piles take it by their type.
                                 _soilFactor = 1
 
                                 If Option2.Checked And _hldrValue <> 0 And _hldrValue >= _fillThickness Then
@@ -868,7 +868,7 @@ L27:
                                     If MenuItem12.Checked Then _soilFactor = 0.6
                                 End If
 
-                                SetConditionFactorByLoad()
+                                If Option4.Checked Then SetConditionFactorByLoad()
 
                                 If dsys5 <> 5 Then GoTo L27
 

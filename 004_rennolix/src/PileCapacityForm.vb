@@ -198,8 +198,8 @@ Partial Friend Class PileCapacityForm
 	''' paints. Each must be disposed when replaced and when the form closes, or the handles
 	''' accumulate.
 	''' </summary>
-	Private _graphPen As Pen
-	Private drawFont1, drawFont As Drawing.Font
+	Private _graphPen As New Pen(Color.Black)
+	Private drawFont1 As New Drawing.Font("Arial", 8, FontStyle.Regular), drawFont As New Drawing.Font("Times New Roman", 7, FontStyle.Regular)
 
 	''' <summary>
 	''' Client sizes are cached as Single. They must be refreshed after a resize, or drawing
@@ -210,7 +210,7 @@ Partial Friend Class PileCapacityForm
 	''' The same ownership rule as _graphPen applies: dispose the brush before assigning a new
 	''' one.
 	''' </summary>
-	Private _fillBrush As SolidBrush
+	Private _fillBrush As New SolidBrush(Color.AliceBlue)
 	''' <summary>
 	''' Boolean fields start as False. Every flag in this list is off until code sets it.
 	''' </summary>

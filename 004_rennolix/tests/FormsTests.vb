@@ -249,12 +249,19 @@ Public Class PileCapacityFormsTests
     <Fact>
     Public Sub TheNegativeFrictionChoiceIsReplayedByTimer2()
         Dim before = Ui.Run(Function() F.PileCapacityForm.argreg.Checked)
-        Ui.Run(Sub()
-                   F.red_paket.Show()
-                   F.red_paket.ComboBox1.SelectedIndex = 0
-                   F.red_paket.Button1.PerformClick()
-               End Sub)
-        Assert.True(Ui.WaitFor(Function() Not b_red))
+        ' Closing red_paket activates PileCapacityForm, which redraws its pile (and, with no
+        ' borehole here, says it can't): the dialogs are answered while Timer2 runs.
+        Ui.Answering(Sub()
+                         F.red_paket.Show()
+                         F.red_paket.ComboBox1.SelectedIndex = 0
+                         F.red_paket.Button1.PerformClick()
+                         Dim sw = Stopwatch.StartNew()
+                         Do While b_red AndAlso sw.ElapsedMilliseconds < 20000
+                             Application.DoEvents()
+                             Threading.Thread.Sleep(10)
+                         Loop
+                     End Sub)
+        Assert.False(Ui.Run(Function() b_red))
         Assert.NotEqual(before, Ui.Run(Function() F.PileCapacityForm.argreg.Checked))
         Assert.False(Ui.Run(Function() F.red_paket.Visible))
         Ui.Run(Sub() F.PileCapacityForm.argreg_Click(F.PileCapacityForm.argreg, EventArgs.Empty))

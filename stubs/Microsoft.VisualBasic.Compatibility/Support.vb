@@ -64,6 +64,9 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         End Sub
 
         Public Function FontChangeBold(CurrentFont As Font, Bold As Boolean) As Font
+            ' A selection has no font where its fonts differ (Mono's RichTextBox gives none where a
+            ' bold run ends): it takes the default font.
+            If CurrentFont Is Nothing Then CurrentFont = Control.DefaultFont
             Dim style As FontStyle = If(Bold, CurrentFont.Style Or FontStyle.Bold, CurrentFont.Style And Not FontStyle.Bold)
             Return New Font(CurrentFont, style)
         End Function
