@@ -128,10 +128,11 @@ Friend Module CapsProject
 
     ''' <summary>fact_m as the main window shows it, with the marks assigned (its Command1).</summary>
     Friend Function ShowMarks() As List(Of String)
-        Return Ui.Answering(Sub()
-                                Fm.fact_m.Show()
-                                Fm.fact_m.Command1.PerformClick()
-                            End Sub)
+        ' Its first activation, which the window manager gives it once it is shown, fills the
+        ' table too: the steps go on after it.
+        Ui.Run(Sub() Fm.fact_m.Show())
+        Ui.WaitFor(Function() CBool(GetType(rennolix.fact_m).GetField("IsInitializing1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Fm.fact_m)))
+        Return Ui.Answering(Sub() Fm.fact_m.Command1.PerformClick())
     End Function
 
     ''' <summary>fact_m's "export marks to the drawing constructor", all marks (answer 0).</summary>
