@@ -38,7 +38,7 @@ oshibka:
                 ' The saved name is the title's path stem plus the suffix of the last report
                 ' chosen. Only .rtf titles are saved, but the confirmation box is shown either
                 ' way.
-                RichTextBox1.SaveFile(Mid(Me.Text, 20, Len(Me.Text) - 25) & ssave & ".rtf")
+                RichTextBox1.SaveFile(Mid(Me.Text, 23, Len(Me.Text) - 28) & ssave & ".rtf")
             End If
             Dim i As Short = MsgBox("Отчет сохранен !", MsgBoxStyle.Information + MsgBoxStyle.OKOnly, "Сохранение отчета")
         End If
@@ -97,12 +97,12 @@ oshibka:
             Dim i As Short = MsgBox("Сохраните предварительно расчет !", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "Сохранение отчета")
         Else
             ' The title check is case-insensitive and needs the title to end in "rtf )". Mid skips
-            ' the first 19 characters and drops the last 6, ".rtf )", leaving the path stem. For a
-            ' 60-character title it keeps characters 20 to 54, which is 35 characters.
+            ' Form1's "Zenmetro - Ростверк ( " (22 characters) and drops the last 6, ".rtf )",
+            ' leaving the path stem.
             If LCase(Microsoft.VisualBasic.Right(Me.Text, 5)) = "rtf )" Then
 
                 '<<<<<<<<<<<<<<<<<минус пробел в оглавлении>>>>>
-                m_strCommand = Mid(Me.Text, 20, Len(Me.Text) - 25) & "xxx.rtf"
+                m_strCommand = Mid(Me.Text, 23, Len(Me.Text) - 28) & "xxx.rtf"
                 ' A failure in saving or starting the program jumps to m11. The message there
                 ' assumes the file is locked by another program.
                 On Error GoTo m11
@@ -128,7 +128,6 @@ oshibka:
                 ' Shell execution opens the saved .rtf in the program associated with that
                 ' extension.
                 psi.UseShellExecute = True
-                Process.Start(psi)
                 Process.Start(psi)
 
             End If

@@ -25,17 +25,19 @@ Module Module1
                                                                           ByVal wParam As Int32, _
                                                                           ByVal lParam As String) As Int32
 
+    ' The names go as plain strings, so that a name not given (vbNullString) goes as none; Mono's
+    ' marshalling of a Declare's string otherwise fails on it.
     Public Declare Function FindWindow Lib "user32.dll" Alias "FindWindowA" _
-                                                            (ByVal lpClassName As String, _
-                                                             ByVal lpWindowName As String) As Int32
+                                                            (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpClassName As String, _
+                                                             <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpWindowName As String) As Int32
     Public Const ERROR_ALREADY_EXISTS As Short = 183
 
     Public mutexvalue As Integer
 
     Public Const AppVer = "rennolix_2_2"
     Declare Function FindWindowEx Lib "user32.dll" Alias "FindWindowExA" (ByVal hWnd1 As Int32, ByVal hWnd2 As Int32, _
-ByVal lpsz1 As String, _
-ByVal lpsz2 As String) As Int32
+<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpsz1 As String, _
+<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpsz2 As String) As Int32
 
     Public Const HKEY_CLASSES_ROOT As Int32 = &H80000000
     Public Const HKEY_CURRENT_CONFIG As Int32 = &H80000005
