@@ -67,6 +67,8 @@ Partial Class CoefficientsForm
         Me.ResultGrid.Name = "ResultGrid"
         Me.ResultGrid.OcxState = CType(resources.GetObject("MS6.OcxState"), System.Windows.Forms.AxHost.State)
         Me.ResultGrid.Size = New System.Drawing.Size(680, 618)
+        Me.ResultGrid.Rows = 33
+        Me.ResultGrid.Cols = 3
         Me.ResultGrid.TabIndex = 1
         '
         'Label1

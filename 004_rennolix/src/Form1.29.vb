@@ -7,7 +7,6 @@ Partial Friend Class Form1
 	Public WithEvents Text6 As System.Windows.Forms.TextBox
 	Public WithEvents Text5 As System.Windows.Forms.TextBox
 	Public WithEvents Check4 As System.Windows.Forms.CheckBox
-	Public WithEvents SpacingExemptItem As System.Windows.Forms.ToolStripMenuItem
 
 	Private Sub drawline()
 		Dim y2, y1, x2, x1, distance, deltaY, deltaX As Double
@@ -44,7 +43,7 @@ Partial Friend Class Form1
 		End If
 		' The checks are independent and each appends its own line to HelpText. With isvsto = 1
 		' and no exemption, a spacing under 1.5d produces both this warning and the 3d one.
-		If _pileAxisSpacing + 0.000001 < 1.5 * Val(Text2(3).Text) And DrivenPileItem.Checked And Module1.isvsto = 1 And Not SpacingExemptItem.Checked Then
+		If _pileAxisSpacing + 0.000001 < 1.5 * Val(Text2(3).Text) And DrivenPileItem.Checked And Module1.isvsto = 1 And Not rfefwe.Checked Then
 			HelpText.Text = HelpText.Text & "Расстояние между осями свай меньше 1.5d ! = " & Format(_pileAxisSpacing, "0.000") & vbCrLf
 			HelpText.BackColor = Color.Red
 			_linePen.Color = ColorTranslator.FromOle(12583104)
@@ -67,7 +66,7 @@ Partial Friend Class Form1
 		End If
 		' VB And binds tighter than Or, so this reads isvsto = 0 Or (isvsto = 1 And Not exempt).
 		' VB And and Or evaluate every operand.
-		If _pileAxisSpacing + 0.000001 < 3 * Val(Text2(3).Text) And DrivenPileItem.Checked And (Module1.isvsto = 0 Or Module1.isvsto = 1 And Not SpacingExemptItem.Checked) Then
+		If _pileAxisSpacing + 0.000001 < 3 * Val(Text2(3).Text) And DrivenPileItem.Checked And (Module1.isvsto = 0 Or Module1.isvsto = 1 And Not rfefwe.Checked) Then
 			HelpText.Text = HelpText.Text & "Расстояние между осями свай меньше 3d ! = " & Format(_pileAxisSpacing, "0.000") & vbCrLf
 			HelpText.BackColor = Color.Red
 			_linePen.Color = ColorTranslator.FromOle(12583104)

@@ -90,7 +90,12 @@ Partial Friend Class Form1
 		End If
 		If isReg = -1 Then ireg = -1 Else ireg = 1
 		iregs = regs
+		' A check the user runs writes the full text of the run (bindxx); the runs of the
+		' reinforcement (b_control_zapusk) and of the group selection (icheck) do not.
+		Dim sb As Boolean = bindxx
+		bindxx = Not b_control_zapusk And icheck <> 1
 		Call Command2_Click(Command2, New System.EventArgs())
+		bindxx = sb
 		iregs = 0
 		If ierror <> 1 Then iothos = 0
 	End Sub
@@ -129,14 +134,15 @@ Partial Friend Class Form1
 		ReportBox.Text = ""
 		Dim sv As Boolean = bpole
 		bpole = xy
-		Call RunCluster(1, 0)
-		' The minimum set is checked only when the pile loads of the maximum set passed; its run
-		' makes no report, so the report of the maximum set stays in Form3.
-		If ierror <> 1 And Not b_ms1_click And HelpText.BackColor <> Color.Red Then
+		' The minimum set is checked first and makes no report; the maximum set runs only when it
+		' passed, and last, because every run clears the text and Form3 (the cost report of setka),
+		' so the text and the report of the maximum set stay.
+		If Not b_ms1_click Then
 			icheck = 1
 			Call RunCluster(-1, 0)
 			icheck = 0
 		End If
+		If ierror <> 1 And HelpText.BackColor <> Color.Red Then Call RunCluster(1, 0)
 		bpole = sv
 		b_cmd1_press = False
 		If ierror <> 1 And iarm_sva = 0 Then Call RefreshDisplay()

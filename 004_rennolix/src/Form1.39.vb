@@ -99,7 +99,7 @@ Partial Friend Class Form1
         For p = 20 To 25
             Input(1, Text2.Item(p).Text)
         Next p
-        Input(1, tI) : SetIndex(Combo1, tI)
+        Input(1, tS) : SetIndex(Combo1, Val(tS))
 
         Input(1, Text1.Item(1).Text)
         Input(1, Text1.Item(2).Text)
@@ -108,7 +108,7 @@ Partial Friend Class Form1
         Input(1, Text2.Item(30).Text)
         Input(1, Text2.Item(31).Text)
 
-        Input(1, tI) : SetIndex(Combo3, tI)
+        Input(1, tS) : SetIndex(Combo3, Val(tS))
 
         Input(1, Option1.Item(0).Checked)
         Input(1, Option1.Item(1).Checked)
@@ -1612,6 +1612,12 @@ Partial Friend Class Form1
 L6:
         On Error GoTo 0
         FileClose(1)
+        ' The list of caps is not in the file: each row shows its number with the suffix of its
+        ' type (sros 93, positions 67-68) and its mark (sros 1), as Timer13 writes a new row.
+        For p = 1 To PileGrid.Rows - 1
+            PileGrid.TextMatrix(p, 0) = CapLabel(p)
+            PileGrid.TextMatrix(p, 1) = sros(p, 1)
+        Next p
         If PileGrid.Rows > 1 Then
             If tRow >= 1 And tRow <= PileGrid.Rows - 1 Then PileGrid.Row = tRow Else PileGrid.Row = 1
             PileGrid.Col = 1

@@ -369,6 +369,17 @@ Partial Friend Class Form1
             ' 2.5 x 1.1 + 11.7 x 1.8 x 1.1 + 0 - 0 = 350.7.
             If i_q = 1 And ireg = 1 Then dn = Val(Text2(1).Text) + fndop + dsro * Val(LayerMenuArray(0).Text) * 1.1 + dsrog * Val(Text2(30).Text) * 1.1 + dsrop - n_davlen_vody
             If i_q = 1 And ireg = 0 Then dn = Val(Text2(14).Text) + fndop + dsro * Val(LayerMenuArray(0).Text) * 1.1 + dsrog * Val(Text2(30).Text) * 1.1 + dsrop - n_davlen_vody
+            ' The moments of the load set, as the combination table's are taken below: the moment
+            ' and shear at the top (RqnMc*1), the moment at the base of the cap over its height
+            ' (dmx_, dmy_) and at the pile tips (qm1, qm2); the pedestal eccentricity is added at 93.
+            If i_q = 1 Then
+                If ireg = 1 Then RqnMcMomentX1 = Val(Text2(2).Text) + fmadop : RqnMcShearX1 = Val(Text2(8).Text) + ExtraFqa : RqnMcMomentY1 = Val(Text2(7).Text) + ExtraFmb : RqnMcShearY1 = Val(Text2(9).Text) + ExtraFqb
+                If ireg = 0 Then RqnMcMomentX1 = Val(Text2(15).Text) + fmadop : RqnMcShearX1 = Val(Text2(17).Text) + ExtraFqa : RqnMcMomentY1 = Val(Text2(16).Text) + ExtraFmb : RqnMcShearY1 = Val(Text2(18).Text) + ExtraFqb
+                dmx_ = RqnMcMomentX1 + RqnMcShearX1 * Val(Text2(10).Text) : dmx = Math.Abs(dmx_) : isinmx = Math.Sign(dmx_)
+                dmy_ = RqnMcMomentY1 + RqnMcShearY1 * Val(Text2(10).Text) : dmy = Math.Abs(dmy_) : isinmy = Math.Sign(dmy_)
+                qm1 = Math.Abs(RqnMcMomentX1 + RqnMcShearX1 * (_grillageLength + Val(Text2(10).Text))) : qm1_1 = qm1
+                qm2 = Math.Abs(RqnMcMomentY1 + RqnMcShearY1 * (_grillageLength + Val(Text2(10).Text))) : qm2_1 = qm2
+            End If
             ' For base type 5, the same total is kept without the 1.1 factors. _fomDistanceN1 is
             ' that total with the column load taken out.
             If regb = 5 Then

@@ -103,7 +103,7 @@ Partial Friend Class Form1
 	''' by the entry's own button.
 	''' </summary>
 	Private Sub m_kl_loc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_kl_loc.Click, m_kl_reg.Click
-		Dim s As String = "локальный"
+		Dim s As String = "локальный "
 		If eventSender Is m_kl_reg Then s = "интернет-"
 		If MsgBox("У вас есть ответный " & s & "ключ для регистрации ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Ключ") = MsgBoxResult.No Then Exit Sub
 		Frame8.Visible = True

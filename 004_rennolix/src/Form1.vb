@@ -926,7 +926,7 @@
 
     Dim iarm As Short
 
-    Dim ssesm As String
+    Dim ssesm As String = "6"
 
     Dim iCheck1_Click As Short
 

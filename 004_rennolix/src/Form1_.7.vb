@@ -62,8 +62,11 @@ Partial Friend Class Form1_
         Dim i As Short
         StructureResponsibility = PileCapacityForm.otvetsoor.Text
         Seismicity = ""
+        ' Коэффициент сейсмичности Kc (tg w в raschet) при 7, 8 и 9 баллах: 0.025, 0.05 и 0.1.
+        _ak = 0
         For i = 1 To 4
             If MenuItemGroup(i).Checked Then Seismicity = MenuItemGroup(i).Text
+            If MenuItemGroup(i).Checked And i > 1 Then _ak = 0.025 * 2 ^ (i - 2)
         Next i
         If _iter = 0 And Check1.CheckState = CheckState.Checked Then
             BuildReport()

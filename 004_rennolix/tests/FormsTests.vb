@@ -15,16 +15,6 @@ Public MustInherit Class FormsTestSteps
         End Get
     End Property
 
-    ' Calls a handler (or routine) of a form by its name, as its click or caller does.
-    Protected Shared Sub Handler(target As Object, name As String, ParamArray args() As Object)
-        Dim m = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        Try
-            m.Invoke(target, If(args.Length = 0 AndAlso m.GetParameters().Length = 2, New Object() {Nothing, EventArgs.Empty}, args))
-        Catch ex As TargetInvocationException
-            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
-        End Try
-    End Sub
-
     ' No cap, or one cap "Ф1" on row 1 of PileGrid with its data stored from the fields by Form1's
     ' own prisvoenie; PileGrid gets its rows back afterwards.
     Protected Shared Sub WithCaps(n As Integer, a As Action)

@@ -116,6 +116,16 @@ Friend Module Ui
         Next
     End Function
 
+    ' Calls a handler (or routine) of a form by its name, as its click or caller does.
+    Friend Sub Handler(target As Object, name As String, ParamArray args() As Object)
+        Dim m = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Try
+            m.Invoke(target, If(args.Length = 0 AndAlso m.GetParameters().Length = 2, New Object() {Nothing, EventArgs.Empty}, args))
+        Catch ex As TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+        End Try
+    End Sub
+
     ' Waits, the program's loop running, until cond holds on the program's thread.
     Friend Function WaitFor(cond As Func(Of Boolean), Optional ms As Integer = 20000) As Boolean
         Dim sw = Stopwatch.StartNew()
