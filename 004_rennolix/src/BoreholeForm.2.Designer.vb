@@ -616,7 +616,7 @@ Partial Friend Class BoreholeForm
         Me.SecondaryGroup.Controls.Add(Me.Label23)
         Me.SecondaryGroup.Controls.Add(Me.Text8)
         Me.SecondaryGroup.Controls.Add(Me.PictureBox2)
-        Me.SecondaryGroup.Location = New System.Drawing.Point(916, 704)
+        Me.SecondaryGroup.Location = New System.Drawing.Point(916, 739)
         Me.SecondaryGroup.Name = "SecondaryGroup"
         Me.SecondaryGroup.Size = New System.Drawing.Size(330, 90)
         Me.SecondaryGroup.Text = "Подсчет Yч"
@@ -661,11 +661,13 @@ Partial Friend Class BoreholeForm
         '
         'DrawingPanel
         '
+        ' DrawProfile draws into Module2.BackgroundImage, the picture made for PileCapacityForm's
+        ' DiagramPicture: the panel has its size, border and font scaling.
         Me.DrawingPanel.Location = New System.Drawing.Point(916, 8)
         Me.DrawingPanel.Name = "DrawingPanel"
-        Me.DrawingPanel.Size = New System.Drawing.Size(330, 470)
+        Me.DrawingPanel.Size = New System.Drawing.Size(169, 507)
         Me.DrawingPanel.BackColor = System.Drawing.Color.White
-        Me.DrawingPanel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.DrawingPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         '
         'Frame2
         '
@@ -674,7 +676,7 @@ Partial Friend Class BoreholeForm
         Me.Frame2.Controls.Add(Me.Check2)
         Me.Frame2.Controls.Add(Me.Check4)
         Me.Frame2.Controls.Add(Me.Label15)
-        Me.Frame2.Location = New System.Drawing.Point(916, 482)
+        Me.Frame2.Location = New System.Drawing.Point(916, 519)
         Me.Frame2.Name = "Frame2"
         Me.Frame2.Size = New System.Drawing.Size(330, 92)
         Me.Frame2.Text = "Разрез"
@@ -727,14 +729,14 @@ Partial Friend Class BoreholeForm
         Me.Frame5.Controls.Add(Me.Text6)
         Me.Frame5.Controls.Add(Me.Text2)
         Me.Frame5.Controls.Add(Me.Text4)
-        Me.Frame5.Location = New System.Drawing.Point(916, 576)
+        Me.Frame5.Location = New System.Drawing.Point(916, 613)
         Me.Frame5.Name = "Frame5"
         Me.Frame5.Size = New System.Drawing.Size(330, 124)
         Me.Frame5.Text = "Отметки"
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(8, 798)
+        Me.Label3.Location = New System.Drawing.Point(8, 832)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(1238, 20)
         Me.Label3.Visible = False
@@ -835,9 +837,10 @@ Partial Friend Class BoreholeForm
         '
         'BoreholeForm
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1254, 822)
+        Me.ClientSize = New System.Drawing.Size(1254, 856)
+        Me.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.Name = "BoreholeForm"

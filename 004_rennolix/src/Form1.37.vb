@@ -48,6 +48,7 @@ Partial Friend Class Form1
 		cut = top - (Val(BoreholeForm.Text1.Text) + Val(Text2(48).Text) - Val(Text2(10).Text))
 		If iconver = 2 Then cut = cut + _grillageLength
 		If cut < 0 Then cut = 0
+		If iconver = 2 Then Call SoilAboveBase(r, cut)
 		z = 0
 		For n = 1 To nl
 			h = LskvTable(r, 31 + n) / 1000

@@ -367,6 +367,10 @@ Partial Friend Class Form1
 	''' </summary>
 	Private Sub Command45_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command45.Click
 		If PileGrid.Rows <= 1 Then MsgBox("Укажите марку ростверка.", MsgBoxStyle.Exclamation, "Расчет") : Exit Sub
+		' The combinations of the cap, which the reinforcement runs through in both lists.
+		MainForm.Combo10.Items.Clear()
+		For Each it As Object In Combo10.Items : MainForm.Combo10.Items.Add(it) : Next
+		MainForm.Combo10.SelectedIndex = Combo10.SelectedIndex
 		MainForm.Show()
 		MainForm.Activate()
 	End Sub

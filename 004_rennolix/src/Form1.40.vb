@@ -352,6 +352,8 @@ bad:
 	Private Sub Command46_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command46.Click
 		Dim r, k As Short
 		Dim failed As String = ""
+		' Only "Подбор всех кустов" (index 1); "Расчет всех марок" (index 0) is not the selection.
+		If Command46.GetIndex(eventSender) <> 1 Then Exit Sub
 		If PileGrid.Rows <= 1 Then MsgBox("Не заданы ростверки.", MsgBoxStyle.Exclamation, "Подбор куста") : Exit Sub
 		k = PileGrid.Row
 		_stopRequested = 0

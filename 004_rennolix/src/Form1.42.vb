@@ -17,4 +17,42 @@ Partial Friend Class Form1
 		If Timer18Index = 12 And Grid1.Visible = False Then Call Picture1_Click(Picture1, New System.EventArgs())
 		Timer18Index = 0
 	End Sub
+
+	''' <summary>
+	''' For Yч (pzych, vzv's second table): the layers of borehole row r (LskvTable) from the base
+	''' of the conditional foundation, cut m below the borehole top, up over hч (BoreholeForm.Text7),
+	''' top layer first, with the height of each and its YII (the soil table gives the soils below
+	''' the water level with the uplift of water). The last row stays empty.
+	''' </summary>
+	Private Sub SoilAboveBase(ByVal r As Short, ByVal cut As Single)
+		Dim n, c As Short
+		Dim z, z1, z2, top As Single
+		top = cut - Val(BoreholeForm.Text7.Text)
+		With SoilWeightForm.SecondSoilGrid
+			.Cols = 6
+			.Rows = 1
+			.Rows = 2
+			z = 0
+			For n = 1 To LskvTable(r, 1)
+				z1 = z
+				z2 = z + LskvTable(r, 31 + n) / 1000
+				z = z2
+				If z1 < top Then z1 = top
+				If z2 > cut Then z2 = cut
+				If z2 - z1 > 0.0001 Then
+					.Row = .Rows - 1
+					.Col = 0 : .Text = Format(.Row, "0")
+					.Col = 1 : .Text = Replace(Format(z2 - z1, "0.0##"), ",", ".")
+					BoreholeForm.ExtendedGrid.Row = LskvTable(r, 1 + n)
+					BoreholeForm.ExtendedGrid.Col = 4
+					.Col = 4 : .Text = BoreholeForm.ExtendedGrid.Text
+					.Rows = .Rows + 1
+				End If
+			Next n
+			.Row = .Rows - 1
+			For c = 0 To .Cols - 1
+				.Col = c : .Text = ""
+			Next c
+		End With
+	End Sub
 End Class

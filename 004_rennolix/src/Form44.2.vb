@@ -108,10 +108,11 @@ Partial Friend Class Form44
                 GridOne.FormatString = "Глубина, м|Сопротивление под наконечником q, кПа|Тип грунта|Сопротивление по боковой поверхности fs, кПа"
                 GridOne.Col = 3
 
-                ' Row ii takes List1 item ii - 1, because grid row 0 is the header.
+                ' Row ii takes List1 item ii - 1, because grid row 0 is the header; past the end
+                ' of List1 (nothing kept yet) it reads "", as VB6's List did.
                 For ii = 1 To GridOne.Rows - 1
                     GridOne.Row = ii
-                    GridOne.Text = VB6.GetItemString(List1, ii - 1)
+                    GridOne.Text = If(ii <= List1.Items.Count, VB6.GetItemString(List1, ii - 1), "")
                 Next
                 List1.Items.Clear()
                 ms_color()

@@ -1,0 +1,154 @@
+Imports System.Collections.Generic
+Imports System.Drawing
+Imports System.Linq
+Imports System.Reflection
+Imports rennolix.My
+
+Namespace BoreholeGroup
+' Steps shared by the borehole, sounding and soil-weight tests.
+Friend Module Steps
+    ' The main window after its first activation, the licence agreement accepted as a new user
+    ' does.
+    Friend Function Ready() As rennolix.Form1
+        Dim w = Ui.MainWindow
+        Assert.True(Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000))
+        Ui.Run(Sub() If MyProject.Forms.sogl.Visible Then MyProject.Forms.sogl.Button1.PerformClick())
+        Return w
+    End Function
+
+    ' One cap, Ф1 (height 1.2 / depth 1.7 / piles 5 m), in the main window's grid, its data
+    ' stored from the fields by Form1's own prisvoenie; the grid gets its rows back on Dispose.
+    Friend Function OneCap() As IDisposable
+        Dim w = Ready()
+        Dim rows = Ui.Run(Function() w.PileGrid.Rows)
+        Ui.Run(Sub()
+                   Ms1ChangeIndex = 1
+                   w.PileGrid.Rows = 2
+                   w.PileGrid.Row = 1
+                   w.PileGrid.Col = 0 : w.PileGrid.Text = "1к" : w.PileGrid.Col = 1 : w.PileGrid.Text = "Ф1"
+                   Ms1ChangeIndex = 0
+                   sros(1, 1) = "Ф1"
+                   w.Text2(10).Text = "1.2/1.7/5"
+                   GetType(rennolix.Form1).GetField("_currentGridRow", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(w, CShort(1))
+                   Handler(w, "prisvoenie")
+               End Sub)
+        Return New Restore(Sub() Ui.Run(Sub()
+                                            Ms1ChangeIndex = 1 : w.PileGrid.Rows = rows : Ms1ChangeIndex = 0
+                                            For j = 0 To 165 : sros(1, j) = Nothing : Next
+                                            w.Enabled = True
+                                        End Sub))
+    End Function
+
+    Private Class Restore
+        Implements IDisposable
+        Private ReadOnly a As Action
+        Sub New(a As Action)
+            Me.a = a
+        End Sub
+        Sub Dispose() Implements IDisposable.Dispose
+            a()
+        End Sub
+    End Class
+
+    ' Answers the file dialog d with the file, once the next step opens it.
+    Friend Sub Choose(d As FileDialog, file As String)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 10}
+        Dim field = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d)
+        AddHandler t.Tick, Sub()
+                               Dim f = CType(field("form"), Form)
+                               If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                               t.Stop()
+                               CType(field("fileNameComboBox"), ComboBox).Text = file
+                               CType(field("openSaveButton"), Button).PerformClick()
+                           End Sub
+        t.Start()
+    End Sub
+
+    ' A click or double click on a control, through its own events.
+    Friend Sub Click(c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Friend Sub DblClick(g As AxMSFlexGridLib.AxMSFlexGrid, row As Integer, col As Integer)
+        g.Row = row : g.Col = col
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {EventArgs.Empty})
+    End Sub
+End Module
+
+' Boreholes and soil layers (BoreholeForm), opened from the main window's "Скважины" menu on a
+' cap of its own; the geology is imported from a .txt in the layout Label17 reads.
+Public Class BoreholeTests
+    Private Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "borehole_tests")
+
+    ' The 31 values Label17 reads for one soil: number, name, E (two values), YII, FII, CII, nu,
+    ' collapsible, type, YI, FI, CI, colour (R, G, B), IL, rock quality and Rc,n, sand size,
+    ' density, Ip, e, moisture, frozen, category, weathering, Esw, Esh, psw, and 0 above or 1 below
+    ' groundwater. The name is quoted, as text with blanks is read.
+    Friend Shared Function Soil(no As Integer, name As String, type As Integer, il As String, ip As String, e As String, moisture As String, Optional below As Integer = 0) As String()
+        Return {CStr(no), """" & name & """", "20", "60", "1.8", "30", "5", "0.3", "Нет", CStr(type), "1.7", "28", "3", "200", "180", "120", il, "0", "0", "1", "0", ip, e, moisture, "0", "0", "0", "0", "0", "0", CStr(below)}
+    End Function
+
+    ' Sand (type 1), loam (type 11) and clay (type 5, IL <= 0.25) above groundwater.
+    Friend Shared ReadOnly Soils As String()() = {Soil(1, "Песок", 1, "0", "0", "0.6", "1"), Soil(2, "Суглинок", 11, "0.3", "0", "0.7", "0.8"), Soil(3, "Глина", 5, "0.2", "20", "0.8", "0.9")}
+
+    ' Two boreholes: name, collar, groundwater, aquiclude, then their layers (soil, thickness mm).
+    Friend Shared Function GeoFile(soils As String()(), ParamArray holes As String()) As String
+        Directory.CreateDirectory(Dir)
+        Dim l As New List(Of String) From {"геология", "zenmetro_geo_rostverk_element_start"}
+        For Each s In soils : l.AddRange(s) : Next
+        l.AddRange({"zenmetro_geo_rostverk_element_end", "zenmetro_geo_skvaj_start"})
+        For Each h In holes : l.AddRange(h.Split("|"c)) : Next
+        l.AddRange({"zenmetro_geo_skvaj_end", "zenmetro_geo_prosad_start", "zenmetro_geo_prosad_end"})
+        Dim file = Path.Combine(Dir, "geo" & l.GetHashCode() & ".txt")
+        IO.File.WriteAllLines(file, l)
+        Return file
+    End Function
+
+    Friend Shared ReadOnly TwoHoles As String() = {"C1|150|140|139|3|1|2000|2|3000|3|4000", "C2|151|141|140|3|1|2500|2|2500|3|4000"}
+
+    Friend Shared ReadOnly Property B As rennolix.BoreholeForm
+        Get
+            Return MyProject.Forms.BoreholeForm
+        End Get
+    End Property
+
+    ' The borehole window from the main window's menu item, as a user opens it.
+    Friend Shared Sub Open()
+        Dim w = Steps.Ready()
+        Ui.Answering(Sub() w.skvvaa_Click(w.SkvvaaMenuItem, EventArgs.Empty))
+        Assert.True(Ui.Run(Function() B.Visible AndAlso Not w.Enabled))
+    End Sub
+
+    Friend Shared Sub Close()
+        Ui.Run(Sub() B.Close())
+        Assert.True(Ui.Run(Function() Not B.Visible AndAlso Not B.IsDisposed AndAlso MyProject.Forms.Form1.Enabled))
+    End Sub
+
+    ' Label17: "load geology from a file", thicknesses in mm; the check runs at the end.
+    Friend Shared Function Import(file As String) As List(Of String)
+        Return Ui.Answering(Sub()
+                                Steps.Choose(MyProject.Forms.Form1.getfileOpen, file)
+                                Steps.Click(B.Label17)
+                            End Sub, "Yes", "Yes")
+    End Function
+
+    ' "Котлован" opens Form_3 over the borehole window, "Выгрузка" opens vyg.
+    <Fact>
+    Public Sub TheExcavationAndExportWindowsOpen()
+        Using Steps.OneCap()
+            Open()
+            Try
+                Ui.Run(Sub() B.Command1.PerformClick())
+                Assert.True(Ui.Run(Function() MyProject.Forms.Form_3.Visible AndAlso Not B.Enabled))
+                Ui.Run(Sub() MyProject.Forms.Form_3.Close())
+                Assert.True(Ui.Run(Function() B.Enabled))
+                Ui.Run(Sub() Steps.Click(B.Label31))
+                Assert.True(Ui.Run(Function() MyProject.Forms.vyg.Visible))
+                Ui.Run(Sub() MyProject.Forms.vyg.Close())
+            Finally
+                Close()
+            End Try
+        End Using
+    End Sub
+End Class
+End Namespace
