@@ -71,6 +71,8 @@ Partial Friend Class Form1
 		bpole = sv
 	End Sub
 
+	Private _kustRegs As Short
+
 	''' <summary>
 	''' Shared body of Command36/14/39/16. For a chosen load (Combo10 above 0) its values are put
 	''' into the load fields first; Command2_Click then lays out the piles, shares the loads and
@@ -78,6 +80,8 @@ Partial Friend Class Form1
 	''' СваиXY МАХ/MIN) also draw the pile loads into kust, 0 does not.
 	''' </summary>
 	Private Sub RunCluster(ByVal isReg As Short, ByVal regs As Short)
+		' The last pile-load picture asked for (iregs 1 to 4), which Timer18 draws again when kust is resized.
+		If regs > 0 Then _kustRegs = regs
 		ierror = 0
 		If PileGrid.Rows <= 1 Then
 			MsgBox("Укажите марку ростверка.", MsgBoxStyle.Exclamation, "Расчет")

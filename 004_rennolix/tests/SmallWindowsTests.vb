@@ -252,6 +252,20 @@ Public Class PileLoadPictureTests
                                    Clipboard.Clear()
                                    Handler(F.kust, "Label15_Click")
                                    Assert.True(Clipboard.ContainsImage())
+                               End Sub)
+                        ' A resize has the main window draw the picture again at the new size.
+                        Ui.Answering(Sub()
+                                         F.kust.Height += 60
+                                         Handler(F.kust, "kust_ResizeEnd")
+                                         Dim sw = Stopwatch.StartNew()
+                                         Do While Timer18Index <> 0 AndAlso sw.ElapsedMilliseconds < 20000
+                                             Application.DoEvents()
+                                             Threading.Thread.Sleep(10)
+                                         Loop
+                                     End Sub)
+                        Ui.Run(Sub()
+                                   Assert.Equal(0, CInt(Timer18Index))
+                                   Assert.Equal(F.kust.SchemePicture.ClientRectangle.Height, F.kust.SchemePicture.Image.Height)
                                    F.kust.Close()
                                End Sub)
                     End Sub)
