@@ -336,6 +336,8 @@ Partial Friend Class Form1
         If b_contr_rasch_plita = False Then Call pr_smesh()
 
 
+        ' iksv counts the piles kept by this pass, from none.
+        iksv = 0
         dxk1 = 0
         dyk1 = 0
 

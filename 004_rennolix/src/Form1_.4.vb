@@ -531,6 +531,9 @@ Partial Friend Class Form1_
 	Private Sub Form1__Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
 		Dim ss, ss1 As String
     If Not IsInitializing Then Exit Sub
+    ' A minimized or maximized form can't be sized (VB6 raised error 384 here, which skipped the
+    ' resize); a hidden form reads as minimized under Mono.
+    If Me.WindowState <> System.Windows.Forms.FormWindowState.Normal Then Exit Sub
    ' Any error here skips the resize without a message.
    On Error GoTo 4
     ' Twips divided by twips-per-pixel gives the screen size in pixels. Str gives a leading space,

@@ -132,6 +132,176 @@ Public Class BoreholeTests
                             End Sub, "Yes", "Yes")
     End Function
 
+    Private Shared Function Layers(hole As Integer) As Integer()
+        Return Ui.Run(Function() Enumerable.Range(1, LskvTable(hole, 1)).SelectMany(Function(i) {LskvTable(hole, 1 + i), LskvTable(hole, 31 + i)}).ToArray())
+    End Function
+
+    Private Shared Function Result() As String
+        Return Ui.Run(Function() If(B.Label3.Visible, B.Label3.Text, ""))
+    End Function
+
+    <Fact>
+    Public Sub TwoImportedBoreholesOfThreeLayersPassTheCheck()
+        Using Steps.OneCap()
+            Open()
+            Try
+                Import(GeoFile(Soils, TwoHoles))
+                Assert.Equal("Ошибок не обнаружено.", Result())
+                Assert.Equal("1", Ui.Run(Function() B.Text4.Text))
+                Assert.Equal({"Скважина|Устье, м|УГВ, м|Водоупор, м", "C1|150|140|139", "C2|151|141|140", "|||"}, Ui.Run(Function() Enumerable.Range(0, B.BoreholeGrid.Rows).Select(Function(r) String.Join("|", Enumerable.Range(0, 4).Select(Function(c) B.BoreholeGrid.TextMatrix(r, c)))).ToArray()))
+                Assert.Equal({"Песок", "Суглинок", "Глина", ""}, Ui.Run(Function() Enumerable.Range(1, B.ExtendedGrid.Rows - 1).Select(Function(r) B.ExtendedGrid.TextMatrix(r, 1)).ToArray()))
+                ' Each layer: its row in the soil set and its thickness in mm.
+                Assert.Equal({1, 2000, 2, 3000, 3, 4000}, Layers(1))
+                Assert.Equal({1, 2500, 2, 2500, 3, 4000}, Layers(2))
+                ' The coded values read as words, the colour as the cell colour.
+                Assert.Equal({"крупный", "сред.плотн.", "влажный"}, Ui.Run(Function() {B.ExtendedGrid.TextMatrix(1, 16), B.ExtendedGrid.TextMatrix(1, 17), B.ExtendedGrid.TextMatrix(1, 20)}))
+                Assert.Equal(Color.FromArgb(200, 180, 120).ToArgb(), Ui.Run(Function()
+                                                                                B.ExtendedGrid.Row = 2 : B.ExtendedGrid.Col = 13
+                                                                                Return B.ExtendedGrid.CellBackColor.ToArgb()
+                                                                            End Function))
+            Finally
+                Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AWrongLayerGetsTheCodesOwnMessage()
+        Using Steps.OneCap()
+            Open()
+            Try
+                ' A layer of a soil the set does not hold stops the import.
+                Dim said = Import(GeoFile(Soils, TwoHoles(0), "C2|151|141|140|3|1|2500|4|2500|3|4000"))
+                Assert.Contains(said, Function(s) s.Contains("Для скважины C2 не заданы характеристики грунта номер") AndAlso s.Contains("4 выше УГВ."))
+
+                ' Clay of type 5 with IL 0.4, typed into the soil set, fails the check.
+                Import(GeoFile(Soils, TwoHoles))
+                Ui.Answering(Sub() Steps.DblClick(B.ExtendedGrid, 3, 14), "0.4")
+                Assert.Equal("0.4", Ui.Run(Function() B.ExtendedGrid.TextMatrix(3, 14)))
+                Ui.Answering(Sub() B.Command2.PerformClick())
+                Assert.Equal("В наборе слой № 3. Для типа 5 значение IL>0.25.", Result())
+                Assert.Equal("0", Ui.Run(Function() B.Text4.Text))
+            Finally
+                Close()
+            End Try
+        End Using
+    End Sub
+
+    ' Groundwater at 147.0 lies inside the loam of C1 (148.0 to 145.0): the layer is split, the
+    ' part below taking the loam row marked "below groundwater" (as the clay under it), and the
+    ' groundwater flag is set.
+    ' Without the flag the check asks for it.
+    <Fact>
+    Public Sub GroundwaterInsideALayerSplitsItAndSetsTheFlag()
+        Using Steps.OneCap()
+            Open()
+            Try
+                Dim wet = BoreholeTests.Soils.Concat({Soil(2, "Суглинок водонасыщ.", 11, "0.3", "0", "0.7", "0.95", 1), Soil(3, "Глина водонасыщ.", 5, "0.2", "20", "0.8", "0.95", 1)}).ToArray()
+                Import(GeoFile(wet, "C1|150|147|139|3|1|2000|2|3000|3|4000"))
+                Assert.True(Ui.Run(Function() B.Check4.Checked))
+                Assert.Equal({1, 2000, 2, 1000, 4, 2000, 5, 4000}, Layers(1))
+                Assert.Equal("Ошибок не обнаружено.", Result())
+
+                Ui.Run(Sub() B.Check4.Checked = False)
+                Ui.Answering(Sub() B.Command2.PerformClick())
+                Assert.StartsWith("Включите флажок ГРУНТОВЫЕ ВОДЫ или задайте УГВ ниже дна скважины.", Result())
+            Finally
+                Ui.Run(Sub() B.Check4.Checked = False)
+                Close()
+            End Try
+        End Using
+    End Sub
+
+    ' A click on a borehole draws its column: layer boundaries across it, at their depths.
+    <Fact>
+    Public Sub TheProfileOfTheClickedBoreholeIsDrawn()
+        Using Steps.OneCap()
+            Open()
+            Dim kept = Ui.Run(Function() B.Text1.Text)
+            Try
+                Import(GeoFile(Soils, TwoHoles))
+                Dim dark = Ui.Run(Function()
+                                      B.BoreholeGrid.Row = 2
+                                      Steps.Click(B.BoreholeGrid)
+                                      Dim img = CType(B.DrawingPanel.Image, Bitmap)
+                                      Dim w = B.DrawingPanel.ClientRectangle.Width, h = B.DrawingPanel.ClientRectangle.Height
+                                      ' C2: 2500, 2500 and 4000 mm over 90 % of the height.
+                                      Return {0, 2500, 5000, 9000}.Select(Function(z) img.GetPixel(w \ 2, CInt((h - h * 0.9F) / 2 + z * h * 0.9F / 9000)).GetBrightness() < 0.3).ToArray()
+                                  End Function)
+                Assert.Equal({True, True, True, True}, dark)
+
+                ' Changed data are not drawn until they are checked again.
+                Ui.Run(Sub() B.Text1.Text = kept & "1")
+                Assert.Equal("0", Ui.Run(Function() B.Text4.Text))
+                Dim blank = Ui.Run(Function()
+                                       Dim img = CType(B.DrawingPanel.Image, Bitmap)
+                                       Dim w = B.DrawingPanel.ClientRectangle.Width, h = B.DrawingPanel.ClientRectangle.Height
+                                       Return img.GetPixel(w \ 2, CInt((h - h * 0.9F) / 2 + 2500 * h * 0.9F / 9000)).GetBrightness() > 0.9
+                                   End Function)
+                Assert.True(blank)
+            Finally
+                Ui.Run(Sub() B.Text1.Text = kept)
+                Close()
+            End Try
+        End Using
+    End Sub
+
+    ' Label9 copies a borehole under a new name, Label10 deletes one; Image5 copies the boreholes
+    ' with their layers to the clipboard and Image6 pastes them back.
+    <Fact>
+    Public Sub BoreholesAreCopiedDeletedAndPastedBack()
+        Using Steps.OneCap()
+            Open()
+            Try
+                Import(GeoFile(Soils, TwoHoles))
+                Ui.Run(Sub() B.BoreholeGrid.Row = 1)
+                Ui.Answering(Sub() Steps.Click(B.Label9), "Yes", "C3")
+                Assert.Equal("C3", Ui.Run(Function() B.BoreholeGrid.TextMatrix(3, 0)))
+                Assert.Equal(Layers(1), Layers(3))
+
+                Ui.Answering(Sub() Steps.Click(B.Image5), "Yes")
+                Ui.Run(Sub() B.BoreholeGrid.Row = 1)
+                Ui.Answering(Sub() Steps.Click(B.Label10), "Yes")
+                Ui.Run(Sub() B.BoreholeGrid.Row = 1)
+                Ui.Answering(Sub() Steps.Click(B.Label10), "Yes")
+                Assert.Equal({"C3", ""}, Ui.Run(Function() {B.BoreholeGrid.TextMatrix(1, 0), B.BoreholeGrid.TextMatrix(2, 0)}))
+
+                Ui.Answering(Sub() Steps.Click(B.Image6), "Yes", "Yes")
+                Assert.Equal({"C1", "C2", "C3"}, Ui.Run(Function() {B.BoreholeGrid.TextMatrix(1, 0), B.BoreholeGrid.TextMatrix(2, 0), B.BoreholeGrid.TextMatrix(3, 0)}))
+                Assert.Equal({1, 2500, 2, 2500, 3, 4000}, Layers(2))
+            Finally
+                Close()
+            End Try
+        End Using
+    End Sub
+
+    ' The composition of C1 (Label14): Label4 adds the soil chosen in the set, its thickness is
+    ' typed in the layer grid, Label11 deletes a layer.
+    <Fact>
+    Public Sub LayersAreAddedToABoreholeAndDeleted()
+        Using Steps.OneCap()
+            Open()
+            Try
+                Import(GeoFile(Soils, TwoHoles))
+                Ui.Run(Sub()
+                           B.BoreholeGrid.Row = 1
+                           Steps.Click(B.Label14)
+                           B.ExtendedGrid.Row = 1
+                           B.BoreholeLayerGrid.Row = B.BoreholeLayerGrid.Rows - 1
+                       End Sub)
+                Ui.Answering(Sub() Steps.Click(B.Label4))
+                Ui.Answering(Sub() Steps.DblClick(B.BoreholeLayerGrid, 4, 1), "1500")
+                Assert.Equal({1, 2000, 2, 3000, 3, 4000, 1, 1500}, Layers(1))
+
+                Ui.Run(Sub() B.BoreholeLayerGrid.Row = 2)
+                Ui.Answering(Sub() Steps.Click(B.Label11), "Yes")
+                Assert.Equal({1, 2000, 3, 4000, 1, 1500}, Layers(1))
+            Finally
+                Close()
+            End Try
+        End Using
+    End Sub
+
     ' "Котлован" opens Form_3 over the borehole window, "Выгрузка" opens vyg.
     <Fact>
     Public Sub TheExcavationAndExportWindowsOpen()

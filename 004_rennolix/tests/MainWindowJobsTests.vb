@@ -67,8 +67,7 @@ End Class
 
 ''' <summary>
 ''' Job 6: "Куст" checks the cluster of the cap with the project's loads, "Проверить плиту" the slab
-''' by material, and the editor shows the slab's report in Form3. (With "Отчет" on, the report
-''' pastes its pictures by WM_PASTE, which hangs under Mono, so it is left off here.)
+''' by material, and the editor shows the slab's report in Form3.
 ''' </summary>
 Public Class ClusterCheckTests
     <Fact>
@@ -186,6 +185,196 @@ Public Class FullReportTests
                                        M.Enabled = True
                                    End Sub)
                             IO.Directory.Delete(dir, True)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>
+''' Job 4: the pile type (svkv/svkr) sets which spacing rule the cluster check applies: bored
+''' piles 1 m clear, driven piles 3d, which end-bearing piles may drop with "1.5d" (rfefwe).
+''' </summary>
+Public Class PileTypeTests
+    <Fact>
+    Public Sub TheBoredAndDrivenPilesAreCheckedByTheirOwnSpacing()
+        WithProject(Sub()
+                        Dim keep = Ui.Run(Function() New Object() {Module1.isvsto, M.Command40.Text, F.Form44.Command40.Text})
+                        Dim help = Function() Ui.Run(Function() M.HelpText.Text)
+                        Try
+                            Ui.Run(Sub() M.BoredPileItem.PerformClick())
+                            Assert.True(Ui.Run(Function() M.BoredPileItem.Checked AndAlso Not M.DrivenPileItem.Checked))
+                            Ui.Answering(Sub() Handler(M, "Command1_Click"))
+                            Assert.Contains("Расстояние между сваями в свету меньше 1м ! = 0.600", help())
+                            Assert.Equal(Color.Red, Ui.Run(Function() M.HelpText.BackColor))
+                            ' Driven end-bearing piles of 0.4 m at 0.9 m: under 3d, unless 1.5d is allowed.
+                            Ui.Run(Sub()
+                                       M.DrivenPileItem.PerformClick()
+                                       Handler(M, "Command40_Click") : Handler(M, "Command40_Click")
+                                       M.Text2(3).Text = "0.4"
+                                   End Sub)
+                            Assert.True(Ui.Run(Function() M.DrivenPileItem.Checked AndAlso Not M.BoredPileItem.Checked AndAlso Module1.isvsto = 1))
+                            Ui.Answering(Sub() Handler(M, "Command1_Click"))
+                            Assert.Contains("Расстояние между осями свай меньше 3d ! = 0.900", help())
+                            Ui.Run(Sub() M.rfefwe.PerformClick())
+                            Assert.True(Ui.Run(Function() M.rfefwe.Checked))
+                            Ui.Answering(Sub() Handler(M, "Command1_Click"))
+                            Assert.DoesNotContain("меньше", help())
+                            Assert.Contains("Yn*Nmax на крайнюю сваю", help())
+                            Assert.Empty(Ui.Errors)
+                        Finally
+                            Ui.Run(Sub()
+                                       M.DrivenPileItem.Checked = True : M.BoredPileItem.Checked = False : M.rfefwe.Checked = False
+                                       Module1.isvsto = CShort(keep(0)) : M.Command40.Text = CStr(keep(1)) : F.Form44.Command40.Text = CStr(keep(2))
+                                       M.HelpText.BackColor = Color.White
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>
+''' Job 4: the order of the piles (sh): the staggered order lays out full odd rows and shorter
+''' even rows; it needs an odd number of rows and is refused for strip caps and walls.
+''' </summary>
+Public Class PileOrderTests
+    <Fact>
+    Public Sub TheStaggeredOrderLaysOutOddRowsAndIsRefusedForStripsAndWalls()
+        WithProject(Sub()
+                        Dim order = Function() Ui.Run(Function() {M.ArrangementMenuItems(0).Checked, M.ArrangementMenuItems(1).Checked})
+                        Try
+                            Ui.Run(Sub()
+                                       M.Text2(0).Text = "5" : M.Text2(4).Text = "3"
+                                       M.ShowSecondMenuItem.PerformClick()
+                                   End Sub)
+                            Assert.Equal({False, True}, order())
+                            Assert.Empty(Ui.Answering(Sub() Handler(M, "Command1_Click")))
+                            Dim help = Ui.Run(Function() M.HelpText.Text)
+                            Assert.Contains("Количество свай -  5", help)
+                            Assert.Contains("MIN расстояние между осями свай: 0.636", help)
+                            Ui.Run(Sub() M.Text2(4).Text = "2")
+                            Assert.Contains(Ui.Answering(Sub() Handler(M, "Command1_Click")), Function(s) s.Contains("При шахматной раскладке количество рядов должно быть нечетным !"))
+                            ' A strip cap and a wall go back to the ordinary order with their messages.
+                            Dim said = Ui.Answering(Sub()
+                                                        M.Combo14.SelectedIndex = 3
+                                                        M.ShowSecondMenuItem.PerformClick()
+                                                    End Sub)
+                            Assert.Contains(said, Function(s) s.Contains("Для ленточного ростверка шахматная раскладка не предусмотрена."))
+                            Assert.Equal({True, False}, order())
+                            said = Ui.Answering(Sub()
+                                                    M.Combo14.SelectedIndex = 1
+                                                    M.ShowSecondMenuItem.PerformClick()
+                                                End Sub)
+                            Assert.Contains(said, Function(s) s.Contains("Для подпорной стены шахматная раскладка не предусмотрена."))
+                            Assert.Equal({True, False}, order())
+                            ' Both orders in the group selection: the item switches on its own.
+                            Ui.Run(Sub() M.ShowFourthMenuItem.PerformClick())
+                            Assert.False(Ui.Run(Function() M.ShowFourthMenuItem.Checked))
+                            Ui.Run(Sub() M.ShowFourthMenuItem.PerformClick())
+                            Assert.True(Ui.Run(Function() M.ShowFourthMenuItem.Checked))
+                            Assert.Empty(Ui.Errors)
+                        Finally
+                            Ui.Run(Sub()
+                                       M.ShowFirstMenuItem.Checked = True : M.ShowSecondMenuItem.Checked = False : M.ShowFourthMenuItem.Checked = True
+                                       M.HelpText.BackColor = Color.White
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>
+''' Job 4: the ratio of the cap's sides (pro) is one choice of four, and the reinforcement run
+''' checks the cap against it before anything else of the cap.
+''' </summary>
+Public Class AspectRatioTests
+    <Fact>
+    Public Sub TheCapsSidesAreCheckedByTheRatioChosen()
+        WithProject(Sub()
+                        Dim keep = Ui.Run(Function() M.Combo4.SelectedIndex)
+                        Dim chosen = Function() Ui.Run(Function() {M.MenuItems(0).Checked, M.MenuItems(1).Checked, M.MenuItems(2).Checked, M.MenuItems(3).Checked})
+                        Try
+                            ' A cap of 1.5 x 1.2 m (ratio 1.25), the pedestal's ties left out to stop the run after the checks.
+                            Dim said = Ui.Answering(Sub()
+                                                        M.Text2(5).Text = "1.2" : M.Combo4.SelectedIndex = -1
+                                                        M.ProfileSecondMenuItem.PerformClick()
+                                                        Handler(M, "Command26_Click")
+                                                    End Sub)
+                            Assert.Equal({False, True, False, False}, chosen())
+                            Assert.Contains(said, Function(s) s.Contains("Измените значение отношения сторон"))
+                            Assert.DoesNotContain(said, Function(s) s.Contains("хомутов"))
+                            said = Ui.Answering(Sub()
+                                                    M.ProfileThirdMenuItem.PerformClick()
+                                                    Handler(M, "Command26_Click")
+                                                End Sub)
+                            Assert.Equal({False, False, True, False}, chosen())
+                            Assert.DoesNotContain(said, Function(s) s.Contains("Измените значение отношения сторон"))
+                            Assert.Contains(said, Function(s) s.Contains("Задайте диаметр хомутов в подколоннике"))
+                            Assert.Empty(Ui.Errors)
+                        Finally
+                            Ui.Run(Sub()
+                                       M.ProfileFourthMenuItem.PerformClick()
+                                       M.Combo4.SelectedIndex = keep
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>
+''' Job 4: the scheme (Picture1) opens the table of pile coordinates with its buttons and puts
+''' the piles that stand out of the cap back onto its edge; a right click on the table shifts a
+''' row or column, which the demo mode only announces (Timer3); an excluded pile is named.
+''' </summary>
+Public Class CoordinateTableTests
+    <Fact>
+    Public Sub TheTableOpensCorrectsPilesOutsideTheCapAndClosesAgain()
+        WithProject(Sub()
+                        Dim right = New AxMSFlexGridLib.DMSFlexGridEvents_MouseDownEvent(2, 0, 0, 0)
+                        Try
+                            ' A strip cap has no table.
+                            Dim said = Ui.Answering(Sub()
+                                                        M.Combo14.SelectedIndex = 3
+                                                        Handler(M, "Picture1_Click")
+                                                    End Sub)
+                            Assert.Contains(said, Function(s) s.Contains("Для ленточного ростверка работа с координатами свай не предусмотрена."))
+                            Assert.False(Ui.Run(Function() M.Grid1.Visible))
+                            ' Four piles, the second at X = 0.9 beyond the cap's 1.5 m: it goes to 0.75 - 0.15.
+                            Ui.Run(Sub()
+                                       M.Combo14.SelectedIndex = 0
+                                       M.Grid1.Rows = 5 : M.Grid1.Cols = 3
+                                       Dim xy = {"-0.45", "-0.45", "0.9", "-0.45", "-0.45", "0.45", "0.45", "0.45"}
+                                       For r = 1 To 4
+                                           M.Grid1.TextMatrix(r, 0) = xy(2 * r - 2) : M.Grid1.TextMatrix(r, 1) = xy(2 * r - 1) : M.Grid1.TextMatrix(r, 2) = CStr(r)
+                                       Next
+                                   End Sub)
+                            said = Ui.Answering(Sub() Handler(M, "Picture1_Click"))
+                            Assert.Contains(said, Function(s) s.Contains("Сваи  2 с заданными координатами в таблице вышли за пределы подошвы ростверка по Х!"))
+                            Assert.Equal({"0.6", "-0.45"}, Ui.Run(Function() {M.Grid1.TextMatrix(2, 0), M.Grid1.TextMatrix(2, 1)}))
+                            Assert.True(Ui.Run(Function() M.Grid1.Visible AndAlso M.Command6.Visible AndAlso M.Command38.Visible AndAlso Not M.Command37.Visible))
+                            ' Right click: an excluded pile is named; on a pile the demo mode announces itself and nothing moves; a left click does nothing.
+                            said = Ui.Answering(Sub()
+                                                    M.Grid1.Row = 3 : M.Grid1.Col = 0 : M.Grid1.Text = "-"
+                                                    Handler(M, "Grid1_MouseDownEvent", M.Grid1, right)
+                                                End Sub)
+                            Assert.Contains(said, Function(s) s.Contains("Свая исключена из набора !"))
+                            Ui.Run(Sub()
+                                       M.Timer3.Enabled = False
+                                       M.Grid1.Row = 4 : M.Grid1.Col = 0
+                                       Handler(M, "Grid1_MouseDownEvent", M.Grid1, New AxMSFlexGridLib.DMSFlexGridEvents_MouseDownEvent(1, 0, 0, 0))
+                                   End Sub)
+                            Assert.False(Ui.Run(Function() M.Timer3.Enabled))
+                            Assert.Empty(Ui.Answering(Sub() Handler(M, "Grid1_MouseDownEvent", M.Grid1, right)))
+                            Assert.True(Ui.Run(Function() M.Timer3.Enabled AndAlso M.Grid1.TextMatrix(4, 0) = "0.45"))
+                            ' A second click closes the table and gives the regular buttons back.
+                            Assert.Empty(Ui.Answering(Sub() Handler(M, "Picture1_Click")))
+                            Assert.True(Ui.Run(Function() Not M.Grid1.Visible AndAlso Not M.Command6.Visible AndAlso M.Command37.Visible AndAlso M.Option1(0).Checked))
+                            Assert.Empty(Ui.Errors)
+                        Finally
+                            Ui.Run(Sub()
+                                       If M.Grid1.Visible Then Handler(M, "Picture1_Click")
+                                       M.Grid1.Rows = 2 : M.Grid1.Cols = 2
+                                       M.Combo14.SelectedIndex = 0
+                                   End Sub)
                         End Try
                     End Sub)
     End Sub

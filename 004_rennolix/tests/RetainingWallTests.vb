@@ -20,6 +20,12 @@ Public Class RetainingWallTests
         Return w
     End Function
 
+    ' The main window is up and its first activation is done, as before a user's first step.
+    Private Shared Sub Started()
+        Ui.MainWindow.ToString()
+        Assert.True(Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000))
+    End Sub
+
     Private Shared Sub Leave()
         Ui.Answering(Sub()
                          Dim f = MyProject.Forms
@@ -34,8 +40,7 @@ Public Class RetainingWallTests
 
     <Fact>
     Public Sub LoadsOfTheTypedWallGoToTheMainWindow()
-        Ui.MainWindow.ToString()
-        Assert.True(Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000))
+        Started()
         Try
             Dim said = Ui.Answering(Sub()
                                         Dim w = Wall()
@@ -58,8 +63,7 @@ Public Class RetainingWallTests
     ' seismic rating of 9 (Kc 0.1, the angle w of formula 100) both raise the pressure Q.
     <Fact>
     Public Sub SlopedBackfillAndSeismicityPressHarderThanTheLevelWall()
-        Ui.MainWindow.ToString()
-        Assert.True(Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000))
+        Started()
         Try
             Dim q = Ui.Run(Function()
                                Dim w = Wall()
@@ -85,8 +89,7 @@ Public Class RetainingWallTests
 
     <Fact>
     Public Sub WrongEntriesAreMetByTheWallsOwnMessages()
-        Ui.MainWindow.ToString()
-        Assert.True(Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000))
+        Started()
         Dim cases As New Dictionary(Of String, Action(Of Form1_)) From {
             {"Задайте толщину стены !", Sub(w) w.InputBoxes(0).Text = ""},
             {"Ошибка ! b+B1 > B !", Sub(w) w.InputBoxes(7).Text = "2.8"},
@@ -115,8 +118,7 @@ Public Class RetainingWallTests
 
     <Fact>
     Public Sub SchemeDrawsTheWallInItsViewsAndGivesTheWindowBack()
-        Ui.MainWindow.ToString()
-        Assert.True(Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000))
+        Started()
         Try
             Dim said = Ui.Answering(Sub()
                                         Dim w = Wall()
@@ -139,6 +141,34 @@ Public Class RetainingWallTests
                                         Assert.True(w.Enabled)
                                     End Sub)
             Assert.Empty(said)
+        Finally
+            Leave()
+        End Try
+    End Sub
+
+    ' With "Отчет" (Check1) ticked the calculation writes its report into the report window and
+    ' sends WM_PASTE for its pictures (SendMessage, through the Win32 replacement); the program's
+    ' timers go on after it, so a dialog that follows is answered.
+    <Fact>
+    Public Sub ReportOfTheTypedWallOpensInTheReportWindow()
+        Started()
+        Try
+            Dim report As String = Nothing, frame As String = Nothing
+            Dim said = Ui.Answering(Sub()
+                                        Dim w = Wall()
+                                        w.Check1.Checked = True
+                                        w.Command3.PerformClick()
+                                        Dim f3 = MyProject.Forms.Form3
+                                        If f3.Visible Then report = f3.RichTextBox1.Text : frame = f3.Frame1.Text
+                                        MsgBox("after the report")
+                                    End Sub)
+            Assert.Single(said)
+            Assert.Contains("after the report", said(0))
+            Assert.Equal("Расчет нагрузок на ростверк (подпорная стена) о грунта и полезной", frame)
+            ' The load per metre by groups I / II of the typed wall (see the first test).
+            Assert.Contains("P = 16.77 / 16.197", report)
+            Assert.Contains("N = 16.77", report)
+            Assert.Empty(Ui.Errors)
         Finally
             Leave()
         End Try

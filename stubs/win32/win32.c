@@ -11,7 +11,9 @@
  * user32:   FindWindowA / FindWindowExA - there are no windows of other Windows programs here, so
  *           the search finds none (0); SendMessageA - delivers the message to a window of this
  *           program through Mono's Windows Forms (the program pastes into its own text boxes),
- *           0 for any other window.
+ *           0 for any other window. It runs in the caller's application domain and leaves the
+ *           thread there (a test runner loads the program into a domain of its own; a switch to
+ *           the root domain stopped the program's timers).
  * advapi32: RegOpenKeyExA / RegQueryValueExA / RegCloseKey - there is no Windows registry: no key
  *           is found (ERROR_FILE_NOT_FOUND).
  */
@@ -123,7 +125,7 @@ int32_t FindWindowExA(int32_t parent, int32_t childAfter, const char *className,
  * System.Windows.Forms.XplatUI.SendMessage (IntPtr hwnd, Msg, IntPtr wParam, IntPtr lParam),
  * which hands the message to the window procedure of the program's own control.
  */
-typedef void *(*fn_get_root_domain)(void);
+typedef void *(*fn_domain_get)(void);
 typedef void *(*fn_thread_attach)(void *);
 typedef void *(*fn_assembly_loaded)(void *);
 typedef void *(*fn_assembly_name_new)(const char *);
@@ -138,7 +140,7 @@ static void *send_method;
 
 static void *find_send_method(void)
 {
-    fn_get_root_domain get_root_domain;
+    fn_domain_get domain_get;
     fn_thread_attach thread_attach;
     fn_assembly_loaded assembly_loaded;
     fn_assembly_name_new name_new;
@@ -149,7 +151,7 @@ static void *find_send_method(void)
     void *aname, *assembly, *klass;
 
     if (send_method != NULL) return send_method;
-    get_root_domain = (fn_get_root_domain)dlsym(RTLD_DEFAULT, "mono_get_root_domain");
+    domain_get = (fn_domain_get)dlsym(RTLD_DEFAULT, "mono_domain_get");
     thread_attach = (fn_thread_attach)dlsym(RTLD_DEFAULT, "mono_thread_attach");
     assembly_loaded = (fn_assembly_loaded)dlsym(RTLD_DEFAULT, "mono_assembly_loaded");
     name_new = (fn_assembly_name_new)dlsym(RTLD_DEFAULT, "mono_assembly_name_new");
@@ -157,9 +159,13 @@ static void *find_send_method(void)
     get_image = (fn_assembly_get_image)dlsym(RTLD_DEFAULT, "mono_assembly_get_image");
     class_from_name = (fn_class_from_name)dlsym(RTLD_DEFAULT, "mono_class_from_name");
     get_method = (fn_class_get_method)dlsym(RTLD_DEFAULT, "mono_class_get_method_from_name");
-    if (!get_root_domain || !thread_attach || !assembly_loaded || !name_new || !get_image || !class_from_name || !get_method)
+    if (!domain_get || !thread_attach || !assembly_loaded || !name_new || !get_image || !class_from_name || !get_method)
         return NULL;
-    thread_attach(get_root_domain());
+    /* The caller's own application domain, not the root one: attaching to another domain would
+     * leave the calling thread in it, so that its Thread.CurrentThread (and the Windows Forms
+     * timers it keys) would no longer be the program's (the test runner runs it in a domain
+     * of its own). */
+    thread_attach(domain_get());
     aname = name_new("System.Windows.Forms");
     if (aname == NULL) return NULL;
     assembly = assembly_loaded(aname);
