@@ -442,4 +442,11 @@ L0:     If S11SysText1 = "" Then
     End Sub
     Private Sub kprklkf_Click()
     End Sub
+    ' The unregistered program's limits (cap sides, pile length, the coordinate table) start
+    ' Timer3: its tick tells the user so.
+    Private Sub Timer3_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer3.Tick
+        Timer3.Enabled = False
+        MsgBox("Вы работаете с демонстрационной версией программы !", 48, "Сообщение программы")
+    End Sub
+
 End Class

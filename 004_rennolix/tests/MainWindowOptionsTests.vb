@@ -73,7 +73,7 @@ Friend NotInheritable Class OptionsProject
         w.Combo14.SelectedIndex = 0
         ' Piles, N, Mx, d, rows, Y, X, My, Tx, Ty, h/depth/length, Yк, Хк, R/Q/N/M, Nmin set, pedestal,
         ' Rb, Rbt; the lower mesh 10 mm.
-        Dim v = {"4", "100", "5", "0.3", "2", "1.5", "1.5", "5", "2", "2", "1.2/1.7/10", "0.3", "0.3", "60/10/20/5", "80", "3", "3", "1", "1", "", "0.6", "0.6", "0.6", "0.1", "1150", "105"}
+        Dim v = {"4", "100", "5", "0.3", "2", "1.5", "1.5", "5", "2", "2", "1.2/1.7/5", "0.3", "0.3", "60/10/20/5", "80", "3", "3", "1", "1", "", "0.6", "0.6", "0.6", "0.1", "1150", "105"}
         For i = 0 To v.Length - 1
             If v(i) <> "" Then w.Text2(i).Text = v(i)
         Next
@@ -133,7 +133,7 @@ Public Class SaveAndOpenTests
                             Dim saved = state()
                             Assert.Equal({"4", "1.5", "0.3", "8", "4", "3", "2к", "Ф2", "True", "80"}, saved)
                             Ui.Answering(Sub()
-                                             M.Text2(0).Text = "9" : M.Text2(6).Text = "3" : M.Text2(3).Text = "0.4"
+                                             M.Text2(0).Text = "9" : M.Text2(6).Text = "1.2" : M.Text2(3).Text = "0.4"
                                              M.Combo1.SelectedIndex = 2 : M.Combo3.SelectedIndex = 0 : M.rfefwe.Checked = False
                                              Ms1ChangeIndex = 1 : M.PileGrid.Rows = 2 : Ms1ChangeIndex = 0
                                              Handler(M, "_of_1_Click")

@@ -45,9 +45,9 @@ Friend NotInheritable Class PlanProject
                    w.PileGrid.Row = 1
                    Ms1ChangeIndex = 0
                    ' Cap 1 as typed in Form1 (within the demo's 1.5 m): 1.5 x 1.2 m, top -0.5, height
-                   ' 1.2 / depth / piles 10 m.
+                   ' 1.2 / depth / piles 5 m.
                    w.Text2(6).Text = "1.5" : w.Text2(5).Text = "1.2" : w.Text2(48).Text = "-0.5" : w.Text2(3).Text = "0.3"
-                   w.Text2(10).Text = "1.2/1.7/10" : w.Text2(20).Text = "0.6" : w.Text2(21).Text = "0.6" : w.Text2(22).Text = "0"
+                   w.Text2(10).Text = "1.2/1.7/5" : w.Text2(20).Text = "0.6" : w.Text2(21).Text = "0.6" : w.Text2(22).Text = "0"
                    sros(2, 3) = "1.5" : sros(2, 4) = "1.5" : sros(2, 5) = "-0.5" : sros(2, 7) = "0.3" : sros(2, 32) = "1.2/1.7/12"
                    sros(2, 42) = "0" : sros(2, 43) = "0" : sros(2, 44) = "0"
                    For r = 1 To 2
