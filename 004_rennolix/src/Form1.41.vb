@@ -84,7 +84,8 @@ Partial Friend Class Form1
 	''' </summary>
 	Private Function CapLabel(ByVal n As Short) As String
 		Dim k As Short = Val(Mid(sros(n, 93), 67, 2))
-		If k < 0 Or k > 4 Then k = 0
+		If k < 0 Then k = 0
+		If k > 4 Then Return Str(n)
 		Return Str(n) & Choose(k + 1, "к", "cx", "cy", "лx", "лy")
 	End Function
 End Class
