@@ -16,6 +16,14 @@ Partial Friend Class BoreholeForm
         eventArgs.Cancel = True
         Me.Visible = False
         i_act = False
+        ' Form1's list of boreholes (Combo9, index n - 1 for row n) takes the boreholes of the grid,
+        ' as PlanForm adds a new one to both; the chosen borehole stays chosen.
+        Dim sel As String = Form1.Combo9.Text
+        Form1.Combo9.Items.Clear()
+        For i As Short = 1 To BoreholeGrid.Rows - 2
+            Form1.Combo9.Items.Add(BoreholeGrid.TextMatrix(i, 0))
+        Next
+        Form1.Combo9.SelectedIndex = Form1.Combo9.FindStringExact(sel)
         Form1.Enabled = True
         Form1.Activate()
     End Sub

@@ -162,6 +162,8 @@ Public Class BoreholeTests
             Finally
                 Close()
             End Try
+            ' Closed, the window hands its boreholes to the main window's list.
+            Assert.Equal({"C1", "C2"}, Ui.Run(Function() MyProject.Forms.Form1.Combo9.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray()))
         End Using
     End Sub
 
