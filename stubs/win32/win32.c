@@ -11,9 +11,9 @@
  * user32:   FindWindowA / FindWindowExA - there are no windows of other Windows programs here, so
  *           the search finds none (0); SendMessageA - delivers the message to a window of this
  *           program through Mono's Windows Forms (the program pastes into its own text boxes),
- *           0 for any other window. It runs in the caller's application domain and leaves the
- *           thread there (a test runner loads the program into a domain of its own; a switch to
- *           the root domain stopped the program's timers).
+ *           0 for any other window. It runs on the calling thread as it is, in the caller's
+ *           application domain (a test runner loads the program into a domain of its own; a
+ *           switch to the root domain stopped the program's timers).
  * advapi32: RegOpenKeyExA / RegQueryValueExA / RegCloseKey - there is no Windows registry: no key
  *           is found (ERROR_FILE_NOT_FOUND).
  */
@@ -125,8 +125,8 @@ int32_t FindWindowExA(int32_t parent, int32_t childAfter, const char *className,
  * System.Windows.Forms.XplatUI.SendMessage (IntPtr hwnd, Msg, IntPtr wParam, IntPtr lParam),
  * which hands the message to the window procedure of the program's own control.
  */
-typedef void *(*fn_domain_get)(void);
-typedef void *(*fn_thread_attach)(void *);
+typedef void *(*fn_enter_unsafe)(void **);
+typedef void (*fn_exit_unsafe)(void *, void **);
 typedef void *(*fn_assembly_loaded)(void *);
 typedef void *(*fn_assembly_name_new)(const char *);
 typedef void (*fn_assembly_name_free)(void *);
@@ -140,8 +140,6 @@ static void *send_method;
 
 static void *find_send_method(void)
 {
-    fn_domain_get domain_get;
-    fn_thread_attach thread_attach;
     fn_assembly_loaded assembly_loaded;
     fn_assembly_name_new name_new;
     fn_assembly_name_free name_free;
@@ -151,21 +149,14 @@ static void *find_send_method(void)
     void *aname, *assembly, *klass;
 
     if (send_method != NULL) return send_method;
-    domain_get = (fn_domain_get)dlsym(RTLD_DEFAULT, "mono_domain_get");
-    thread_attach = (fn_thread_attach)dlsym(RTLD_DEFAULT, "mono_thread_attach");
     assembly_loaded = (fn_assembly_loaded)dlsym(RTLD_DEFAULT, "mono_assembly_loaded");
     name_new = (fn_assembly_name_new)dlsym(RTLD_DEFAULT, "mono_assembly_name_new");
     name_free = (fn_assembly_name_free)dlsym(RTLD_DEFAULT, "mono_assembly_name_free");
     get_image = (fn_assembly_get_image)dlsym(RTLD_DEFAULT, "mono_assembly_get_image");
     class_from_name = (fn_class_from_name)dlsym(RTLD_DEFAULT, "mono_class_from_name");
     get_method = (fn_class_get_method)dlsym(RTLD_DEFAULT, "mono_class_get_method_from_name");
-    if (!domain_get || !thread_attach || !assembly_loaded || !name_new || !get_image || !class_from_name || !get_method)
+    if (!assembly_loaded || !name_new || !get_image || !class_from_name || !get_method)
         return NULL;
-    /* The caller's own application domain, not the root one: attaching to another domain would
-     * leave the calling thread in it, so that its Thread.CurrentThread (and the Windows Forms
-     * timers it keys) would no longer be the program's (the test runner runs it in a domain
-     * of its own). */
-    thread_attach(domain_get());
     aname = name_new("System.Windows.Forms");
     if (aname == NULL) return NULL;
     assembly = assembly_loaded(aname);
@@ -181,17 +172,26 @@ int32_t SendMessageA(int32_t hwnd, int32_t msg, int32_t wParam, const char *lPar
 {
     fn_runtime_invoke runtime_invoke = (fn_runtime_invoke)dlsym(RTLD_DEFAULT, "mono_runtime_invoke");
     fn_object_unbox object_unbox = (fn_object_unbox)dlsym(RTLD_DEFAULT, "mono_object_unbox");
-    void *method = find_send_method();
+    fn_enter_unsafe enter_unsafe = (fn_enter_unsafe)dlsym(RTLD_DEFAULT, "mono_threads_enter_gc_unsafe_region");
+    fn_exit_unsafe exit_unsafe = (fn_exit_unsafe)dlsym(RTLD_DEFAULT, "mono_threads_exit_gc_unsafe_region");
+    void *method, *stackdata, *cookie;
     intptr_t h = hwnd, w = wParam, l = (intptr_t)lParam;
-    int32_t m = msg;
+    int32_t m = msg, r = 0;
     void *args[4], *exc = NULL, *ret;
 
     errno = 0;
-    if (hwnd == 0 || method == NULL || runtime_invoke == NULL || object_unbox == NULL) return 0;
-    args[0] = &h; args[1] = &m; args[2] = &w; args[3] = &l;
-    ret = runtime_invoke(method, NULL, args, &exc);
-    if (exc != NULL || ret == NULL) return 0;
-    return (int32_t)*(intptr_t *)object_unbox(ret);
+    if (hwnd == 0 || runtime_invoke == NULL || object_unbox == NULL || enter_unsafe == NULL || exit_unsafe == NULL) return 0;
+    /* The calling thread is the program's own (already attached, in its own application domain);
+     * the call into Mono leaves the blocking state of the native call for the time it runs. */
+    cookie = enter_unsafe(&stackdata);
+    method = find_send_method();
+    if (method != NULL) {
+        args[0] = &h; args[1] = &m; args[2] = &w; args[3] = &l;
+        ret = runtime_invoke(method, NULL, args, &exc);
+        if (exc == NULL && ret != NULL) r = (int32_t)*(intptr_t *)object_unbox(ret);
+    }
+    exit_unsafe(cookie, &stackdata);
+    return r;
 }
 
 int32_t RegOpenKeyExA(int32_t key, const char *subKey, int32_t options, int32_t access, int32_t *result)
