@@ -154,10 +154,7 @@ End Class
 Public Class FullReportTests
     <Fact>
     Public Sub TheReportSavesTheProjectListsTheCapsAndOpensItBack()
-        WithProject(Sub()
-                        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "jobs_word")
-                        IO.Directory.CreateDirectory(dir)
-                        Dim keep = Ui.Run(Function() Field(Of String)("_pendingFilter"))
+        WithProject(Sub() InFolder("jobs_word", Sub(dir)
                         Try
                             Ui.Run(Sub()
                                        M.WordMenu.Enabled = False
@@ -181,12 +178,10 @@ Public Class FullReportTests
                         Finally
                             Ui.Run(Sub()
                                        WrIndex = 0
-                                       SetField("_pendingFilter", keep)
                                        M.Enabled = True
                                    End Sub)
-                            IO.Directory.Delete(dir, True)
                         End Try
-                    End Sub)
+                    End Sub))
     End Sub
 End Class
 

@@ -32,6 +32,22 @@ Friend NotInheritable Class OptionsProject
         GetType(Form1).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(M, v)
     End Sub
 
+    ''' <summary>
+    ''' Runs a with a folder of its own for the project's files; after it the file name the main
+    ''' window keeps (_pendingFilter) is put back and the folder removed.
+    ''' </summary>
+    Friend Shared Sub InFolder(name As String, a As Action(Of String))
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), name)
+        IO.Directory.CreateDirectory(dir)
+        Dim keep = Ui.Run(Function() Field(Of String)("_pendingFilter"))
+        Try
+            a(dir)
+        Finally
+            Ui.Run(Sub() SetField("_pendingFilter", keep))
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
     ''' <summary>Runs a with the project open and puts the window back as it was after it.</summary>
     Friend Shared Sub WithProject(a As Action)
         Ui.WaitFor(Function() kaktiv = 1 AndAlso dsys6 = 1)
@@ -117,33 +133,25 @@ End Class
 Public Class SaveAndOpenTests
     <Fact>
     Public Sub AProjectSavedAndOpenedBackHasItsValuesAgain()
-        WithProject(Sub()
-                        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "opt_open")
-                        IO.Directory.CreateDirectory(dir)
-                        Dim keep = Ui.Run(Function() Field(Of String)("_pendingFilter"))
+        WithProject(Sub() InFolder("opt_open", Sub(dir)
                         Dim state = Function() Ui.Run(Function() New String() {M.Text2(0).Text, M.Text2(6).Text, M.Text2(3).Text, CStr(M.Combo1.SelectedIndex), CStr(M.Combo3.SelectedIndex), CStr(M.PileGrid.Rows), M.PileGrid.TextMatrix(2, 0).Trim(), M.PileGrid.TextMatrix(2, 1), CStr(M.rfefwe.Checked), F.kombi.MS1.TextMatrix(2, 1)})
-                        Try
-                            ' Saved under the name the report uses (ending in "$"), which the open reads without a dialog.
-                            Ui.Answering(Sub()
-                                             M.Combo1.SelectedIndex = 8
-                                             M.rfefwe.Checked = True
-                                             SetField("_pendingFilter", IO.Path.Combine(dir, "p.sva$"))
-                                             Handler(M, "_of_3_Click")
-                                         End Sub)
-                            Dim saved = state()
-                            Assert.Equal({"4", "1.5", "0.3", "8", "4", "3", "2к", "Ф2", "True", "80"}, saved)
-                            Ui.Answering(Sub()
-                                             M.Text2(0).Text = "9" : M.Text2(6).Text = "1.2" : M.Text2(3).Text = "0.4"
-                                             M.Combo1.SelectedIndex = 2 : M.Combo3.SelectedIndex = 0 : M.rfefwe.Checked = False
-                                             Ms1ChangeIndex = 1 : M.PileGrid.Rows = 2 : Ms1ChangeIndex = 0
-                                             Handler(M, "_of_1_Click")
-                                         End Sub)
-                            Assert.Equal(saved, state())
-                        Finally
-                            Ui.Run(Sub() SetField("_pendingFilter", keep))
-                            IO.Directory.Delete(dir, True)
-                        End Try
-                    End Sub)
+                        ' Saved under the name the report uses (ending in "$"), which the open reads without a dialog.
+                        Ui.Answering(Sub()
+                                         M.Combo1.SelectedIndex = 8
+                                         M.rfefwe.Checked = True
+                                         SetField("_pendingFilter", IO.Path.Combine(dir, "p.sva$"))
+                                         Handler(M, "_of_3_Click")
+                                     End Sub)
+                        Dim saved = state()
+                        Assert.Equal({"4", "1.5", "0.3", "8", "4", "3", "2к", "Ф2", "True", "80"}, saved)
+                        Ui.Answering(Sub()
+                                         M.Text2(0).Text = "9" : M.Text2(6).Text = "1.2" : M.Text2(3).Text = "0.4"
+                                         M.Combo1.SelectedIndex = 2 : M.Combo3.SelectedIndex = 0 : M.rfefwe.Checked = False
+                                         Ms1ChangeIndex = 1 : M.PileGrid.Rows = 2 : Ms1ChangeIndex = 0
+                                         Handler(M, "_of_1_Click")
+                                     End Sub)
+                        Assert.Equal(saved, state())
+                    End Sub))
     End Sub
 End Class
 
@@ -383,11 +391,9 @@ End Class
 Public Class SaveSlotsTests
     <Fact>
     Public Sub TheCountOfCopiesIsSetAndACopyIsOpenedInPlaceOfTheProject()
-        WithProject(Sub()
-                        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "opt_slots")
-                        IO.Directory.CreateDirectory(dir)
+        WithProject(Sub() InFolder("opt_slots", Sub(dir)
                         Dim sva = IO.Path.Combine(dir, "p.sva")
-                        Dim keep = Ui.Run(Function() New Object() {M.rezrv.Text, Field(Of String)("_pendingFilter")})
+                        Dim keep = Ui.Run(Function() M.rezrv.Text)
                         Try
                             Ui.Answering(Sub() Handler(M, "rezrv_Click"), "3")
                             Assert.StartsWith("3 - ", Ui.Run(Function() M.rezrv.Text))
@@ -409,13 +415,9 @@ Public Class SaveSlotsTests
                             Assert.Equal("1.5", Ui.Run(Function() M.Text2(6).Text))
                             Assert.Equal(sva, Ui.Run(Function() Field(Of String)("_pendingFilter")))
                         Finally
-                            Ui.Run(Sub()
-                                       M.rezrv.Text = CStr(keep(0))
-                                       SetField("_pendingFilter", keep(1))
-                                   End Sub)
-                            IO.Directory.Delete(dir, True)
+                            Ui.Run(Sub() M.rezrv.Text = keep)
                         End Try
-                    End Sub)
+                    End Sub))
     End Sub
 End Class
 

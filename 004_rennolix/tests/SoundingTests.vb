@@ -52,6 +52,18 @@ Public Class SoundingTests
         Return f
     End Function
 
+    ' Runs a on Form44 opened with the file on cap Ф1; the report and Form44 are closed after it.
+    Private Shared Sub WithSounding(file As String, a As Action(Of rennolix.Form44))
+        Using Steps.OneCap()
+            Dim f = Open(file)
+            Try
+                a(f)
+            Finally
+                Close(f)
+            End Try
+        End Using
+    End Sub
+
     ' Closes the report, if one is shown, and Form44.
     Private Shared Sub Close(f As rennolix.Form44)
         Ui.Run(Sub()
@@ -62,49 +74,39 @@ Public Class SoundingTests
 
     <Fact>
     Public Sub AnOpenedFileIsCopiedToTheWorkFileAndItsCapacityIsReportedInForm3()
-        Using Steps.OneCap()
-            Dim file = StaFile()
-            Dim f = Open(file)
-            Try
-                Assert.Equal(IO.File.ReadAllBytes(file), IO.File.ReadAllBytes(Ui.Run(Function() stempdir_) & "zond_sys.dat"))
-                Assert.Equal({"Т1", "Т2", "Т3"}, Ui.Run(Function() f.Combo9.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()))
-                Assert.Equal("Т1", Ui.Run(Function() sros(1, 135)))
-                Assert.Equal(9, Ui.Run(Function() f.GridOne.Rows))
+        Dim file = StaFile()
+        WithSounding(file, Sub(f)
+            Assert.Equal(IO.File.ReadAllBytes(file), IO.File.ReadAllBytes(Ui.Run(Function() stempdir_) & "zond_sys.dat"))
+            Assert.Equal({"Т1", "Т2", "Т3"}, Ui.Run(Function() f.Combo9.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray()))
+            Assert.Equal("Т1", Ui.Run(Function() sros(1, 135)))
+            Assert.Equal(9, Ui.Run(Function() f.GridOne.Rows))
 
-                Ui.Answering(Sub() f.Command2.PerformClick())
-                Assert.Equal(" Fu = 611.25kH", Ui.Run(Function() f.Label10.Text))
-                Assert.Equal(" Fd = 489.0kH", Ui.Run(Function() f.Label13.Text))
-                Assert.Equal(" Fu(отрыв) = 240.0kH", Ui.Run(Function() f.Label100.Text))
-                Dim report = Ui.Run(Function() If(MyProject.Forms.Form3.Visible, MyProject.Forms.Form3.RichTextBox1.Text, ""))
-                Assert.Contains("= 611.25kH", report)
-                Assert.Contains("= 489.0kH", report)
-            Finally
-                Close(f)
-            End Try
-        End Using
+            Ui.Answering(Sub() f.Command2.PerformClick())
+            Assert.Equal(" Fu = 611.25kH", Ui.Run(Function() f.Label10.Text))
+            Assert.Equal(" Fd = 489.0kH", Ui.Run(Function() f.Label13.Text))
+            Assert.Equal(" Fu(отрыв) = 240.0kH", Ui.Run(Function() f.Label100.Text))
+            Dim report = Ui.Run(Function() If(MyProject.Forms.Form3.Visible, MyProject.Forms.Form3.RichTextBox1.Text, ""))
+            Assert.Contains("= 611.25kH", report)
+            Assert.Contains("= 489.0kH", report)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub ATxtImportFillsTheSoundingTableAndIsComputed()
-        Using Steps.OneCap()
-            Dim f = Open(StaFile())
-            Try
-                Dim txt = Path.Combine(Dir, "import.txt")
-                IO.File.WriteAllLines(txt, Points.Select(Function(p) p.Replace("|", ",").Replace("Глинистый", "суглинок").Replace("Песчаный", "песок")))
-                Ui.Answering(Sub()
-                                 Steps.Choose(MyProject.Forms.Form1.getfileOpen, txt)
-                                 f.Command14.PerformClick()
-                             End Sub)
-                ' The rows of the file, their soil named by its first letter, and one empty row.
-                Assert.Equal(Points.Length + 2, Ui.Run(Function() f.GridOne.Rows))
-                Assert.Equal({"4.8", "7000", "Песчаный"}, Ui.Run(Function() {f.GridOne.TextMatrix(5, 0), f.GridOne.TextMatrix(5, 1), f.GridOne.TextMatrix(5, 2)}))
-                Assert.Equal("Глинистый", Ui.Run(Function() f.GridOne.TextMatrix(1, 2)))
-                Ui.Answering(Sub() f.Command2.PerformClick())
-                Assert.Equal(" Fu = 611.25kH", Ui.Run(Function() f.Label10.Text))
-            Finally
-                Close(f)
-            End Try
-        End Using
+        WithSounding(StaFile(), Sub(f)
+            Dim txt = Path.Combine(Dir, "import.txt")
+            IO.File.WriteAllLines(txt, Points.Select(Function(p) p.Replace("|", ",").Replace("Глинистый", "суглинок").Replace("Песчаный", "песок")))
+            Ui.Answering(Sub()
+                             Steps.Choose(MyProject.Forms.Form1.getfileOpen, txt)
+                             f.Command14.PerformClick()
+                         End Sub)
+            ' The rows of the file, their soil named by its first letter, and one empty row.
+            Assert.Equal(Points.Length + 2, Ui.Run(Function() f.GridOne.Rows))
+            Assert.Equal({"4.8", "7000", "Песчаный"}, Ui.Run(Function() {f.GridOne.TextMatrix(5, 0), f.GridOne.TextMatrix(5, 1), f.GridOne.TextMatrix(5, 2)}))
+            Assert.Equal("Глинистый", Ui.Run(Function() f.GridOne.TextMatrix(1, 2)))
+            Ui.Answering(Sub() f.Command2.PerformClick())
+            Assert.Equal(" Fu = 611.25kH", Ui.Run(Function() f.Label10.Text))
+        End Sub)
     End Sub
 
     ' Command33 adds a point with the values on the form, Label4 deletes a sounding row, "Сохранить
@@ -112,88 +114,68 @@ Public Class SoundingTests
     ' a point that no cap uses.
     <Fact>
     Public Sub PointsAreAddedEditedSavedAndDeleted()
-        Using Steps.OneCap()
-            Dim f = Open(StaFile())
+        WithSounding(StaFile(), Sub(f)
             Dim items = Function() Ui.Run(Function() f.Combo9.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray())
-            Try
-                Ui.Answering(Sub() f.Command33.PerformClick(), "Т4")
-                Assert.Equal({"Т1", "Т2", "Т3", "Т4"}, items())
-                Assert.Equal({"Т4", "300", "5000"}, Ui.Run(Function() {f.Combo9.Text, f.Text1(0).Text, f.Text1(2).Text}))
+            Ui.Answering(Sub() f.Command33.PerformClick(), "Т4")
+            Assert.Equal({"Т1", "Т2", "Т3", "Т4"}, items())
+            Assert.Equal({"Т4", "300", "5000"}, Ui.Run(Function() {f.Combo9.Text, f.Text1(0).Text, f.Text1(2).Text}))
 
-                Ui.Run(Sub() f.GridOne.Row = 2)
-                Ui.Answering(Sub() Steps.Click(f.Label4), "Yes")
-                Assert.Equal({"1", "3", "4"}, Ui.Run(Function() {f.GridOne.TextMatrix(1, 0), f.GridOne.TextMatrix(2, 0), f.GridOne.TextMatrix(3, 0)}))
+            Ui.Run(Sub() f.GridOne.Row = 2)
+            Ui.Answering(Sub() Steps.Click(f.Label4), "Yes")
+            Assert.Equal({"1", "3", "4"}, Ui.Run(Function() {f.GridOne.TextMatrix(1, 0), f.GridOne.TextMatrix(2, 0), f.GridOne.TextMatrix(3, 0)}))
 
-                Dim saved = Path.Combine(Dir, "saved.sta")
-                IO.File.Delete(saved)
-                Ui.Answering(Sub()
-                                 Steps.Choose(MyProject.Forms.Form1.getfileSave, saved)
-                                 f.SaveKeyMenuItem.PerformClick()
-                             End Sub)
-                f = Open(saved)
-                Assert.Equal({"Т1", "Т2", "Т3", "Т4"}, items())
-                Ui.Run(Sub() f.Combo9.SelectedIndex = 3)
-                Assert.Equal({"300", "5000", "3", "4.8"}, Ui.Run(Function() {f.Text1(0).Text, f.Text1(2).Text, f.GridOne.TextMatrix(2, 0), f.GridOne.TextMatrix(4, 0)}))
+            Dim saved = Path.Combine(Dir, "saved.sta")
+            IO.File.Delete(saved)
+            Ui.Answering(Sub()
+                             Steps.Choose(MyProject.Forms.Form1.getfileSave, saved)
+                             f.SaveKeyMenuItem.PerformClick()
+                         End Sub)
+            f = Open(saved)
+            Assert.Equal({"Т1", "Т2", "Т3", "Т4"}, items())
+            Ui.Run(Sub() f.Combo9.SelectedIndex = 3)
+            Assert.Equal({"300", "5000", "3", "4.8"}, Ui.Run(Function() {f.Text1(0).Text, f.Text1(2).Text, f.GridOne.TextMatrix(2, 0), f.GridOne.TextMatrix(4, 0)}))
 
-                Ui.Answering(Sub() f.Command32.PerformClick(), "Yes")
-                Assert.Equal({"Т1", "Т2", "Т3"}, items())
-                Assert.Equal("Т1", Ui.Run(Function() f.Combo9.Text))
-            Finally
-                Close(f)
-            End Try
-        End Using
+            Ui.Answering(Sub() f.Command32.PerformClick(), "Yes")
+            Assert.Equal({"Т1", "Т2", "Т3"}, items())
+            Assert.Equal("Т1", Ui.Run(Function() f.Combo9.Text))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub APointWithAMissingValueGetsTheCodesOwnMessage()
-        Using Steps.OneCap()
-            Dim f = Open(StaFile())
-            Try
-                Ui.Run(Sub() f.Combo9.SelectedIndex = 1)
-                Assert.Equal("", Ui.Run(Function() f.Text1(0).Text))
-                Dim said = Ui.Answering(Sub() f.Command2.PerformClick())
-                Assert.Contains("Задайте размер сечения сваи.", Assert.Single(said))
-                Assert.Equal("", Ui.Run(Function() f.Label10.Text))
-            Finally
-                Close(f)
-            End Try
-        End Using
+        WithSounding(StaFile(), Sub(f)
+            Ui.Run(Sub() f.Combo9.SelectedIndex = 1)
+            Assert.Equal("", Ui.Run(Function() f.Text1(0).Text))
+            Dim said = Ui.Answering(Sub() f.Command2.PerformClick())
+            Assert.Contains("Задайте размер сечения сваи.", Assert.Single(said))
+            Assert.Equal("", Ui.Run(Function() f.Label10.Text))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub EndBearingPilesHaveNoCapacityFromSoundingAndForm1FollowsTheChoice()
-        Using Steps.OneCap()
-            Dim f = Open(StaFile())
+        WithSounding(StaFile(), Sub(f)
             Dim w = Ui.MainWindow
-            Try
-                Ui.Run(Sub() f.Command40.PerformClick())
-                Assert.Equal("Контакт с грунтом: Сваи - стойки", Ui.Run(Function() w.Command40.Text))
-                Assert.Equal(1, Ui.Run(Function() isvsto))
-                Ui.Answering(Sub() f.Command2.PerformClick())
-                Assert.Equal(" Fu = 0.0kH", Ui.Run(Function() f.Label10.Text))
-                ' The side friction (uplift) is still given.
-                Assert.Equal(" Fu(отрыв) = 240.0kH", Ui.Run(Function() f.Label100.Text))
-                Ui.Run(Sub() f.Command40.PerformClick())
-                Assert.Equal("Контакт с грунтом: Сваи висячие", Ui.Run(Function() w.Command40.Text))
-                Assert.Equal(0, Ui.Run(Function() isvsto))
-            Finally
-                Close(f)
-            End Try
-        End Using
+            Ui.Run(Sub() f.Command40.PerformClick())
+            Assert.Equal("Контакт с грунтом: Сваи - стойки", Ui.Run(Function() w.Command40.Text))
+            Assert.Equal(1, Ui.Run(Function() isvsto))
+            Ui.Answering(Sub() f.Command2.PerformClick())
+            Assert.Equal(" Fu = 0.0kH", Ui.Run(Function() f.Label10.Text))
+            ' The side friction (uplift) is still given.
+            Assert.Equal(" Fu(отрыв) = 240.0kH", Ui.Run(Function() f.Label100.Text))
+            Ui.Run(Sub() f.Command40.PerformClick())
+            Assert.Equal("Контакт с грунтом: Сваи висячие", Ui.Run(Function() w.Command40.Text))
+            Assert.Equal(0, Ui.Run(Function() isvsto))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub NegativeFrictionIsRefusedForProbeTypeI()
-        Using Steps.OneCap()
-            Dim f = Open(StaFile())
-            Try
-                Dim said = Ui.Answering(Sub() f.argreg.PerformClick())
-                Assert.Contains("недоступен", Assert.Single(said))
-                Assert.False(Ui.Run(Function() f.argreg.Checked))
-            Finally
-                Close(f)
-            End Try
-        End Using
+        WithSounding(StaFile(), Sub(f)
+            Dim said = Ui.Answering(Sub() f.argreg.PerformClick())
+            Assert.Contains("недоступен", Assert.Single(said))
+            Assert.False(Ui.Run(Function() f.argreg.Checked))
+        End Sub)
     End Sub
 
     <Fact>
@@ -215,8 +197,7 @@ Public Class SoundingTests
     ' other 4 m take Bi 0.6, so Fu = (0.75 * 20 * 1 + 0.6 * 40 * 4) * 1.2 + 371.25 = 504.45.
     <Fact>
     Public Sub ProbeTypeIIAddsTheLayerFrictionColumnAndComputesWithIt()
-        Using Steps.OneCap()
-            Dim f = Open(StaFile())
+        WithSounding(StaFile(), Sub(f)
             Dim kept = Ui.Run(Function() {MyProject.Forms.PileCapacityForm.argreg.Checked, MyProject.Forms.PileCapacityForm.argreg2.Checked})
             Try
                 Ui.Run(Sub() f.Combo2.SelectedIndex = 1)
@@ -248,9 +229,8 @@ Public Class SoundingTests
                            MyProject.Forms.PileCapacityForm.argreg.Checked = kept(0)
                            MyProject.Forms.PileCapacityForm.argreg2.Checked = kept(1)
                        End Sub)
-                Close(f)
             End Try
-        End Using
+        End Sub)
     End Sub
 
     ' The main window's own calculation of a cap (nesush_z) sets the cap's point in Form44 and runs
@@ -273,17 +253,12 @@ Public Class SoundingTests
     ' resistance is not taken (Fu stays 0), whatever the soundings.
     <Fact>
     Public Sub UnregisteredAPileTipDeeperThan5mIsNotComputed()
-        Using Steps.OneCap()
-            Dim f = Open(StaFile())
-            Try
-                Ui.Run(Sub() f.Combo9.SelectedIndex = 2)
-                Assert.Equal("10000", Ui.Run(Function() f.Text1(2).Text))
-                Ui.Answering(Sub() f.Command2.PerformClick())
-                Assert.Equal(" Fu = 0.0kH", Ui.Run(Function() f.Label10.Text))
-            Finally
-                Close(f)
-            End Try
-        End Using
+        WithSounding(StaFile(), Sub(f)
+            Ui.Run(Sub() f.Combo9.SelectedIndex = 2)
+            Assert.Equal("10000", Ui.Run(Function() f.Text1(2).Text))
+            Ui.Answering(Sub() f.Command2.PerformClick())
+            Assert.Equal(" Fu = 0.0kH", Ui.Run(Function() f.Label10.Text))
+        End Sub)
     End Sub
 End Class
 End Namespace
