@@ -448,13 +448,15 @@ Private Sub Timer14_Tick(ByVal eventSender As System.Object, ByVal eventArgs As 
         End If
     End Sub
 ''' <summary>
-''' One-shot timer; itimer15 stays at 1 only while VerifyRegistration runs.
+''' One-shot timer; itimer15 stays at 1 only while VerifyRegistration runs. The key check under
+''' way, Timer10 ends the start.
 ''' </summary>
 Private Sub Timer15_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer15.Tick
         itimer15 = 1
         Timer15.Enabled = False
         Call VerifyRegistration()
         itimer15 = 0
+        Timer10.Enabled = True
     End Sub
 
 End Class

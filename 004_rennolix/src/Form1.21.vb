@@ -220,6 +220,7 @@ labs:
 5677:
 		dsys6 = 1
 		dsys66 = 1
+		Exit Sub
 		
 578:
 		dsys5 = 5

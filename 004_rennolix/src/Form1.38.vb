@@ -487,28 +487,26 @@ Partial Friend Class Form1
 	End Sub
 
 	''' <summary>
-	''' Keeps the state flags of the calculations current: dsys4 and dsys7 with the time ttime
-	''' (the calculations accept them for a few minutes).
+	''' Command29 calls it with the first digit of the reply key in dsys3 and its last in dsys2:
+	''' keeps them in skey1, which the registration check reads. Nothing here registers the program.
 	''' </summary>
 	Private Sub Timer2_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer2.Tick
-		ttime = TimeOfDay
-		dsys4 = 4
-		dsys7 = 4
+		Timer2.Enabled = False
+		skey1 = Format(dsys3, "0") & Format(dsys2, "0")
 	End Sub
 
 	''' <summary>
-	''' Second pair of the state flags read by the calculations, dsys44 and dsys77.
+	''' Command29 calls it with the last two digits of the reply key in dsys2: keeps them in skey.
 	''' </summary>
 	Private Sub yyy()
-		dsys44 = 4
-		dsys77 = 4
+		skey = Format(dsys2, "00")
 	End Sub
 
 	''' <summary>
 	''' Start of the program: the folders of the program (sdir_) and of its work files (stempdir_,
 	''' stempdir_common, in the user's temporary folder), the tables of load1, the saved colour
-	''' scheme and proxy, and the timer of the state flags (Timer2); the registration check and the
-	''' licence agreement start at the end of the first activation. The field handlers work from
+	''' scheme and proxy; the registration check and the licence agreement start at the end of the
+	''' first activation. The field handlers work from
 	''' here on (IsInitializing).
 	''' </summary>
 	Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -538,9 +536,6 @@ Partial Friend Class Form1
 			m_astra.Checked = b_a
 		End If
 		On Error GoTo 0
-		Call Timer2_Tick(Timer2, New System.EventArgs())
-		Call yyy()
-		Timer2.Enabled = True
 		IsInitializing = True
 	End Sub
 End Class

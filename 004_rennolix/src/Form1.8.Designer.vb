@@ -40,6 +40,7 @@ Partial Class Form1
 		Me._yuty_3.Size = New System.Drawing.Size(533, 26)
 		Me._yuty_3.Text = "Жесткостные характеристики"
 		Me.MainMenu1.ImageScalingSize = New System.Drawing.Size(20, 20)
+		Me.MainMenu1.Font = New System.Drawing.Font("Arial", 6.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
 		Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem(){Me.file_, Me.PsMenuItem, Me.OstMenuItem, Me.DopMenuItem, Me.m_svai, Me.HkhjdMenuItem, Me.SkvvaaMenuItem, Me.erfeh1, Me.shema, Me.m_podbor, Me.FgbrMenuItem, Me.KeyMenuItem, Me.SpMenuItem, Me.StopCalculationItem})
 		Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
 		Me.MainMenu1.Name = "MainMenu1"

@@ -12,6 +12,8 @@ Friend Module Ui
     ' The exceptions that reached the program's message loop (Windows Forms would show them in
     ' its error dialog and go on); a test that expects none checks this list.
     Friend ReadOnly Errors As New List(Of Exception)
+    ' What the dialogs at the end of the start said.
+    Friend ReadOnly StartMessages As New List(Of String)
 
     Friend ReadOnly Property MainWindow As Form1
         Get
@@ -38,6 +40,16 @@ Friend Module Ui
         ' The main window's first activation (kaktiv = 1) prepares its pictures and windows; the
         ' steps begin after it, as a user's do.
         WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000)
+        ' The start ends with Timer10, which unlocks the frames and menus and shows its messages
+        ' (modules that did not load, licence, update); a user answers each with its first button.
+        Dim sw2 = Stopwatch.StartNew()
+        Do Until Run(Function() main.Frame1.Enabled) OrElse sw2.ElapsedMilliseconds > 60000
+            Run(Sub()
+                    Dim dlg = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                    If dlg IsNot Nothing Then Answer(dlg, Nothing, StartMessages)
+                End Sub)
+            Thread.Sleep(100)
+        Loop
         ' When the tests end, the program is closed as a user closes it, not saving the data.
         ' A program that no longer answers does not hold the test run.
         AddHandler AppDomain.CurrentDomain.ProcessExit,
@@ -82,19 +94,7 @@ Friend Module Ui
                 AddHandler timer.Tick,
                     Sub()
                         Dim dlg = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
-                        If dlg Is Nothing Then Exit Sub
-                        Dim controls = All(dlg).ToList()
-                        Dim texts = dlg.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).
-                            Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(dlg)))
-                        seen.Add(dlg.Text & ": " & String.Join(" ", controls.OfType(Of Label)().Select(Function(l) l.Text).Concat(texts)))
-                        Dim ans As String = If(q.Count > 0, q.Dequeue(), Nothing)
-                        Dim btn = controls.OfType(Of Button)().FirstOrDefault(Function(b) ans IsNot Nothing AndAlso b.Text.Replace("&", "") = ans)
-                        If btn Is Nothing Then
-                            Dim box = controls.OfType(Of TextBox)().FirstOrDefault()
-                            If box IsNot Nothing AndAlso ans IsNot Nothing Then box.Text = ans
-                            btn = If(TryCast(dlg.AcceptButton, Button), controls.OfType(Of Button)().First())
-                        End If
-                        btn.PerformClick()
+                        If dlg IsNot Nothing Then Answer(dlg, If(q.Count > 0, q.Dequeue(), Nothing), seen)
                     End Sub
                 timer.Start()
                 Try
@@ -106,6 +106,64 @@ Friend Module Ui
             End Sub)
         Return seen
     End Function
+
+    ' Answers an open dialog: notes what it says in seen, then presses the button captioned ans,
+    ' or types ans into its box and presses OK, or with no answer presses its first button.
+    Private Sub Answer(dlg As Form, ans As String, seen As List(Of String))
+        Dim controls = All(dlg).ToList()
+        Dim texts = dlg.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).
+            Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(dlg)))
+        seen.Add(dlg.Text & ": " & String.Join(" ", controls.OfType(Of Label)().Select(Function(l) l.Text).Concat(texts)))
+        Dim btn = controls.OfType(Of Button)().FirstOrDefault(Function(b) ans IsNot Nothing AndAlso b.Text.Replace("&", "") = ans)
+        If btn Is Nothing Then
+            Dim box = controls.OfType(Of TextBox)().FirstOrDefault()
+            If box IsNot Nothing AndAlso ans IsNot Nothing Then box.Text = ans
+            btn = If(TryCast(dlg.AcceptButton, Button), controls.OfType(Of Button)().First())
+        End If
+        btn.PerformClick()
+    End Sub
+
+    ' Presses a button, a menu item or another control as a user does: one that is disabled or
+    ' hidden, or that stands in a disabled or hidden frame, menu or window, fails the test.
+    Friend Sub Press(c As Object)
+        Dim item = TryCast(c, ToolStripItem)
+        If item IsNot Nothing Then
+            Dim i = item
+            Do While i IsNot Nothing
+                If Not (i.Enabled AndAlso i.Available) Then Throw New InvalidOperationException(i.Name & " is disabled or hidden")
+                i = i.OwnerItem
+            Loop
+            Dim bar = item
+            Do While bar.OwnerItem IsNot Nothing : bar = bar.OwnerItem : Loop
+            If bar.Owner IsNot Nothing AndAlso Not TypeOf bar.Owner Is ToolStripDropDown Then Press(bar.Owner, False)
+            item.PerformClick()
+        Else
+            Press(DirectCast(c, Control), True)
+        End If
+    End Sub
+
+    Private Sub Press(ctl As Control, click As Boolean)
+        Dim p = ctl
+        Do While p IsNot Nothing
+            If Not (p.Enabled AndAlso p.Visible) Then Throw New InvalidOperationException(p.Name & " is disabled or hidden")
+            p = p.Parent
+        Loop
+        If Not click Then Return
+        If TypeOf ctl Is IButtonControl Then
+            DirectCast(ctl, IButtonControl).PerformClick()
+        Else
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, New Object() {EventArgs.Empty})
+        End If
+    End Sub
+
+    ' Sets the state that the calculations' key checks read as a registered program's, for a test
+    ' of a job that lies behind them; the program itself runs unregistered (demo).
+    Friend Sub PassKeyChecks()
+        Run(Sub()
+                dsys4 = 4 : dsys7 = 4 : dsys44 = 4 : dsys77 = 4 : dsys5 = 5 : dsys55 = 5
+                ttime = TimeOfDay
+            End Sub)
+    End Sub
 
     Private Iterator Function All(c As Control) As IEnumerable(Of Control)
         For Each x As Control In c.Controls
