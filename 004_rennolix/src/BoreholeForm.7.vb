@@ -277,7 +277,7 @@ Partial Class BoreholeForm
 
         ' MrzIndex is reset once for the whole layer set and never cleared inside the loop.
         ' Once a frozen or talik row sets it, every later row that reaches the block below
-        ' clears the options on os, arm and rqn again.
+        ' clears the options on os, MainForm and PileCapacityForm again.
         MrzIndex = 0
 
         For i = 1 To ExtendedGrid.Rows - 2

@@ -108,13 +108,13 @@ Partial Friend Class Form1
                 If WrIndex = 12 Then GoTo 94
                 Ss1String = PileGrid.Text
 
-                ' With i_tutu at -1 or 0 the user picks a variant in vib_or. When it was 0, that
+                ' With i_tutu at -1 or 0 the user picks a variant in PositionPickerForm. When it was 0, that
                 ' pick is stored in i_tutu and reused on later runs.
                 If i_tutu = -1 Or i_tutu = 0 Then
                     Me.Enabled = False
                     PositionPickerForm.Show()
-                    ' This loop only ends when vib_or sets this form's Enabled back to True.
-                    ' vib_or must do that on every way it closes, or the menu handler never
+                    ' This loop only ends when PositionPickerForm sets this form's Enabled back to True.
+                    ' PositionPickerForm must do that on every way it closes, or the menu handler never
                     ' returns.
                     While Me.Enabled = False
                         System.Windows.Forms.Application.DoEvents()
@@ -291,7 +291,7 @@ Partial Friend Class Form1
                 End If
             End If
 9494:
-            ' q was taken from vzv.Text10 before the mutex steps and is written back, so the box
+            ' q was taken from SoilWeightForm.Text10 before the mutex steps and is written back, so the box
             ' shows exactly what is exported.
             SoilWeightForm.Text10.Text = q
             On Error GoTo 99

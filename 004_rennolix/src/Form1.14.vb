@@ -5,7 +5,7 @@ Partial Friend Class Form1
 
     ''' <summary>
     ''' Saves the previously selected support row, then loads the new row's stored parameters,
-    ''' option flags, soil and pull-out tables and results into this form and the rqn, arm, kombi,
+    ''' option flags, soil and pull-out tables and results into this form and the PileCapacityForm, MainForm, kombi,
     ''' os and kolpod forms.
     ''' </summary>
     Private Sub MS1_RowColChange(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PileGrid.RowColChange

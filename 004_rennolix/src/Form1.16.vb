@@ -6,8 +6,8 @@ Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Fills koef.MS6 for the cap on the current PileGrid row. It runs in three modes set by i_kf.
-    ''' Mode 0 writes the grid and shows the koef form. Mode 1 also adds a checklist item and a
+    ''' Fills CoefficientsForm.ResultGrid for the cap on the current PileGrid row. It runs in three modes set by i_kf.
+    ''' Mode 0 writes the grid and shows CoefficientsForm. Mode 1 also adds a checklist item and a
     ''' non-sortable column to koef_table for each check. Mode 2 copies each shown text and its
     ''' colour into row zi - 1 of koef_table.dgv1.
     ''' </summary>
@@ -799,7 +799,7 @@ m4:     End With
         End With
 
         ' For WrIndex other than 26 or 27, all six pile colour entries for this row are compared
-        ' with arm.TextBox1.BackColor. If they all match, the pile checks are marked "не
+        ' with MainForm.TextBox1.BackColor. If they all match, the pile checks are marked "не
         ' выполнено" and the parsing below is skipped. Any differing entry, or WrIndex 26 or 27,
         ' leads to the parsing at m22.
         If WrIndex <> 26 And WrIndex <> 27 Then
@@ -892,7 +892,7 @@ m22:
             .Row = 29
             .CellBackColor = Color.White
             .Col = 1
-            ' With arm.Check4 cleared, Qb reads "отключено" and its check cell is reset to grey.
+            ' With MainForm.Check4 cleared, Qb reads "отключено" and its check cell is reset to grey.
             If MainForm.Check4.CheckState = CheckState.Checked Then .Text = Format(nkiarsvqb, "0.00") Else .Text = "отключено" : a = "^"
             .CellBackColor = Color.White
             sna = .Text
@@ -967,7 +967,7 @@ m22:
                 If nkiarsvtrp > 0.9 And nkiarsvtrp <= 1 Then .CellBackColor = ColorTranslator.FromOle(&HFFFF)
                 If nkiarsvtrp > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             End If
-            ' A cleared arm.Check3 overrides whatever was shown with "отключено" on white. The
+            ' A cleared MainForm.Check3 overrides whatever was shown with "отключено" on white. The
             ' summary write after this With runs later, so it takes the white colour.
             If MainForm.Check3.Checked = False Then
                 .CellBackColor = Color.White
@@ -1020,8 +1020,8 @@ m22:
         CoefficientsForm.ResultGrid.Col = 0
         a = ""
 m0:
-        ' Label1 is hidden first and shown again only under four conditions: arm.Option1 and
-        ' rqn.Check4 are checked, sros(row, 152) is nonzero, and that value divided by 1000
+        ' Label1 is hidden first and shown again only under four conditions: MainForm.Option1 and
+        ' PileCapacityForm.Check4 are checked, sros(row, 152) is nonzero, and that value divided by 1000
         ' exceeds _Text2_10 minus _Text2_22 minus _Text2_23 minus 0.04.
         CoefficientsForm.Label1.Visible = False
         If MainForm.Option1.Checked Then
@@ -1039,7 +1039,7 @@ m0:
         ' the form.
         If ((WrIndex = 26) Or (WrIndex = 27)) Then Exit Sub
 
-        ' Only mode 0 disables this form and shows koef; the summary modes only fill koef_table.
+        ' Only mode 0 disables this form and shows CoefficientsForm; the summary modes only fill koef_table.
         If i_kf = 0 Then
             Enabled = False
             CoefficientsForm.Show()

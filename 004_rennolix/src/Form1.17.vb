@@ -354,7 +354,7 @@ Partial Friend Class Form1
             PlanForm.ToolStripButton16.Checked = False
         End If
         k = 0
-        ' The plan window's settings and dg1 rows are copied before Close and written back
+        ' The plan window's settings and FiguresGrid rows are copied before Close and written back
         ' afterwards, so reopening keeps them.
         If b_3dplan = True Then
             fr1 = PlanForm.ChannelCheck1.Checked
@@ -378,7 +378,7 @@ Partial Friend Class Form1
             sv5 = PlanForm.TextBox5.Text
 
             If PlanForm.FiguresGrid.Rows.Count > 0 Then
-                ' The buffers exist only when dg1 has rows. With none, k stays 0 and the restore
+                ' The buffers exist only when FiguresGrid has rows. With none, k stays 0 and the restore
                 ' loop runs zero times.
                 ReDim s(1, PlanForm.FiguresGrid.Rows.Count - 1)
                 ReDim stc(PlanForm.FiguresGrid.Rows.Count - 1)
@@ -420,11 +420,11 @@ Partial Friend Class Form1
         End If
 
 
-        ' The loops move ms1's cursor, so Row and Col are saved here and restored after the loop.
+        ' The loops move ExtendedGrid's cursor, so Row and Col are saved here and restored after the loop.
         i = BoreholeForm.ExtendedGrid.Row
         j = BoreholeForm.ExtendedGrid.Col
-        ' ms1 has a header row and a trailing row that are not piles, so it has Rows - 2 data
-        ' rows. Example: Rows = 5 maps ms1 rows 1..3 to dg1 rows 0..2. When the count differs, the
+        ' ExtendedGrid has a header row and a trailing row that are not piles, so it has Rows - 2 data
+        ' rows. Example: Rows = 5 maps ExtendedGrid rows 1..3 to FiguresGrid rows 0..2. When the count differs, the
         ' name comparison is skipped and kk99 stays False.
         If PlanForm.FiguresGrid.RowCount <> BoreholeForm.ExtendedGrid.Rows - 2 Then GoTo 10
 
@@ -447,7 +447,7 @@ Partial Friend Class Form1
             BoreholeForm.ExtendedGrid.Row = k
             BoreholeForm.ExtendedGrid.Col = 1
             PlanForm.FiguresGrid.Item(0, k - 1).Value = BoreholeForm.ExtendedGrid.Text
-            ' ms1 column 13's back color is copied into dg1 column 2.
+            ' ExtendedGrid column 13's back color is copied into FiguresGrid column 2.
             BoreholeForm.ExtendedGrid.Col = 13
             PlanForm.FiguresGrid.Item(2, k - 1).Style.BackColor = BoreholeForm.ExtendedGrid.CellBackColor
             If kk99 = False Then
@@ -466,7 +466,7 @@ Partial Friend Class Form1
     End Sub
 
     Public Sub skvvaa_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SkvvaaMenuItem.Click
-        ' The row/column change handler runs first so PileForm opens in step with the selected
+        ' The row/column change handler runs first so BoreholeForm opens in step with the selected
         ' row.
         MS1_RowColChange(PileGrid, New System.EventArgs())
         Me.Enabled = False

@@ -93,7 +93,7 @@ Partial Friend Class Form1
 Done:
     End Function
     ''' <summary>
-    ''' The key path comes from arm.txtKey and the value name from txtSubkey.
+    ''' The key path comes from MainForm.txtKey and the value name from txtSubkey.
     ''' </summary>
     Public Sub CmdGetValue_Click()
         On Error GoTo lop

@@ -72,7 +72,7 @@ Partial Class Form1
         End If
 
         ' A zero state means the reinforcement module did not load; its buttons are disabled here
-        ' and on arm, which can no longer start that calculation.
+        ' and on MainForm, which can no longer start that calculation.
         If _blState = 0 Then
             MsgBox("Не удалось подключить модуль расчета армирования!", vbExclamation + vbOKOnly, "Загрузка модулей")
             Command24.Enabled = False

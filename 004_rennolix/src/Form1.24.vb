@@ -402,7 +402,7 @@ Partial Friend Class Form1
             GoTo 150
         Else
             Dim xm, ym As Short
-            ' The loop moves the cursor of MS3 on the other form. Its row and column are saved
+            ' The loop moves the cursor of BoreholeGrid on the other form. Its row and column are saved
             ' here and restored after the loop.
             xm = My.Forms.BoreholeForm.BoreholeGrid.Row
             ym = My.Forms.BoreholeForm.BoreholeGrid.Col

@@ -296,7 +296,7 @@ lf3:
 
             PileCapacityForm.Timer1.Enabled = True
             ' Waits here, pumping messages, until Timer1Index turns nonzero, so this pass uses
-            ' rqn's results for the current axis only.
+            ' PileCapacityForm's results for the current axis only.
             Do
                 System.Windows.Forms.Application.DoEvents()
             Loop While Timer1Index = 0

@@ -345,7 +345,7 @@ Partial Friend Class Form1
                         End If
 5422:
                         ' The run stops on a crash, an error, a user stop, or, in per-pile mode,
-                        ' when any of the listed arm fields is red. Colors are compared by their
+                        ' when any of the listed MainForm fields is red. Colors are compared by their
                         ' OLE value.
                         If icrash = 1 Or ierror = 1 Or _stopRequested = 1 Or (ipodarmsva = 1 And (i_neud = 1 Or ColorTranslator.ToOle(MainForm.Text8(1).BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(MainForm.Text8(0).BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(MainForm.Text8(2).BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(MainForm.Text23.BackColor) = ColorTranslator.ToOle(Color.Red) Or ColorTranslator.ToOle(MainForm.Text24.BackColor) = ColorTranslator.ToOle(Color.Red))) Then
                             If _stopRequested = 1 Then

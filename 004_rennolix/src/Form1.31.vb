@@ -39,7 +39,7 @@ Partial Friend Class Form1
         If BoreholeForm.Text2.Text = "0" Or BoreholeForm.Text4.Text = "0" Then
             If Check1.CheckState = 1 Then sdsr = sdsr & "Неверные исходные данные по геологии." & q2 & q2
             nn3 = 0
-            ' Same forced overflow as above, here for a zero in Text2 or Text4 of PileForm.
+            ' Same forced overflow as above, here for a zero in Text2 or Text4 of BoreholeForm.
             a1 = 1 / nn3
         End If
 

@@ -253,7 +253,7 @@ Partial Class Form1
         '
         If (InStr(1, s1_trans, "Aм >= Ar") <> 0 Or InStr(1, s2_trans, "Aм >= Ar") <> 0) Then
             i_neud = 1
-            ' This writes to Text3 on arm, not to this form's Text3.
+            ' This writes to Text3 on MainForm, not to this form's Text3.
             MainForm.Text3.Text = "Aм >= Ar"
         End If
 

@@ -314,7 +314,7 @@ L2:
                 WriteLine(1, NskvTable(n, m))
             Next
         Next n
-        ' PileForm.ms1 columns 0..13 are written here. Later blocks write column 13's back colour
+        ' BoreholeForm.ExtendedGrid columns 0..13 are written here. Later blocks write column 13's back colour
         ' and columns 14 to 25 one column at a time, each over rows 1..Rows-1.
         WriteLine(1, BoreholeForm.ExtendedGrid.Rows - 1)
         For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
@@ -1007,7 +1007,7 @@ L2:
         Next
         WriteLine(1, os.Text6.Item(10).Text)
 
-        ' The first value, the item count of aut.Combo1, sizes every per-item block from here on.
+        ' The first value, the item count of MainForm2.Combo1, sizes every per-item block from here on.
         ' That includes this one and the later VbmTable, HbTable, OyTable and VbmTable1 blocks.
         WriteLine(1, MainForm2.Combo1.Items.Count, CfIndex, CkpIndex, CpIndex, CkplIndex, CplIndex, CkbIndex, CkshIndex, CbIndex)
 
@@ -1639,7 +1639,7 @@ L5:
         PileGrid.Col = 1
         Ms1ChangeIndex = 0
         WriteLine(1, i_kol_import)
-        ' Unlike sh_kot.dg1, every row of plan.dgv1 is written (0..RowCount-1), 7 values each.
+        ' Unlike sh_kot.dg1, every row of PlanForm.WellGrid is written (0..RowCount-1), 7 values each.
         WriteLine(1, PlanForm.WellGrid.RowCount)
         For n = 0 To PlanForm.WellGrid.RowCount - 1
             For m = 0 To 6

@@ -224,7 +224,7 @@ Partial Friend Class Form1
 	''' <summary>
 	''' Variants of the settlement run: with the influence of the neighbours on (os.Check11 and
 	''' os.Check2) every placing of this cap on the plan (sh_f rows with its mark) is a variant,
-	''' or only the one chosen in vib_or (ivibor_x); otherwise a single variant.
+	''' or only the one chosen in PositionPickerForm (ivibor_x); otherwise a single variant.
 	''' </summary>
 	Private Sub tutu()
 		Dim i, n As Short

@@ -142,7 +142,7 @@ Partial Friend Class Form1
 
         If _handlingSuspended = 0 And b_contr_rasch_plita = False Then Call risog()
 
-        ' The second plan image is sized to the client area of kust.p1, so its scale ds1 and
+        ' The second plan image is sized to the client area of kust.SchemePicture, so its scale ds1 and
         ' height i_zh1 must match that control.
         Dim p1 As New Bitmap(kust.SchemePicture.ClientRectangle.Width, kust.SchemePicture.ClientRectangle.Height)
         Dim gr1 As Graphics = Graphics.FromImage(p1)

@@ -26,7 +26,7 @@ Partial Friend Class Form1
 	End Sub
 
 	''' <summary>
-	''' For Yч (pzych, vzv's second table): the layers of borehole row r (LskvTable) from the base
+	''' For Yч (PzychMenuItem, SoilWeightForm's second table): the layers of borehole row r (LskvTable) from the base
 	''' of the conditional foundation, cut m below the borehole top, up over hч (BoreholeForm.Text7),
 	''' top layer first, with the height of each and its YII (the soil table gives the soils below
 	''' the water level with the uplift of water). The last row stays empty.

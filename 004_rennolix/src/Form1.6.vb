@@ -502,7 +502,7 @@ Partial Friend Class Form1
 
             If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Or Form44.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
                 i4 = 0
-                ' The rqn switches and depth text are changed only for the nesush() call and put
+                ' The PileCapacityForm switches and depth text are changed only for the nesush() call and put
                 ' back after it. i4 tells the restore block which set to undo. snag_ and i3 hold
                 ' the saved text and ererea state. The depth is capped at pile length minus field
                 ' 10 and written in millimetres, so 4.2 m gives "4200".
@@ -550,7 +550,7 @@ Partial Friend Class Form1
                     PileCapacityForm.MenuItem22.Text = snag_
                 End If
                 If i4 = 3 Then
-                    ' ossad() is rerun with b_ioch1 and b_rasosa set. fhsl_ and vzv.Text10 are
+                    ' ossad() is rerun with b_ioch1 and b_rasosa set. fhsl_ and SoilWeightForm.Text10 are
                     ' saved first and restored after, so the rerun does not change them.
                     If Math.Abs(FiOtr) > 0 And os.Option6.Checked And (os.CheckBox8.Checked Or os.CheckBox6.Checked) Then
                         b_ioch1 = True

@@ -25,7 +25,7 @@ Partial Friend Class Form1
             Case 2
                 MsgBox("Ошибка при расчете осадки околосвайного грунта.", MsgBoxStyle.Critical, "Ошибка")
         End Select
-        ' The norm-dependent cases test rqn.snip and rqn.sp24 separately, not as an either-or
+        ' The norm-dependent cases test PileCapacityForm.SnipStandardItem and PileCapacityForm.AltHelpMenuItem separately, not as an either-or
         ' choice. If both are checked, both texts are shown. If neither is checked, such a case
         ' shows no message at all.
         Select Case info1
@@ -179,7 +179,7 @@ M3800:
             Case 12
                 MsgBox("Задайте значение ФII' грунта засыпки !", MsgBoxStyle.Exclamation, "Исходные данные для расчета подпорной стены")
         End Select
-        ' Cases 1 to 4 report only when SP24 is selected. Case 5 has no rqn check and is shown
+        ' Cases 1 to 4 report only when SP24 is selected. Case 5 has no PileCapacityForm check and is shown
         ' under any norm.
         Select Case info6 'заглубление скважин ниже расчетной глубины сжимаемой толщи, свая на устройство свеса, и т.д.
             Case 1
@@ -221,7 +221,7 @@ M3800:
                 MsgBox("Внимание! Недостаточное защемление сваи в грунте! Длина сваи меньше длины участка построения эпюры усилий в теле сваи.", MsgBoxStyle.Exclamation, "Заделка арматуры сваи в ростверк") '- НОРМОЗАВИСИМО
         End Select
 
-        ' This message has no rqn check and is shown under any selected norm.
+        ' This message has no PileCapacityForm check and is shown under any selected norm.
         If info11 = 1 Then MsgBox("Внимание! Согласно СП26.1330.2012 п.6.6.1: В случае опирания свай на грунты: пески рыхлые любой крупности и влажности; мелкие и пылеватые водонасыщенные любой плотности; глинистые грунты с показателем текучести  IL>0.6, несущую способность свай следует определять по результатам полевых испытаний длительно действующими динамическими нагрузками.", MsgBoxStyle.Exclamation, "Заделка арматуры сваи в ростверк")
     End Sub
 

@@ -84,7 +84,7 @@ Partial Friend Class Form1
 
 
         ' Saves the grid's current row and restores it afterwards, so reading the selected combo
-        ' row leaves PileForm.MS3 on the row it was on.
+        ' row leaves BoreholeForm.BoreholeGrid on the row it was on.
         gg = BoreholeForm.BoreholeGrid.Row
         BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
         BoreholeForm.BoreholeGrid.Col = 1

@@ -415,7 +415,7 @@ Partial Friend Class Form1_
 			e.Cancel = True
 			Me.Visible = False
 		Else
-			' The inputs go into fixed columns 2 to 36 of the current MS1 row. Flags are stored as
+			' The inputs go into fixed columns 2 to 36 of the current PileGrid row. Flags are stored as
 			' the strings "0" or "1".
 			RosnTable(Form1.PileGrid.Row, 2) = Text2(0).Text
 			RosnTable(Form1.PileGrid.Row, 3) = Text3.Text

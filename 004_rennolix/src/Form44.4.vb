@@ -20,7 +20,7 @@ Partial Friend Class Form44
 			Exit Sub
 		End If
 		ksf = Form1.PileGrid.Rows - 1
-		' ksf is at least 1, so row 1 is checked even when MS1 has only its header.
+		' ksf is at least 1, so row 1 is checked even when PileGrid has only its header.
 		If Form1.PileGrid.Rows = 1 Or ksf < 1 Then ksf = 1
 		' A point named in column 135 of sros by any pile cap cannot be deleted; the comparison
 		' ignores case.

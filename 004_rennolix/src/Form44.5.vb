@@ -146,7 +146,7 @@ Partial Friend Class Form44
         ReportRichText.SelectionStart = l1 + 1
         ReportRichText.SelectionLength = 0
 
-        ' The report is written to the temp file only while rqn is hidden.
+        ' The report is written to the temp file only while PileCapacityForm is hidden.
         If PileCapacityForm.Visible = False Then
             'UPGRADE_WARNING: Kill has a new behavior.
             On Error GoTo 001

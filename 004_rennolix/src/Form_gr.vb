@@ -133,7 +133,7 @@ Friend Class Form_gr
 		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 + i1 / 2 * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn), CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn))
 		
 		Pen1.Width = 2
-		' Left ground line, t1(2) metres above the joint between the upper and lower blocks,
+		' Left ground line, InputBoxes(2) metres above the joint between the upper and lower blocks,
 		' running to the left edge of the box.
 		Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 + i3 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)), CSng(0), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(2).Text) * zn * 1000)))
 		
@@ -153,7 +153,7 @@ Friend Class Form_gr
 		Else
 			cn = DiagramBox.ClientRectangle.Width - (scalewidth / 2 - (i2 - i1 / 2) * zn)
 			' cn is how far, in pixels, the sloped line rises over the remaining width at the
-			' angle t1(29) in degrees (3.1415 approximates pi). Example: 200 px at 10 degrees
+			' angle InputBoxes(29) in degrees (3.1415 approximates pi). Example: 200 px at 10 degrees
 			' gives about 35 px.
 			cn = cn * Math.Tan(Val(Form1_.InputBoxes(29).Text) / 180 * 3.1415)
 			Graphic1.DrawLine(Pen1, CSng(scalewidth / 2 - (i2 - i1 / 2) * zn), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn)), CSng(DiagramBox.ClientRectangle.Width), CSng(scaleheight / 2 - (hei + wei + yn) / 2 * zn + hei * zn - (Val(Form1_.InputBoxes(3).Text) * 1000 * zn) - cn))

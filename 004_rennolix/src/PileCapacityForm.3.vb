@@ -539,8 +539,8 @@ L4:
         If irasfd = 0 Then ReportText = ReportText & "Толщина искусственной отсыпки от подошвы ростверка вниз Hz = " &
             Format(nhz, "0.00#") & NewLine
 
-        ' MS3 row Combo9+1, column 1, minus Text1 and FL gives Hz1, the fill above the raft
-        ' base. MS3.Row is saved and restored around the read.
+        ' BoreholeGrid row Combo9+1, column 1, minus Text1 and FL gives Hz1, the fill above the raft
+        ' base. BoreholeGrid.Row is saved and restored around the read.
         isaveRow = CShort(BoreholeForm.BoreholeGrid.Row)
         BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
         BoreholeForm.BoreholeGrid.Col = 1

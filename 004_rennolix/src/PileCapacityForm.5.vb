@@ -159,7 +159,7 @@ Partial Friend Class PileCapacityForm
 			_graphPen.Width = 1
 
 			' LskvTable(row,1) is the layer count. Column i+31 holds the layer thickness in mm,
-			' and column i+1 the ms1 row with the layer name. sumd accumulates depth below skv.
+			' and column i+1 the ExtendedGrid row with the layer name. sumd accumulates depth below skv.
 			For i = 1 To LskvTable(BoreholeForm.BoreholeGrid.Row, 1)
 				sumd = sumd + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
 				' A boundary is drawn only where a layer bottom falls strictly inside the pile's

@@ -48,8 +48,8 @@ Partial Friend Class PileCapacityForm
     End Sub
 
     ''' <summary>
-    ''' Draws the borehole selected in Combo9. Combo9 index n maps to MS3 row n+1. For that row,
-    ''' LskvTable column 1 holds the layer count. Columns 2.. hold each layer's row in ms1, and
+    ''' Draws the borehole selected in Combo9. Combo9 index n maps to BoreholeGrid row n+1. For that row,
+    ''' LskvTable column 1 holds the layer count. Columns 2.. hold each layer's row in ExtendedGrid, and
     ''' columns 32.. hold each layer's thickness. Thickness divided by 1000 gives the elevation
     ''' drop.
     ''' </summary>
@@ -71,7 +71,7 @@ Partial Friend Class PileCapacityForm
         Dim i_r1, i_r2 As Short
         ' Any runtime error shows a message and closes the whole form.
         On Error GoTo ox
-        ' The ms1 and MS3 cursors are moved to read cells, so their positions are saved here and
+        ' The ExtendedGrid and BoreholeGrid cursors are moved to read cells, so their positions are saved here and
         ' put back at the end.
         i_r1 = BoreholeForm.ExtendedGrid.Row
         i_r2 = BoreholeForm.ExtendedGrid.Col
@@ -80,7 +80,7 @@ Partial Friend Class PileCapacityForm
 
         Graf.Clear(Color.White)
         BoreholeForm.BoreholeGrid.Row = (Combo9.SelectedIndex) + 1
-        ' Selecting the last MS3 row draws nothing beyond the cleared canvas.
+        ' Selecting the last BoreholeGrid row draws nothing beyond the cleared canvas.
         If BoreholeForm.BoreholeGrid.Row = BoreholeForm.BoreholeGrid.Rows - 1 Then
             Exit Sub
         End If
@@ -110,7 +110,7 @@ Partial Friend Class PileCapacityForm
         ni = i_h / (summa1)
         summa1 = 0
         _graphPen.Width = 2
-        ' Draws each layer's lower boundary and labels it with the soil name from ms1 column 1.
+        ' Draws each layer's lower boundary and labels it with the soil name from ExtendedGrid column 1.
         For i = 1 To LskvTable(BoreholeForm.BoreholeGrid.Row, 1)
             summa1 = summa1 + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
             If i = LskvTable(BoreholeForm.BoreholeGrid.Row, 1) Then
@@ -159,7 +159,7 @@ Partial Friend Class PileCapacityForm
             If i = LskvTable(BoreholeForm.BoreholeGrid.Row, 1) Then
                 summa1 = vse
             End If
-            ' ms1 column 9 is the hatch code. Columns 8, 21 and 23-25 set the colour.
+            ' ExtendedGrid column 9 is the hatch code. Columns 8, 21 and 23-25 set the colour.
             BoreholeForm.ExtendedGrid.Col = 9
             BoreholeForm.ExtendedGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
             ngr = Val(BoreholeForm.ExtendedGrid.Text)

@@ -138,7 +138,7 @@ Partial Class PlanForm
             tmp2 = BoreholeForm.ExtendedGrid.Col
 
             BoreholeForm.ExtendedGrid.Col = 13
-            ' ms1 rows are offset by one from grid rows. Row and Col are saved and restored
+            ' ExtendedGrid rows are offset by one from grid rows. Row and Col are saved and restored
             ' because the cell is addressed through the cursor.
             BoreholeForm.ExtendedGrid.Row = FiguresGrid.CurrentCell.RowIndex + 1
             BoreholeForm.ExtendedGrid.CellBackColor = FiguresGrid.CurrentCell.Style.BackColor

@@ -67,7 +67,7 @@ Partial Friend Class PlanForm
                 If DwgDIndex > 0 Then
 
                     ' A positive DwgDIndex puts the box base at column 5 minus column 32. A
-                    ' negative one raises the base by the PileForm value times 1000.
+                    ' negative one raises the base by the BoreholeForm value times 1000.
                     i_b = Val(sros(IshFTable(_selectedIndex), 5)) * 1000 - Val(sros(IshFTable(_selectedIndex), 32)) * 1000
                 End If
                 If Not (DwgDIndex > 0) Then

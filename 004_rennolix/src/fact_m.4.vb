@@ -71,7 +71,7 @@ pm3:        Next
                 iredd = 0
                 ' The grid's current cell is moved to read CellBackColor, so the position is saved
                 ' and restored. Red in any of columns 0–14 of the matching row means that mark is
-                ' unfinished. ss_ keeps column 0 of that row so the row can be found in MS1 below.
+                ' unfinished. ss_ keeps column 0 of that row so the row can be found in PileGrid below.
                 x = Grid1.Row : y = Grid1.Col
                 Grid1.Visible = False
                 For r = 1 To Grid1.Rows - 1
@@ -92,7 +92,7 @@ pm4:            Grid1.Row = x : Grid1.Col = y
                 End If
             End If
 
-            ' Ms1ChangeIndex stays at 1 only while MS1's current cell is moved. The row is
+            ' Ms1ChangeIndex stays at 1 only while PileGrid's current cell is moved. The row is
             ' restored afterwards if it was above 0.
             Ms1ChangeIndex = 1
             ii = Form1.PileGrid.Row
@@ -154,7 +154,7 @@ exxp:       Form1.PileGrid.Col = 1 : Ms1ChangeIndex = 0 : If ii > 0 Then Form1.P
 pm5:
                 If RevIndex >= 1 Then GoTo pm6
                 MainForm2.Combo1.Items.Add(Text2.Text + VB.Format(Val(VB.Compatibility.VB6.Support.GetItemString(Combo1, ic - 1)), "0"))
-                ' The first MS1 row with this mark number supplies all the geometry.
+                ' The first PileGrid row with this mark number supplies all the geometry.
                 For i01 = 1 To Form1.PileGrid.Rows - 1
                     zc1 = Val(VB.Right(SfmTable(i01, 1), Len(SfmTable(i01, 1)) - Len(Text2.Text)))
                     If zc1 = Val(VB.Compatibility.VB6.Support.GetItemString(Combo1, ic - 1)) Then jj = i01 : GoTo pm7
@@ -345,7 +345,7 @@ pm6:        Next ic
                     MsgBox("Неверно заданы номера марок.", vbExclamation + vbOKOnly, "DWG Конструктор")
                 Else
                     MainForm2.Show()
-                    ' This form is hidden, not closed, while aut is open.
+                    ' This form is hidden, not closed, while MainForm2 is open.
                     Me.Visible = False
                     MainForm2.Frame1.Text = "Марки фундаментов - " & Str(MainForm2.Combo1.Items.Count)
                 End If
