@@ -32,6 +32,10 @@ Partial Public Class NextSampleCommand
             srsm1 = srsm
         End If
         Input(1, stip)
+        ' The concrete grades of the cap, its grout, bedding and piles ("Бетон B25 F150"), which
+        ' the model takes no material from, run up to a blank field.
+        Dim sbet As String
+        Do : Input(1, sbet) : Loop Until sbet = ""
         Input(1, ixbt)
         Input(1, iybt)
         Dim strpod As String

@@ -115,6 +115,12 @@ Public Class NextSampleCommandTests
         WriteLine(1, 1)
         WriteLine(1, "Р1")
         WriteLine(1, "kol")
+        ' The concrete grades (cap, grout, bedding, piles), ended by a blank line.
+        WriteLine(1, "Бетон B25 F150 W6")
+        WriteLine(1, "Бетон B15 ( Подливка )")
+        WriteLine(1, "Бетон B7.5")
+        WriteLine(1, "Бетон B20")
+        WriteLine(1, "")
         ' What the reader takes next: centre x, y, turn in degrees, rebar flag.
         WriteLine(1, 5000, 3000, "0", 1)
         ' Bodies in mm (x, y, z, length or diameter, width, height): two piles, footing, plate, pedestal.

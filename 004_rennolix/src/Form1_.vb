@@ -51,8 +51,41 @@ sh_:            sh_f.MS1.Col = 1
                 If Combo14.SelectedIndex = 2 Then WriteLine(1, "wall")
                 If Combo14.SelectedIndex > 2 Then WriteLine(1, "lenta")
 
-                ' The reader (002) takes the cap's centre, turn and rebar flag next; btn1_Click
-                ' writes them with the bodies and bars of the cap.
+                s2 = ""
+                ' Only indices 1..15 pick a grade. Otherwise the line is written as "Бетон " with
+                ' no grade.
+                If Val(sros(PileGrid.Row, 49)) > 0 And Val(sros(PileGrid.Row, 49)) < 16 Then s2 = VB6.GetItemString(Combo1, CInt(Val(sros(PileGrid.Row, 49))))
+                s2 = "Бетон " & s2
+                ' Drops the first character of the field. For example, "F150" gives 150, which is
+                ' appended as " F150".
+                s23 = Microsoft.VisualBasic.Right(MainForm2.F1Item.Text, Len(MainForm2.F1Item.Text) - 1)
+                If Val(s23) > 0 Then s2 = s2 & " F" & Format(Val(s23), "0")
+                s23 = Microsoft.VisualBasic.Right(MainForm2.W1Item.Text, Len(MainForm2.W1Item.Text) - 1)
+                If Val(s23) > 0 Then s2 = s2 & " W" & Format(Val(s23), "0")
+                WriteLine(1, s2)
+
+                s2 = ""
+                ' If several are checked, the last checked of m_b(1..3) wins.
+                For l = 1 To 3
+                    If MainForm2.m_b(l).Checked = True Then s2 = MainForm2.m_b(l).Text
+                Next
+                s23 = Microsoft.VisualBasic.Right(MainForm2.F0Item.Text, Len(MainForm2.F0Item.Text) - 1)
+                If Val(s23) > 0 Then s2 = s2 & " F" & Format(Val(s23), "0")
+                s23 = Microsoft.VisualBasic.Right(MainForm2.W0Item.Text, Len(MainForm2.W0Item.Text) - 1)
+                If Val(s23) > 0 Then s2 = s2 & " W" & Format(Val(s23), "0")
+                WriteLine(1, "Бетон " & s2)
+
+                s2 = "" : s23 = Microsoft.VisualBasic.Right(MainForm2.F2Item.Text, Len(MainForm2.F2Item.Text) - 1)
+                If Val(s23) > 0 Then s2 = s2 & " F" & Format(Val(s23), "0")
+                s23 = Microsoft.VisualBasic.Right(MainForm2.W2Item.Text, Len(MainForm2.W2Item.Text) - 1)
+                If Val(s23) > 0 Then s2 = s2 & " W" & Format(Val(s23), "0")
+                WriteLine(1, "Бетон B7.5" & s2)
+
+                s2 = ""
+                If Val(sros(PileGrid.Row, 91)) > 0 And Val(sros(PileGrid.Row, 91)) < 16 Then s2 = Combo1.Items(CInt(Val(sros(PileGrid.Row, 91)))).ToString
+                WriteLine(1, "Бетон " & s2)
+
+                WriteLine(1, "")
                 FileClose(1)
 
                 btn1_Click(btn1, New System.EventArgs())
