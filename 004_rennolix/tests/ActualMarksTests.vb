@@ -317,7 +317,7 @@ Public Class ActualMarksTests
 
     <Fact>
     Public Sub TheMainWindowsMarksMenuOpensTheActualMarks()
-        Ui.Run(Sub() Ui.MainWindow.OfSixthMenuItem.PerformClick())
+        Ui.Run(Sub() Ui.Press(Ui.MainWindow.OfSixthMenuItem))
         Assert.True(Ui.Run(Function() F.fact_m.Visible))
         Ui.Run(Sub() F.fact_m.Hide())
     End Sub

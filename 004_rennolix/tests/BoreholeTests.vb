@@ -115,7 +115,7 @@ Public Class BoreholeTests
     ' The borehole window from the main window's menu item, as a user opens it.
     Friend Shared Sub Open()
         Dim w = Steps.Ready()
-        Ui.Answering(Sub() w.skvvaa_Click(w.SkvvaaMenuItem, EventArgs.Empty))
+        Ui.Answering(Sub() Ui.Press(w.SkvvaaMenuItem))
         Assert.True(Ui.Run(Function() B.Visible AndAlso Not w.Enabled))
     End Sub
 

@@ -59,6 +59,7 @@ Public Class DrawingConstructorTests
 
     <Fact>
     Public Sub Command12WritesTheSizesOfTheMarkToRsmLsp()
+        Ui.PassKeyChecks()
         SetLineTypes()
         Ui.Run(Sub()
                    F.MainForm2.Combo1.SelectedIndex = 1
@@ -231,11 +232,15 @@ Public Class PileReinforcementSettingsTests
 
     <Fact>
     Public Sub ArmirButtonsRunTheMainWindowsPileReinforcement()
-        Ui.Run(Sub() F.MainForm.Show())
+        ' The reinforcement module is not here: its buttons as its load leaves them (Form1.13).
+        Ui.Run(Sub()
+                   F.MainForm.Show()
+                   F.MainForm.Command26.Enabled = True : F.MainForm.Command3.Enabled = True
+               End Sub)
         ' The small project has no loads: the main window's reinforcement says so.
-        Dim said = Ui.Answering(Sub() F.MainForm.Command26.PerformClick())
+        Dim said = Ui.Answering(Sub() Ui.Press(F.MainForm.Command26))
         Assert.Contains("Не заданы нагрузки.", said.Single())
-        said = Ui.Answering(Sub() F.MainForm.Command3.PerformClick())
+        said = Ui.Answering(Sub() Ui.Press(F.MainForm.Command3))
         Assert.Contains("Не заданы нагрузки.", said.Single())
         Assert.Equal(0, Ui.Run(Function() iarm_sva))
     End Sub

@@ -54,7 +54,11 @@ Public Class SettlementSettingsFormTests
     Public Sub TheSettlementMenuOpensOsForTheCapAndApplyStoresItsSettings()
         WithCaps(1, Sub()
                        Dim m = Ui.MainWindow
-                       Ui.Answering(Sub() m.erfeh_Click(m._erfeh_1, EventArgs.Empty))
+                       ' The settlement module is not here: the start left its menu disabled (Timer10).
+                       Ui.Answering(Sub()
+                                        m.erfeh1.Enabled = True
+                                        Ui.Press(m._erfeh_1)
+                                    End Sub)
                        Assert.True(Ui.Run(Function() F.os.Visible AndAlso Not m.Enabled AndAlso F.os.Command4.Enabled))
                        Dim kept = Ui.Run(Function() F.os.Text3.Text)
                        Ui.Run(Sub()
@@ -139,7 +143,7 @@ Public Class LoadsFormsTests
     Public Sub TheLoadsButtonOpensKombiAndTheEditedCombinationGoesIntoTheCap()
         WithCaps(1, Sub()
                        Dim m = Ui.MainWindow
-                       Ui.Answering(Sub() Handler(m, "Command31_Click"))
+                       Ui.Answering(Sub() Ui.Press(m.Command31))
                        Assert.True(Ui.Run(Function() F.kombi.Visible))
                        ' Two combinations; N of the second typed in (RosnTable keeps 6 values a row).
                        Ui.Answering(Sub()
@@ -177,17 +181,18 @@ Public Class LicenceAgreementFormTests
     Inherits FormsTestSteps
 
     <Fact>
-    Public Sub TheAgreementOpensAndAcceptingWritesTheFileTimer33Accepts()
+    Public Sub TheAgreementOpensAndAcceptingGivesTheWindowBackWritingNoFile()
         Dim m = Ui.MainWindow
         Dim file = Ui.Run(Function() stempdir_ & m.GetProcessorID() & ".txt")
         Dim kept As Byte() = If(IO.File.Exists(file), IO.File.ReadAllBytes(file), Nothing)
         Try
             IO.File.Delete(file)
-            Ui.Run(Sub() Handler(m, "ToolStripMenuItem3_Click"))
+            Ui.Run(Sub() Ui.Press(m.ToolStripMenuItem3))
             Assert.True(Ui.Run(Function() F.sogl.Visible AndAlso Not m.Enabled))
-            Ui.Run(Sub() F.sogl.Button1.PerformClick())
-            Assert.True(IO.File.Exists(file))
+            Ui.Run(Sub() Ui.Press(F.sogl.Button1))
+            Assert.False(IO.File.Exists(file))
             Assert.True(Ui.Run(Function() m.Enabled AndAlso Not F.sogl.Visible))
+            ' Unregistered (the key menu shown), Timer33 checks no file.
             Ui.Run(Sub() Handler(m, "Timer33_Tick"))
             Assert.False(Ui.Run(Function() F.sogl.Visible))
         Finally
@@ -279,7 +284,7 @@ Public Class MainWindowFormsTests
     <Fact>
     Public Sub TheHelpMenuOpensTheAboutBox()
         Dim m = Ui.MainWindow
-        Ui.Run(Sub() m.gbfds_Click(m.GbfdsMenuArray(5), EventArgs.Empty))
+        Ui.Run(Sub() Ui.Press(m.GbfdsMenuArray(5)))
         Assert.True(Ui.Run(Function() F.Form2.Visible))
         Ui.Run(Sub() F.Form2.Button1.PerformClick())
         Assert.False(Ui.Run(Function() F.Form2.Visible))
@@ -288,7 +293,7 @@ Public Class MainWindowFormsTests
     <Fact>
     Public Sub TheRebarListKeepsTheChosenDiametersInSortd()
         Dim m = Ui.MainWindow
-        Ui.Run(Sub() m.m_sort.PerformClick())
+        Ui.Run(Sub() Ui.Press(m.m_sort))
         Assert.True(Ui.Run(Function() F.sort.Visible AndAlso Not m.Enabled))
         Ui.Run(Sub()
                    F.sort.CheckBox1.Checked = False
@@ -303,7 +308,7 @@ Public Class MainWindowFormsTests
     Public Sub TheTestCountMenuOpensIspitanWithItsTable()
         WithCaps(1, Sub()
                        Dim m = Ui.MainWindow
-                       Ui.Answering(Sub() Handler(m, "m_ispitan_Click"))
+                       Ui.Answering(Sub() Ui.Press(m.m_ispitan))
                        Assert.True(Ui.Run(Function() F.ispitan.Visible AndAlso Not m.Enabled AndAlso F.ispitan.dgv1.ColumnCount > 0))
                        Ui.Run(Sub() F.ispitan.Close())
                        Assert.True(Ui.Run(Function() m.Enabled AndAlso Not F.ispitan.IsDisposed))

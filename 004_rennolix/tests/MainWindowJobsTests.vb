@@ -14,6 +14,7 @@ Namespace MainWindowJobsGroup
 Public Class ReinforcementTests
     <Fact>
     Public Sub TheCapAndThePilesAreSentToTheModuleWithTheirOwnValues()
+        Ui.PassKeyChecks()
         WithProject(Sub()
                         Dim module_ As Windows.Forms.Timer = Nothing
                         Dim requests As New List(Of String())
@@ -21,11 +22,12 @@ Public Class ReinforcementTests
                         Try
                             ' Without the diameter of the pedestal's ties the code's own message.
                             Ui.Run(Sub() M.Combo4.SelectedIndex = -1)
-                            Dim said = Ui.Answering(Sub() Handler(M, "Command26_Click"))
+                            Dim said = Ui.Answering(Sub() Ui.Press(M.Command26))
                             Assert.Contains(said, Function(s) s.Contains("Задайте диаметр хомутов в подколоннике"))
                             Ui.Run(Sub()
                                        M.Combo4.SelectedIndex = 2 : M.Text1(2).Text = "150"
-                                       SetField("_blState", CShort(1))
+                                       ' The module loaded, with its buttons as its load leaves them (Form1.13).
+                                       SetField("_blState", CShort(1)) : F.MainForm.Command26.Enabled = True
                                        M.m_astra.Checked = True
                                        module_ = New Windows.Forms.Timer With {.Interval = 100}
                                        AddHandler module_.Tick, Sub()
@@ -37,7 +39,7 @@ Public Class ReinforcementTests
                                                                 End Sub
                                        module_.Start()
                                    End Sub)
-                            said = Ui.Answering(Sub() Handler(M, "Command26_Click"))
+                            said = Ui.Answering(Sub() Ui.Press(M.Command26))
                             Assert.Empty(said)
                             Assert.NotEmpty(requests)
                             ' The slab's bar step closes the request; the tie diameter is in it.
@@ -46,10 +48,10 @@ Public Class ReinforcementTests
                             Assert.Contains("""" & ties & """", requests.Last())
                             ' The piles: MainForm opens from the main window and sends its own values.
                             requests.Clear()
-                            Ui.Answering(Sub() Handler(M, "Command45_Click"))
+                            Ui.Answering(Sub() Ui.Press(M.Command45))
                             Assert.True(Ui.Run(Function() F.MainForm.Visible))
                             Ui.Run(Sub() F.MainForm.Combo4.SelectedIndex = F.MainForm.Combo4.Items.Count - 1)
-                            said = Ui.Answering(Sub() Handler(F.MainForm, "Command26_Click"))
+                            said = Ui.Answering(Sub() Ui.Press(F.MainForm.Command26))
                             Assert.Empty(said)
                             Assert.NotEmpty(requests)
                             Assert.Contains("""" & Ui.Run(Function() F.MainForm.Combo4.Text) & """", requests.Last())
@@ -57,7 +59,7 @@ Public Class ReinforcementTests
                         Finally
                             Ui.Run(Sub()
                                        If module_ IsNot Nothing Then module_.Stop()
-                                       SetField("_blState", keep(0)) : M.m_astra.Checked = CBool(keep(1)) : M.Text1(2).Text = CStr(keep(2))
+                                       SetField("_blState", keep(0)) : F.MainForm.Command26.Enabled = CShort(keep(0)) = 1 : M.m_astra.Checked = CBool(keep(1)) : M.Text1(2).Text = CStr(keep(2))
                                        If F.MainForm.Visible Then F.MainForm.Close()
                                    End Sub)
                         End Try
@@ -72,24 +74,25 @@ End Class
 Public Class ClusterCheckTests
     <Fact>
     Public Sub TheClusterAndTheSlabAreCheckedWithTheProjectsLoads()
+        Ui.PassKeyChecks()
         WithProject(Sub()
                         Try
-                            Assert.Empty(Ui.Answering(Sub() Handler(M, "Command1_Click")))
+                            Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
                             Dim help = Ui.Run(Function() M.HelpText.Text)
                             Assert.Contains("Количество свай -  4", help)
                             Assert.Contains("Yn*Nmax на крайнюю сваю (с учетом Psv*1.1) : 37.152т", help)
                             Assert.Equal(Color.White, Ui.Run(Function() M.HelpText.BackColor))
-                            Assert.Empty(Ui.Answering(Sub() Handler(M, "Command37_Click")))
+                            Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command37)))
                             Dim report = Ui.Run(Function() M.ReportBox.Text)
                             Assert.Contains("Коэфф. использования = 0.603", report)
-                            Ui.Run(Sub() Handler(M, "Command48_Click", M._Command48_2, EventArgs.Empty))
+                            Ui.Run(Sub() Ui.Press(M._Command48_2))
                             Assert.True(Ui.Run(Function() F.Form3.Visible AndAlso F.Form3.RichTextBox1.Text = report))
                             ' A pile load above the tested R = 30 t is marked red with its message.
                             Ui.Run(Sub()
                                        F.Form3.Close()
                                        sros(1, 155) = "110001" : M.Text2(13).Text = "30/10/20/5"
                                    End Sub)
-                            Ui.Answering(Sub() Handler(M, "Command1_Click"))
+                            Ui.Answering(Sub() Ui.Press(M.Command1))
                             Assert.Equal(Color.Red, Ui.Run(Function() M.HelpText.BackColor))
                             Assert.Contains("Превышена допустимая нагрузка на сваю по R !", Ui.Run(Function() M.HelpText.Text))
                         Finally
@@ -109,6 +112,7 @@ End Class
 Public Class GroupSelectionTests
     <Fact>
     Public Sub TheSmallestGroupWithinRIsChosenAndNoneIsMetByTheMessage()
+        Ui.PassKeyChecks()
         WithProject(Sub()
                         Try
                             Dim fields = Function() Ui.Run(Function() {M.Text2(0).Text, M.Text2(4).Text, M.Text2(6).Text, M.Text2(5).Text})
@@ -117,22 +121,23 @@ Public Class GroupSelectionTests
                                        M.Text2(13).Text = "60/10/20/5"
                                        M.Text2(0).Text = "9" : M.Text2(4).Text = "3"
                                    End Sub)
-                            Dim said = Ui.Answering(Sub() Handler(M, "Command3_Click"))
+                            Dim said = Ui.Answering(Sub() Ui.Press(M.Command3))
                             Assert.Contains(said, Function(s) s.Contains("Подобран куст: 4 свай в 2 ряд(а), ростверк 1.5 x 1.5 м."))
                             Assert.Equal({"4", "2", "1.5", "1.5"}, fields())
                             ' Over all loads the same group.
                             Ui.Run(Sub() M.Text2(0).Text = "9")
-                            said = Ui.Answering(Sub() Handler(M, "Command47_Click"))
+                            said = Ui.Answering(Sub() Ui.Press(M.Command47))
                             Assert.Contains(said, Function(s) s.Contains("Подобран куст: 4 свай"))
                             ' With R = 30 t no group fits the demo's 1.5 m: the message and the fields as they were.
                             Ui.Run(Sub() M.Text2(13).Text = "30/10/20/5")
-                            said = Ui.Answering(Sub() Handler(M, "Command3_Click"))
+                            said = Ui.Answering(Sub() Ui.Press(M.Command3))
                             Assert.Contains(said, Function(s) s.Contains("Куст в заданных пределах подбора не найден."))
                             Assert.Equal({"4", "2", "1.5", "1.5"}, fields())
                             ' Every cap (here the one): the cap without a group is named.
                             Ui.Run(Sub()
                                        Ms1ChangeIndex = 1 : M.PileGrid.Rows = 2 : Ms1ChangeIndex = 0
                                    End Sub)
+                            ' "Подбор всех кустов" and "Расчет всех марок" are hidden by their designer: no user presses them.
                             said = Ui.Answering(Sub() Handler(M, "Command46_Click", M._Command46_1, EventArgs.Empty))
                             Assert.Contains(said, Function(s) s.Contains("Не подобран куст для ростверков: Ф1"))
                             ' "Расчет всех марок" of the same button array is not the selection.
@@ -158,11 +163,11 @@ Public Class FullReportTests
                         Try
                             Ui.Run(Sub()
                                        M.WordMenu.Enabled = False
-                                       Handler(M, "file__Click")
+                                       Ui.Press(M.file_)
                                    End Sub)
                             Assert.True(Ui.Run(Function() M.WordMenu.Enabled))
                             Ui.Run(Sub() SetField("_pendingFilter", IO.Path.Combine(dir, "w.sva")))
-                            Ui.Answering(Sub() Handler(M, "m_wrd_Click"))
+                            Ui.Answering(Sub() Ui.Press(M.WordMenu))
                             Assert.True(Ui.Run(Function() F.word_form.Visible AndAlso Not M.Enabled))
                             Assert.Equal({"Ф1", "Ф2"}, Ui.Run(Function() F.word_form.chlist1.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray()))
                             Assert.True(IO.File.Exists(IO.Path.Combine(dir, "w.sva$")))
@@ -192,27 +197,28 @@ End Class
 Public Class PileTypeTests
     <Fact>
     Public Sub TheBoredAndDrivenPilesAreCheckedByTheirOwnSpacing()
+        Ui.PassKeyChecks()
         WithProject(Sub()
                         Dim keep = Ui.Run(Function() New Object() {Module1.isvsto, M.Command40.Text, F.Form44.Command40.Text})
                         Dim help = Function() Ui.Run(Function() M.HelpText.Text)
                         Try
-                            Ui.Run(Sub() M.BoredPileItem.PerformClick())
+                            Ui.Run(Sub() Ui.Press(M.BoredPileItem))
                             Assert.True(Ui.Run(Function() M.BoredPileItem.Checked AndAlso Not M.DrivenPileItem.Checked))
-                            Ui.Answering(Sub() Handler(M, "Command1_Click"))
+                            Ui.Answering(Sub() Ui.Press(M.Command1))
                             Assert.Contains("Расстояние между сваями в свету меньше 1м ! = 0.600", help())
                             Assert.Equal(Color.Red, Ui.Run(Function() M.HelpText.BackColor))
                             ' Driven end-bearing piles of 0.4 m at 0.9 m: under 3d, unless 1.5d is allowed.
                             Ui.Run(Sub()
-                                       M.DrivenPileItem.PerformClick()
-                                       Handler(M, "Command40_Click") : Handler(M, "Command40_Click")
+                                       Ui.Press(M.DrivenPileItem)
+                                       Ui.Press(M.Command40) : Ui.Press(M.Command40)
                                        M.Text2(3).Text = "0.4"
                                    End Sub)
                             Assert.True(Ui.Run(Function() M.DrivenPileItem.Checked AndAlso Not M.BoredPileItem.Checked AndAlso Module1.isvsto = 1))
-                            Ui.Answering(Sub() Handler(M, "Command1_Click"))
+                            Ui.Answering(Sub() Ui.Press(M.Command1))
                             Assert.Contains("Расстояние между осями свай меньше 3d ! = 0.900", help())
-                            Ui.Run(Sub() M.rfefwe.PerformClick())
+                            Ui.Run(Sub() Ui.Press(M.rfefwe))
                             Assert.True(Ui.Run(Function() M.rfefwe.Checked))
-                            Ui.Answering(Sub() Handler(M, "Command1_Click"))
+                            Ui.Answering(Sub() Ui.Press(M.Command1))
                             Assert.DoesNotContain("меньше", help())
                             Assert.Contains("Yn*Nmax на крайнюю сваю", help())
                             Assert.Empty(Ui.Errors)
@@ -234,37 +240,38 @@ End Class
 Public Class PileOrderTests
     <Fact>
     Public Sub TheStaggeredOrderLaysOutOddRowsAndIsRefusedForStripsAndWalls()
+        Ui.PassKeyChecks()
         WithProject(Sub()
                         Dim order = Function() Ui.Run(Function() {M.ArrangementMenuItems(0).Checked, M.ArrangementMenuItems(1).Checked})
                         Try
                             Ui.Run(Sub()
                                        M.Text2(0).Text = "5" : M.Text2(4).Text = "3"
-                                       M.ShowSecondMenuItem.PerformClick()
+                                       Ui.Press(M.ShowSecondMenuItem)
                                    End Sub)
                             Assert.Equal({False, True}, order())
-                            Assert.Empty(Ui.Answering(Sub() Handler(M, "Command1_Click")))
+                            Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
                             Dim help = Ui.Run(Function() M.HelpText.Text)
                             Assert.Contains("Количество свай -  5", help)
                             Assert.Contains("MIN расстояние между осями свай: 0.636", help)
                             Ui.Run(Sub() M.Text2(4).Text = "2")
-                            Assert.Contains(Ui.Answering(Sub() Handler(M, "Command1_Click")), Function(s) s.Contains("При шахматной раскладке количество рядов должно быть нечетным !"))
+                            Assert.Contains(Ui.Answering(Sub() Ui.Press(M.Command1)), Function(s) s.Contains("При шахматной раскладке количество рядов должно быть нечетным !"))
                             ' A strip cap and a wall go back to the ordinary order with their messages.
                             Dim said = Ui.Answering(Sub()
                                                         M.Combo14.SelectedIndex = 3
-                                                        M.ShowSecondMenuItem.PerformClick()
+                                                        Ui.Press(M.ShowSecondMenuItem)
                                                     End Sub)
                             Assert.Contains(said, Function(s) s.Contains("Для ленточного ростверка шахматная раскладка не предусмотрена."))
                             Assert.Equal({True, False}, order())
                             said = Ui.Answering(Sub()
                                                     M.Combo14.SelectedIndex = 1
-                                                    M.ShowSecondMenuItem.PerformClick()
+                                                    Ui.Press(M.ShowSecondMenuItem)
                                                 End Sub)
                             Assert.Contains(said, Function(s) s.Contains("Для подпорной стены шахматная раскладка не предусмотрена."))
                             Assert.Equal({True, False}, order())
                             ' Both orders in the group selection: the item switches on its own.
-                            Ui.Run(Sub() M.ShowFourthMenuItem.PerformClick())
+                            Ui.Run(Sub() Ui.Press(M.ShowFourthMenuItem))
                             Assert.False(Ui.Run(Function() M.ShowFourthMenuItem.Checked))
-                            Ui.Run(Sub() M.ShowFourthMenuItem.PerformClick())
+                            Ui.Run(Sub() Ui.Press(M.ShowFourthMenuItem))
                             Assert.True(Ui.Run(Function() M.ShowFourthMenuItem.Checked))
                             Assert.Empty(Ui.Errors)
                         Finally
@@ -291,15 +298,15 @@ Public Class AspectRatioTests
                             ' A cap of 1.5 x 1.2 m (ratio 1.25), the pedestal's ties left out to stop the run after the checks.
                             Dim said = Ui.Answering(Sub()
                                                         M.Text2(5).Text = "1.2" : M.Combo4.SelectedIndex = -1
-                                                        M.ProfileSecondMenuItem.PerformClick()
-                                                        Handler(M, "Command26_Click")
+                                                        Ui.Press(M.ProfileSecondMenuItem)
+                                                        Ui.Press(M.Command26)
                                                     End Sub)
                             Assert.Equal({False, True, False, False}, chosen())
                             Assert.Contains(said, Function(s) s.Contains("Измените значение отношения сторон"))
                             Assert.DoesNotContain(said, Function(s) s.Contains("хомутов"))
                             said = Ui.Answering(Sub()
-                                                    M.ProfileThirdMenuItem.PerformClick()
-                                                    Handler(M, "Command26_Click")
+                                                    Ui.Press(M.ProfileThirdMenuItem)
+                                                    Ui.Press(M.Command26)
                                                 End Sub)
                             Assert.Equal({False, False, True, False}, chosen())
                             Assert.DoesNotContain(said, Function(s) s.Contains("Измените значение отношения сторон"))
@@ -329,7 +336,7 @@ Public Class CoordinateTableTests
                             ' A strip cap has no table.
                             Dim said = Ui.Answering(Sub()
                                                         M.Combo14.SelectedIndex = 3
-                                                        Handler(M, "Picture1_Click")
+                                                        Ui.Press(M.Picture1)
                                                     End Sub)
                             Assert.Contains(said, Function(s) s.Contains("Для ленточного ростверка работа с координатами свай не предусмотрена."))
                             Assert.False(Ui.Run(Function() M.Grid1.Visible))
@@ -342,7 +349,7 @@ Public Class CoordinateTableTests
                                            M.Grid1.TextMatrix(r, 0) = xy(2 * r - 2) : M.Grid1.TextMatrix(r, 1) = xy(2 * r - 1) : M.Grid1.TextMatrix(r, 2) = CStr(r)
                                        Next
                                    End Sub)
-                            said = Ui.Answering(Sub() Handler(M, "Picture1_Click"))
+                            said = Ui.Answering(Sub() Ui.Press(M.Picture1))
                             Assert.Contains(said, Function(s) s.Contains("Сваи  2 с заданными координатами в таблице вышли за пределы подошвы ростверка по Х!"))
                             Assert.Equal({"0.6", "-0.45"}, Ui.Run(Function() {M.Grid1.TextMatrix(2, 0), M.Grid1.TextMatrix(2, 1)}))
                             Assert.True(Ui.Run(Function() M.Grid1.Visible AndAlso M.Command6.Visible AndAlso M.Command38.Visible AndAlso Not M.Command37.Visible))
@@ -365,7 +372,7 @@ Public Class CoordinateTableTests
                             Assert.Contains(said, Function(s) s.Contains("Вы работаете с демонстрационной версией программы !"))
                             Assert.True(Ui.Run(Function() Not M.Timer3.Enabled AndAlso M.Grid1.TextMatrix(4, 0) = "0.45"))
                             ' A second click closes the table and gives the regular buttons back.
-                            Assert.Empty(Ui.Answering(Sub() Handler(M, "Picture1_Click")))
+                            Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Picture1)))
                             Assert.True(Ui.Run(Function() Not M.Grid1.Visible AndAlso Not M.Command6.Visible AndAlso M.Command37.Visible AndAlso M.Option1(0).Checked))
                             Assert.Empty(Ui.Errors)
                         Finally

@@ -140,7 +140,7 @@ Public Class SaveAndOpenTests
                                          M.Combo1.SelectedIndex = 8
                                          M.rfefwe.Checked = True
                                          SetField("_pendingFilter", IO.Path.Combine(dir, "p.sva$"))
-                                         Handler(M, "_of_3_Click")
+                                         Ui.Press(M.FilterMenuItem)
                                      End Sub)
                         Dim saved = state()
                         Assert.Equal({"4", "1.5", "0.3", "8", "4", "3", "2к", "Ф2", "True", "80"}, saved)
@@ -148,7 +148,7 @@ Public Class SaveAndOpenTests
                                          M.Text2(0).Text = "9" : M.Text2(6).Text = "1.2" : M.Text2(3).Text = "0.4"
                                          M.Combo1.SelectedIndex = 2 : M.Combo3.SelectedIndex = 0 : M.rfefwe.Checked = False
                                          Ms1ChangeIndex = 1 : M.PileGrid.Rows = 2 : Ms1ChangeIndex = 0
-                                         Handler(M, "_of_1_Click")
+                                         Ui.Press(M.OfFirstMenuItem)
                                      End Sub)
                         Assert.Equal(saved, state())
                     End Sub))
@@ -159,9 +159,10 @@ End Class
 Public Class UtilisationCoefficientsTests
     <Fact>
     Public Sub ThePictureShowsTheCoefficientsOfTheCalculatedCapAndClosingGivesTheWindowBack()
+        Ui.PassKeyChecks()
         WithProject(Sub()
-                        Ui.Answering(Sub() Handler(M, "Command1_Click"))
-                        Ui.Answering(Sub() Handler(M, "P2_Click", M.PlotBox, EventArgs.Empty))
+                        Ui.Answering(Sub() Ui.Press(M.Command1))
+                        Ui.Answering(Sub() Ui.Press(M.PlotBox))
                         Assert.True(Ui.Run(Function() F.CoefficientsForm.Visible AndAlso Not M.Enabled))
                         Assert.Equal("Местная прочность подколонника (С)", Ui.Run(Function() F.CoefficientsForm.ResultGrid.TextMatrix(1, 0)))
                         Assert.Equal("Площадь сечения арматуры (As)", Ui.Run(Function() F.CoefficientsForm.ResultGrid.TextMatrix(6, 0)))
@@ -170,7 +171,7 @@ Public Class UtilisationCoefficientsTests
                         ' Without a cap the code's own message, and no table.
                         Dim said = Ui.Answering(Sub()
                                                     Ms1ChangeIndex = 1 : M.PileGrid.Rows = 1 : Ms1ChangeIndex = 0
-                                                    Handler(M, "P2_Click", M.PlotBox, EventArgs.Empty)
+                                                    Ui.Press(M.PlotBox)
                                                 End Sub)
                         Assert.Contains(said, Function(s) s.Contains("Укажите марку ростверка."))
                         Assert.False(Ui.Run(Function() F.CoefficientsForm.Visible))
@@ -182,8 +183,9 @@ End Class
 Public Class VibrationAndCostTests
     <Fact>
     Public Sub AnEquipmentCapGetsItsVibrationRatioAndEveryCapItsCost()
+        Ui.PassKeyChecks()
         WithProject(Sub()
-                        Ui.Answering(Sub() Handler(M, "Command36_Click"))
+                        Ui.Answering(Sub() Ui.Press(M.Command36))
                         Dim cost = Ui.Run(Function() M._Text71_2.Text)
                         Assert.True(cost.StartsWith("C: ") AndAlso Val(cost.Substring(3)) > 0, cost)
                         Assert.Equal("K:---", Ui.Run(Function() M.TextBox1.Text))
@@ -193,7 +195,7 @@ Public Class VibrationAndCostTests
                                                                    M.Combo14.SelectedIndex = 5 : M.Combo10.SelectedIndex = 1
                                                                    F.PileCapacityForm.Check9.Checked = True
                                                                    MomentTable(1, 136) = rpm
-                                                                   Ui.Answering(Sub() Handler(M, "Command1_Click"))
+                                                                   Ui.Answering(Sub() Ui.Press(M.Command1))
                                                                    MomentTable(1, 136) = 0
                                                                    Return M.TextBox1.Text
                                                                End Function)
@@ -229,12 +231,17 @@ End Class
 Public Class SettlementHandOverTests
     <Fact>
     Public Sub TheRequestOfOssadGoesToTheSettlementProgramThroughTheClipboard()
+        Ui.PassKeyChecks()
         WithProject(Sub()
                         Dim module_ As Windows.Forms.Timer = Nothing
                         Dim held As New List(Of Integer)
                         Try
                             ' Without the settlement program the code asks to start it and finds it not installed.
-                            Dim said = Ui.Answering(Sub() M.erfeh_Click(M.erfeh(3), EventArgs.Empty), "Yes")
+                            ' The settlement module is not here: the start left its menu disabled (Timer10).
+                            Dim said = Ui.Answering(Sub()
+                                                        M.erfeh1.Enabled = True
+                                                        Ui.Press(M.erfeh(3))
+                                                    End Sub, "Yes")
                             Assert.Contains(said, Function(s) s.Contains("Запустить программу ?"))
                             Ui.Run(Sub()
                                        SetField("_osState", CShort(1))
@@ -251,7 +258,7 @@ Public Class SettlementHandOverTests
                                        held.Add(CreateMutex(0, 1, "ZENMETRO-OS_"))
                                        held.Add(CreateMutex(0, 1, "ZENMETRO-OS_ok"))
                                    End Sub)
-                            said = Ui.Answering(Sub() M.erfeh_Click(M.erfeh(3), EventArgs.Empty))
+                            said = Ui.Answering(Sub() Ui.Press(M.erfeh(3)))
                             ' The code keeps its handles of the two names open; they go with the test.
                             Ui.Run(Sub()
                                        held.Add(mutexvalue)
@@ -283,7 +290,7 @@ Public Class LoadCombinationsTests
         WithProject(Sub()
                         Ui.Answering(Sub()
                                          M.Combo14.SelectedIndex = 1
-                                         Handler(M, "Command31_Click")
+                                         Ui.Press(M.Command31)
                                      End Sub)
                         Assert.True(Ui.Run(Function() F.Form1_.Visible AndAlso Not F.kombi.Visible))
                     End Sub)
@@ -298,7 +305,7 @@ Public Class AutocadLoadTableTests
                         Dim f = Ui.Run(Function() stempdir_ & "rloads.lsp")
                         Dim common = Ui.Run(Function() stempdir_common & "rloads.lsp")
                         IO.File.Delete(f)
-                        Dim said = Ui.Answering(Sub() Handler(M, "nagru_Click"), "Yes", "No", "No")
+                        Dim said = Ui.Answering(Sub() Ui.Press(M.nagru), "Yes", "No", "No")
                         Assert.Contains(said, Function(s) s.Contains("сгенерирован успешно"))
                         Assert.DoesNotContain(said, Function(s) s.Contains("Ошибка"))
                         Dim lisp = IO.File.ReadAllText(f)
@@ -308,7 +315,7 @@ Public Class AutocadLoadTableTests
                         Assert.Equal(lisp, IO.File.ReadAllText(common))
                         ' Cancel writes nothing.
                         IO.File.Delete(f)
-                        Ui.Answering(Sub() Handler(M, "nagru_Click"), "Cancel")
+                        Ui.Answering(Sub() Ui.Press(M.nagru), "Cancel")
                         Assert.False(IO.File.Exists(f))
                     End Sub)
     End Sub
@@ -331,6 +338,8 @@ Public Class StopCalculationTests
                                                                            M.Stop_1_Click(M.StopCalculationItem, EventArgs.Empty)
                                                                        End Sub
                                                     t.Start()
+                                                    ' "Подбор всех кустов" is hidden by its designer, and the stop item is enabled only by the
+                                                    ' reinforcement run (locking): no user presses either.
                                                     Handler(M, "Command46_Click", M.Command46(1), EventArgs.Empty)
                                                 End Sub)
                         Assert.Equal(1, said.Where(Function(s) s.Contains("Задайте размер сечения сваи")).Count())
@@ -348,32 +357,33 @@ Public Class CalculationOptionsTests
                         Dim keep = Ui.Run(Function() New Object() {M.m_anker.Checked, M.IndirectReinforcementItem.Checked, M.CheckedMenuItem.Checked, M.KprMenuItem.Text, M.MksewjiMenuItem.Text, M.MksewjiMenuItem1.Text, M.RfweMenuItem.Checked, M.DetailMenuItem.Checked, M.FileMenuArray(1).Checked})
                         Try
                             Ui.Run(Sub()
-                                       M.m_anker.Checked = True : Handler(M, "m_anker_Click")
+                                       M.m_anker.Checked = True : Ui.Press(M.m_anker)
                                        Assert.True(Not M.m_anker.Checked AndAlso M.Label37(1).Visible)
-                                       M.IndirectReinforcementItem.Checked = False : Handler(M, "kkkaaa_Click")
+                                       M.IndirectReinforcementItem.Checked = False : Ui.Press(M.IndirectReinforcementItem)
                                        Assert.True(M.IndirectReinforcementItem.Checked AndAlso M.Text2(45).Visible AndAlso M.Label38.Visible)
-                                       Dim z = M.CheckedMenuItem.Checked : Handler(M, "iejj_Click")
+                                       Dim z = M.CheckedMenuItem.Checked : Ui.Press(M.CheckedMenuItem)
                                        Assert.NotEqual(z, M.CheckedMenuItem.Checked)
-                                       Handler(M, "m_fd_Click", M.FileMenuArray(1), EventArgs.Empty)
+                                       Ui.Press(M.FileMenuArray(1))
                                        Assert.NotEqual(CBool(keep(8)), M.FileMenuArray(1).Checked)
+                                       ' The design code menu (СП) is hidden by its designer: no user presses its items.
                                        Handler(M, "m_sp1_Click", M.SpecialMenuArray(1), EventArgs.Empty)
                                        Assert.True(M.SpMenuItem.Text = "СП52" AndAlso Not M.SpecialMenuArray(0).Checked)
                                        Handler(M, "m_sp1_Click", M.SpecialMenuArray(0), EventArgs.Empty)
                                        Assert.Equal("СП63", M.SpMenuItem.Text)
-                                       M.RfweMenuItem.Checked = False : M.DetailMenuItem.Checked = False : Handler(M, "rfwe_Click")
+                                       M.RfweMenuItem.Checked = False : M.DetailMenuItem.Checked = False : Ui.Press(M.RfweMenuItem)
                                        Assert.True(M.RfweMenuItem.Checked AndAlso M.DetailMenuItem.Checked)
                                    End Sub)
                             ' Typed values, a comma for the point; a coefficient below 1 is refused, above 1.4 warned of.
-                            Ui.Answering(Sub() Handler(M, "kpr_Click"), "1,2")
+                            Ui.Answering(Sub() Ui.Press(M.KprMenuItem), "1,2")
                             Assert.StartsWith("1.2 - ", Ui.Run(Function() M.KprMenuItem.Text))
-                            Ui.Answering(Sub() Handler(M, "kpr_Click"), "0.5")
+                            Ui.Answering(Sub() Ui.Press(M.KprMenuItem), "0.5")
                             Assert.StartsWith("1.2 - ", Ui.Run(Function() M.KprMenuItem.Text))
-                            Assert.Contains(Ui.Answering(Sub() Handler(M, "kpr_Click"), "1.6"), Function(s) s.Contains("очень большой"))
-                            Ui.Answering(Sub() Handler(M, "mksewji_Click"), "0,25")
-                            Ui.Answering(Sub() Handler(M, "mksewji1_Click"), "0,35")
+                            Assert.Contains(Ui.Answering(Sub() Ui.Press(M.KprMenuItem), "1.6"), Function(s) s.Contains("очень большой"))
+                            Ui.Answering(Sub() Ui.Press(M.MksewjiMenuItem), "0,25")
+                            Ui.Answering(Sub() Ui.Press(M.MksewjiMenuItem1), "0,35")
                             Assert.Equal({"0.25 (мм) - Допустимая ширина продолжительного раскрытия", "0.35 (мм) - Допустимая ширина непродолжительного раскрытия"}, Ui.Run(Function() {M.MksewjiMenuItem.Text, M.MksewjiMenuItem1.Text}))
                             ' Reloading the reinforcement module, which is not here: the code's own message.
-                            Assert.Contains(Ui.Answering(Sub() Handler(M, "m_fd_Click", M.FileMenuArray(6), EventArgs.Empty), "Yes"), Function(s) s.Contains("Не удалось подключить модуль расчета армирования!"))
+                            Assert.Contains(Ui.Answering(Sub() Ui.Press(M.FileMenuArray(6)), "Yes"), Function(s) s.Contains("Не удалось подключить модуль расчета армирования!"))
                         Finally
                             Ui.Run(Sub()
                                        M.m_anker.Checked = CBool(keep(0)) : M.Label37(1).Visible = Not M.m_anker.Checked
@@ -395,22 +405,22 @@ Public Class SaveSlotsTests
                         Dim sva = IO.Path.Combine(dir, "p.sva")
                         Dim keep = Ui.Run(Function() M.rezrv.Text)
                         Try
-                            Ui.Answering(Sub() Handler(M, "rezrv_Click"), "3")
+                            Ui.Answering(Sub() Ui.Press(M.rezrv), "3")
                             Assert.StartsWith("3 - ", Ui.Run(Function() M.rezrv.Text))
-                            Ui.Answering(Sub() Handler(M, "rezrv_Click"), "12")
+                            Ui.Answering(Sub() Ui.Press(M.rezrv), "12")
                             Assert.StartsWith("9 - ", Ui.Run(Function() M.rezrv.Text))
-                            Ui.Answering(Sub() Handler(M, "rezrv_Click"), "0")
+                            Ui.Answering(Sub() Ui.Press(M.rezrv), "0")
                             Assert.StartsWith("0 - ", Ui.Run(Function() M.rezrv.Text))
                             ' The project saved with X = 1.5 becomes copy 2; then X is changed.
                             Ui.Answering(Sub()
                                              SetField("_pendingFilter", sva)
-                                             Handler(M, "_of_3_Click")
+                                             Ui.Press(M.FilterMenuItem)
                                              IO.File.Copy(sva, IO.Path.Combine(dir, "p.sv2"), True)
                                              M.Text2(6).Text = "1.2"
                                          End Sub)
                             Ui.Run(Sub() Handler(M, "m_save_rezerv_DropDownOpening", M.m_save_rezerv, EventArgs.Empty))
                             Assert.True(Ui.Run(Function() M.m_save_r2.Enabled AndAlso Not M.m_save_r1.Enabled AndAlso M.m_save_r2.Text.StartsWith("Копия 2 (")))
-                            Dim said = Ui.Answering(Sub() M.m_save_r2.PerformClick(), "Yes")
+                            Dim said = Ui.Answering(Sub() Ui.Press(M.m_save_r2), "Yes")
                             Assert.Contains(said, Function(s) s.Contains("Загрузить резервную копию"))
                             Assert.Equal("1.5", Ui.Run(Function() M.Text2(6).Text))
                             Assert.Equal(sva, Ui.Run(Function() Field(Of String)("_pendingFilter")))
@@ -428,7 +438,7 @@ Public Class KarstTests
         WithProject(Sub()
                         Dim keep = Ui.Run(Function() New Object() {M.m_karst_d.Text, M.m_karst.Checked, skarst})
                         Try
-                            Ui.Run(Sub() M.m_karst_d.PerformClick())
+                            Ui.Run(Sub() Ui.Press(M.m_karst_d))
                             Assert.True(Ui.WaitFor(Function() F.karst.Visible AndAlso Not M.Enabled))
                             Assert.True(Ui.WaitFor(Function() F.karst.DiameterTextBox.Text = "2.0"))
                             ' Closing without a variant is refused by the form's own message.
@@ -449,10 +459,10 @@ Public Class KarstTests
                             Assert.True(Ui.WaitFor(Function() Timer18Index = 0))
                             ' The option turned on opens the form; turned off it does not.
                             Ui.Run(Sub() M.m_karst.Checked = False)
-                            Ui.Run(Sub() M.m_karst.PerformClick())
+                            Ui.Run(Sub() Ui.Press(M.m_karst))
                             Assert.True(Ui.WaitFor(Function() M.m_karst.Checked AndAlso F.karst.Visible))
                             Ui.Run(Sub() F.karst.Close())
-                            Ui.Run(Sub() M.m_karst.PerformClick())
+                            Ui.Run(Sub() Ui.Press(M.m_karst))
                             Assert.True(Ui.Run(Function() Not M.m_karst.Checked AndAlso Not F.karst.Visible AndAlso M.Enabled))
                         Finally
                             Ui.Run(Sub()
@@ -470,16 +480,16 @@ Public Class KeyAndFoldersTests
         Ui.WaitFor(Function() kaktiv = 1)
         Dim m = Ui.MainWindow
         Try
-            Dim said = Ui.Answering(Sub() m.m_kl_loc.PerformClick(), "No")
+            Dim said = Ui.Answering(Sub() Ui.Press(m.m_kl_loc), "No")
             Assert.Contains(said, Function(s) s.Contains("ответный локальный ключ"))
             Assert.False(Ui.Run(Function() m.Frame8.Visible))
-            said = Ui.Answering(Sub() m.m_kl_reg.PerformClick(), "Yes")
+            said = Ui.Answering(Sub() Ui.Press(m.m_kl_reg), "Yes")
             Assert.Contains(said, Function(s) s.Contains("ответный интернет-ключ"))
             Assert.True(Ui.Run(Function() m.Frame8.Visible AndAlso DvvValue = 0))
-            Assert.Contains(Ui.Answering(Sub() m.m_info_lic.PerformClick()), Function(s) s.Contains("демонстрационной версией"))
+            Assert.Contains(Ui.Answering(Sub() Ui.Press(m.m_info_lic)), Function(s) s.Contains("демонстрационной версией"))
             ' The work folders are there to open; nothing registers the program.
             Ui.Run(Sub()
-                       m.m_papka.PerformClick() : m.m_papka1.PerformClick() : m.m_kl_dir.PerformClick()
+                       Ui.Press(m.m_papka) : Ui.Press(m.m_papka1) : Ui.Press(m.m_kl_dir)
                    End Sub)
             Assert.True(IO.Directory.Exists(Ui.Run(Function() stempdir_common)))
             Assert.NotEqual(Ui.Run(Function() stempdir_common), Ui.Run(Function() stempdir_))
@@ -499,30 +509,31 @@ Public Class MainWindowItemsTests
                         Try
                             Ui.Run(Sub()
                                        M.m_jestk.Checked = True : M.m_q_sp63.Checked = True
-                                       M.m_jestk.PerformClick()
+                                       Ui.Press(M.m_jestk)
                                        Assert.True(Not M.m_jestk.Checked AndAlso M.DopMenuItem.Image Is M.m_neviden.Image)
-                                       M.m_jestk.PerformClick()
+                                       Ui.Press(M.m_jestk)
                                        Assert.True(M.m_jestk.Checked AndAlso M.DopMenuItem.Image Is Nothing)
+                                       ' chistizgib is hidden by its designer: no user presses it.
                                        Dim c = M.chistizgib.Checked : M.chistizgib.PerformClick()
                                        Assert.NotEqual(c, M.chistizgib.Checked)
-                                       M.m_color.PerformClick()
+                                       Ui.Press(M.m_color)
                                        Assert.True(M.m_color.Checked AndAlso M.BackColor <> SystemColors.Control)
-                                       M.m_color.PerformClick()
+                                       Ui.Press(M.m_color)
                                        Assert.True(Not M.m_color.Checked AndAlso M.BackColor = SystemColors.Control)
                                    End Sub)
                             ' Button2: the table of the coefficients of all caps.
-                            Ui.Answering(Sub() Handler(M, "Button2_Click"))
+                            Ui.Answering(Sub() Ui.Press(M.Button2))
                             Assert.True(Ui.Run(Function() F.koef_table.Visible AndAlso F.koef_table.dgv1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow) = 2))
                             Assert.Equal({"Ф1", "Ф2"}, Ui.Run(Function() {CStr(F.koef_table.dgv1(0, 0).Value), CStr(F.koef_table.dgv1(0, 1).Value)}))
                             Ui.Run(Sub() F.koef_table.Close())
                             ' Button3: the test flags of the cap; a wrong entry is met by a message.
-                            Ui.Answering(Sub() Handler(M, "Button3_Click"), "111001")
+                            Ui.Answering(Sub() Ui.Press(M.Button3), "111001")
                             Assert.Equal("111001", Ui.Run(Function() sros(1, 155)))
-                            Assert.Contains(Ui.Answering(Sub() Handler(M, "Button3_Click"), "12"), Function(s) s.Contains("шесть знаков"))
+                            Assert.Contains(Ui.Answering(Sub() Ui.Press(M.Button3), "12"), Function(s) s.Contains("шесть знаков"))
                             ' Editor: the results in the report window.
                             Ui.Run(Sub()
                                        M.HelpText.Text = "результат"
-                                       Handler(M, "Command48_Click", M.Command48(0), EventArgs.Empty)
+                                       Ui.Press(M.Command48(0))
                                    End Sub)
                             Assert.True(Ui.Run(Function() F.Form3.Visible AndAlso F.Form3.RichTextBox1.Text = "результат"))
                         Finally

@@ -72,7 +72,7 @@ Public Class PileCapacityTests
                                 TwoLayerBorehole()
                                 Dim p = Pile(length, hole)
                                 p.Show()
-                                p.Command1.PerformClick()
+                                Ui.Press(p.Command1)
                             End Sub, Answers("OK"))
     End Function
 
@@ -89,6 +89,7 @@ Public Class PileCapacityTests
     ' Fd = (1.2*168.06 + 0.09*2260) kN = 405.072 kN = 41.306 t; Fdu = 0.8*201.672 kN = 16.452 t.
     <Fact>
     Public Sub CalculateGivesFdOfTwoLayersBySnipTables()
+        Ui.PassKeyChecks()
         ' The report is written without its error path's retry prompt.
         Assert.Equal(1, Calculate("5").Count)
         Assert.Empty(Ui.Errors)
@@ -102,16 +103,17 @@ Public Class PileCapacityTests
     ' Fd = (1.2*(168.06 - 2*68.2) + 203.4) kN = 241.392 kN = 24.615 t.
     <Fact>
     Public Sub NegativeFrictionTurnsFiOfTheGivenDepthAgainstThePile()
+        Ui.PassKeyChecks()
         Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000)
         Try
             Ui.Answering(Sub()
                              TwoLayerBorehole()
                              Dim p = Pile("5")
                              p.Show()
-                             p.argreg_Click(p.argreg, EventArgs.Empty)
-                             p.ergewgw_Click(p.MenuItem22, EventArgs.Empty)
-                             p.erffef_Click(p.erffef, EventArgs.Empty)
-                             p.Command1.PerformClick()
+                             Ui.Press(p.argreg)
+                             Ui.Press(p.MenuItem22)
+                             Ui.Press(p.erffef)
+                             Ui.Press(p.Command1)
                          End Sub, Answers("2400"))
             Assert.Equal(24.615, Fd())
         Finally
@@ -145,6 +147,7 @@ Public Class PileCapacityTests
     ' for the first test); Fd = 20.127 t.
     <Fact>
     Public Sub BoredPileTakesRInSandFromFormula12()
+        Ui.PassKeyChecks()
         Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000)
         Ui.Answering(Sub()
                          TwoLayerBorehole()
@@ -152,7 +155,7 @@ Public Class PileCapacityTests
                          p.Option4.Checked = True
                          p.Combo1.SelectedIndex = 1
                          p.Show()
-                         p.Command1.PerformClick()
+                         Ui.Press(p.Command1)
                      End Sub, Answers("OK"))
         Assert.Contains("R = 0.75*a4*(a1*YI'*d + a2*a3*YI*h) = 79.09т/м2", Ui.Run(Function() MyProject.Forms.PileCapacityForm.HelpTextBox.Text))
         Assert.Equal(20.127, Fd(), 2)
@@ -167,14 +170,17 @@ Public Class PileCapacityTests
     ' 16.452/1.65 = 9.971 t in a cluster of 8.
     <Fact>
     Public Sub ClusterDividesByYkOfThePileCount()
+        Ui.PassKeyChecks()
         Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000)
         Try
             Dim said = Ui.Answering(Sub()
                                         TwoLayerBorehole()
                                         Dim p = Pile("5")
                                         p.Show()
-                                        p.PileCountItem.PerformClick()
-                                        p.Command13.PerformClick()
+                                        ' The start leaves СП 24 chosen; Yk is SNiP's, whose item its designer hides.
+                                        p.snip_Click(p.SnipStandardItem, EventArgs.Empty)
+                                        Ui.Press(p.PileCountItem)
+                                        Ui.Press(p.Command13)
                                     End Sub, Answers("8"))
             Dim cluster = said.Last()
             Assert.Contains("F(прижим) = 25.034т", cluster)

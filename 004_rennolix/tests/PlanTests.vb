@@ -91,7 +91,7 @@ Friend NotInheritable Class PlanProject
     Friend Shared Function OpenPlan() As PlanForm
         Make()
         Dim w = Ui.MainWindow
-        Ui.Answering(Sub() w.shema_Click(w.shema, EventArgs.Empty))
+        Ui.Answering(Sub() Ui.Press(w.shema))
         Ui.WaitFor(Function() F.PlanForm.Visible)
         Return Ui.Run(Function() F.PlanForm)
     End Function

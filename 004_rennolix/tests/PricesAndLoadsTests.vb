@@ -36,7 +36,7 @@ Public Class PricesTests
 
     <Fact>
     Public Sub PricesShowTheBaseAndEditsGoToTheSlotsTheCostCalculationReads()
-        Ui.Run(Sub() Ui.MainWindow.m_podbor1(12).PerformClick())
+        Ui.Run(Sub() Ui.Press(Ui.MainWindow.m_podbor1(12)))
         Assert.True(Ui.WaitFor(Function() F.stoim.Visible AndAlso F.stoim.MS1(0).TextMatrix(2, 1) <> ""))
         Ui.Run(Sub()
                    Assert.False(Ui.MainWindow.Enabled)

@@ -89,7 +89,7 @@ Public Class RevitCapExportTests
         Project("0")
         Dim dir = TempDir(), rtr = IO.Path.Combine(dir, "caps.rtr")
         Try
-            Ui.Answering(Sub() Ui.MainWindow.shema_Click(Ui.MainWindow.shema, EventArgs.Empty))
+            Ui.Answering(Sub() Ui.Press(Ui.MainWindow.shema))
             Assert.Contains("Генерация успешно завершена.", PlanExport(3, rtr).Last())
             Assert.True(IO.File.Exists(IO.Path.Combine(dir, "torevit.rfa")))
             Dim host = Import(rtr)

@@ -195,6 +195,7 @@ Public Class NmaxMinTests
 
     <Fact>
     Public Sub TheNButtonListsTheCapsExtremeLoadsAndTakesTheChoice()
+        Ui.PassKeyChecks()
         WithCaps(1, Sub()
                         ' Two combinations of the cap in kombi, where prisvoenie takes them from.
                         Ui.Run(Sub()
@@ -204,6 +205,7 @@ Public Class NmaxMinTests
                                    F.kombi.MS1.TextMatrix(2, 1) = "150.5"
                                End Sub)
                         Ui.Answering(Sub()
+                                         ' "Н" (Command35) is hidden by its designer: no user presses it.
                                          Handler(Ui.MainWindow, "Command35_Click")
                                      End Sub, "Выполнить расчет текущего ростверка на Nmin")
                         Ui.Run(Sub()
@@ -245,12 +247,13 @@ Public Class PileLoadPictureTests
 
     <Fact>
     Public Sub PilesMaxDrawsThePileLoadsIntoKustWhichCopiesThem()
+        Ui.PassKeyChecks()
         WithCap(Sub()
-                        Ui.Answering(Sub() Handler(Ui.MainWindow, "Command13_Click"))
+                        Ui.Answering(Sub() Ui.Press(Ui.MainWindow.Command13))
                         Assert.True(Ui.WaitFor(Function() F.kust.Visible AndAlso F.kust.SchemePicture.Image IsNot Nothing))
                         Ui.Run(Sub()
                                    Clipboard.Clear()
-                                   Handler(F.kust, "Label15_Click")
+                                   Ui.Press(F.kust.Label15)
                                    Assert.True(Clipboard.ContainsImage())
                                End Sub)
                         ' A resize has the main window draw the picture again at the new size.

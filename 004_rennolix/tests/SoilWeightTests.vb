@@ -19,7 +19,7 @@ Public Class SoilWeightTests
     End Function
 
     Private Shared Sub Open(w As rennolix.Form1)
-        Ui.Answering(Sub() Ui.Handler(w, "Label57_Click", w._Label57_0, EventArgs.Empty))
+        Ui.Answering(Sub() Ui.Press(w._Label57_0))
         Activated()
         Assert.True(Ui.Run(Function() S.Visible AndAlso S.FirstSoilGrid.Visible))
         Assert.Equal("1.7 м", Ui.Run(Function() S.Label3.Text))
@@ -129,7 +129,7 @@ Public Class SoilWeightTests
                 ' The pile tips lie 1.2 + 5 m below the top of C1 (150.0, the zero mark): hч = 4 m
                 ' above them takes 2.8 m of the loam (YII 1.9) and 1.2 m of the clay (YII 2.0).
                 Ui.Answering(Sub()
-                                 Ui.Handler(w, "pzych_Click")
+                                 Ui.Press(w.PzychMenuItem)
                                  Activated()
                              End Sub)
                 Dim g = Ui.Run(Function() S.SecondSoilGrid)
@@ -140,7 +140,7 @@ Public Class SoilWeightTests
                 ' hч not given: the code's own message and no window.
                 Dim said = Ui.Answering(Sub()
                                             b.Text7.Text = "0"
-                                            Ui.Handler(w, "pzych_Click")
+                                            Ui.Press(w.PzychMenuItem)
                                         End Sub)
                 Assert.Contains(said, Function(x) x.Contains("равно нулю"))
                 Assert.False(Ui.Run(Function() S.Visible))

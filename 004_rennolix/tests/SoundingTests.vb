@@ -41,7 +41,7 @@ Public Class SoundingTests
         Dim w = Steps.Ready()
         Dim f As rennolix.Form44 = Nothing
         Ui.Answering(Sub()
-                         Ui.Handler(w, "Command49_Click")
+                         Ui.Press(w.Command49)
                          f = MyProject.Forms.Form44
                      End Sub)
         Dim said = Ui.Answering(Sub()
@@ -74,6 +74,7 @@ Public Class SoundingTests
 
     <Fact>
     Public Sub AnOpenedFileIsCopiedToTheWorkFileAndItsCapacityIsReportedInForm3()
+        Ui.PassKeyChecks()
         Dim file = StaFile()
         WithSounding(file, Sub(f)
             Assert.Equal(IO.File.ReadAllBytes(file), IO.File.ReadAllBytes(Ui.Run(Function() stempdir_) & "zond_sys.dat"))
@@ -93,6 +94,7 @@ Public Class SoundingTests
 
     <Fact>
     Public Sub ATxtImportFillsTheSoundingTableAndIsComputed()
+        Ui.PassKeyChecks()
         WithSounding(StaFile(), Sub(f)
             Dim txt = Path.Combine(Dir, "import.txt")
             IO.File.WriteAllLines(txt, Points.Select(Function(p) p.Replace("|", ",").Replace("Глинистый", "суглинок").Replace("Песчаный", "песок")))
@@ -130,7 +132,7 @@ Public Class SoundingTests
                              Steps.Choose(MyProject.Forms.Form1.getfileSave, saved)
                              f.SaveKeyMenuItem.PerformClick()
                          End Sub)
-            f = Open(saved)
+            Close(f) : f = Open(saved)
             Assert.Equal({"Т1", "Т2", "Т3", "Т4"}, items())
             Ui.Run(Sub() f.Combo9.SelectedIndex = 3)
             Assert.Equal({"300", "5000", "3", "4.8"}, Ui.Run(Function() {f.Text1(0).Text, f.Text1(2).Text, f.GridOne.TextMatrix(2, 0), f.GridOne.TextMatrix(4, 0)}))
@@ -154,6 +156,7 @@ Public Class SoundingTests
 
     <Fact>
     Public Sub EndBearingPilesHaveNoCapacityFromSoundingAndForm1FollowsTheChoice()
+        Ui.PassKeyChecks()
         WithSounding(StaFile(), Sub(f)
             Dim w = Ui.MainWindow
             Ui.Run(Sub() f.Command40.PerformClick())
@@ -197,6 +200,7 @@ Public Class SoundingTests
     ' other 4 m take Bi 0.6, so Fu = (0.75 * 20 * 1 + 0.6 * 40 * 4) * 1.2 + 371.25 = 504.45.
     <Fact>
     Public Sub ProbeTypeIIAddsTheLayerFrictionColumnAndComputesWithIt()
+        Ui.PassKeyChecks()
         WithSounding(StaFile(), Sub(f)
             Dim kept = Ui.Run(Function() {MyProject.Forms.PileCapacityForm.argreg.Checked, MyProject.Forms.PileCapacityForm.argreg2.Checked})
             Try
@@ -238,6 +242,7 @@ Public Class SoundingTests
     ' (489.0 kN * 0.10194).
     <Fact>
     Public Sub TheMainWindowsQuietCalculationTakesTheCapacityAtTheCapsPoint()
+        Ui.PassKeyChecks()
         Using Steps.OneCap()
             Dim w = Ui.MainWindow
             Close(Open(StaFile()))
