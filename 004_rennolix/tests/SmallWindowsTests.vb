@@ -195,7 +195,6 @@ Public Class NmaxMinTests
 
     <Fact>
     Public Sub TheNButtonListsTheCapsExtremeLoadsAndTakesTheChoice()
-        Ui.PassKeyChecks()
         WithCaps(1, Sub()
                         ' Two combinations of the cap in kombi, where prisvoenie takes them from.
                         Ui.Run(Sub()
