@@ -53,6 +53,41 @@ Partial Friend Class Form1
         End If
         If Index = 10 Then CheckForUpdates()
     End Sub
+	''' <summary>
+	''' 0: the mesh of the indirect reinforcement under the support plate (Text17(0): -1 none, 0-3,
+	''' and its step Text17(1), which cosven reads); 1: the pedestals of the cap in turn "1", "2X",
+	''' "2Y", "4", with several of them kolpod for their distances; 2: a new anchor base in Combo12(0);
+	''' 3: the name of the selected base.
+	''' </summary>
+	Private Sub Command30_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command30.Click
+		Dim Index As Short = Command30.GetIndex(eventSender)
+		Dim s As String
+		If Index = 0 Then
+			s = InputBox("Сетка косвенного армирования 100x100мм: -1 - нет, 0 - 3Вр-I, 1 - 4Вр-I, 2 - 5Вр-I, 3 - 8-A240", "Косвенное армирование", Text17(0).Text)
+			If s = "" Then Exit Sub
+			Text17(0).Text = s
+			s = InputBox("Шаг сеток, мм (60...150):", "Косвенное армирование", Text17(1).Text)
+			If s <> "" Then Text17(1).Text = s
+		End If
+		If Index = 1 Then
+			Select Case Command30(1).Text
+				Case "1" : Command30(1).Text = "2X"
+				Case "2X" : Command30(1).Text = "2Y"
+				Case "2Y" : Command30(1).Text = "4"
+				Case Else : Command30(1).Text = "1"
+			End Select
+			If Command30(1).Text <> "1" Then Me.Enabled = False : kolpod.Show()
+		End If
+		If Index = 2 Then
+			s = InputBox("Имя анкерной базы:", "Анкерная база", "Б" & Combo12(0).Items.Count + 1)
+			If s = "" Then Exit Sub
+			Combo12(0).SelectedIndex = Combo12(0).Items.Add(s)
+		End If
+		If Index = 3 And Combo12(0).SelectedIndex >= 0 Then
+			s = InputBox("Имя анкерной базы:", "Анкерная база", Combo12(0).Text)
+			If s <> "" Then Combo12(0).Items(Combo12(0).SelectedIndex) = s
+		End If
+	End Sub
     Private Sub OpenDocument(ByVal target As String, ByVal workDir As String)
         Try
             ' UseShellExecute makes the shell open the file or URL with its associated program. A

@@ -297,11 +297,15 @@ bad:
 	End Sub
 
 	''' <summary>
-	''' Drawing of the current cap in the drawing constructor (MainForm2).
+	''' Drawing of the current cap in the drawing constructor (MainForm2): the project's marks go
+	''' there by fact_m's marks and export (the numbers asked there), and the current cap's mark is selected.
 	''' </summary>
 	Private Sub Button1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button1.Click
 		If PileGrid.Rows <= 1 Then MsgBox("Укажите марку ростверка.", 48, "Расчет") : Exit Sub
-		MainForm2.Show()
+		fact_m.Command1_Click(fact_m.Command1, New System.EventArgs())
+		fact_m.m_exp_Click(fact_m.m_exp, New System.EventArgs())
+		If Not MainForm2.Visible Then Exit Sub
+		If MainForm2.Combo1.FindStringExact(SfmTable(PileGrid.Row, 1)) >= 0 Then MainForm2.Combo1.SelectedIndex = MainForm2.Combo1.FindStringExact(SfmTable(PileGrid.Row, 1))
 		MainForm2.Activate()
 	End Sub
 

@@ -4,7 +4,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Friend Class fact_m
 	Inherits System.Windows.Forms.Form
 
-	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
+	Friend Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
 
 		Dim v_sv, sv_area, v_bet, smkr3, smkr, smaz, sv_sb As Single
 		Dim smd1, is_11 As Short
