@@ -718,6 +718,14 @@ Partial Friend Class PlanForm
     End Sub
 
     ''' <summary>
+    ''' Shows the table of base points.
+    ''' </summary>
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+        sh_bt.Show()
+        sh_bt.Activate()
+    End Sub
+
+    ''' <summary>
     ''' Shows the table of boreholes (coordinates on the plan).
     ''' </summary>
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
@@ -890,9 +898,12 @@ Partial Friend Class PlanForm
         Return "(command ""_color"" ""7"")"
     End Function
 
+    ''' <summary>The last picture of the GL view that GrabScreenShotToClipboard took.</summary>
+    Private _glShot As Bitmap
+
     ''' <summary>
-    ''' Reads the picture of the GL view and puts it on the clipboard; without a GL context the
-    ''' control's own drawing is taken.
+    ''' Reads the picture of the GL view, keeps it (_glShot) and puts it on the clipboard; without
+    ''' a GL context the control's own drawing is taken.
     ''' </summary>
     Private Sub GrabScreenShotToClipboard(ByVal ctl As GLControl)
         Dim w As Integer = Math.Max(ctl.ClientSize.Width, 1)
@@ -907,6 +918,7 @@ Partial Friend Class PlanForm
             bmp.UnlockBits(data)
             bmp.RotateFlip(RotateFlipType.RotateNoneFlipY)
         End If
+        _glShot = bmp
         My.Computer.Clipboard.SetImage(bmp)
     End Sub
 

@@ -26,9 +26,11 @@ Partial Friend Class PlanForm
         ' irazch is set to 1 once a section is drawn, so later clicks stop here.
         If irazch = 1 Then Exit Sub
         If DrawingPanel.Cursor Is Cursors.Cross And irabzone = 0 And i_trans_plan = 3 Then
-            ' Converts the panel point to plan coordinates. Y is subtracted because screen Y grows
-            ' downward.
-            sh_skv.MS1.Col = 1 : sh_skv.MS1.Text = "1" : sh_skv.MS1.Col = 2 : sh_skv.MS1.Text = Format(_baseX + (_planMouseX - _baseX) / _scale, "0") : sh_skv.MS1.Col = 3 : sh_skv.MS1.Text = Format(lprby - (lypl - lprby) / _scale, "0") : ris()
+            ' The offsets in mm from base point 1 (at _baseX, lprby on the panel). Y is subtracted
+            ' because screen Y grows downward.
+            sh_skv.MS1.Col = 1 : sh_skv.MS1.Text = "1" : sh_skv.MS1.Col = 2 : sh_skv.MS1.Text = Format((_planMouseX - _baseX) / _scale, "0") : sh_skv.MS1.Col = 3 : sh_skv.MS1.Text = Format(-(lypl - lprby) / _scale, "0") : ris()
+            ' The borehole is placed: the cross cursor (Timer3) ends with the mode.
+            DrawingPanel.Cursor = Cursors.Default
             i_trans_plan = 0 : ToolStripButton3_Click(ToolStripButton3, New System.EventArgs()) : sh_skv.MS1.TopRow = i_row_skv : Exit Sub
         End If
         If DrawingPanel.Cursor Is Cursors.Cross And irabzone = 0 Then

@@ -273,9 +273,8 @@ lv:
         iheight = iheight / i0
 
         Dim bmp As New Bitmap(iwidth, iheight)
-        ' The GL capture is read back from the clipboard, so the clipboard must still hold the
-        ' image put there by GrabScreenShotToClipboard.
-        Dim img As Image = My.Computer.Clipboard.GetImage()
+        ' The GL capture is the picture that GrabScreenShotToClipboard took.
+        Dim img As Image = _glShot
 
         Dim g2 As Graphics = Graphics.FromImage(bmp)
         g2.DrawImage(img, New Rectangle(0, 0, iwidth, iheight), New Rectangle(0, 0, GlControl1.ClientRectangle.Width, GlControl1.ClientRectangle.Height), GraphicsUnit.Pixel)

@@ -214,8 +214,8 @@ Partial Friend Class PlanForm
         'ToolStripButton1
         '
         Me.ToolStripButton1.Name = "ToolStripButton1"
-        Me.ToolStripButton1.ToolTipText = "Кнопка 1"
-        Me.ToolStripButton1.Text = "1"
+        Me.ToolStripButton1.ToolTipText = "Базовые точки"
+        Me.ToolStripButton1.Text = "Точки"
         '
         'ToolStripButton2
         '

@@ -25,6 +25,7 @@ Partial Class sh_bt
         Me.components = New System.ComponentModel.Container()
         Me.MS1 = New AxMSFlexGridLib.AxMSFlexGrid()
         Me.Button1 = New System.Windows.Forms.Button()
+        Me.Button2 = New System.Windows.Forms.Button()
         CType(Me.MS1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -46,6 +47,15 @@ Partial Class sh_bt
         Me.Button1.Text = "Применить"
         Me.Button1.UseVisualStyleBackColor = True
         '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(300, 314)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(130, 25)
+        Me.Button2.TabIndex = 2
+        Me.Button2.Text = "Добавить точку"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
         'sh_bt
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -53,6 +63,7 @@ Partial Class sh_bt
         Me.ClientSize = New System.Drawing.Size(594, 359)
         Me.Controls.Add(Me.MS1)
         Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.Button2)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -66,4 +77,5 @@ Partial Class sh_bt
     End Sub
     Friend WithEvents MS1 As AxMSFlexGridLib.AxMSFlexGrid
     Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
 End Class

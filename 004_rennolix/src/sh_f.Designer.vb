@@ -29,6 +29,7 @@ Partial Class sh_f
         Me.label2 = New System.Windows.Forms.Label()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.Button1 = New System.Windows.Forms.Button()
+        Me.Button3 = New System.Windows.Forms.Button()
         Me.Cdia1Color = New System.Windows.Forms.ColorDialog()
         CType(Me.MS1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -85,6 +86,15 @@ Partial Class sh_f
         Me.Button1.Text = "Применить"
         Me.Button1.UseVisualStyleBackColor = True
         '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(390, 374)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(130, 25)
+        Me.Button3.TabIndex = 4
+        Me.Button3.Text = "Добавить ростверк"
+        Me.Button3.UseVisualStyleBackColor = True
+        '
         'sh_f
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -96,6 +106,7 @@ Partial Class sh_f
         Me.Controls.Add(Me.label2)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.Button3)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -113,5 +124,6 @@ Partial Class sh_f
     Friend WithEvents label2 As System.Windows.Forms.Label
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
     Friend WithEvents Cdia1Color As System.Windows.Forms.ColorDialog
 End Class

@@ -10,6 +10,60 @@ Public Class sh_f
         PlanForm.Timer1.Enabled = True
     End Sub
 
+    ''' <summary>
+    ''' Adds a row, one placing of a cap: its mark, base point and offsets are asked in turn.
+    ''' </summary>
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Dim s(3) As String
+        Dim c As Short
+        For c = 0 To 3
+            s(c) = ask(c, "")
+            If s(c) = "" Then Exit Sub
+        Next
+        MS1.Rows = MS1.Rows + 1
+        MS1.Row = MS1.Rows - 1
+        For c = 0 To 3
+            MS1.Col = c : MS1.Text = s(c)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Double-click edits a cell of columns 0 to 3.
+    ''' </summary>
+    Private Sub MS1_DblClick(sender As Object, e As EventArgs) Handles MS1.DblClick
+        Dim s1 As String
+        If MS1.Row < 1 Then Exit Sub
+        s1 = ask(MS1.Col, MS1.Text)
+        If s1 <> "" Then MS1.Text = s1
+    End Sub
+
+    ''' <summary>
+    ''' Asks the value of a column: 0 the mark of a cap of the project, 1 its base point (sh_bt),
+    ''' 2 and 3 the offsets in mm; "" when cancelled.
+    ''' </summary>
+    Private Function ask(ByVal c As Short, ByVal s0 As String) As String
+        Dim s1 As String
+        Dim i As Short
+        Select Case c
+            Case 0
+                s1 = InputBox("Задайте марку ростверка:", "Ростверки на схеме", s0)
+                If s1 = "" Then Return ""
+                ' The plan finds the cap by its mark in sros.
+                For i = 1 To Form1.PileGrid.Rows - 1
+                    If sros(i, 1) = s1 Then Return s1
+                Next
+                MsgBox("Ростверк марки " & s1 & " не задан!", MsgBoxStyle.Critical, "Ростверки на схеме")
+                Return ""
+            Case 1
+                Return sh_bt.ask_point("Ростверки на схеме", s0, True)
+            Case 2, 3
+                s1 = InputBox("Задайте привязку " & If(c = 2, "X", "Y") & " центра ростверка к базовой точке, мм:", "Ростверки на схеме", s0)
+                If s1 = "" Then Return ""
+                Return Format(Val(s1), "0")
+        End Select
+        Return ""
+    End Function
+
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Cdia1Color.Color = Button2.BackColor
         If Cdia1Color.ShowDialog() = DialogResult.OK Then Button2.BackColor = Cdia1Color.Color

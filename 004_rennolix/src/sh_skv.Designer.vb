@@ -27,6 +27,8 @@ Partial Class sh_skv
         Me.Frame2 = New System.Windows.Forms.GroupBox()
         Me.Frame1 = New System.Windows.Forms.GroupBox()
         Me.MS1 = New AxMSFlexGridLib.AxMSFlexGrid()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.Button2 = New System.Windows.Forms.Button()
         Me.MS4 = New AxMSFlexGridLib.AxMSFlexGrid()
         Me.MS3 = New AxMSFlexGridLib.AxMSFlexGrid()
         Me.Check1 = New System.Windows.Forms.CheckBox()
@@ -43,14 +45,34 @@ Partial Class sh_skv
         '
         Me.MS1.Location = New System.Drawing.Point(8, 20)
         Me.MS1.Name = "MS1"
-        Me.MS1.Size = New System.Drawing.Size(480, 200)
+        Me.MS1.Size = New System.Drawing.Size(480, 170)
         Me.MS1.TabIndex = 0
         Me.MS1.FormatString = "^№ скважины|^Базовая точка|^Привязка X, мм|^Привязка Y, мм"
         Me.MS1.Rows = 1
         '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(8, 196)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(150, 25)
+        Me.Button1.TabIndex = 5
+        Me.Button1.Text = "Добавить скважину"
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(164, 196)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(150, 25)
+        Me.Button2.TabIndex = 6
+        Me.Button2.Text = "Указать на схеме"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
         'Frame1
         '
         Me.Frame1.Controls.Add(Me.MS1)
+        Me.Frame1.Controls.Add(Me.Button1)
+        Me.Frame1.Controls.Add(Me.Button2)
         Me.Frame1.Location = New System.Drawing.Point(8, 8)
         Me.Frame1.Name = "Frame1"
         Me.Frame1.Size = New System.Drawing.Size(498, 230)
@@ -142,6 +164,8 @@ Partial Class sh_skv
     End Sub
     Friend WithEvents MS1 As AxMSFlexGridLib.AxMSFlexGrid
     Friend WithEvents Frame1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents MS4 As AxMSFlexGridLib.AxMSFlexGrid
     Friend WithEvents Frame2 As System.Windows.Forms.GroupBox
     Friend WithEvents MS3 As AxMSFlexGridLib.AxMSFlexGrid
