@@ -97,8 +97,8 @@ Public Class AutocadRevitTests
         Assert.DoesNotContain("vrtvrvt", lsp)
     End Sub
 
-    ''' <summary>"3D" on the current cap, placed on the scheme (sh_f, as the project reader fills
-    ''' it) at 6000, 0 mm: 002 imports it there.</summary>
+    ''' <summary>"3D" on the current cap, which the user has placed on the site plan ("Точки": a
+    ''' base point at 1000, 0 mm; "Ростверки": Р2 5000, 0 mm from it): 002 imports it at 6000, 0.</summary>
     <Fact>
     Public Sub ThreeDExportOfAPlacedCapIsImportedBy002()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "rvt_" & Guid.NewGuid().ToString("N")), rtr = IO.Path.Combine(dir, "cap.rtr")
@@ -107,8 +107,18 @@ Public Class AutocadRevitTests
         ' The current cap's data in the fields, as the project reader loads it (Form1.39).
         Ui.Run(Sub()
                    Ms1ChangeIndex = 2 : w.PileGrid.Row = 1 : w.PileGrid.Row = 2 : Ms1ChangeIndex = 0
+                   ' Nothing on the plan yet.
+                   F.sh_bt.MS1.Rows = 1 : F.sh_bt.MS1.Rows = 2 : F.sh_f.MS1.Rows = 1
                End Sub)
         Try
+            Ui.Answering(Sub() Ui.Press(w.shema))
+            Dim p = Ui.Run(Function() F.PlanForm)
+            Ui.Answering(Sub()
+                             Ui.Press(p.ToolStripButton1) : Ui.Press(F.sh_bt.Button2)
+                             Ui.Press(p.ToolStripButton4) : Ui.Press(F.sh_f.Button3)
+                         End Sub, "1000", "0", "Р2", "1", "5000", "0")
+            Ui.Run(Sub() F.sh_bt.Close())
+            PlanGroup.PlanProject.ClosePlan()
             Ui.Answering(Sub()
                              w.getfileSave.InitialDirectory = dir
                              w.getfileSave.FileName = rtr
