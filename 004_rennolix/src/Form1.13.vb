@@ -283,6 +283,13 @@ Partial Friend Class Form1
 		End If
 		
 64567:  '-------------------- при загрузке
+		' The settlement module (003) is started from the program's folder the same way; it answers
+		' through the work folder (astra_os, os_tr_xxx) or its window "Zenmetro_os_xxx_r".
+		On Error Resume Next
+		_osState = 0
+		Shell(sdir_ & "osadka.exe rennolix|" & stempdir_, AppWinStyle.Hide)
+		If Err.Number = 0 Then _osState = 1
+		erfeh1.Enabled = _osState = 1
 		On Error GoTo 2
 		
 		' _blState is set to 1 before Shell. If Shell fails, handler 2 sets it to 0, disables the

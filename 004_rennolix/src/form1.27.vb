@@ -153,6 +153,8 @@ Partial Class Form1
         _transverseLoadB = Val(Text2(5).Text)
         Call tutu()
         Call tut1()
+        ' The extremes below are taken over this run's variants only.
+        _settlement = 0 : _tiltMomentX = 0 : ncry = 0
         Dim i_ivi2 As Int16, i_k As Int16
         i_ivi2 = 0
         For ivi_ = ivi1_ To ivi2_
@@ -1572,6 +1574,8 @@ Partial Class Form1
                             End If
                         End If
                     End If
+                    ' The pass's reply becomes the results that the report and the extremes below read.
+                    fosf31 = fosf31_ : fosf32 = fosf32_ : fosf33 = fosf33_ : fosf34 = fosf34_ : fosf35 = fosf35_
                     'Рисуем картинки условного фундамента и деформации сваи
 
                     If i_k = 2 Then tutu1()

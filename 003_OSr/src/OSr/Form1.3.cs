@@ -1,4 +1,6 @@
 using System;
+using System.Globalization;
+using System.IO;
 using System.Text;
 using System.Windows.Forms;
 using Microsoft.VisualBasic;
@@ -35,6 +37,12 @@ namespace OSr
         internal short kkr;
         /// <summary>Sizes of the conditional foundation of a grillage (m), set by Command1_Click.</summary>
         internal double qll, qdd;
+        /// <summary>σzg at the top of the layers (t/m2): the soil above them, as 004 sends it.</summary>
+        internal double szg_top;
+        /// <summary>The last run's settlement, heave and shrinkage (mm) and Hc (m); s_mm = -1: no result.</summary>
+        internal double s_mm = -1, hsw_mm, hsh_mm, hc_m;
+        /// <summary>004's work folder from its request: the answer os_tr_xxx goes there.</summary>
+        internal string os_dir = "";
 
         /// <summary>
         /// The settlement by layer summation, SP 22.13330 (5.16): s = 0.8 Σ (σzp - σzγ) h / E
@@ -50,6 +58,7 @@ namespace OSr
         /// </summary>
         private void Command1_Click(object eventSender, EventArgs eventArgs)
         {
+            s_mm = -1;
             if (ksl == 0)
             {
                 Interaction.MsgBox("Для начала слои нужно задать !", MsgBoxStyle.Exclamation, "Грунтовые слои");
@@ -78,7 +87,7 @@ namespace OSr
             };
             Func<double, double> szg = z =>
             {
-                double g = 0;
+                double g = szg_top;
                 for (int i = 1; i <= ksl; i++)
                     g += qy[i] * Math.Max(0, Math.Min(z, i == ksl ? z : bottom[i]) - bottom[i - 1]);
                 return g;
@@ -161,6 +170,14 @@ namespace OSr
                         double cx = Conversion.Val(sosed.MS1.get_TextMatrix(r, 2)) / 1000, cy = Conversion.Val(sosed.MS1.get_TextMatrix(r, 3)) / 1000;
                         szp += Conversion.Val(sosed.MS1.get_TextMatrix(r, 4)) * Rect(cx - sx / 2, cx + sx / 2, cy - sy / 2, cy + sy / 2, zm);
                     }
+                // The influencing piles of Combo4 ("a(a)_N(N)") give their loads N (t) to the base at
+                // the axis distance a (m): σz = 3N z³ / (2π (a² + z²)^2.5).
+                foreach (object pile in Combo4.Items)
+                {
+                    string sp = pile.ToString();
+                    double a = Conversion.Val(sp);
+                    szp += 3 * Conversion.Val(sp.Substring(sp.IndexOf("_") + 1)) * Math.Pow(zm, 3) / (2 * Math.PI * Math.Pow(a * a + zm * zm, 2.5));
+                }
                 double szy = unload ? alpha * szg0 : 0;
                 double g = szg(z0 + h / 2);
                 if (hmax == 0 && szp - szy <= ratio * g) break;
@@ -190,6 +207,10 @@ namespace OSr
             if (zsh > 0) rep.AppendLine("Осадка от усадки hsh = " + Strings.Format(hsh * 1000, "0.0") + " мм");
 
             Label1.Text = "Осадка s = " + Strings.Format(s * 1000, "0.0") + " мм";
+            s_mm = s * 1000;
+            hc_m = z0 - zb;
+            hsw_mm = zsw > 0 ? hsw * 1000 : 0;
+            hsh_mm = zsh > 0 ? hsh * 1000 : 0;
             My.MyProject.Forms.Form3.RichTextBox1.Text = rep.ToString();
         }
 
@@ -266,6 +287,95 @@ namespace OSr
             rgono.Visible = true;
             eiwoi.Visible = true;
             owehoiqw.Visible = true;
+        }
+
+        /// <summary>
+        /// Reads 004's request (form1.27.vb, ossad: "SV_004…" split on "|") into the inputs and lets
+        /// Timer15 compute. The layers start at the pile tips, the base of the conditional foundation
+        /// p1 x p2 (mm, after "h_333"); per layer 12 fields (name, h, E, YII, type, e, φII, cII, IL, Sr,
+        /// collapsible, Esw), their Ee after "h_333"; behind the MS2 rows and the method the sides with
+        /// their moments, then σzg0 and p0 at the base (the first pass sends 10.0 and 0.1 there), the pile
+        /// length, the pile count and side; "SV_SV" lists the other piles (distance, load); the work
+        /// folder is the third field from the end.
+        /// </summary>
+        internal void sv_004(string t)
+        {
+            string[] f = Strings.Split(t, "|");
+            int h = Array.IndexOf(f, "h_333");
+            if (Strings.Left(t, 6) != "SV_004" || h < 0)
+                return;
+            Func<int, double> v = i => Conversion.Val(f[i]);
+            Func<double, string> str = x => x.ToString(CultureInfo.InvariantCulture);
+            ksl = (short)v(5);
+            Combo1.Items.Clear();
+            int k = 6;
+            for (int i = 1; i <= ksl; i++, k += 12)
+            {
+                Combo1.Items.Add(f[k]);
+                qh[i] = v(k + 1); qe[i] = v(k + 2); qy[i] = v(k + 3); qf[i] = v(k + 6); s_qesw[i] = f[k + 11]; s_qpsw[i] = "";
+                qev[i] = v(h + 7 + i);
+            }
+            k = k + 2 + 5 * (int)v(k);
+            double b = v(h + 3) / 1000, l = v(h + 4) / 1000;
+            Command7.Text = "Фундамент";
+            Command2.Text = "Прямоугольный";
+            Text1[0].Text = str(b);
+            Text1[2].Text = str(l);
+            Text1[1].Text = "0";
+            Text1[3].Text = str(v(k + 5) * b * l);
+            szg_top = v(k + 4);
+            Text1[17].Text = str(v(k + 18));
+            Text1[9].Text = f[k + 20];
+            Combo4.Items.Clear();
+            int sv = Array.IndexOf(f, "SV_SV");
+            for (int i = sv + 1; sv > 0 && i + 1 < h; i += 2)
+                Combo4.Items.Add(f[i] + "(a)_" + f[i + 1] + "(N)");
+            Label34.Text = "Влияющие сваи: (" + Conversion.Str(Combo4.Items.Count) + " шт.)";
+            // The mean unit weight above the base: σzg0 = Yч·hч over the pile length.
+            ymt = v(k + 9) > 0 ? v(h + 6) / v(k + 9) : 0;
+            os_dir = f[f.Length - 3];
+            Timer15.Enabled = true;
+        }
+
+        private double ymt;
+
+        /// <summary>
+        /// The answer that 004 reads (form1.27.vb, os_tr_xxx, 13 fields split on "|"): s (mm, -1: no
+        /// result), the tilts along Y and X (not computed here: 0), Yh1, the larger and the smaller side,
+        /// Hc, slope height, negative friction and depth code (0), shrinkage and heave (mm), and 0.
+        /// Written whole under another name first, since 004 reads it as soon as it is there.
+        /// </summary>
+        private void otvet()
+        {
+            if (os_dir == "")
+                return;
+            double b = Conversion.Val(Text1[0].Text), l = Conversion.Val(Text1[2].Text);
+            double[] a = { s_mm, 0, 0, ymt, Math.Max(b, l), Math.Min(b, l), hc_m, 0, 0, 0, hsh_mm, hsw_mm, 0 };
+            string t = string.Join("|", Array.ConvertAll(a, x => Math.Round(x, 4).ToString(CultureInfo.InvariantCulture)));
+            File.WriteAllText(os_dir + "os_tr_xxx.tmp", "\"" + t + "\"\r\n");
+            File.Delete(os_dir + "os_tr_xxx");
+            File.Move(os_dir + "os_tr_xxx.tmp", os_dir + "os_tr_xxx");
+        }
+
+        /// <summary>
+        /// As 004's module (started with "rennolix|" and its work folder): takes a request that 004
+        /// writes there (astra_os) or its "end" (astra_os_end) into Form5, as the window path puts it.
+        /// </summary>
+        private void Timer1_Tick(object eventSender, EventArgs eventArgs)
+        {
+            foreach (string n in new[] { "astra_os", "astra_os_end" })
+            {
+                string p = Module1.s_os + n;
+                if (!File.Exists(p))
+                    continue;
+                // VB's Write quotes the text and ends it with a comma.
+                string t = File.ReadAllText(p, Encoding.Default).TrimEnd(',', '\r', '\n');
+                if (!t.EndsWith("\""))
+                    continue;
+                File.Delete(p);
+                My.MyProject.Forms.Form5.TextBox1.Text = "123";
+                My.MyProject.Forms.Form5.TextBox1.Text = t.Trim('"');
+            }
         }
     }
 }

@@ -80,6 +80,7 @@ namespace OSr
         public Timer Timer2;
         public Timer Timer10;
         public Timer Timer15;
+        public Timer Timer1;
 
         private void InitializeComponent()
         {
@@ -144,6 +145,7 @@ namespace OSr
             Timer2 = new Timer(components);
             Timer10 = new Timer(components);
             Timer15 = new Timer(components);
+            Timer1 = new Timer(components);
             ((System.ComponentModel.ISupportInitialize)Text1).BeginInit();
             ((System.ComponentModel.ISupportInitialize)Option2).BeginInit();
             MainMenu1.SuspendLayout();
@@ -382,6 +384,8 @@ namespace OSr
             Timer10.Tick += Timer10_Tick;
             Timer15.Interval = 100;
             Timer15.Tick += Timer15_Tick;
+            Timer1.Interval = 200;
+            Timer1.Tick += Timer1_Tick;
             //
             // Form1
             //

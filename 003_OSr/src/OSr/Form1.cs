@@ -131,6 +131,7 @@ namespace OSr
         {
             Timer15.Enabled = false;
             Command1_Click(Command1, new EventArgs());
+            otvet();
             Module1.b_pole = false;
             Module1.b_pole_neravnomer = false;
         }
