@@ -53,7 +53,7 @@ namespace OSr
         /// weighs about as much as the soil taken out). For a grillage the conditional foundation of
         /// SP 24.13330 (7.4.6) is used: the pile length widens it by Lсв·tg(φmt/4) on each side, with
         /// peat (Check3) only the length below the deepest peat layer. The neighbouring foundations of
-        /// sosed add their stresses. Swelling and shrinkage are summed over the depths set in the
+        /// sosed and the influencing piles of Combo4 add their stresses; σzg starts from szg_top. Swelling and shrinkage are summed over the depths set in the
         /// Parameters menu. The result goes to Label1 and the report (Form3).
         /// </summary>
         private void Command1_Click(object eventSender, EventArgs eventArgs)
