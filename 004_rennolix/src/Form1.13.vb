@@ -224,6 +224,8 @@ Partial Friend Class Form1
 	End Sub
 	
 	Public Sub m_fd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FileMenuArray.Click
+		' Form1_Load calls it with the form itself: the module is started as at its reload.
+		If eventSender Is Me Then GoTo 64567
 		Dim Index As Short = FileMenuArray.GetIndex(eventSender)
 		
 		If Index = 4 Or Index = 5 Then Exit Sub 'OK    р/м если актирование настроек , то пропуск блока обработки
@@ -289,6 +291,8 @@ Partial Friend Class Form1
 		' buttons and resumes at the check below.
 		_blState = 1
 		Shell(sdir_ & "balka.exe rennolix|" & stempdir_, AppWinStyle.Hide)
+		' At load a failed start is reported by Timer10.
+		If eventSender Is Me Then Exit Sub
 		If _blState = 0 Then
 			ir = MsgBox("Не удалось подключить модуль расчета армирования!", MsgBoxStyle.Exclamation, "Загрузка модулей")
 			Command24.Enabled = False

@@ -105,8 +105,9 @@ Partial Friend Class Form1
 	End Sub
 
 	''' <summary>
-	''' "Куст": the pile cluster of the current cap on the regular layout, both load sets, with
-	''' the pile loads and the cluster report (no check of the slab by material).
+	''' "Куст": the pile cluster of the current cap on the regular layout, both load sets: the
+	''' minimum set is checked alone, the maximum set as "Сваи МАХ" does, with its pile loads in
+	''' kust (iregs 1, or 3 with the coordinates) and the cluster report.
 	''' </summary>
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
 		Call RunKust(False)
@@ -146,9 +147,10 @@ Partial Friend Class Form1
 			Call RunCluster(-1, 0)
 			icheck = 0
 		End If
-		If ierror <> 1 And HelpText.BackColor <> Color.Red Then Call RunCluster(1, 0)
-		bpole = sv
+		' The maximum set runs as "Сваи МАХ" does (b_cmd1_press off), which draws its pile loads.
 		b_cmd1_press = False
+		If ierror <> 1 And HelpText.BackColor <> Color.Red Then Call RunCluster(1, If(xy, 3, 1))
+		bpole = sv
 		If ierror <> 1 And iarm_sva = 0 Then Call RefreshDisplay()
 	End Sub
 
@@ -213,6 +215,20 @@ Partial Friend Class Form1
 		kombi.MS1.Col = 4 : Text2(8).Text = DotText(kombi.MS1.Text) : Text2(17).Text = Text2(8).Text
 		kombi.MS1.Col = 5 : Text2(9).Text = DotText(kombi.MS1.Text) : Text2(18).Text = Text2(9).Text
 		kombi.MS1.Row = sr : kombi.MS1.Col = sc
+	End Sub
+
+	''' <summary>
+	''' kombi hands the combinations typed into it to the current cap when it closes: they are
+	''' stored (prisvoenie) and the cap is shown again, so that Combo10 lists them, as on a change
+	''' of cap.
+	''' </summary>
+	Friend Sub TakeLoads()
+		If PileGrid.Rows <= 1 Or Combo14.SelectedIndex = 1 Or Combo14.SelectedIndex = 2 Then Exit Sub
+		prisvoenie()
+		_currentGridRow = 0
+		Ms1ChangeIndex = 2
+		Call MS1_RowColChange(PileGrid, New System.EventArgs())
+		Ms1ChangeIndex = 0
 	End Sub
 
 	''' <summary>

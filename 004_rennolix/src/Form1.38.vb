@@ -536,6 +536,7 @@ Partial Friend Class Form1
 			m_astra.Checked = b_a
 		End If
 		On Error GoTo 0
+		m_fd_Click(Me, New System.EventArgs())
 		IsInitializing = True
 	End Sub
 End Class

@@ -786,7 +786,7 @@ Friend Partial Class Form1
         Me.Command35.Text = "Н"
         Me.ToolTip1.SetToolTip(Me.Command35, "Показать нагрузки на сочетание Nmax и Nmin")
         Me.Command35.UseVisualStyleBackColor = False
-        Me.Command35.Visible = False
+        Me.Command35.Visible = True
         Me.Command2.BackColor = System.Drawing.Color.Blue
         Me.Command2.Cursor = System.Windows.Forms.Cursors.Default
         Me.Command2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(204, Byte))

@@ -316,6 +316,8 @@ bad:
 			Form3.RichTextBox1.Text = HelpText.Text
 		End If
 		Form3.Frame1.Text = "Отчет"
+		' The window's title names the saved project's report as the report of the run does.
+		If LCase(Strings.Right(Me.Text, 5)) = "sva )" Then Form3.Text = Strings.Left(Me.Text, Len(Me.Text) - 5) + "rtf )" Else Form3.Text = "Отчет"
 		Form3.Show()
 		Form3.Activate()
 	End Sub
@@ -357,14 +359,18 @@ bad:
 		If PileGrid.Rows <= 1 Then MsgBox("Не заданы ростверки.", MsgBoxStyle.Exclamation, "Подбор куста") : Exit Sub
 		k = PileGrid.Row
 		_stopRequested = 0
+		' "СТОП РАСЧЕТ" stands in the menu while the caps are gone through.
+		locking()
 		For r = 1 To PileGrid.Rows - 1
 			PileGrid.Row = r
 			If Grid1.Visible = False Then
 				If Combo10.Items.Count > 0 Then Combo10.SelectedIndex = 0
 				If Not PodborKust(False) Then failed = failed & " " & sros(r, 1)
 			End If
+			Application.DoEvents()
 			If _stopRequested = 1 Then Exit For
 		Next r
+		unlocking()
 		PileGrid.Row = k
 		If failed <> "" Then MsgBox("Не подобран куст для ростверков:" & failed, MsgBoxStyle.Exclamation, "Подбор куста")
 	End Sub
@@ -385,6 +391,7 @@ bad:
 		sv(0) = Text2(0).Text : sv(1) = Text2(4).Text : sv(2) = Text2(6).Text
 		sv(3) = Text2(5).Text : sv(4) = Text2(12).Text : sv(5) = Text2(11).Text
 		_stopRequested = 0
+		If ask Then locking()
 		For n = 1 To nmax
 			If n = 2 And m_podbor1(6).Checked = False Then GoTo nextN
 			For r = 1 To Math.Min(rmax, n)
@@ -405,15 +412,20 @@ bad:
 				If ierror <> 1 And HelpText.BackColor <> Color.Red Then Call RunCluster(-1, 0)
 				icheck = 0
 				If ierror <> 1 And HelpText.BackColor <> Color.Red Then
+					If ask Then unlocking()
+					' The pile loads of the group found are shown in kust.
+					If ask Then Call RunCluster(1, 1)
 					If ask Then MsgBox("Подобран куст: " & Format(n, "0") & " свай в " & Format(r, "0") & " ряд(а), ростверк " & Text2(6).Text & " x " & Text2(5).Text & " м.", MsgBoxStyle.Information, "Подбор куста")
 					Return True
 				End If
+				Application.DoEvents()
 				If _stopRequested = 1 Then GoTo done
 nextR:
 			Next r
 nextN:
 		Next n
 done:
+		If ask Then unlocking()
 		Text2(0).Text = sv(0) : Text2(4).Text = sv(1) : Text2(6).Text = sv(2)
 		Text2(5).Text = sv(3) : Text2(12).Text = sv(4) : Text2(11).Text = sv(5)
 		Return False

@@ -220,7 +220,7 @@ Partial Class Form1
         Me._Command46_1.Text = "Подбор всех кустов"
         Me._Command46_1.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me._Command46_1.UseVisualStyleBackColor = False
-        Me._Command46_1.Visible = False
+        Me._Command46_1.Visible = True
         Me._Command46_0.BackColor = System.Drawing.Color.White
         Me._Command46_0.Cursor = System.Windows.Forms.Cursors.Default
         Me._Command46_0.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))

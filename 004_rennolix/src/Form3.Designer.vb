@@ -296,7 +296,7 @@ Partial Class Form3
 		Me.SaveReportItem.Name = "SaveReportItem"
 		Me.SaveReportItem.Size = New System.Drawing.Size(259, 22)
 		Me.SaveReportItem.Text = "Сохранить отчет"
-		Me.SaveReportItem.Visible = False
+		Me.SaveReportItem.Visible = True
 		'
 		'svirme
 		'

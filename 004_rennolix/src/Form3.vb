@@ -29,15 +29,14 @@ oshibka:
 		MsgBox("Не могу загрузить расчет несущей способности сваи по грунту ! " & Err.Description, MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "Расчет")
 	End Sub
 	Public Sub SaveReportItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SaveReportItem.Click
-        ' A title of exactly "Отчет" means no calculation has been saved yet, so there is no path
-        ' to build a file name from.
-        If Me.Text = "Отчет" Then
+        ' A title that does not end in "rtf )" ("Отчет" among them) means no calculation has been
+        ' saved yet, so there is no path to build a file name from.
+        If LCase(Microsoft.VisualBasic.Right(Me.Text, 5)) <> "rtf )" Then
             Dim i As Short = MsgBox("Сохраните предварительно расчет !", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "Сохранение отчета")
         Else
             If LCase(Microsoft.VisualBasic.Right(Me.Text, 5)) = "rtf )" Then
                 ' The saved name is the title's path stem plus the suffix of the last report
-                ' chosen. Only .rtf titles are saved, but the confirmation box is shown either
-                ' way.
+                ' chosen.
                 RichTextBox1.SaveFile(Mid(Me.Text, 23, Len(Me.Text) - 28) & ssave & ".rtf")
             End If
             Dim i As Short = MsgBox("Отчет сохранен !", MsgBoxStyle.Information + MsgBoxStyle.OKOnly, "Сохранение отчета")

@@ -2,7 +2,8 @@
 ''' Load combinations of the current cap. Form1 fills MS1 from RosnTable (column 0 number, 1 N,
 ''' 2 Mx, 3 My, 4 Qx, 5 Qy, 6 special: a value above 0 is seismic, "карст" karst); table_k shows
 ''' MS1 or MS2. Text2 is the extra negative friction Pnd on a pile, TextBox1 with CheckBox1/2 and
-''' RadioButton1/2 the negative friction on the cap sides (kept per cap in sros).
+''' RadioButton1/2 the negative friction on the cap sides (kept per cap in sros). Closed, it
+''' hands the combinations to the current cap (Form1.TakeLoads).
 ''' </summary>
 Public Class kombi
 
@@ -49,6 +50,7 @@ Public Class kombi
         If Form1.Text18.Text <> "end" Then
             e.Cancel = True
             Me.Visible = False
+            Form1.TakeLoads()
             Form1.Activate()
         End If
     End Sub

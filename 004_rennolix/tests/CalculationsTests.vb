@@ -1,0 +1,224 @@
+Imports System.Linq
+Imports System.Drawing
+Imports System.Collections.Generic
+Imports rennolix.Tests.MainWindowGroup
+Imports rennolix.Tests.MainWindowGroup.OptionsProject
+
+Namespace CalculationsGroup
+
+''' <summary>
+''' The calculations of the main window on the small project of OptionsProject (two caps of four
+''' piles, two load combinations in kombi, a borehole); a cap made here gets its loads typed into
+''' kombi as a user types them. The calculations lie behind the demo's checks, which the tests
+''' pass by Ui.PassKeyChecks.
+''' </summary>
+Friend Module Calc
+    ''' <summary>
+    ''' A new cap "Ф3" from the fields as they stand ("Добавить новую марку"), its combinations
+    ''' (N|Mx|My|Tx|Ty) typed into kombi, which the user then closes.
+    ''' </summary>
+    Friend Sub NewCapWithLoads(ParamArray loads As String())
+        Ui.Answering(Sub() Ui.Press(M.Command33), "Ф3")
+        Ui.Run(Sub() Ui.Press(M.Command31))
+        Ui.Run(Sub()
+                   F.kombi.Text1.Text = CStr(loads.Length)
+                   Handler(F.kombi, "Text1_Validated")
+                   For r = 1 To loads.Length
+                       Dim c = loads(r - 1).Split("|"c)
+                       For k = 1 To 5 : F.kombi.MS1.TextMatrix(r, k) = c(k - 1) : Next
+                   Next
+                   F.kombi.Close()
+               End Sub)
+    End Sub
+
+    Friend Sub ClearCap3()
+        Ui.Run(Sub()
+                   For j = 0 To 165 : sros(3, j) = Nothing : Next
+                   For j = 0 To RosnTable.GetUpperBound(1) : RosnTable(3, j) = Nothing : Next
+               End Sub)
+    End Sub
+End Module
+
+''' <summary>
+''' "Армир": the cap's request goes to the reinforcement module (the stand-in balka.exe, started at
+''' load, signalled through astra_bl with "Работаю на ОС Astra Linux" ticked), and 004 reads its
+''' answer 1.rmo into the fields and the report; a thicker slab needs less steel.
+''' </summary>
+Public Class ReinforcementRunTests
+    <Fact>
+    Public Sub TheModulesAnswerIsReadIntoTheFieldsAndTheReport()
+        WithProject(Sub()
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
+                        Try
+                            Assert.Equal(1S, Ui.Run(Function() Field(Of Short)("_blState")))
+                            Ui.PassKeyChecks()
+                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
+                            Ui.Run(Sub()
+                                       M.Combo4.SelectedIndex = 2 : M.Text2(45).Text = "300" : M.Text2(46).Text = "300"
+                                       If M.Check1.Checked = False Then Ui.Press(M.Check1)
+                                   End Sub)
+                            Dim said = Ui.Answering(Sub() Ui.Press(M.Command26))
+                            Assert.DoesNotContain(said, Function(s) s.Contains("модул"))
+                            ' The bottom mesh in X: the module's area in the field, its text in the report.
+                            Dim area = Ui.Run(Function() M.Text10.Text)
+                            Assert.StartsWith("As = ", area)
+                            Assert.Contains("Плита, Mx (низ): M = ", Ui.Run(Function() F.Form3.RichTextBox1.Text))
+                            Ui.Run(Sub() M.Text2(10).Text = "1.6/1.7/5")
+                            Ui.Answering(Sub() Ui.Press(M.Command26))
+                            Dim area2 = Ui.Run(Function() M.Text10.Text)
+                            Assert.StartsWith("As = ", area2)
+                            Assert.True(Val(Mid(area2, 6)) < Val(Mid(area, 6)), area & " / " & area2)
+                            Assert.Empty(Ui.Errors)
+                        Finally
+                            Ui.Run(Sub()
+                                       M.m_astra.Checked = astra : M.Check1.Checked = False
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>"Куст" shows the pile loads of the maximum set in kust; another N, another picture.</summary>
+Public Class PileLoadPictureTests
+    <Fact>
+    Public Sub KustOpensWithThePileLoads()
+        WithProject(Sub()
+                        Ui.PassKeyChecks()
+                        Dim picture = Function() Ui.Run(Function()
+                                                            Using ms As New IO.MemoryStream()
+                                                                F.kust.SchemePicture.Image.Save(ms, Imaging.ImageFormat.Png)
+                                                                Return Convert.ToBase64String(ms.ToArray())
+                                                            End Using
+                                                        End Function)
+                        Ui.Answering(Sub() Ui.Press(M.Command1))
+                        Assert.True(Ui.Run(Function() F.kust.Visible))
+                        Dim first = picture()
+                        Ui.Run(Sub() F.kust.Close())
+                        Ui.Run(Sub() M.Text2(1).Text = "60")
+                        Ui.Answering(Sub() Ui.Press(M.Command1))
+                        Assert.True(Ui.Run(Function() F.kust.Visible))
+                        Assert.NotEqual(first, picture())
+                        Ui.Run(Sub() F.kust.Close())
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>"Н" lists each cap's largest and smallest N over the combinations typed into kombi.</summary>
+Public Class NmaxNminTests
+    <Fact>
+    Public Sub TheTableHoldsTheTypedCombinations()
+        WithProject(Sub()
+                        Try
+                            NewCapWithLoads("120|0|0|0|0", "70|2|0|0|0", "90|0|1|0|0")
+                            Ui.Answering(Sub() Ui.Press(M.Command35))
+                            Dim rows = Ui.Run(Function() F.Nmax_min.ResultsGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)))).ToList())
+                            Assert.Contains(rows, Function(r) r.StartsWith("Ф3|120.0|70.0|1 / 2"))
+                        Finally
+                            ClearCap3()
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>
+''' A cap just made takes the combinations typed into kombi: Combo10 lists them and the slab check
+''' of "Все" starts from the first one (120 t on 4 piles).
+''' </summary>
+Public Class TypedLoadsTests
+    <Fact>
+    Public Sub TheNewCapsCombinationsAreListedAndChecked()
+        WithProject(Sub()
+                        Try
+                            Ui.PassKeyChecks()
+                            NewCapWithLoads("120|0|0|0|0", "70|2|0|0|0", "90|0|1|0|0")
+                            Assert.Equal({"Все", " 1", " 2", " 3"}, Ui.Run(Function() M.Combo10.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
+                            Ui.Answering(Sub() Ui.Press(M.Command37))
+                            Assert.Contains("Расчетная нагрузка на угловую сваю :", Ui.Run(Function() M.ReportBox.Text))
+                            Assert.Equal("120", Ui.Run(Function() M.Text2(1).Text))
+                        Finally
+                            ClearCap3()
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>
+''' "Сохранить отчет" of the report shown by "Редактор": written beside the saved project, and
+''' without a saved project the code's own message instead of "Отчет сохранен !".
+''' </summary>
+Public Class ReportSaveTests
+    <Fact>
+    Public Sub TheEditorsReportIsWrittenBesideTheProject()
+        WithProject(Sub() InFolder("calc_rep", Sub(dir)
+                        Dim title = Ui.Run(Function() M.Text)
+                        Try
+                            Ui.Run(Sub()
+                                       M.Text = "Zenmetro - Ростверк"
+                                       M.ReportBox.Text = "Slab report 42"
+                                   End Sub)
+                            Ui.Run(Sub() Ui.Press(M._Command48_2))
+                            Dim said = Ui.Answering(Sub() Ui.Press(F.Form3.SaveReportItem))
+                            Assert.Contains(said, Function(s) s.Contains("Сохраните предварительно расчет !"))
+                            Ui.Run(Sub() F.Form3.Close())
+                            ' As the save of the project names it.
+                            Ui.Run(Sub() M.Text = "Zenmetro - Ростверк ( " & dir & "/p.sva )")
+                            Ui.Run(Sub() Ui.Press(M._Command48_2))
+                            said = Ui.Answering(Sub() Ui.Press(F.Form3.SaveReportItem))
+                            Assert.Contains(said, Function(s) s.Contains("Отчет сохранен !"))
+                            Dim saved = IO.Directory.GetFiles(dir, "p*.rtf")
+                            Assert.Single(saved)
+                            Assert.Contains("Slab report 42", Ui.Run(Function()
+                                                                         Using r As New RichTextBox()
+                                                                             r.LoadFile(saved(0))
+                                                                             Return r.Text
+                                                                         End Using
+                                                                     End Function))
+                        Finally
+                            Ui.Run(Sub()
+                                       If F.Form3.Visible Then F.Form3.Close()
+                                       M.Text = title
+                                   End Sub)
+                        End Try
+                    End Sub))
+    End Sub
+End Class
+
+''' <summary>
+''' "Подбор всех кустов" shows "СТОП РАСЧЕТ" while it runs; pressed, the caps after the current
+''' one are left, and the item goes again at the end.
+''' </summary>
+Public Class StopItemTests
+    <Fact>
+    Public Sub TheAllCapsSelectionStopsAtTheUsersStop()
+        WithProject(Sub()
+                        Dim stopper As Windows.Forms.Timer = Nothing
+                        Try
+                            Ui.PassKeyChecks()
+                            ' With R = 30 t no group fits: every cap goes through all its groups.
+                            Ui.Run(Sub()
+                                       sros(1, 155) = "110001" : sros(2, 155) = "110001"
+                                       M.Text2(13).Text = "30/10/20/5"
+                                       stopper = New Windows.Forms.Timer With {.Interval = 50}
+                                       AddHandler stopper.Tick, Sub()
+                                                                    If M.StopCalculationItem.Visible And M.StopCalculationItem.Enabled Then
+                                                                        stopper.Stop()
+                                                                        Ui.Press(M.StopCalculationItem)
+                                                                    End If
+                                                                End Sub
+                                       stopper.Start()
+                                   End Sub)
+                            Dim said = Ui.Answering(Sub() Ui.Press(M._Command46_1))
+                            Assert.Contains(said, Function(s) s.Contains("Не подобран куст для ростверков: Ф1"))
+                            Assert.DoesNotContain(said, Function(s) s.Contains("Ф2"))
+                            Assert.False(Ui.Run(Function() M.StopCalculationItem.Visible))
+                        Finally
+                            Ui.Run(Sub()
+                                       If stopper IsNot Nothing Then stopper.Stop()
+                                       sros(1, 155) = "" : sros(2, 155) = ""
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+End Namespace
