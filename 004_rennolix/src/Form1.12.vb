@@ -55,10 +55,16 @@ Partial Friend Class Form1
     End Sub
     Private Sub OpenDocument(ByVal target As String, ByVal workDir As String)
         Try
-            ' UseShellExecute makes the shell open the file or URL with its associated program. A
-            ' Win32Exception, e.g. for a missing file, is dropped without a message.
+            ' UseShellExecute makes the shell open the file or URL with its associated program.
+            ' Where the shell has no opener for it (Mono opens no folder or address), explorer.exe
+            ' beside the program gets it, as the settlement program's work-folder items start it; a
+            ' Win32Exception of that start, e.g. on Windows for a missing file, is dropped.
             Process.Start(New ProcessStartInfo(target) With {.WorkingDirectory = workDir, .UseShellExecute = True})
         Catch ex As System.ComponentModel.Win32Exception
+            Try
+                Process.Start(New ProcessStartInfo(sdir_ & "explorer.exe", Chr(34) & target & Chr(34)) With {.WorkingDirectory = workDir, .UseShellExecute = False})
+            Catch ex1 As System.ComponentModel.Win32Exception
+            End Try
         End Try
     End Sub
 	''' <summary>

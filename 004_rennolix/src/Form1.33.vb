@@ -106,6 +106,8 @@ L88:        'заполняес резервные файлы с начала
 L1:
             'заполняес обычные резервные файлы
             If Val(rezrv.Text) <> 0 Then
+                ' The first copy of a session goes to slot 1, as rezrv_Click starts the count.
+                If irezerv > Val(rezrv.Text) Or irezerv < 1 Then irezerv = 1
                 On Error GoTo L11
                 ' The slot suffix is the last digit of irezerv: irezerv = 3 gives .sv3 and .da3,
                 ' and irezerv = 12 gives .sv2, the same files as irezerv = 2. If this slot already

@@ -14,10 +14,13 @@ Partial Friend Class Form1
 	''' <summary>
 	''' Load table of a wall (Combo14 1 and 2): kombi.MS1 gets the single load of the wall from the
 	''' retaining-wall calculation, N with the wall moment and shear in Y for type 1 and in X for
-	''' type 2, as the wall loads are sent to the other calculations.
+	''' type 2, as the wall loads are sent to the other calculations. A wall with "Нагрузки
+	''' зеркально" (RosnTable column 20 "1") takes M and Q with the opposite sign.
 	''' </summary>
-	Private Sub knb()
+	Friend Sub knb()
 		Dim m1 As Short
+		Dim zn As Short = 1
+		If RosnTable(PileGrid.Row, 20) = "1" Then zn = -1
 		kombi.MS1.Rows = 2
 		kombi.Text1.Text = "1"
 		kombi.MS1.Row = 1
@@ -28,11 +31,11 @@ Partial Friend Class Form1
 		kombi.MS1.Col = 0 : kombi.MS1.Text = Str(1)
 		kombi.MS1.Col = 1 : kombi.MS1.Text = Replace(Format(n_nwalls, "0.0##"), ",", ".")
 		If Combo14.SelectedIndex = 1 Then
-			kombi.MS1.Col = 3 : kombi.MS1.Text = Replace(Format(n_mwalls, "0.0##"), ",", ".")
-			kombi.MS1.Col = 5 : kombi.MS1.Text = Replace(Format(n_qwalls, "0.0##"), ",", ".")
+			kombi.MS1.Col = 3 : kombi.MS1.Text = Replace(Format(zn * n_mwalls, "0.0##"), ",", ".")
+			kombi.MS1.Col = 5 : kombi.MS1.Text = Replace(Format(zn * n_qwalls, "0.0##"), ",", ".")
 		Else
-			kombi.MS1.Col = 2 : kombi.MS1.Text = Replace(Format(n_mwalls, "0.0##"), ",", ".")
-			kombi.MS1.Col = 4 : kombi.MS1.Text = Replace(Format(n_qwalls, "0.0##"), ",", ".")
+			kombi.MS1.Col = 2 : kombi.MS1.Text = Replace(Format(zn * n_mwalls, "0.0##"), ",", ".")
+			kombi.MS1.Col = 4 : kombi.MS1.Text = Replace(Format(zn * n_qwalls, "0.0##"), ",", ".")
 		End If
 	End Sub
 

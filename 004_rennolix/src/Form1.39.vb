@@ -40,6 +40,13 @@ Partial Friend Class Form1
             MsgBox("Файл " & fname & " не найден.", MsgBoxStyle.Exclamation, "Открытие файла")
             Exit Sub
         End If
+        FileOpen(1, fname, OpenMode.Input)
+        ' Row changes raised while the tables are filled must not store the half-read row.
+        Ms1ChangeIndex = 1
+        On Error GoTo L8
+        Input(1, tS)
+        If tS <> "ver. 2" Then GoTo L9
+        ' The project's name and title are taken only for a file that is a project.
         If Not b_temp Then
             _pendingFilter = fname
             sf2 = getfileOpen.SafeFileName
@@ -52,15 +59,8 @@ Partial Friend Class Form1
             If System.IO.File.Exists(sf & Microsoft.VisualBasic.Left(sf2, Len(sf2) - 5) & ".pic1") Then FileCopy(sf & Microsoft.VisualBasic.Left(sf2, Len(sf2) - 5) & ".pic1", stempdir_ & "$$$pic1.bmp")
             If System.IO.File.Exists(sf & Microsoft.VisualBasic.Left(sf2, Len(sf2) - 5) & ".pic2") Then FileCopy(sf & Microsoft.VisualBasic.Left(sf2, Len(sf2) - 5) & ".pic2", stempdir_ & "$$$pic2.bmp")
             If System.IO.File.Exists(sf & Microsoft.VisualBasic.Left(sf2, Len(sf2) - 5) & ".pic3") Then FileCopy(sf & Microsoft.VisualBasic.Left(sf2, Len(sf2) - 5) & ".pic3", stempdir_ & "$$$pic4.bmp")
-            On Error GoTo 0
+            On Error GoTo L8
         End If
-
-        FileOpen(1, fname, OpenMode.Input)
-        ' Row changes raised while the tables are filled must not store the half-read row.
-        Ms1ChangeIndex = 1
-        On Error GoTo L8
-        Input(1, tS)
-        If tS <> "ver. 2" Then GoTo L9
         For p = 0 To 13
             Input(1, Text2.Item(p).Text)
         Next p

@@ -126,6 +126,24 @@ Partial Friend Class Form1
             If bindxx = True Then sgrup = sgrup & "Свая заделана в скалу" & vbCrLf
         End If
 
+        ' _nodeForceGrid is the table of A0, B0 and C0 for horizontally loaded piles by the reduced
+        ' depth (SNiP 2.02.03-85 appendix 1 table 5, SP 24.13330 appendix В, "таблица 8а" of the
+        ' report), shipped beside the program in a0b0c0.txt: row 0 the reduced depth 0.5 to 4, rows
+        ' 1-3 A0, B0, C0 of a pile on soil, 4-6 on rock, 7-9 embedded in rock. Each value is checked
+        ' against the solution of the pile on a base whose stiffness grows with depth (free, pinned
+        ' and fixed lower end) to three decimals. It is read once, on the first check.
+        If _nodeForceGrid Is Nothing Then
+            Dim ff As Short = FreeFile()
+            FileOpen(ff, sdir_ & "a0b0c0.txt", OpenMode.Input)
+            ReDim _nodeForceGrid(9, 22)
+            For ng = 0 To 9
+                For b = 0 To 22
+                    Input(ff, _nodeForceGrid(ng, b))
+                Next
+            Next
+            FileClose(ff)
+        End If
+
         ' Interpolates in row 0 of _nodeForceGrid. Below 0.5 column 0 is used, and from 4 up the
         ' value at column 22 (b = 21 with bet = 1). In between, b is the bracketing column and bet
         ' the fraction. b reaches 22 only if no bracket holds nu, which shows the message.

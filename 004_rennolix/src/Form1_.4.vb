@@ -513,10 +513,11 @@ Partial Friend Class Form1_
 			Form1.Combo10.SelectedIndex = 0
 			kombi.MS1.Rows = 2
 			Check1.CheckState = System.Windows.Forms.CheckState.Unchecked
-			' The close is cancelled unless Form1.Text18 reads "end", so a normal close just saves
-			' and hides the form.
+			' The close is cancelled unless Form1.Text18 reads "end", so a normal close saves, hides
+			' the form and hands the loads of the stored inputs to the main window (Timer1).
 			If Form1.Text18.Text <> "end" Then
 				e.Cancel = True
+				Timer1.Enabled = True
 			End If
 		End If
 	End Sub

@@ -286,13 +286,17 @@ Partial Friend Class Form1_
     End Sub
 
     ''' <summary>
-    ''' Пересчет нагрузок без отчета (_iter = 1), например по запросу основного окна.
+    ''' Пересчет нагрузок без отчета (_iter = 1) при закрытии окна: нагрузки передаются в таблицу
+    ''' основного окна (knb), сообщения проверки - кодом NnWIndex (Tm55Index = 1).
     ''' </summary>
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
         Timer1.Enabled = False
         _iter = 1
+        Tm55Index = 1
         raschet()
+        Tm55Index = 0
         _iter = 0
+        Form1.knb()
     End Sub
 
     ''' <summary>
