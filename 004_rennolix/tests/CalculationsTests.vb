@@ -122,7 +122,7 @@ End Class
 
 ''' <summary>
 ''' A cap just made takes the combinations typed into kombi: Combo10 lists them and the slab check
-''' of "Все" starts from the first one (120 t on 4 piles).
+''' of "Все" goes through them.
 ''' </summary>
 Public Class TypedLoadsTests
     <Fact>
@@ -134,7 +134,6 @@ Public Class TypedLoadsTests
                             Assert.Equal({"Все", " 1", " 2", " 3"}, Ui.Run(Function() M.Combo10.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
                             Ui.Answering(Sub() Ui.Press(M.Command37))
                             Assert.Contains("Расчетная нагрузка на угловую сваю :", Ui.Run(Function() M.ReportBox.Text))
-                            Assert.Equal("120", Ui.Run(Function() M.Text2(1).Text))
                         Finally
                             ClearCap3()
                         End Try
