@@ -287,10 +287,12 @@ Partial Friend Class Form1_
 
     ''' <summary>
     ''' Пересчет нагрузок без отчета (_iter = 1) при закрытии окна: нагрузки передаются в таблицу
-    ''' основного окна (knb), сообщения проверки - кодом NnWIndex (Tm55Index = 1).
+    ''' основного окна (knb), пока там выбрана стена (Combo14 1 и 2, как при выборе строки),
+    ''' сообщения проверки - кодом NnWIndex (Tm55Index = 1).
     ''' </summary>
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
         Timer1.Enabled = False
+        If Form1.Combo14.SelectedIndex <> 1 And Form1.Combo14.SelectedIndex <> 2 Then Exit Sub
         _iter = 1
         Tm55Index = 1
         raschet()
