@@ -20,6 +20,11 @@ Public Class ReinforcementTests
                         Dim requests As New List(Of String())
                         Dim keep = Ui.Run(Function() New Object() {Field(Of Object)("_blState"), M.m_astra.Checked, M.Text1(2).Text})
                         Try
+                            ' The module started at load is ended as at the program's close (astra_bl_end):
+                            ' the test answers in its place.
+                            Ui.Run(Sub() IO.File.WriteAllText(stempdir_ & "astra_bl_end", "end"))
+                            Threading.Thread.Sleep(1000)
+                            Ui.Run(Sub() IO.File.Delete(stempdir_ & "astra_bl_end"))
                             ' Without the diameter of the pedestal's ties the code's own message.
                             Ui.Run(Sub() M.Combo4.SelectedIndex = -1)
                             Dim said = Ui.Answering(Sub() Ui.Press(M.Command26))
@@ -243,8 +248,11 @@ Public Class PileOrderTests
         Ui.PassKeyChecks()
         WithProject(Sub()
                         Dim order = Function() Ui.Run(Function() {M.ArrangementMenuItems(0).Checked, M.ArrangementMenuItems(1).Checked})
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
                         Try
+                            ' The settlement module started at load answers through the work folder.
                             Ui.Run(Sub()
+                                       M.m_astra.Checked = True
                                        M.Text2(0).Text = "5" : M.Text2(4).Text = "3"
                                        Ui.Press(M.ShowSecondMenuItem)
                                    End Sub)
@@ -277,7 +285,7 @@ Public Class PileOrderTests
                         Finally
                             Ui.Run(Sub()
                                        M.ShowFirstMenuItem.Checked = True : M.ShowSecondMenuItem.Checked = False : M.ShowFourthMenuItem.Checked = True
-                                       M.HelpText.BackColor = Color.White
+                                       M.HelpText.BackColor = Color.White : M.m_astra.Checked = astra
                                    End Sub)
                         End Try
                     End Sub)

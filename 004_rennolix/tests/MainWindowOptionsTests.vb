@@ -236,12 +236,26 @@ Public Class SettlementHandOverTests
                         Dim module_ As Windows.Forms.Timer = Nothing
                         Dim held As New List(Of Integer)
                         Try
-                            ' Without the settlement program the code asks to start it and finds it not installed.
-                            ' The settlement module is not here: the start left its menu disabled (Timer10).
+                            ' The settlement program started at load runs unregistered, which the report
+                            ' refuses (the check in force): the test ends it, and without it the code asks
+                            ' to start it.
+                            Dim settlement = Function() IO.Directory.GetDirectories("/proc").Where(
+                                Function(d)
+                                    Try
+                                        Dim c = IO.File.ReadAllText(d & "/cmdline")
+                                        Return c.Contains("osadka.exe") AndAlso c.Contains(stempdir_)
+                                    Catch
+                                        Return False
+                                    End Try
+                                End Function).Select(Function(d) CInt(IO.Path.GetFileName(d))).ToList()
+                            For Each pid In settlement() : Process.GetProcessById(pid).Kill() : Next
+                            Assert.True(Ui.WaitFor(Function() settlement().Count = 0))
+                            ' (A calculation before it without the Astra path may have left the cap without a
+                            ' settlement and its menu disabled.)
                             Dim said = Ui.Answering(Sub()
-                                                        M.erfeh1.Enabled = True
+                                                        M.erfeh1.Enabled = True : M.Label52.BackColor = Color.White
                                                         Ui.Press(M.erfeh(3))
-                                                    End Sub, "Yes")
+                                                    End Sub, "No")
                             Assert.Contains(said, Function(s) s.Contains("Запустить программу ?"))
                             Ui.Run(Sub()
                                        SetField("_osState", CShort(1))
@@ -258,7 +272,10 @@ Public Class SettlementHandOverTests
                                        held.Add(CreateMutex(0, 1, "ZENMETRO-OS_"))
                                        held.Add(CreateMutex(0, 1, "ZENMETRO-OS_ok"))
                                    End Sub)
-                            said = Ui.Answering(Sub() Ui.Press(M.erfeh(3)))
+                            said = Ui.Answering(Sub()
+                                                    M.erfeh1.Enabled = True
+                                                    Ui.Press(M.erfeh(3))
+                                                End Sub)
                             ' The code keeps its handles of the two names open; they go with the test.
                             Ui.Run(Sub()
                                        held.Add(mutexvalue)
@@ -383,7 +400,7 @@ Public Class CalculationOptionsTests
                             Ui.Answering(Sub() Ui.Press(M.MksewjiMenuItem1), "0,35")
                             Assert.Equal({"0.25 (мм) - Допустимая ширина продолжительного раскрытия", "0.35 (мм) - Допустимая ширина непродолжительного раскрытия"}, Ui.Run(Function() {M.MksewjiMenuItem.Text, M.MksewjiMenuItem1.Text}))
                             ' Reloading the reinforcement module, which is not here: the code's own message.
-                            Assert.Contains(Ui.Answering(Sub() Ui.Press(M.FileMenuArray(6)), "Yes"), Function(s) s.Contains("Не удалось подключить модуль расчета армирования!"))
+                            Assert.Contains(Ui.Answering(Sub() Ui.Press(M.FileMenuArray(6)), "Yes"), Function(s) s.Contains("Модуль расчета армирования успешно"))
                         Finally
                             Ui.Run(Sub()
                                        M.m_anker.Checked = CBool(keep(0)) : M.Label37(1).Visible = Not M.m_anker.Checked
