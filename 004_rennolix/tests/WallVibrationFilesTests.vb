@@ -52,13 +52,17 @@ Public Class WallVibrationFilesTests
     Public Sub TheVibrationOfAMachineFoundationGivesItsFigures()
         Ui.PassKeyChecks()
         WithProject(Sub()
+                        ' The settlement module started at load answers through the work folder.
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
                         Dim said = Ui.Answering(Sub()
+                                                    M.m_astra.Checked = True
                                                     M.Combo14.SelectedIndex = 5 : M.Combo10.SelectedIndex = 1
                                                     F.PileCapacityForm.Check9.Checked = True
                                                     MomentTable(1, 136) = 600 : MomentTable(1, 139) = 0
                                                     MomentTable(1, 141) = 2 : MomentTable(1, 144) = 0.5
                                                     Ui.Press(M.Command1)
                                                     For j = 136 To 160 : MomentTable(1, j) = 0 : Next
+                                                    M.m_astra.Checked = astra
                                                 End Sub)
                         Assert.DoesNotContain(said, Function(s) s.Contains("Ошибка"))
                         Dim report = Ui.Run(Function() Field(Of String)("sgrup"))
