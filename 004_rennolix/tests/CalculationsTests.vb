@@ -109,6 +109,8 @@ Public Class NmaxNminTests
     Public Sub TheTableHoldsTheTypedCombinations()
         WithProject(Sub()
                         Try
+                            ' The Nmax button of the window then checks the cap, behind the key checks.
+                            Ui.PassKeyChecks()
                             NewCapWithLoads("120|0|0|0|0", "70|2|0|0|0", "90|0|1|0|0")
                             Ui.Answering(Sub() Ui.Press(M.Command35))
                             Dim rows = Ui.Run(Function() F.Nmax_min.ResultsGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)))).ToList())
