@@ -79,6 +79,45 @@ Public Class sh_bt
     End Function
 
     ''' <summary>
+    ''' Adds a row of sh_f or sh_skv (a mark or a name, its base point, offsets X and Y in mm):
+    ''' its four values are asked in turn by ask; nothing is added when one is cancelled.
+    ''' </summary>
+    Public Sub add_placed(ByVal grid As AxMSFlexGridLib.AxMSFlexGrid, ByVal ask As Func(Of Short, String, String))
+        Dim s(3) As String
+        Dim c As Short
+        For c = 0 To 3
+            s(c) = ask(c, "")
+            If s(c) = "" Then Exit Sub
+        Next
+        grid.Rows = grid.Rows + 1
+        grid.Row = grid.Rows - 1
+        For c = 0 To 3
+            grid.Col = c : grid.Text = s(c)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Edits the current cell of a row of sh_f or sh_skv by ask.
+    ''' </summary>
+    Public Sub edit_placed(ByVal grid As AxMSFlexGridLib.AxMSFlexGrid, ByVal ask As Func(Of Short, String, String))
+        Dim s1 As String
+        If grid.Row < 1 Then Exit Sub
+        s1 = ask(grid.Col, grid.Text)
+        If s1 <> "" Then grid.Text = s1
+    End Sub
+
+    ''' <summary>
+    ''' Asks the offset X (c = 2) or Y (c = 3) of what to its base point for sh_f or sh_skv, in mm;
+    ''' "" when cancelled.
+    ''' </summary>
+    Public Function ask_offset(ByVal c As Short, ByVal what As String, ByVal title As String, ByVal s0 As String) As String
+        Dim s1 As String
+        s1 = InputBox("Задайте привязку " & If(c = 2, "X", "Y") & " " & what & " к базовой точке, мм:", title, s0)
+        If s1 = "" Then Return ""
+        Return Format(Val(s1), "0")
+    End Function
+
+    ''' <summary>
     ''' Unless Form1.Text18 reads "end", closing only hides the form, so the table stays.
     ''' </summary>
     Private Sub sh_bt_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

@@ -9,17 +9,7 @@ Public Class sh_skv
     ''' turn.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim s(3) As String
-        Dim c As Short
-        For c = 0 To 3
-            s(c) = ask(c, "")
-            If s(c) = "" Then Exit Sub
-        Next
-        MS1.Rows = MS1.Rows + 1
-        MS1.Row = MS1.Rows - 1
-        For c = 0 To 3
-            MS1.Col = c : MS1.Text = s(c)
-        Next
+        sh_bt.add_placed(MS1, AddressOf ask)
     End Sub
 
     ''' <summary>
@@ -42,10 +32,7 @@ Public Class sh_skv
     ''' Double-click edits a cell of columns 0 to 3 of MS1.
     ''' </summary>
     Private Sub MS1_DblClick(sender As Object, e As EventArgs) Handles MS1.DblClick
-        Dim s1 As String
-        If MS1.Row < 1 Then Exit Sub
-        s1 = ask(MS1.Col, MS1.Text)
-        If s1 <> "" Then MS1.Text = s1
+        sh_bt.edit_placed(MS1, AddressOf ask)
     End Sub
 
     ''' <summary>
@@ -68,9 +55,7 @@ Public Class sh_skv
             Case 1
                 Return sh_bt.ask_point("Скважины на схеме", s0, False)
             Case 2, 3
-                s1 = InputBox("Задайте привязку " & If(c = 2, "X", "Y") & " скважины к базовой точке, мм:", "Скважины на схеме", s0)
-                If s1 = "" Then Return ""
-                Return Format(Val(s1), "0")
+                Return sh_bt.ask_offset(c, "скважины", "Скважины на схеме", s0)
         End Select
         Return ""
     End Function
