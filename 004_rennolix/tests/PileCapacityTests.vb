@@ -158,6 +158,9 @@ Public Class PileCapacityTests
                          Ui.Press(p.Command1)
                      End Sub, Answers("OK"))
         Assert.Contains("R = 0.75*a4*(a1*YI'*d + a2*a3*YI*h) = 79.09т/м2", Ui.Run(Function() MyProject.Forms.PileCapacityForm.HelpTextBox.Text))
+        ' Each type is named in the list, and the report names the pile by it.
+        Assert.DoesNotContain("", Ui.Run(Function() MyProject.Forms.PileCapacityForm.Combo1.Items.Cast(Of Object).Select(Function(o) o.ToString())))
+        Assert.Contains("Свая вибронабивная", Ui.Run(Function() MyProject.Forms.PileCapacityForm.HelpTextBox.Text))
         Assert.Equal(20.127, Fd(), 2)
         ' Back to a driven pile, the bored type's Ycf no longer applies (Ycf = 1, as in the first test).
         Calculate("5")
