@@ -990,7 +990,7 @@ gl69:	Next ik
 					End If
 					zsl = zsl & " L" & _dataLine
 				End If
-				zsl = zsl & " " & MainForm.Combo1.Items(Val(sros(i_ch, 91))).ToString
+				If Val(sros(i_ch, 91)) < 0 Then zsl = zsl & " *" Else zsl = zsl & " " & MainForm.Combo1.Items(Val(sros(i_ch, 91))).ToString
 
 				If sros(i_ch, 79) Then
 					sm_kol = 2 * (IsfmTable(i_ch, 14) - 2) + IsfmTable(i_ch, 14) * 2

@@ -227,6 +227,20 @@ Public Class ActualMarksTests
                End Sub)
     End Sub
 
+    ' A cap whose pile concrete is not chosen yet (a new cap's -1) lists its piles with "*", as
+    ' the marks table shows it.
+    <Fact>
+    Public Sub TotalsListPilesWithNoConcreteChosenAsStar()
+        CapsProject.Open()
+        Ui.Run(Sub() sros(2, 91) = "-1")
+        CapsProject.ShowMarks()
+        Assert.Empty(Ui.Answering(Sub() Ui.Press(F.fact_m.Command2)))
+        Ui.Run(Sub()
+                   Assert.Contains("|C30.20-1 B2.5|8 шт.|", FindRow(F.fact_m.Grid1, "C30.20-1 B2.5"))
+                   Assert.Contains("|C30.20-1 *|5 шт.|", FindRow(F.fact_m.Grid1, "C30.20-1 *"))
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub UnderlayThicknessSetInTheMenuChangesTheTotals()
         CapsProject.Open()
