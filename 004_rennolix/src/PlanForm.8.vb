@@ -221,9 +221,12 @@ Partial Friend Class PlanForm
         GlControl1.Location = DrawingPanel.Location
         If DrawingPanel.Visible = True Then
             GlControl1.Size = DrawingPanel.Size
+            ' A plan that took the settings box's place gives it back, as the second press widened it.
+            If SettingsGroupBox.Visible = False Then GlControl1.Width = DrawingPanel.Width - SettingsGroupBox.Width - 10
         End If
         DrawingPanel.Visible = False
         GlControl1.Visible = True
+        SettingsGroupBox.Visible = True
 
         GlControl1.Invalidate()
         Label4.Visible = True

@@ -166,6 +166,41 @@ Public Class SoilMassBuildTests
         End Try
     End Sub
 
+    ''' <summary>Registered, a build, "3D" back to the plan and a second build: the settings box
+    ''' comes back beside the view, and its Button3 saves the mass that its Button2 loads.</summary>
+    <Fact>
+    Public Sub SecondBuildCanBeSavedAndLoaded()
+        Dim w = Ui.MainWindow
+        Dim dir = TempDir()
+        Dim saved = IO.Path.Combine(dir, "second.3dg")
+        Dim p = PlanProject.OpenPlan()
+        Ui.Run(Sub() w.KeyMenuItem.Available = False)
+        Try
+            Dim press = Sub() Ui.Answering(Sub() Ui.Press(p.ToolStripButton410), "Yes")
+            ' A view that another test left open goes back to the plan first.
+            If Ui.Run(Function() p.GlControl1.Visible) Then press()
+            press() : press() : press()
+            Assert.True(Ui.Run(Function() p.GlControl1.Visible AndAlso p.GlControl1.Right <= p.SettingsGroupBox.Left))
+            Ui.Answering(Sub()
+                             p.getfileSave.InitialDirectory = dir
+                             p.getfileSave.FileName = saved
+                             Ui.Press(p.Button3)
+                         End Sub, "Save")
+            Assert.Equal(IO.File.ReadAllLines(stempdir_ & "3dgm.3d$"), IO.File.ReadAllLines(saved))
+            Dim built = Ui.Run(Function() SoilMassFile.Figures(p).Count)
+            Ui.Answering(Sub()
+                             p.getfileOpen.InitialDirectory = dir
+                             p.getfileOpen.FileName = saved
+                             Ui.Press(p.Button2)
+                         End Sub, "Open", "No")
+            Assert.Equal(built, Ui.Run(Function() SoilMassFile.Figures(p).Count))
+        Finally
+            Ui.Run(Sub() w.KeyMenuItem.Available = True)
+            PlanProject.ClosePlan()
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
     ''' <summary>The build behind the gate (ris with the 3D view on): one box per grid cell and
     ''' soil layer, and one per cap ("f"), about the plan's centre, corners 10 and 12 on one X;
     ''' the view gets the same figures.</summary>
