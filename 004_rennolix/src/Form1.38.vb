@@ -522,6 +522,7 @@ Partial Friend Class Form1
 		If Not IO.Directory.Exists(stempdir_common) Then IO.Directory.CreateDirectory(stempdir_common)
 		Text14.Text = stempdir_
 		Call load1()
+		n_kpr_text = Val(KprMenuItem.Text)
 		' Settings kept between sessions: the colour scheme (written at exit) and the proxy.
 		On Error Resume Next
 		If IO.File.Exists(stempdir_ & "fnd_sys.sys") Then

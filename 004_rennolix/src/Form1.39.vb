@@ -140,6 +140,7 @@ Partial Friend Class Form1
         Input(1, tI) : Check3.CheckState = tI
 
         Input(1, KprMenuItem.Text)
+        n_kpr_text = Val(KprMenuItem.Text)
         Input(1, MksewjiMenuItem.Text)
         Input(1, MksewjiMenuItem1.Text)
 
