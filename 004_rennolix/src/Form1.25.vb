@@ -94,9 +94,9 @@ Partial Friend Class Form1
                                     Else
                                         Label49.BackColor = ColorTranslator.FromOle(&HFFFF)
 
-                                        ' Ratio to the limit in Text3. With a limit of 10,
-                                        ' settlement 8 gives 0.8 (green), 9.5 gives 0.95 (stays
-                                        ' &HFFFF, near the limit), and 11 gives 1.1 (red).
+                                        ' Ratio to the limit in Text3, both in mm. With a limit of 100,
+                                        ' settlement 80 gives 0.8 (green), 95 gives 0.95 (stays
+                                        ' &HFFFF, near the limit), and 110 gives 1.1 (red).
                                         If _settlement / Val(os.Text3.Text) <= 0.9 Then Label49.BackColor = ColorTranslator.FromOle(&H80FF80)
                                         If _settlement / Val(os.Text3.Text) > 1 Then Label49.BackColor = Color.Red
                                     End If

@@ -581,7 +581,7 @@ Partial Class os
         Me.Label3.Location = New System.Drawing.Point(8, 20)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(220, 20)
-        Me.Label3.Text = "Предельная осадка Su, см"
+        Me.Label3.Text = "Предельная осадка Su, мм"
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Text3
@@ -590,7 +590,7 @@ Partial Class os
         Me.Text3.Name = "Text3"
         Me.Text3.Size = New System.Drawing.Size(60, 20)
         Me.Text3.TabIndex = 34
-        Me.Text3.Text = "10"
+        Me.Text3.Text = "100"
         '
         'Label4
         '
