@@ -300,6 +300,86 @@ Public Class SettlementHandOverTests
     End Sub
 End Class
 
+''' <summary>
+''' Issue 34: "Куст" takes the settlement from the module (started again by the modules item,
+''' Astra path), with the load factor the menu shows, and colours it by the window's limit.
+''' </summary>
+Public Class SettlementFactorAndLimitTests
+    Private Shared Function Kust() As String
+        Ui.Answering(Sub() Ui.Press(M.Command1))
+        Return Ui.Run(Function() M.Label49.Text)
+    End Function
+
+    Private Shared Sub WithModule(a As Action)
+        WithProject(Sub()
+                        Try
+                            Ui.Answering(Sub() Ui.Press(M.FdMenuItem), "Yes")
+                            Ui.Run(Sub() M.m_astra.Checked = True)
+                            Ui.PassKeyChecks()
+                            ' The mean unit weight over the piles, Yч, typed in the borehole window.
+                            Ui.Run(Sub() F.BoreholeForm.Text8.Text = "1.9")
+                            a()
+                        Finally
+                            Ui.Run(Sub() F.BoreholeForm.Text8.Text = "")
+                            IO.File.WriteAllText(stempdir_ & "astra_os_end", """end""," & vbCrLf)
+                            Ui.WaitFor(Function() Not IO.File.Exists(stempdir_ & "astra_os_end"))
+                            Ui.Run(Sub()
+                                       M.m_astra.Checked = False
+                                       SetField("_osState", CShort(0))
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheSettlementTakesTheFactorOfTheMenuAlsoAfterOpeningAProject()
+        WithModule(Sub() InFolder("kpr_open", Sub(dir)
+                        Dim keep = Ui.Run(Function() M.KprMenuItem.Text)
+                        Try
+                            Ui.Answering(Sub() Ui.Press(M.KprMenuItem), "1.15")
+                            Dim s115 = Kust()
+                            Assert.StartsWith("Осадка: ", s115)
+                            Ui.Answering(Sub()
+                                             SetField("_pendingFilter", IO.Path.Combine(dir, "p.sva$"))
+                                             Ui.Press(M.FilterMenuItem)
+                                             Ui.Press(M.KprMenuItem)
+                                         End Sub, "1.3")
+                            Assert.NotEqual(s115, Kust())
+                            ' The project opened back shows 1.15 in the menu again.
+                            Ui.Answering(Sub() Ui.Press(M.OfFirstMenuItem))
+                            Assert.StartsWith("1.15 - ", Ui.Run(Function() M.KprMenuItem.Text))
+                            Assert.Equal(s115, Kust())
+                        Finally
+                            Ui.Run(Sub() M.KprMenuItem.Text = keep)
+                        End Try
+                    End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub TheColourOfTheSettlementFollowsTheLimitTypedInMillimetres()
+        WithModule(Sub()
+                        Dim keep = Ui.Run(Function() F.os.Text3.Text)
+                        Dim colour = Function(limit As String)
+                                         Ui.Answering(Sub()
+                                                          Ui.Press(M._erfeh_1)
+                                                          F.os.Text3.Text = limit
+                                                          F.os.Command4.PerformClick()
+                                                          F.os.Close()
+                                                      End Sub)
+                                         Kust()
+                                         Return Ui.Run(Function() M.Label49.BackColor.ToArgb())
+                                     End Function
+                        Try
+                            ' Some 19 mm: green under the window's own limit, red over 15 mm.
+                            Assert.Equal(&HFF80FF80, colour(keep))
+                            Assert.Equal(Color.Red.ToArgb(), colour("15"))
+                        Finally
+                            Ui.Run(Sub() F.os.Text3.Text = keep)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
 ''' <summary>Job 12: the loads button opens the wall loads for a retaining wall.</summary>
 Public Class LoadCombinationsTests
     <Fact>
