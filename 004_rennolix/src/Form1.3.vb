@@ -143,7 +143,7 @@ Partial Friend Class Form1
         txt8 = "" : txt9 = "" : txt11 = "" : txt13 = "" : txt3 = "" : txt1 = ""
         txt5 = "" : txt4 = ""
         ssvaya11 = "" : ssvaya12 = "" : res3 = "" : res4 = ""
-        res5 = "" : res6 = "" : ssvaya15_s = ""
+        res5 = "" : res6 = "" : ssvaya15_s = "" : dspop = Nothing
         isv_d11 = 0 : isv_k11 = 0 : isv_d21 = 0 : isv_k21 = 0
         isv_d31 = 0 : isv_k31 = 0 : isv_d41 = 0 : isv_k41 = 0
         isv_d51 = 0 : isv_k51 = 0 : isv_d61 = 0 : isv_k61 = 0

@@ -76,6 +76,38 @@ Public Class ReinforcementRunTests
                         End Try
                     End Sub)
     End Sub
+
+    ''' <summary>The piles' "Армир" (MainForm) shows each cap's own bars, one cap after another.</summary>
+    <Fact>
+    Public Sub ThePilesBarsAreShownForEachCapInTurn()
+        WithProject(Sub()
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
+                        Try
+                            Ui.PassKeyChecks()
+                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
+                            Dim piles = Function()
+                                            Ui.Answering(Sub() Ui.Press(M.Command45))
+                                            Assert.Empty(Ui.Answering(Sub() Ui.Press(F.MainForm.Command26)))
+                                            Dim r = Ui.Run(Function() {F.MainForm.Text3.Text, F.MainForm.Text5.Text, F.MainForm.Text4.Text})
+                                            Ui.Run(Sub() F.MainForm.Close())
+                                            Return r
+                                        End Function
+                            Dim light = {"нет расчетного усилия", "4Ø10", "As = 3.14 см2"}
+                            Assert.Equal(light, piles())
+                            Assert.Equal(light, piles())
+                            ' Two piles in one row share the cap's moments: a new cap of them, Mx = My = 8 t*m.
+                            Ui.Run(Sub()
+                                       M.Text2(0).Text = "2" : M.Text2(4).Text = "1"
+                                   End Sub)
+                            NewCapWithLoads("100|8|8|0|0")
+                            Assert.Equal({"As = 4.75 см2", "4Ø14", "As = 6.16 см2"}, piles())
+                            Assert.Empty(Ui.Errors)
+                        Finally
+                            ClearCap3()
+                            Ui.Run(Sub() M.m_astra.Checked = astra)
+                        End Try
+                    End Sub)
+    End Sub
 End Class
 
 ''' <summary>"Куст" shows the pile loads of the maximum set in kust; another N, another picture.</summary>

@@ -155,10 +155,11 @@ Module Balka
         Dim r As String = name & ": M = " & T(m / 100000) & " т*м, b x h = " & T(b) & " x " & T(h) & " см, As,тр = " & If(need < 0, "!", T(need)) & " см2, принято " & k & "Ø" & d & " (" & T(have) & " см2)" & vbCrLf
         report.Append(r)
         WriteLine(n, "#false#", "#false#", "#false#")
-        WriteLine(n, If(m = 0, "none", "As = " & T(need) & " см2"), k & "Ø" & d, r)
+        WriteLine(n, If(m = 0, "none", "As = " & If(need < 0, "!", T(need)) & " см2"), k & "Ø" & d, r)
         WriteLine(n, If(need < 0, "!", T(need)), T(have), d, k)
         WriteLine(n, "-", "-", "-", "-", If(need < 0, "-1", T(need / have)), 0)
-        If pile Then WriteLine(n, k & "Ø" & d, "As = " & T(have) & " см2", T(have), k)
+        ' The pile's area is a number for 004 (dspop1, a Double); -1 marks an unsatisfactory result.
+        If pile Then WriteLine(n, k & "Ø" & d, "As = " & T(have) & " см2", If(need < 0, -1, Math.Round(have, 2)), k)
     End Sub
 
     ' A section of the slab (its 12 request records from i) as Timer1 reads it.
