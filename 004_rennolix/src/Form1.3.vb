@@ -231,6 +231,9 @@ Partial Friend Class Form1
                 If Combo14.SelectedIndex = 5 And ioxot1 = 2 Then ioxot1 = 4
                 Combo10.SelectedIndex = ioxot1
                 If iarm_sva <> 0 Then MainForm.Combo10.SelectedIndex = ioxot1
+                ' The pass runs on its own combination: its loads go into the fields here, as the
+                ' reinforcement's own runs of the cluster (b_control_zapusk) take the fields as they are.
+                Call indxx() : If CombinedModeItem.Checked = False Then Call minus_()
 
                 ' A combination whose name ends in "к" is a karst case, unless ityparm is already
                 ' 2.

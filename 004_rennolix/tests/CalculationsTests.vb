@@ -77,6 +77,33 @@ Public Class ReinforcementRunTests
                     End Sub)
     End Sub
 
+    ''' <summary>"Все" runs each combination on its own loads and keeps the governing one's steel.</summary>
+    <Fact>
+    Public Sub AllCombinationsShowTheGoverningOne()
+        WithProject(Sub()
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
+                        Try
+                            Ui.PassKeyChecks()
+                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
+                            NewCapWithLoads("150|5|4|1|1", "90|2|2|0|0")
+                            Ui.Run(Sub()
+                                       M.Combo4.SelectedIndex = 2 : M.Text2(45).Text = "300" : M.Text2(46).Text = "300"
+                                   End Sub)
+                            Dim area = Function(c As Integer)
+                                           Ui.Run(Sub() M.Combo10.SelectedIndex = c)
+                                           Ui.Answering(Sub() Ui.Press(M.Command26))
+                                           Return Ui.Run(Function() M.Text10.Text)
+                                       End Function
+                            Dim all = area(0)
+                            Assert.Equal(area(1), all)
+                            Assert.True(Val(Mid(area(2), 6)) < Val(Mid(all, 6)), all)
+                        Finally
+                            ClearCap3()
+                            Ui.Run(Sub() M.m_astra.Checked = astra)
+                        End Try
+                    End Sub)
+    End Sub
+
     ''' <summary>The piles' "Армир" (MainForm) shows each cap's own bars, one cap after another.</summary>
     <Fact>
     Public Sub ThePilesBarsAreShownForEachCapInTurn()
