@@ -76,6 +76,65 @@ Public Class ReinforcementRunTests
                         End Try
                     End Sub)
     End Sub
+
+    ''' <summary>"Все" runs each combination on its own loads and keeps the governing one's steel.</summary>
+    <Fact>
+    Public Sub AllCombinationsShowTheGoverningOne()
+        WithProject(Sub()
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
+                        Try
+                            Ui.PassKeyChecks()
+                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
+                            NewCapWithLoads("150|5|4|1|1", "90|2|2|0|0")
+                            Ui.Run(Sub()
+                                       M.Combo4.SelectedIndex = 2 : M.Text2(45).Text = "300" : M.Text2(46).Text = "300"
+                                   End Sub)
+                            Dim area = Function(c As Integer)
+                                           Ui.Run(Sub() M.Combo10.SelectedIndex = c)
+                                           Ui.Answering(Sub() Ui.Press(M.Command26))
+                                           Return Ui.Run(Function() M.Text10.Text)
+                                       End Function
+                            Dim all = area(0)
+                            Assert.Equal(area(1), all)
+                            Assert.True(Val(Mid(area(2), 6)) < Val(Mid(all, 6)), all)
+                        Finally
+                            ClearCap3()
+                            Ui.Run(Sub() M.m_astra.Checked = astra)
+                        End Try
+                    End Sub)
+    End Sub
+
+    ''' <summary>The piles' "Армир" (MainForm) shows each cap's own bars, one cap after another.</summary>
+    <Fact>
+    Public Sub ThePilesBarsAreShownForEachCapInTurn()
+        WithProject(Sub()
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
+                        Try
+                            Ui.PassKeyChecks()
+                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
+                            Dim piles = Function()
+                                            Ui.Answering(Sub() Ui.Press(M.Command45))
+                                            Assert.Empty(Ui.Answering(Sub() Ui.Press(F.MainForm.Command26)))
+                                            Dim r = Ui.Run(Function() {F.MainForm.Text3.Text, F.MainForm.Text5.Text, F.MainForm.Text4.Text})
+                                            Ui.Run(Sub() F.MainForm.Close())
+                                            Return r
+                                        End Function
+                            Dim light = {"нет расчетного усилия", "4Ø10", "As = 3.14 см2"}
+                            Assert.Equal(light, piles())
+                            Assert.Equal(light, piles())
+                            ' Two piles in one row share the cap's moments: a new cap of them, Mx = My = 8 t*m.
+                            Ui.Run(Sub()
+                                       M.Text2(0).Text = "2" : M.Text2(4).Text = "1"
+                                   End Sub)
+                            NewCapWithLoads("100|8|8|0|0")
+                            Assert.Equal({"As = 4.75 см2", "4Ø14", "As = 6.16 см2"}, piles())
+                            Assert.Empty(Ui.Errors)
+                        Finally
+                            ClearCap3()
+                            Ui.Run(Sub() M.m_astra.Checked = astra)
+                        End Try
+                    End Sub)
+    End Sub
 End Class
 
 ''' <summary>"Куст" shows the pile loads of the maximum set in kust; another N, another picture.</summary>
