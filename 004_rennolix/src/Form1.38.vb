@@ -457,18 +457,20 @@ Partial Friend Class Form1
 			Exit Sub
 		End If
 		If PileGrid.Rows <= 1 Then MsgBox("Укажите марку ростверка.", MsgBoxStyle.Exclamation, "Экспорт в Revit") : Exit Sub
+		' The cap is exported at its place on the scheme (sh_f): one not placed there has none.
+		i_torevitstr_sh = -1
+		sh_f.MS1.Col = 0
+		For i = 1 To sh_f.MS1.Rows - 1
+			sh_f.MS1.Row = i
+			If sh_f.MS1.Text = PileGrid.Text Then i_torevitstr_sh = i : Exit For
+		Next i
+		If i_torevitstr_sh = -1 Then MsgBox("Ростверк " & PileGrid.Text & " не размещен на схеме. Экспорт доступен только для ростверков, отображаемых на схеме.", MsgBoxStyle.Exclamation, "Экспорт в Revit") : Exit Sub
 		getfileSave.Title = "Cохранение файла"
 		getfileSave.Filter = "Фаилы (*.rtr)|*.rtr"
 		If getfileSave.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 		If getfileSave.FileName = "" Then Exit Sub
 		s_torevit_name = PileGrid.Text
 		i_torevitstr_ms1 = PileGrid.Row
-		i_torevitstr_sh = 1
-		sh_f.MS1.Col = 0
-		For i = 1 To sh_f.MS1.Rows - 1
-			sh_f.MS1.Row = i
-			If sh_f.MS1.Text = PileGrid.Text Then i_torevitstr_sh = i : Exit For
-		Next i
 		RevitString = getfileSave.FileName
 		i_revit = 0
 		WrIndex = 1000

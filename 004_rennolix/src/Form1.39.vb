@@ -1633,7 +1633,9 @@ L8:
         Resume L6
 L9:
         MsgBox("Файл " & fname & " не является файлом проекта.", vbCritical, "Открытие файла")
-        GoTo L6
+        ' Nothing is read yet: the project, its current cap and the edits in its fields stay.
+        FileClose(1)
+        Ms1ChangeIndex = 0
     End Sub
 
     ''' <summary>

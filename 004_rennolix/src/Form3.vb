@@ -90,7 +90,6 @@ oshibka:
 		Dim simvol_fo As Short
 		Dim m_strCommand, if1, if2 As String
 		Dim p1 As String
-		Dim psi As ProcessStartInfo
 		'<<<<<<<<<<<<<<<<<<<<<<<<<<удаление пробела из оглавления окна
         If Me.Text = "Отчет" Then
             Dim i As Short = MsgBox("Сохраните предварительно расчет !", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "Сохранение отчета")
@@ -102,11 +101,12 @@ oshibka:
 
                 '<<<<<<<<<<<<<<<<<минус пробел в оглавлении>>>>>
                 m_strCommand = Mid(Me.Text, 23, Len(Me.Text) - 28) & "xxx.rtf"
-                ' A failure in saving or starting the program jumps to m11. The message there
-                ' assumes the file is locked by another program.
+                ' A failure in saving jumps to m11. The message there assumes the file is locked
+                ' by another program.
                 On Error GoTo m11
 
                 RichTextBox1.SaveFile(m_strCommand)
+                On Error GoTo 0
 
                 if1 = m_strCommand
                 if2 = m_strCommand
@@ -121,13 +121,9 @@ oshibka:
                     If Microsoft.VisualBasic.Right(if1, 1) = "\" Then Exit For
                 Next simvol_fo
                 ' The working directory is the report's own folder. It is empty when the path has
-                ' no backslash.
-                psi = New ProcessStartInfo(if1 & p1)
-                psi.WorkingDirectory = if1
-                ' Shell execution opens the saved .rtf in the program associated with that
-                ' extension.
-                psi.UseShellExecute = True
-                Process.Start(psi)
+                ' no backslash. The saved .rtf is opened as the main window's folder and help
+                ' items open theirs (OpenDocument): by its associated program, else by explorer.exe.
+                Form1.GetType().GetMethod("OpenDocument", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form1, New Object() {if1 & p1, if1})
 
             End If
             Exit Sub

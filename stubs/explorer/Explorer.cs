@@ -1,9 +1,12 @@
 // Replaces Windows' explorer.exe, which OSr starts as "explorer.exe FOLDER" (Interaction.Shell in
-// m_kl_dir_Click and m_papka_Click) to show the work folder: hands the folder to the desktop's
-// file manager (xdg-open) where there is one, else shows the folder's contents in a window.
+// m_kl_dir_Click and m_papka_Click) to show the work folder, and to which 004 hands the folder, file
+// or address that Mono's shell can't open (OpenDocument): hands it to the desktop's opener (xdg-open)
+// where there is one, else shows a folder's contents in a window, and a file's or an address's name
+// (or that the file is missing) in a message.
 using System;
 using System.Diagnostics;
 using System.IO;
+using System.Text.RegularExpressions;
 using System.Windows.Forms;
 
 namespace explorer
@@ -25,6 +28,12 @@ namespace explorer
             catch (Exception)
             {
             }
+            if (!Directory.Exists(dir))
+            {
+                bool address = Regex.IsMatch(dir, "^[A-Za-z][A-Za-z0-9+.-]+:");
+                MessageBox.Show(File.Exists(dir) || address ? dir : dir + "\n\nThe file is not found.", "explorer");
+                return;
+            }
             var list = new ListBox { Dock = DockStyle.Fill };
             var form = new Form { Text = dir, Width = 480, Height = 360 };
             form.Controls.Add(list);
@@ -44,7 +53,7 @@ namespace explorer
                 string next = Path.GetFullPath(Path.Combine(dir, item));
                 if (Directory.Exists(next)) open(next);
             };
-            open(Directory.Exists(dir) ? dir : Environment.CurrentDirectory);
+            open(dir);
             Application.Run(form);
         }
     }
