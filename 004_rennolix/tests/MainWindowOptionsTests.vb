@@ -153,6 +153,29 @@ Public Class SaveAndOpenTests
                         Assert.Equal(saved, state())
                     End Sub))
     End Sub
+
+    ''' <summary>Issue 35: a file that is no project is refused; the current cap Ф2 and the edit of its X stay.</summary>
+    <Fact>
+    Public Sub AFileThatIsNoProjectIsRefusedAndTheCurrentCapKeepsItsEdit()
+        WithProject(Sub() InFolder("opt_garbled", Sub(dir)
+                        Dim file = IO.Path.Combine(dir, "g.sva")
+                        IO.File.WriteAllText(file, "#$%garbled" & vbCrLf & "1,2")
+                        Ui.Run(Sub() M.PileGrid.Row = 2)
+                        Dim said = Ui.Answering(Sub()
+                                                    M.Text2(6).Text = "1.3"
+                                                    Dim keep = M.getfileOpen.InitialDirectory
+                                                    M.getfileOpen.InitialDirectory = dir
+                                                    BoreholeGroup.Steps.Choose(M.getfileOpen, file)
+                                                    Ui.Press(M.OfFirstMenuItem)
+                                                    M.getfileOpen.InitialDirectory = keep
+                                                End Sub)
+                        Assert.Contains(said, Function(s) s.Contains("не является файлом проекта"))
+                        Assert.Equal({"2", "1.3"}, Ui.Run(Function() {CStr(M.PileGrid.Row), M.Text2(6).Text}))
+                        ' Leaving the row stores the edit in Ф2, Ф1 keeps its own.
+                        Ui.Run(Sub() M.PileGrid.Row = 1)
+                        Assert.Equal({"1.3", "1.5"}, Ui.Run(Function() {sros(2, 3), sros(1, 3)}))
+                    End Sub))
+    End Sub
 End Class
 
 ''' <summary>Job 9: the utilisation coefficients of the cap (PlotBox → CoefficientsForm).</summary>

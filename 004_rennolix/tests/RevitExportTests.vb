@@ -157,6 +157,34 @@ Public Class RevitCapExportTests
         End Try
     End Sub
 
+    ''' <summary>Issue 35: "3D" refuses a cap that is not placed on the scheme (Р2, with Р1 placed)
+    ''' before asking for the file; nothing is written and the main window stays enabled.</summary>
+    <Fact>
+    Public Sub ThreeDButtonRefusesACapNotPlacedOnTheScheme()
+        Project("0")
+        Dim dir = TempDir(), rtr = IO.Path.Combine(dir, "р2.rtr")
+        Try
+            Dim w = Ui.MainWindow
+            Ui.Run(Sub()
+                       F.sh_f.MS1.Rows = 3
+                       w.Frame1.Enabled = True
+                   End Sub)
+            Dim said = Ui.Answering(Sub()
+                                        w.getfileSave.InitialDirectory = dir
+                                        w.getfileSave.FileName = rtr
+                                        Ui.Press(w.btn1)
+                                    End Sub, "Save")
+            Assert.Equal(1, said.Count)
+            Assert.Contains("Ростверк Р2 не размещен на схеме", said(0))
+            Assert.False(IO.File.Exists(rtr))
+            Assert.True(Ui.Run(Function() w.Enabled))
+        Finally
+            Ui.Run(Sub() Ui.MainWindow.Frame1.Enabled = False)
+            CapsProject.Close()
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
     Private Class Rounded
         Implements IEqualityComparer(Of Double)
         Public Overloads Function Equals(x As Double, y As Double) As Boolean Implements IEqualityComparer(Of Double).Equals

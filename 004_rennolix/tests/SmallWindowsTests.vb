@@ -96,6 +96,38 @@ Public Class ReportViewerTests
             Ui.Run(Sub() F.Form3.Close())
         End Try
     End Sub
+
+    ''' <summary>Issue 35: "Открыть в другой программе" saves the report as projxxx.rtf and hands it on as
+    ''' the main window's items hand theirs: with no opener under Mono, to explorer.exe beside the program.</summary>
+    <Fact>
+    Public Sub AReportOpenedInAnotherProgramIsSavedAndHandedOn()
+        Dim saved = Dir & "projxxx.rtf"
+        If File.Exists(saved) Then File.Delete(saved)
+        Dim cmd = Function(p As Process)
+                      Try
+                          Return File.ReadAllText("/proc/" & p.Id & "/cmdline")
+                      Catch ex As Exception
+                          Return ""
+                      End Try
+                  End Function
+        Try
+            Ui.Run(Sub()
+                       F.Form3.Show()
+                       F.Form3.RichTextBox1.Text = "As = 7.85 cm2"
+                       F.Form3.Text = "Zenmetro - Ростверк ( " & Dir & "proj.rtf )"
+                   End Sub)
+            Assert.Empty(Ui.Answering(Sub() F.Form3.OpenReportItem.PerformClick()))
+            Assert.Contains("As = 7.85", File.ReadAllText(saved))
+            Dim shown As Process = Nothing
+            Assert.True(Ui.WaitFor(Function()
+                                       shown = Process.GetProcesses().FirstOrDefault(Function(p) cmd(p).Contains("explorer.exe") AndAlso cmd(p).Contains(saved))
+                                       Return shown IsNot Nothing
+                                   End Function))
+            shown.Kill()
+        Finally
+            Ui.Run(Sub() F.Form3.Close())
+        End Try
+    End Sub
 End Class
 
 ''' <summary>
