@@ -88,7 +88,7 @@ Partial Friend Class Form1
 			If s <> "" Then Combo12(0).Items(Combo12(0).SelectedIndex) = s
 		End If
 	End Sub
-    Private Sub OpenDocument(ByVal target As String, ByVal workDir As String)
+    Friend Sub OpenDocument(ByVal target As String, ByVal workDir As String)
         Try
             ' UseShellExecute makes the shell open the file or URL with its associated program.
             ' Where the shell has no opener for it (Mono opens no folder or address), explorer.exe

@@ -123,7 +123,7 @@ oshibka:
                 ' The working directory is the report's own folder. It is empty when the path has
                 ' no backslash. The saved .rtf is opened as the main window's folder and help
                 ' items open theirs (OpenDocument): by its associated program, else by explorer.exe.
-                Form1.GetType().GetMethod("OpenDocument", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form1, New Object() {if1 & p1, if1})
+                Form1.OpenDocument(if1 & p1, if1)
 
             End If
             Exit Sub
