@@ -60,7 +60,7 @@ Partial Class PileCapacityForm
         Dim k2, k1, nkpar, nc_h, ny_avg, nfi_avg, nc_avg, nkpar2, nkpar1, nkpar3, nkpar4, nld1, nld2 As Single
         Dim isLoessDepth, isLoessTip As Short
         Dim isIlReport, isLooseReport, isDense, isClayReport, isLoamReport, isDenseReport As Short
-        Dim nextra, nshift, nfn As Single
+        Dim nextra, nshift, nfn, ncp, nll As Single
         Dim isaveRow As Short
         Dim nfillFlag, nhz, nfillBelow, nfl, nperim As Single
         Dim isoilType, ii As Short
@@ -712,6 +712,8 @@ L6:
         nkpar1 = 0
         nkpar3 = -1
         nkpar4 = -1
+        ncpk_total = 0
+        ncpk_total_ll = 0
         nld1 = 0
         nld2 = 0
         isLoessDepth = 0
@@ -746,6 +748,10 @@ L6:
         ' Lk = 3.5d + 1.5 m (formula Д.4), so d = 400 mm gives 2.9 m. With Option11(1) the
         ' value in Text2(16) is added.
         l0_trans = 3.5 * Val(Text2(3).Text) / 1000 + 1.5
+
+        ' l' = 0.2·(1 + 4·th(10/l))·l over the embedded length l, the depth down to which the
+        ' vibration check (koleb) sums Cp,k·lk a second time.
+        nll = 0.2 * (1 + 4 * Tanh(10 / (_designLoad - Val(BoreholeForm.Text10.Text)))) * (_designLoad - Val(BoreholeForm.Text10.Text))
 
         If Option11(1).Checked And Val(Text2(16).Text) > 0 Then
             l0_trans = l0_trans + Val(Text2(16).Text)
@@ -1165,6 +1171,21 @@ L7:
                                     MS1.CellBackColor = ColorTranslator.FromOle(&HFFFFC0)
                                 End If
 
+                                ' Cp,k of the piece for koleb, kN/m3, by its soil: 20000 for coarse sand,
+                                ' rock and clay soils with IL < 0, 15000 for fine and silty sand and
+                                ' IL up to 0.5, 10000 for loose sand and IL up to 0.75, 6000 for
+                                ' softer clay soils and peat. Sums of Cp,k·lk are in kPa.
+                                Form1.MS7.Col = 12
+                                ncp = Val(Form1.MS7.Text)
+                                ncp = IIf(ncp > 0.75, 6000, IIf(ncp > 0.5, 10000, IIf(ncp >= 0, 15000, 20000)))
+                                Form1.MS7.Col = 5
+                                If Val(Form1.MS7.Text) = 1 Or Val(Form1.MS7.Text) = 9 Or Val(Form1.MS7.Text) = 8 Then ncp = 20000
+                                If Val(Form1.MS7.Text) >= 2 And Val(Form1.MS7.Text) <= 4 Then ncp = 15000
+                                If Val(Form1.MS7.Text) = 15 Then ncp = 6000
+                                If ExcludeFlag = 1 Then ncp = 10000
+                                ncpk_total = ncpk_total + ncp * k1
+                                If _fillThickness - k1 < nll Then ncpk_total_ll = ncpk_total_ll + ncp * (Min(_fillThickness, nll) - _fillThickness + k1)
+
                                 Form1.MS7.Col = 6
 
                                 ' YI, ФI and CI enter the averages only for pieces inside Lk
@@ -1319,6 +1340,15 @@ L8:
         If _fillThickness + 0.0001 >= nc_h Then
             Form1.MS7.Row = Form1.MS7.Row + 1
         End If
+
+        ' For koleb: the modulus E of the tip layer, t/m2, and b0 of formula (5), 1/m: 1 for
+        ' sands, 1.5 for clays and rock, 1.2 for the other soils.
+        Form1.MS7.Col = 10
+        ne_public = Val(Form1.MS7.Text)
+        Form1.MS7.Col = 5
+        nb0_public = 1.2
+        If Val(Form1.MS7.Text) <= 4 Or Val(Form1.MS7.Text) = 9 Then nb0_public = 1
+        If Val(Form1.MS7.Text) = 8 Or Val(Form1.MS7.Text) = 12 Then nb0_public = 1.5
 
         ' Two summary rows, Fd1 and |Fd1|. The row is then stepped back so the averages land
         ' on the Fd1 row.
@@ -1546,6 +1576,15 @@ L8:
         ' Ae = (K·bp/(Yc·E·I))^(1/5) with Yc = 3. K = 1000 t/m⁴, bp = 0.95 m, E = 3·10⁶ t/m²
         ' and I = 6.75·10⁻⁴ m⁴ give (950/6075)^0.2 ≈ 0.69 1/m.
         _aeValue = (nk * ny_ch / (3 * i_Text2_32_Text * _iValue)) ^ 0.2
+
+        ' For koleb: Ae, I, the pile's E in kPa, and the support of the tip: 1 on rock (itsv 1
+        ' and 4), 2 entering rock by 0.5 m or more (itsv 3), 0 otherwise.
+        nae_public = _aeValue
+        ni_public = _iValue
+        ieb_public = i_Text2_32_Text * 9.80665
+        itsv_public_fom = 0
+        If itsv = 1 Or itsv = 4 Then itsv_public_fom = 1
+        If itsv = 3 Then itsv_public_fom = 2
 
         ktext = ktext & "Ae = (K*bp/(Yc*E*I))^(1/5) = " & Format(_aeValue, "0.0#####") & " (1/м)" & NewLine
 

@@ -200,12 +200,27 @@ Public Class VibrationAndCostTests
                                                                    Return M.TextBox1.Text
                                                                End Function)
                         Assert.Equal("K:0.0", k(1500))
-                        Dim slow = k(600)
-                        Assert.StartsWith("K:", slow)
-                        Assert.NotEqual("K:0.0", slow)
+                        ' Two machine masses on the cap and the pile concrete chosen (B20): the report's
+                        ' figures are finite and its amplitude ah changes with the speed and the pile
+                        ' length (the demo keeps it to 5 m).
+                        Dim ah = Function(rpm As Single, len As String) Ui.Run(Function()
+                                                                                   M.Text2(10).Text = "1.2/1.7/" & len : M.Combo11.SelectedIndex = 7
+                                                                                   MomentTable(1, 141) = 6 : MomentTable(1, 144) = 0.5 : MomentTable(1, 145) = 3 : MomentTable(1, 147) = 0.4 : MomentTable(1, 148) = 0.8
+                                                                                   Assert.NotEqual("K:100.0", k(rpm))
+                                                                                   For j = 141 To 148 : MomentTable(1, j) = 0 : Next
+                                                                                   Dim rep = Field(Of String)("sgrup")
+                                                                                   Assert.DoesNotContain("NaN", rep)
+                                                                                   Assert.DoesNotContain("Infinity", rep)
+                                                                                   Assert.Contains("Eb = 27500004кПа", rep)
+                                                                                   Return Val(Split(Split(rep, "мм" & vbCrLf & "По таблице (5)")(0), " = ").Last())
+                                                                               End Function)
+                        Dim a = ah(600, "5")
+                        Assert.True(a > 0 AndAlso a < 1, a.ToString())
+                        Assert.NotEqual(a, ah(600, "4.5"))
+                        Assert.NotEqual(a, ah(800, "5"))
                         ' The cost report goes to Form3 and its file; without boreholes the cost fails.
                         Ui.Run(Sub()
-                                   M.Combo14.SelectedIndex = 0 : M.Combo10.SelectedIndex = 0 : F.PileCapacityForm.Check9.Checked = False
+                                   M.Combo14.SelectedIndex = 0 : M.Combo10.SelectedIndex = 0 : F.PileCapacityForm.Check9.Checked = False : M.Combo11.SelectedIndex = -1
                                    M.Check1.Checked = True
                                    IO.File.Delete(M.Text14.Text & "sysrostvc.rrr")
                                    Handler(M, "CalculateFoundationCost")
