@@ -12,18 +12,18 @@ Partial Friend Class Form1
 	''' the borehole form's soil table, and an empty last row. The columns follow MS7's header:
 	''' 0 number [soil], 1 h m, 2 YII, 3 FiII, 4 CII, 5 type, 6 YI, 7 FiI, 8 CI, 9 Rc,n, 10 E,
 	''' 11 sand size, 12 IL, 13 sand density, 14 Lp, 15 e, 16 Sr, 17 collapsible, 18 Ii, 19 T,
-	''' 20 Esw. iconver = 1 starts at the base of the cap, iconver = 2 at the pile tips (the base
-	''' of the conditional foundation); the layers above are cut off.
+	''' 20 Esw, 21 Esh, 22 psw. iconver = 1 starts at the base of the cap, iconver = 2 at the pile
+	''' tips (the base of the conditional foundation); the layers above are cut off.
 	''' </summary>
 	Private Sub conver()
 		Dim r, n, nl, k, c As Short
 		Dim sv As Short
 		Dim top, cut, h, z As Single
-		Dim map() As Short = {-1, -1, 4, 5, 6, 9, 10, 11, 12, 15, 3, 16, 14, 17, 18, 19, 20, 8, 2, 22, 23}
+		Dim map() As Short = {-1, -1, 4, 5, 6, 9, 10, 11, 12, 15, 3, 16, 14, 17, 18, 19, 20, 8, 2, 22, 23, 24, 25}
 
-		MS7.Cols = 21
+		MS7.Cols = 23
 		MS7.Rows = 2
-		For c = 0 To 20
+		For c = 0 To 22
 			MS7.Row = 1 : MS7.Col = c : MS7.Text = ""
 		Next c
 		r = 0
@@ -58,7 +58,7 @@ Partial Friend Class Form1
 			MS7.Rows = MS7.Rows + 1
 			MS7.Row = MS7.Rows - 2
 			BoreholeForm.ExtendedGrid.Row = LskvTable(r, 1 + n)
-			For c = 0 To 20
+			For c = 0 To 22
 				MS7.Col = c
 				If c = 0 Then
 					BoreholeForm.ExtendedGrid.Col = 1
@@ -73,7 +73,7 @@ Partial Friend Class Form1
 nextLayer:
 		Next n
 		MS7.Row = MS7.Rows - 1
-		For c = 0 To 20
+		For c = 0 To 22
 			MS7.Col = c : MS7.Text = ""
 		Next c
 		MS7.Row = 1

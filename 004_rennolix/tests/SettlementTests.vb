@@ -8,51 +8,88 @@ Namespace SettlementGroup
 ''' work folder (astra_os) and reads its answer (os_tr_xxx).
 ''' </summary>
 Public Class SettlementTests
-    <Fact>
-    Public Sub TheCapsSettlementIsComputedByTheSettlementProgram()
+    ''' <summary>Runs a on the options project with the module started and m_astra ticked.</summary>
+    Private Shared Sub WithModule(a As Action)
         WithProject(Sub()
                         Try
-                            ' The cap stands at a second borehole: loam 3 m over sand 15 m.
-                            Ui.Run(Sub()
-                                       Dim g = F.BoreholeForm.BoreholeGrid
-                                       g.TextMatrix(2, 0) = "2" : g.TextMatrix(2, 1) = "150.2" : g.TextMatrix(2, 2) = "148"
-                                       For j = 1 To 61 : LskvTable(2, j) = 0 : Next
-                                       LskvTable(2, 1) = 2 : LskvTable(2, 2) = 1 : LskvTable(2, 32) = 3000 : LskvTable(2, 3) = 2 : LskvTable(2, 33) = 15000
-                                       M.Combo9.Items.Add("2")
-                                       SkvNames(1) = "2"
-                                   End Sub)
                             Ui.Answering(Sub() Ui.Press(M.FdMenuItem), "Yes")
                             Ui.Run(Sub() M.m_astra.Checked = True)
                             Ui.PassKeyChecks()
-                            ' "Куст": the label shows what 003 answered.
-                            Dim settle = Function()
-                                             Ui.Answering(Sub() Ui.Press(M.Command1))
-                                             Dim a = IO.File.ReadAllText(stempdir_ & "os_tr_xxx").Trim().Trim(""""c).Split("|"c)
-                                             Assert.Equal(13, a.Length)
-                                             Assert.Equal("Осадка: " & Format(Val(a(0)), "0.0#") & "мм", Ui.Run(Function() M.Label49.Text))
-                                             Return Val(a(0))
-                                         End Function
-                            Dim s1 = settle()
-                            Assert.True(s1 > 0, CStr(s1))
-                            ' The sand under the pile tips twice as stiff: half the settlement.
-                            Ui.Run(Sub() F.BoreholeForm.ExtendedGrid.TextMatrix(2, 3) = "6000")
-                            Assert.Equal(s1 / 2, settle(), 2)
-                            Dim said = Ui.Answering(Sub()
-                                                        Ms1ChangeIndex = 1 : M.PileGrid.Rows = 1 : Ms1ChangeIndex = 0
-                                                        Ui.Press(M.Command1)
-                                                    End Sub)
-                            Assert.Contains(said, Function(s) s.Contains("Укажите марку ростверка."))
+                            a()
                         Finally
                             ' 004's end of the module at its close.
                             IO.File.WriteAllText(stempdir_ & "astra_os_end", """end""," & vbCrLf)
                             Ui.WaitFor(Function() Not IO.File.Exists(stempdir_ & "astra_os_end"))
                             Ui.Run(Sub()
                                        M.m_astra.Checked = False
+                                       M.Check1.Checked = False
+                                       F.os.Text6(4).Text = ""
                                        SetField("_osState", CShort(0))
                                        For j = 1 To 61 : LskvTable(2, j) = 0 : Next
                                    End Sub)
                         End Try
                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheCapsSettlementIsComputedByTheSettlementProgram()
+        WithModule(Sub()
+                       ' The cap stands at a second borehole: loam 3 m over sand 15 m.
+                       Ui.Run(Sub()
+                                  Dim g = F.BoreholeForm.BoreholeGrid
+                                  g.TextMatrix(2, 0) = "2" : g.TextMatrix(2, 1) = "150.2" : g.TextMatrix(2, 2) = "148"
+                                  For j = 1 To 61 : LskvTable(2, j) = 0 : Next
+                                  LskvTable(2, 1) = 2 : LskvTable(2, 2) = 1 : LskvTable(2, 32) = 3000 : LskvTable(2, 3) = 2 : LskvTable(2, 33) = 15000
+                                  M.Combo9.Items.Add("2")
+                                  SkvNames(1) = "2"
+                              End Sub)
+                       ' "Куст": the label shows what 003 answered.
+                       Dim settle = Function()
+                                        Ui.Answering(Sub() Ui.Press(M.Command1))
+                                        Dim a = IO.File.ReadAllText(stempdir_ & "os_tr_xxx").Trim().Trim(""""c).Split("|"c)
+                                        Assert.Equal(13, a.Length)
+                                        Assert.Equal("Осадка: " & Format(Val(a(0)), "0.0#") & "мм", Ui.Run(Function() M.Label49.Text))
+                                        Return Val(a(0))
+                                    End Function
+                       Dim s1 = settle()
+                       Assert.True(s1 > 0, CStr(s1))
+                       ' The sand under the pile tips twice as stiff: half the settlement.
+                       Ui.Run(Sub() F.BoreholeForm.ExtendedGrid.TextMatrix(2, 3) = "6000")
+                       Assert.Equal(s1 / 2, settle(), 2)
+                       Dim said = Ui.Answering(Sub()
+                                                   Ms1ChangeIndex = 1 : M.PileGrid.Rows = 1 : Ms1ChangeIndex = 0
+                                                   Ui.Press(M.Command1)
+                                               End Sub)
+                       Assert.Contains(said, Function(s) s.Contains("Укажите марку ростверка."))
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACapWithoutABoreholeGetsTheModulesAnswerAtOnce()
+        WithModule(Sub()
+                       Ui.Run(Sub()
+                                  M.Combo9.Items.Clear()
+                                  SkvNames(1) = ""
+                              End Sub)
+                       Dim sw = Stopwatch.StartNew()
+                       Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
+                       Assert.True(sw.ElapsedMilliseconds < 10000, CStr(sw.ElapsedMilliseconds))
+                       ' With Rгр given the stress check passes and the label shows the module's code.
+                       Ui.Run(Sub() F.os.Text6(4).Text = "50")
+                       Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
+                       Assert.Equal("Толща грунта мала", Ui.Run(Function() M.Label49.Text))
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheReportOfTheConditionalFoundationIsWrittenWithoutAnError()
+        WithModule(Sub()
+                       Ui.Press(M.Check1)
+                       Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
+                       Assert.Empty(Ui.Answering(Sub() Ui.Press(F.Form3.ConditionalFoundationItem)))
+                       ' The saved report, read back (Mono's RTF keeps its Latin text).
+                       Assert.Contains("Yh1 = ", Ui.Run(Function() F.Form3.RichTextBox1.Text))
+                   End Sub)
     End Sub
 End Class
 

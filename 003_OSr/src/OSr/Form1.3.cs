@@ -334,6 +334,13 @@ namespace OSr
             // The mean unit weight above the base: σzg0 = Yч·hч over the pile length.
             ymt = v(k + 9) > 0 ? v(h + 6) / v(k + 9) : 0;
             os_dir = f[f.Length - 3];
+            // No layers under the base: the answer is 004's code -10, "the soil layer is too thin".
+            if (ksl == 0)
+            {
+                s_mm = -10; hc_m = 0; hsh_mm = 0; hsw_mm = 0;
+                otvet();
+                return;
+            }
             Timer15.Enabled = true;
         }
 
@@ -341,7 +348,7 @@ namespace OSr
 
         /// <summary>
         /// The answer that 004 reads (form1.27.vb, os_tr_xxx, 13 fields split on "|"): s (mm, -1: no
-        /// result), the tilts along Y and X (not computed here: 0), Yh1, the larger and the smaller side,
+        /// result, -10: no layers), the tilts along Y and X (not computed here: 0), Yh1, the larger and the smaller side,
         /// Hc, slope height, negative friction and depth code (0), shrinkage and heave (mm), and 0.
         /// Written whole under another name first, since 004 reads it as soon as it is there.
         /// </summary>
