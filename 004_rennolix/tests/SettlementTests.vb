@@ -24,6 +24,7 @@ Public Class SettlementTests
                                        M.m_astra.Checked = False
                                        M.Check1.Checked = False
                                        F.os.Text6(4).Text = ""
+                                       F.BoreholeForm.Text8.Text = ""
                                        SetField("_osState", CShort(0))
                                        For j = 1 To 61 : LskvTable(2, j) = 0 : Next
                                    End Sub)
@@ -34,7 +35,7 @@ Public Class SettlementTests
     <Fact>
     Public Sub TheCapsSettlementIsComputedByTheSettlementProgram()
         WithModule(Sub()
-                       ' The cap stands at a second borehole: loam 3 m over sand 15 m.
+                       ' The cap stands at a second borehole: loam 3 m over sand 15 m, Yч 1.9 above the base.
                        Ui.Run(Sub()
                                   Dim g = F.BoreholeForm.BoreholeGrid
                                   g.TextMatrix(2, 0) = "2" : g.TextMatrix(2, 1) = "150.2" : g.TextMatrix(2, 2) = "148"
@@ -42,6 +43,7 @@ Public Class SettlementTests
                                   LskvTable(2, 1) = 2 : LskvTable(2, 2) = 1 : LskvTable(2, 32) = 3000 : LskvTable(2, 3) = 2 : LskvTable(2, 33) = 15000
                                   M.Combo9.Items.Add("2")
                                   SkvNames(1) = "2"
+                                  F.BoreholeForm.Text8.Text = "1.9"
                               End Sub)
                        ' "Куст": the label shows what 003 answered.
                        Dim settle = Function()
