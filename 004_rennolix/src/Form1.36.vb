@@ -141,8 +141,9 @@ Partial Friend Class Form1
 		bpole = xy
 		' The minimum set is checked first and makes no report; the maximum set runs only when it
 		' passed, and last, because every run clears the text and Form3 (the cost report of setka),
-		' so the text and the report of the maximum set stay.
+		' so the text and the report of the maximum set stay. R is loaded as the maximum set loads it.
 		If Not b_ms1_click Then
+			If Check4.CheckState = CheckState.Unchecked Then snag = Text2(13).Text Else snag = Text2(47).Text
 			icheck = 1
 			Call RunCluster(-1, 0)
 			icheck = 0
