@@ -24,6 +24,8 @@ Partial Friend Class Form1
 		n = PileGrid.Rows - 1
 		PileGrid.TextMatrix(n, 1) = s
 		sros(n, 1) = s
+		' No tests, as "Результаты испытаний" (Button3) reads an empty row.
+		sros(n, 155) = "000001"
 		_currentGridRow = n
 		prisvoenie()
 		PileGrid.TextMatrix(n, 0) = CapLabel(n)

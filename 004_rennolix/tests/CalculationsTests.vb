@@ -133,6 +133,8 @@ Public Class TypedLoadsTests
                         Try
                             Ui.PassKeyChecks()
                             NewCapWithLoads("120|0|0|0|0", "70|2|0|0|0", "90|0|1|0|0")
+                            ' A new cap has no tests; here tests give its R and N.
+                            Ui.Answering(Sub() Ui.Press(M.Button3), "110001")
                             Assert.Equal({"Все", " 1", " 2", " 3"}, Ui.Run(Function() M.Combo10.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
                             Ui.Answering(Sub() Ui.Press(M.Command37))
                             Assert.Contains("Расчетная нагрузка на угловую сваю :", Ui.Run(Function() M.ReportBox.Text))

@@ -108,6 +108,49 @@ Public Class ClusterCheckTests
                         End Try
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub KustChecksTheMinimumSetWithTheCapsOwnR()
+        Ui.PassKeyChecks()
+        WithProject(Sub()
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
+                        Try
+                            ' Tests give Fd (R = Fd / 1.2): at 1 t the cluster fails, then at the cap's 60 t it passes.
+                            Ui.Answering(Sub() Ui.Press(M.Button3), "110001")
+                            Ui.Run(Sub()
+                                       M.m_astra.Checked = True : M.Text2(13).Text = "1/10/20/5"
+                                   End Sub)
+                            Ui.Answering(Sub() Ui.Press(M.Command1))
+                            Assert.Equal(Color.Red, Ui.Run(Function() M.HelpText.BackColor))
+                            Ui.Run(Sub() M.Text2(13).Text = "60/10/20/5")
+                            Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
+                            Assert.Equal(Color.White, Ui.Run(Function() M.HelpText.BackColor))
+                            Assert.Contains("испытаний статической нагрузкой Fd = 60.0т", Ui.Run(Function() M.HelpText.Text))
+                        Finally
+                            Ui.Run(Sub()
+                                       sros(1, 155) = ""
+                                       M.HelpText.BackColor = Color.White : M.m_astra.Checked = astra
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ANewCapHasNoTestsSoKustAsksForTheCapacity()
+        Ui.PassKeyChecks()
+        WithProject(Sub()
+                        Try
+                            Ui.Answering(Sub() Ui.Press(M.Command33), "Ф3")
+                            Dim said = Ui.Answering(Sub() Ui.Press(M.Command1))
+                            Assert.Contains(said, Function(s) s.Contains("Отключен расчет несущей способности по грунту на прижим"))
+                        Finally
+                            Ui.Run(Sub()
+                                       For j = 0 To 165 : sros(3, j) = Nothing : Next
+                                       For j = 0 To RosnTable.GetUpperBound(1) : RosnTable(3, j) = Nothing : Next
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
 End Class
 
 ''' <summary>
