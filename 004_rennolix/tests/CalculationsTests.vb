@@ -15,7 +15,8 @@ Namespace CalculationsGroup
 Friend Module Calc
     ''' <summary>
     ''' A new cap "Ф3" from the fields as they stand ("Добавить новую марку"), its combinations
-    ''' (N|Mx|My|Tx|Ty) typed into kombi, which the user then closes.
+    ''' (N|Mx|My|Tx|Ty) typed into kombi, which the user then closes. A new cap has no tests; here
+    ''' tests give its R and N ("Результаты испытаний").
     ''' </summary>
     Friend Sub NewCapWithLoads(ParamArray loads As String())
         Ui.Answering(Sub() Ui.Press(M.Command33), "Ф3")
@@ -28,7 +29,9 @@ Friend Module Calc
                        For k = 1 To 5 : F.kombi.MS1.TextMatrix(r, k) = c(k - 1) : Next
                    Next
                    F.kombi.Close()
-               End Sub)
+                   Ui.Answering(Sub() Ui.Press(M.Button3), "110001")
+    End Sub)
+        Ui.Answering(Sub() Ui.Press(M.Button3), "110001")
     End Sub
 
     Friend Sub ClearCap3()
@@ -192,8 +195,6 @@ Public Class TypedLoadsTests
                         Try
                             Ui.PassKeyChecks()
                             NewCapWithLoads("120|0|0|0|0", "70|2|0|0|0", "90|0|1|0|0")
-                            ' A new cap has no tests; here tests give its R and N.
-                            Ui.Answering(Sub() Ui.Press(M.Button3), "110001")
                             Assert.Equal({"Все", " 1", " 2", " 3"}, Ui.Run(Function() M.Combo10.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray()))
                             Ui.Answering(Sub() Ui.Press(M.Command37))
                             Assert.Contains("Расчетная нагрузка на угловую сваю :", Ui.Run(Function() M.ReportBox.Text))
