@@ -81,7 +81,9 @@ Public Class ClusterCheckTests
     Public Sub TheClusterAndTheSlabAreCheckedWithTheProjectsLoads()
         Ui.PassKeyChecks()
         WithProject(Sub()
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
                         Try
+                            Ui.Run(Sub() M.m_astra.Checked = True)
                             Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
                             Dim help = Ui.Run(Function() M.HelpText.Text)
                             Assert.Contains("Количество свай -  4", help)
@@ -103,7 +105,7 @@ Public Class ClusterCheckTests
                         Finally
                             Ui.Run(Sub()
                                        sros(1, 155) = ""
-                                       M.HelpText.BackColor = Color.White
+                                       M.HelpText.BackColor = Color.White : M.m_astra.Checked = astra
                                    End Sub)
                         End Try
                     End Sub)
