@@ -1179,9 +1179,11 @@ L7:
                                 ncp = Val(Form1.MS7.Text)
                                 ncp = IIf(ncp > 0.75, 6000, IIf(ncp > 0.5, 10000, IIf(ncp >= 0, 15000, 20000)))
                                 Form1.MS7.Col = 5
-                                If Val(Form1.MS7.Text) = 1 Or Val(Form1.MS7.Text) = 9 Or Val(Form1.MS7.Text) = 8 Then ncp = 20000
-                                If Val(Form1.MS7.Text) >= 2 And Val(Form1.MS7.Text) <= 4 Then ncp = 15000
-                                If Val(Form1.MS7.Text) = 15 Then ncp = 6000
+                                Select Case Val(Form1.MS7.Text)
+                                    Case 1, 8, 9 : ncp = 20000
+                                    Case 2 To 4 : ncp = 15000
+                                    Case 15 : ncp = 6000
+                                End Select
                                 If ExcludeFlag = 1 Then ncp = 10000
                                 ncpk_total = ncpk_total + ncp * k1
                                 If _fillThickness - k1 < nll Then ncpk_total_ll = ncpk_total_ll + ncp * (Min(_fillThickness, nll) - _fillThickness + k1)
