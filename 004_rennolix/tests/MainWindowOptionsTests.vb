@@ -348,25 +348,12 @@ Public Class SettlementFactorAndLimitTests
         Return Ui.Run(Function() M.Label49.Text)
     End Function
 
+    ' The module's run of SettlementTests, with Yч typed in the borehole window.
     Private Shared Sub WithModule(a As Action)
-        WithProject(Sub()
-                        Try
-                            Ui.Answering(Sub() Ui.Press(M.FdMenuItem), "Yes")
-                            Ui.Run(Sub() M.m_astra.Checked = True)
-                            Ui.PassKeyChecks()
-                            ' The mean unit weight over the piles, Yч, typed in the borehole window.
-                            Ui.Run(Sub() F.BoreholeForm.Text8.Text = "1.9")
-                            a()
-                        Finally
-                            Ui.Run(Sub() F.BoreholeForm.Text8.Text = "")
-                            IO.File.WriteAllText(stempdir_ & "astra_os_end", """end""," & vbCrLf)
-                            Ui.WaitFor(Function() Not IO.File.Exists(stempdir_ & "astra_os_end"))
-                            Ui.Run(Sub()
-                                       M.m_astra.Checked = False
-                                       SetField("_osState", CShort(0))
-                                   End Sub)
-                        End Try
-                    End Sub)
+        SettlementGroup.SettlementTests.WithModule(Sub()
+                                                       Ui.Run(Sub() F.BoreholeForm.Text8.Text = "1.9")
+                                                       a()
+                                                   End Sub)
     End Sub
 
     <Fact>

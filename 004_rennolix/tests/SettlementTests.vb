@@ -9,7 +9,7 @@ Namespace SettlementGroup
 ''' </summary>
 Public Class SettlementTests
     ''' <summary>Runs a on the options project with the module started and m_astra ticked.</summary>
-    Private Shared Sub WithModule(a As Action)
+    Friend Shared Sub WithModule(a As Action)
         WithProject(Sub()
                         Try
                             Ui.Answering(Sub() Ui.Press(M.FdMenuItem), "Yes")
