@@ -486,15 +486,16 @@ Partial Friend Class Form1
 
             koleb_arsel_sxema = False
             ' With zero horizontal force, the moment-only formula (53) is used and flagged for the
-            ' report; otherwise formula (36) uses the force. The amplitude comes out in metres and
-            ' is printed times 1000 as millimetres.
+            ' report; otherwise formula (36) uses the force. The load (t, t*m) is taken in kN (kN*m)
+            ' against Kx,red in kN/m. The amplitude comes out in metres and is printed times 1000
+            ' as millimetres.
             If CShort(MomentTable(PileGrid.Row, 139)) = 0 Then akm = VB.Val(RosnTable(PileGrid.Row, nsk + 12)) Else akm = VB.Val(RosnTable(PileGrid.Row, nsk + 11))
             If akm = 0 Then
                 If CShort(MomentTable(PileGrid.Row, 139)) = 0 Then akm = VB.Val(RosnTable(PileGrid.Row, nsk + 10)) Else akm = VB.Val(RosnTable(PileGrid.Row, nsk + 9))
                 koleb_arsel_sxema = True
-                akm = akm * iksy / gnu / Zpf * Math.Sqrt(((1 + zet_ksi / Zpf * (1 - (w / nh) ^ 2)) ^ 2 + 4 * dmpx ^ 2 * (w / nh) ^ 2 * (1 + zet_ksi / Zpf) ^ 2) / (ah ^ 2 + 4 * dmpx ^ 2 * (w / nh) ^ 2 * v ^ 2))
+                akm = akm * 9.80665 * iksy / gnu / Zpf * Math.Sqrt(((1 + zet_ksi / Zpf * (1 - (w / nh) ^ 2)) ^ 2 + 4 * dmpx ^ 2 * (w / nh) ^ 2 * (1 + zet_ksi / Zpf) ^ 2) / (ah ^ 2 + 4 * dmpx ^ 2 * (w / nh) ^ 2 * v ^ 2))
             Else
-                akm = akm / gnu * Math.Sqrt((alet_tx ^ 2 + 4 * dmpx ^ 2 * (w / nh) ^ 2 * alet_ty ^ 2) / (ah ^ 2 + 4 * dmpx ^ 2 * (w / nh) ^ 2 * v ^ 2))
+                akm = akm * 9.80665 / gnu * Math.Sqrt((alet_tx ^ 2 + 4 * dmpx ^ 2 * (w / nh) ^ 2 * alet_ty ^ 2) / (ah ^ 2 + 4 * dmpx ^ 2 * (w / nh) ^ 2 * v ^ 2))
             End If
 
 metka444:

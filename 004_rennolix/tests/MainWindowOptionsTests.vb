@@ -229,13 +229,21 @@ Public Class VibrationAndCostTests
                         Dim ah = Function(rpm As Single, len As String) Ui.Run(Function()
                                                                                    M.Text2(10).Text = "1.2/1.7/" & len : M.Combo11.SelectedIndex = 7
                                                                                    MomentTable(1, 141) = 6 : MomentTable(1, 144) = 0.5 : MomentTable(1, 145) = 3 : MomentTable(1, 147) = 0.4 : MomentTable(1, 148) = 0.8
-                                                                                   Assert.NotEqual("K:100.0", k(rpm))
+                                                                                   Dim kText = k(rpm)
+                                                                                   Assert.NotEqual("K:100.0", kText)
                                                                                    For j = 141 To 148 : MomentTable(1, j) = 0 : Next
                                                                                    Dim rep = Field(Of String)("sgrup")
                                                                                    Assert.DoesNotContain("NaN", rep)
                                                                                    Assert.DoesNotContain("Infinity", rep)
                                                                                    Assert.Contains("Eb = 27500004кПа", rep)
-                                                                                   Return Val(Split(Split(rep, "мм" & vbCrLf & "По таблице (5)")(0), " = ").Last())
+                                                                                   ' Formula (36) by hand from the report's own figures, Tb in kN against Kx in kN/m.
+                                                                                   Dim fig = Function(line As String) Val(Split(Split(Split(rep, vbCrLf & line)(1), vbCrLf)(0), " = ").Last())
+                                                                                   Dim r = fig("Частота вращения машины w") / fig("Yx"), sx = fig("Sx")
+                                                                                   Dim byHand = fig("Значение Ty") * 9.80665 / fig("Kx,red") * 1000 * Math.Sqrt((fig("По формуле (37) W1") ^ 2 + 4 * sx ^ 2 * r ^ 2 * fig("По формуле (38) W2") ^ 2) / (fig("T1") ^ 2 + 4 * sx ^ 2 * r ^ 2 * fig("T2") ^ 2))
+                                                                                   Dim shown = fig("ah = Tb/Kx")
+                                                                                   Assert.True(Math.Abs(shown / byHand - 1) < 0.01, shown & " " & byHand)
+                                                                                   Assert.True(Math.Abs(Val(kText.Substring(2).Replace(",", ".")) - shown / fig("По таблице (5)")) < 0.011, kText & " " & shown)
+                                                                                   Return shown
                                                                                End Function)
                         Dim a = ah(600, "5")
                         Assert.True(a > 0 AndAlso a < 1, a.ToString())
