@@ -144,6 +144,7 @@ Partial Friend Class Form1
         txt5 = "" : txt4 = ""
         ssvaya11 = "" : ssvaya12 = "" : res3 = "" : res4 = ""
         res5 = "" : res6 = "" : ssvaya15_s = "" : dspop = Nothing
+        _pileMomentX = 0 : _pileMomentY = 0
         isv_d11 = 0 : isv_k11 = 0 : isv_d21 = 0 : isv_k21 = 0
         isv_d31 = 0 : isv_k31 = 0 : isv_d41 = 0 : isv_k41 = 0
         isv_d51 = 0 : isv_k51 = 0 : isv_d61 = 0 : isv_k61 = 0
@@ -371,6 +372,7 @@ Partial Friend Class Form1
                             Combo10.SelectedIndex = iv
                             If iarm_sva <> 0 Then MainForm.Combo10.SelectedIndex = iv
                             If iprkarst = 9 And Grid1.Visible = True Then Picture1_Click(Picture1, New System.EventArgs)
+                            b_contr_rasch_plita = False : b_contr_moment = False : b_contr_rqn_epuri = False
                             Exit Sub
                         End If
                         ' CShort(1 / 0) throws because 1 / 0 is Infinity, so control always jumps

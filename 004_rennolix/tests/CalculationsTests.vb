@@ -126,11 +126,59 @@ Public Class ReinforcementRunTests
                             Assert.Equal(light, piles())
                             Assert.Equal(light, piles())
                             ' Two piles in one row share the cap's moments: a new cap of them, Mx = My = 8 t*m.
+                            NewCapWithLoads("100|8|8|0|0")
                             Ui.Run(Sub()
                                        M.Text2(0).Text = "2" : M.Text2(4).Text = "1"
                                    End Sub)
-                            NewCapWithLoads("100|8|8|0|0")
                             Assert.Equal({"As = 4.75 см2", "4Ø14", "As = 6.16 см2"}, piles())
+                            ' Ф1 again after Ф3: its own bars, not Ф3's pile moment.
+                            Ui.Run(Sub() M.PileGrid.Row = 1)
+                            Assert.Equal(light, piles())
+                            ' With the capacity by soil (B20 piles), Ф1 takes the pile moment it gives.
+                            Ui.Run(Sub()
+                                       F.PileCapacityForm.Check9.Checked = True : M.Combo11.SelectedIndex = 7
+                                   End Sub)
+                            Assert.Equal({"As = 0.67 см2", "4Ø10", "As = 3.14 см2"}, piles())
+                            Assert.Empty(Ui.Errors)
+                        Finally
+                            ClearCap3()
+                            Ui.Run(Sub()
+                                       M.m_astra.Checked = astra : M.Combo11.SelectedIndex = -1
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A run stopped by the cluster's guard (a new cap with no tests) leaves the flags as a finished
+    ''' run does: "Куст" on another cap starts its report afresh each time, and "Армир" gives its steel.
+    ''' </summary>
+    <Fact>
+    Public Sub AfterTheGuardsMessageTheNextRunsGiveTheirResults()
+        WithProject(Sub()
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
+                        Try
+                            Ui.PassKeyChecks()
+                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
+                            Dim ties = Sub() Ui.Run(Sub()
+                                                        M.Combo4.SelectedIndex = 2 : M.Text2(45).Text = "300" : M.Text2(46).Text = "300"
+                                                    End Sub)
+                            Ui.Answering(Sub() Ui.Press(M.Command33), "Ф3")
+                            ties()
+                            Dim said = Ui.Answering(Sub() Ui.Press(M.Command26))
+                            Assert.Contains(said, Function(s) s.Contains("Отключен расчет несущей способности по грунту на прижим"))
+                            Ui.Run(Sub() M.PileGrid.Row = 1)
+                            ties()
+                            Dim kust = Function()
+                                           Ui.Answering(Sub() Ui.Press(M.Command1))
+                                           Assert.True(Ui.Run(Function() F.kust.Visible))
+                                           Ui.Run(Sub() F.kust.Close())
+                                           Return Ui.Run(Function() M.ReportBox.Text)
+                                       End Function
+                            Assert.Equal(kust(), kust())
+                            Ui.Run(Sub() M.Text10.Text = "")
+                            Ui.Answering(Sub() Ui.Press(M.Command26))
+                            Assert.StartsWith("As = ", Ui.Run(Function() M.Text10.Text))
                             Assert.Empty(Ui.Errors)
                         Finally
                             ClearCap3()
