@@ -34,6 +34,33 @@ Friend Module Calc
         Ui.Answering(Sub() Ui.Press(M.Button3), "110001")
     End Sub
 
+    ''' <summary>
+    ''' Runs a on the small project behind the key checks with "Работаю на ОС Astra Linux" ticked, as
+    ''' the reinforcement module needs; then clears Ф3, the pile concrete and the tick as it was.
+    ''' </summary>
+    Friend Sub OnAstra(a As Action)
+        WithProject(Sub()
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
+                        Try
+                            Ui.PassKeyChecks()
+                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
+                            a()
+                        Finally
+                            ClearCap3()
+                            Ui.Run(Sub()
+                                       M.m_astra.Checked = astra : M.Combo11.SelectedIndex = -1
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+
+    ''' <summary>The current cap's ties' diameter (Combo4) and plate of 300 x 300 mm, as the reinforcement asks.</summary>
+    Friend Sub Ties()
+        Ui.Run(Sub()
+                   M.Combo4.SelectedIndex = 2 : M.Text2(45).Text = "300" : M.Text2(46).Text = "300"
+               End Sub)
+    End Sub
+
     Friend Sub ClearCap3()
         Ui.Run(Sub()
                    For j = 0 To 165 : sros(3, j) = Nothing : Next
@@ -83,70 +110,50 @@ Public Class ReinforcementRunTests
     ''' <summary>"Все" runs each combination on its own loads and keeps the governing one's steel.</summary>
     <Fact>
     Public Sub AllCombinationsShowTheGoverningOne()
-        WithProject(Sub()
-                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
-                        Try
-                            Ui.PassKeyChecks()
-                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
-                            NewCapWithLoads("150|5|4|1|1", "90|2|2|0|0")
-                            Ui.Run(Sub()
-                                       M.Combo4.SelectedIndex = 2 : M.Text2(45).Text = "300" : M.Text2(46).Text = "300"
-                                   End Sub)
-                            Dim area = Function(c As Integer)
-                                           Ui.Run(Sub() M.Combo10.SelectedIndex = c)
-                                           Ui.Answering(Sub() Ui.Press(M.Command26))
-                                           Return Ui.Run(Function() M.Text10.Text)
-                                       End Function
-                            Dim all = area(0)
-                            Assert.Equal(area(1), all)
-                            Assert.True(Val(Mid(area(2), 6)) < Val(Mid(all, 6)), all)
-                        Finally
-                            ClearCap3()
-                            Ui.Run(Sub() M.m_astra.Checked = astra)
-                        End Try
-                    End Sub)
+        OnAstra(Sub()
+                    NewCapWithLoads("150|5|4|1|1", "90|2|2|0|0")
+                    Ties()
+                    Dim area = Function(c As Integer)
+                                   Ui.Run(Sub() M.Combo10.SelectedIndex = c)
+                                   Ui.Answering(Sub() Ui.Press(M.Command26))
+                                   Return Ui.Run(Function() M.Text10.Text)
+                               End Function
+                    Dim all = area(0)
+                    Assert.Equal(area(1), all)
+                    Assert.True(Val(Mid(area(2), 6)) < Val(Mid(all, 6)), all)
+                End Sub)
     End Sub
 
     ''' <summary>The piles' "Армир" (MainForm) shows each cap's own bars, one cap after another.</summary>
     <Fact>
     Public Sub ThePilesBarsAreShownForEachCapInTurn()
-        WithProject(Sub()
-                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
-                        Try
-                            Ui.PassKeyChecks()
-                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
-                            Dim piles = Function()
-                                            Ui.Answering(Sub() Ui.Press(M.Command45))
-                                            Assert.Empty(Ui.Answering(Sub() Ui.Press(F.MainForm.Command26)))
-                                            Dim r = Ui.Run(Function() {F.MainForm.Text3.Text, F.MainForm.Text5.Text, F.MainForm.Text4.Text})
-                                            Ui.Run(Sub() F.MainForm.Close())
-                                            Return r
-                                        End Function
-                            Dim light = {"нет расчетного усилия", "4Ø10", "As = 3.14 см2"}
-                            Assert.Equal(light, piles())
-                            Assert.Equal(light, piles())
-                            ' Two piles in one row share the cap's moments: a new cap of them, Mx = My = 8 t*m.
-                            NewCapWithLoads("100|8|8|0|0")
-                            Ui.Run(Sub()
-                                       M.Text2(0).Text = "2" : M.Text2(4).Text = "1"
-                                   End Sub)
-                            Assert.Equal({"As = 4.75 см2", "4Ø14", "As = 6.16 см2"}, piles())
-                            ' Ф1 again after Ф3: its own bars, not Ф3's pile moment.
-                            Ui.Run(Sub() M.PileGrid.Row = 1)
-                            Assert.Equal(light, piles())
-                            ' With the capacity by soil (B20 piles), Ф1 takes the pile moment it gives.
-                            Ui.Run(Sub()
-                                       F.PileCapacityForm.Check9.Checked = True : M.Combo11.SelectedIndex = 7
-                                   End Sub)
-                            Assert.Equal({"As = 0.67 см2", "4Ø10", "As = 3.14 см2"}, piles())
-                            Assert.Empty(Ui.Errors)
-                        Finally
-                            ClearCap3()
-                            Ui.Run(Sub()
-                                       M.m_astra.Checked = astra : M.Combo11.SelectedIndex = -1
-                                   End Sub)
-                        End Try
-                    End Sub)
+        OnAstra(Sub()
+                    Dim piles = Function()
+                                    Ui.Answering(Sub() Ui.Press(M.Command45))
+                                    Assert.Empty(Ui.Answering(Sub() Ui.Press(F.MainForm.Command26)))
+                                    Dim r = Ui.Run(Function() {F.MainForm.Text3.Text, F.MainForm.Text5.Text, F.MainForm.Text4.Text})
+                                    Ui.Run(Sub() F.MainForm.Close())
+                                    Return r
+                                End Function
+                    Dim light = {"нет расчетного усилия", "4Ø10", "As = 3.14 см2"}
+                    Assert.Equal(light, piles())
+                    Assert.Equal(light, piles())
+                    ' Two piles in one row share the cap's moments: a new cap of them, Mx = My = 8 t*m.
+                    NewCapWithLoads("100|8|8|0|0")
+                    Ui.Run(Sub()
+                               M.Text2(0).Text = "2" : M.Text2(4).Text = "1"
+                           End Sub)
+                    Assert.Equal({"As = 4.75 см2", "4Ø14", "As = 6.16 см2"}, piles())
+                    ' Ф1 again after Ф3: its own bars, not Ф3's pile moment.
+                    Ui.Run(Sub() M.PileGrid.Row = 1)
+                    Assert.Equal(light, piles())
+                    ' With the capacity by soil (B20 piles), Ф1 takes the pile moment it gives.
+                    Ui.Run(Sub()
+                               F.PileCapacityForm.Check9.Checked = True : M.Combo11.SelectedIndex = 7
+                           End Sub)
+                    Assert.Equal({"As = 0.67 см2", "4Ø10", "As = 3.14 см2"}, piles())
+                    Assert.Empty(Ui.Errors)
+                End Sub)
     End Sub
 
     ''' <summary>
@@ -155,36 +162,25 @@ Public Class ReinforcementRunTests
     ''' </summary>
     <Fact>
     Public Sub AfterTheGuardsMessageTheNextRunsGiveTheirResults()
-        WithProject(Sub()
-                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
-                        Try
-                            Ui.PassKeyChecks()
-                            If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
-                            Dim ties = Sub() Ui.Run(Sub()
-                                                        M.Combo4.SelectedIndex = 2 : M.Text2(45).Text = "300" : M.Text2(46).Text = "300"
-                                                    End Sub)
-                            Ui.Answering(Sub() Ui.Press(M.Command33), "Ф3")
-                            ties()
-                            Dim said = Ui.Answering(Sub() Ui.Press(M.Command26))
-                            Assert.Contains(said, Function(s) s.Contains("Отключен расчет несущей способности по грунту на прижим"))
-                            Ui.Run(Sub() M.PileGrid.Row = 1)
-                            ties()
-                            Dim kust = Function()
-                                           Ui.Answering(Sub() Ui.Press(M.Command1))
-                                           Assert.True(Ui.Run(Function() F.kust.Visible))
-                                           Ui.Run(Sub() F.kust.Close())
-                                           Return Ui.Run(Function() M.ReportBox.Text)
-                                       End Function
-                            Assert.Equal(kust(), kust())
-                            Ui.Run(Sub() M.Text10.Text = "")
-                            Ui.Answering(Sub() Ui.Press(M.Command26))
-                            Assert.StartsWith("As = ", Ui.Run(Function() M.Text10.Text))
-                            Assert.Empty(Ui.Errors)
-                        Finally
-                            ClearCap3()
-                            Ui.Run(Sub() M.m_astra.Checked = astra)
-                        End Try
-                    End Sub)
+        OnAstra(Sub()
+                    Ui.Answering(Sub() Ui.Press(M.Command33), "Ф3")
+                    Ties()
+                    Dim said = Ui.Answering(Sub() Ui.Press(M.Command26))
+                    Assert.Contains(said, Function(s) s.Contains("Отключен расчет несущей способности по грунту на прижим"))
+                    Ui.Run(Sub() M.PileGrid.Row = 1)
+                    Ties()
+                    Dim kust = Function()
+                                   Ui.Answering(Sub() Ui.Press(M.Command1))
+                                   Assert.True(Ui.Run(Function() F.kust.Visible))
+                                   Ui.Run(Sub() F.kust.Close())
+                                   Return Ui.Run(Function() M.ReportBox.Text)
+                               End Function
+                    Assert.Equal(kust(), kust())
+                    Ui.Run(Sub() M.Text10.Text = "")
+                    Ui.Answering(Sub() Ui.Press(M.Command26))
+                    Assert.StartsWith("As = ", Ui.Run(Function() M.Text10.Text))
+                    Assert.Empty(Ui.Errors)
+                End Sub)
     End Sub
 End Class
 
