@@ -36,11 +36,12 @@ Friend Module Calc
 
     ''' <summary>
     ''' Runs a on the small project behind the key checks with "Работаю на ОС Astra Linux" ticked, as
-    ''' the reinforcement module needs; then clears Ф3, the pile concrete and the tick as it was.
+    ''' the reinforcement module needs; then clears Ф3 and HelpText's colour, and puts the pile
+    ''' concrete and the tick back as they were.
     ''' </summary>
     Friend Sub OnAstra(a As Action)
         WithProject(Sub()
-                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
+                        Dim astra = Ui.Run(Function() M.m_astra.Checked), concrete = Ui.Run(Function() M.Combo11.SelectedIndex)
                         Try
                             Ui.PassKeyChecks()
                             If Not astra Then Ui.Run(Sub() Ui.Press(M.m_astra))
@@ -48,7 +49,7 @@ Friend Module Calc
                         Finally
                             ClearCap3()
                             Ui.Run(Sub()
-                                       M.m_astra.Checked = astra : M.Combo11.SelectedIndex = -1
+                                       M.m_astra.Checked = astra : M.Combo11.SelectedIndex = concrete : M.HelpText.BackColor = Color.White
                                    End Sub)
                         End Try
                     End Sub)

@@ -3,6 +3,7 @@ Imports System.Drawing
 Imports System.Collections.Generic
 Imports rennolix.Tests.MainWindowGroup
 Imports rennolix.Tests.MainWindowGroup.OptionsProject
+Imports rennolix.Tests.CalculationsGroup
 
 Namespace MainWindowJobsGroup
 
@@ -79,62 +80,41 @@ End Class
 Public Class ClusterCheckTests
     <Fact>
     Public Sub TheClusterAndTheSlabAreCheckedWithTheProjectsLoads()
-        Ui.PassKeyChecks()
-        WithProject(Sub()
-                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
-                        Try
-                            Ui.Run(Sub() M.m_astra.Checked = True)
-                            Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
-                            Dim help = Ui.Run(Function() M.HelpText.Text)
-                            Assert.Contains("Количество свай -  4", help)
-                            Assert.Contains("Yn*Nmax на крайнюю сваю (с учетом Psv*1.1) : 37.152т", help)
-                            Assert.Equal(Color.White, Ui.Run(Function() M.HelpText.BackColor))
-                            Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command37)))
-                            Dim report = Ui.Run(Function() M.ReportBox.Text)
-                            Assert.Contains("Коэфф. использования = 0.603", report)
-                            Ui.Run(Sub() Ui.Press(M._Command48_2))
-                            Assert.True(Ui.Run(Function() F.Form3.Visible AndAlso F.Form3.RichTextBox1.Text = report))
-                            ' A pile load above the tested R = 30 t is marked red with its message.
-                            Ui.Run(Sub()
-                                       F.Form3.Close()
-                                       sros(1, 155) = "110001" : M.Text2(13).Text = "30/10/20/5"
-                                   End Sub)
-                            Ui.Answering(Sub() Ui.Press(M.Command1))
-                            Assert.Equal(Color.Red, Ui.Run(Function() M.HelpText.BackColor))
-                            Assert.Contains("Превышена допустимая нагрузка на сваю по R !", Ui.Run(Function() M.HelpText.Text))
-                        Finally
-                            Ui.Run(Sub()
-                                       sros(1, 155) = ""
-                                       M.HelpText.BackColor = Color.White : M.m_astra.Checked = astra
-                                   End Sub)
-                        End Try
-                    End Sub)
+        OnAstra(Sub()
+                    Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
+                    Dim help = Ui.Run(Function() M.HelpText.Text)
+                    Assert.Contains("Количество свай -  4", help)
+                    Assert.Contains("Yn*Nmax на крайнюю сваю (с учетом Psv*1.1) : 37.152т", help)
+                    Assert.Equal(Color.White, Ui.Run(Function() M.HelpText.BackColor))
+                    Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command37)))
+                    Dim report = Ui.Run(Function() M.ReportBox.Text)
+                    Assert.Contains("Коэфф. использования = 0.603", report)
+                    Ui.Run(Sub() Ui.Press(M._Command48_2))
+                    Assert.True(Ui.Run(Function() F.Form3.Visible AndAlso F.Form3.RichTextBox1.Text = report))
+                    ' A pile load above the tested R = 30 t is marked red with its message.
+                    Ui.Run(Sub()
+                               F.Form3.Close()
+                               sros(1, 155) = "110001" : M.Text2(13).Text = "30/10/20/5"
+                           End Sub)
+                    Ui.Answering(Sub() Ui.Press(M.Command1))
+                    Assert.Equal(Color.Red, Ui.Run(Function() M.HelpText.BackColor))
+                    Assert.Contains("Превышена допустимая нагрузка на сваю по R !", Ui.Run(Function() M.HelpText.Text))
+                End Sub)
     End Sub
 
     <Fact>
     Public Sub KustChecksTheMinimumSetWithTheCapsOwnR()
-        Ui.PassKeyChecks()
-        WithProject(Sub()
-                        Dim astra = Ui.Run(Function() M.m_astra.Checked)
-                        Try
-                            ' Tests give Fd (R = Fd / 1.2): at 1 t the cluster fails, then at the cap's 60 t it passes.
-                            Ui.Answering(Sub() Ui.Press(M.Button3), "110001")
-                            Ui.Run(Sub()
-                                       M.m_astra.Checked = True : M.Text2(13).Text = "1/10/20/5"
-                                   End Sub)
-                            Ui.Answering(Sub() Ui.Press(M.Command1))
-                            Assert.Equal(Color.Red, Ui.Run(Function() M.HelpText.BackColor))
-                            Ui.Run(Sub() M.Text2(13).Text = "60/10/20/5")
-                            Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
-                            Assert.Equal(Color.White, Ui.Run(Function() M.HelpText.BackColor))
-                            Assert.Contains("испытаний статической нагрузкой Fd = 60.0т", Ui.Run(Function() M.HelpText.Text))
-                        Finally
-                            Ui.Run(Sub()
-                                       sros(1, 155) = ""
-                                       M.HelpText.BackColor = Color.White : M.m_astra.Checked = astra
-                                   End Sub)
-                        End Try
-                    End Sub)
+        OnAstra(Sub()
+                    ' Tests give Fd (R = Fd / 1.2): at 1 t the cluster fails, then at the cap's 60 t it passes.
+                    Ui.Answering(Sub() Ui.Press(M.Button3), "110001")
+                    Ui.Run(Sub() M.Text2(13).Text = "1/10/20/5")
+                    Ui.Answering(Sub() Ui.Press(M.Command1))
+                    Assert.Equal(Color.Red, Ui.Run(Function() M.HelpText.BackColor))
+                    Ui.Run(Sub() M.Text2(13).Text = "60/10/20/5")
+                    Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
+                    Assert.Equal(Color.White, Ui.Run(Function() M.HelpText.BackColor))
+                    Assert.Contains("испытаний статической нагрузкой Fd = 60.0т", Ui.Run(Function() M.HelpText.Text))
+                End Sub)
     End Sub
 
     <Fact>
@@ -146,10 +126,7 @@ Public Class ClusterCheckTests
                             Dim said = Ui.Answering(Sub() Ui.Press(M.Command1))
                             Assert.Contains(said, Function(s) s.Contains("Отключен расчет несущей способности по грунту на прижим"))
                         Finally
-                            Ui.Run(Sub()
-                                       For j = 0 To 165 : sros(3, j) = Nothing : Next
-                                       For j = 0 To RosnTable.GetUpperBound(1) : RosnTable(3, j) = Nothing : Next
-                                   End Sub)
+                            ClearCap3()
                         End Try
                     End Sub)
     End Sub
