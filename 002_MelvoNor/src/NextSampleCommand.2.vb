@@ -67,6 +67,7 @@ Partial Public Class NextSampleCommand
         doc = commandData.Application.ActiveUIDocument.Document
         If s_first = "G" Or s_first = "T" Then
             s_six = s_first
+            Try
             Dim i7 As Integer
 
             ikol = InStr(file_zenmetro, "$$kol:")
@@ -292,6 +293,11 @@ Partial Public Class NextSampleCommand
             Catch ex As Exception
                 TaskDialog.Show("Ошибка!", ex.Message)
             End Try
+            Catch
+                Kill(sf)
+                dllForm1.Close()
+                Throw
+            End Try
 
 555:
 
@@ -318,6 +324,7 @@ Partial Public Class NextSampleCommand
             ' The decoded copy is then read sequentially on file channel 1. The first field
             ' overwrites s_first with the whole field, not one letter, and the next three fields
             ' are the other name suffixes.
+            Try
             FileOpen(1, sf, OpenMode.Input)
             Input(1, s_first)
 
@@ -866,6 +873,12 @@ Partial Public Class NextSampleCommand
                 srsm1 = srsm
                 System.Windows.Forms.Application.DoEvents()
             Next
+            Catch
+                FileClose(1)
+                Kill(sf)
+                dllForm.Close()
+                Throw
+            End Try
 
         End If
 55:
