@@ -82,6 +82,7 @@ Partial Public Class NextSampleCommand
                     If id = vbNo Then
                         MsgBox("Процесс импорта остановлен.", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Revit: импорт из ZENMETRO")
                         skod = "end"
+                        doc2.Close(False)
                         Exit Sub
                     End If
                     Dim fs As FamilySymbol = TryCast(elems2(i), FamilySymbol)
@@ -549,7 +550,7 @@ L2:
                             txn1.Start()
                             ' Normal (0,1,0) gives a vertical plane parallel to X, so "X" reflects
                             ' Y coordinates; "Y" at 502 uses (1,0,0) and reflects X.
-                            p_zerkalo = Plane.CreateByNormalAndOrigin(New XYZ(0, 1, 0), c_zerkalo)
+                            p_zerkalo = Plane.CreateByNormalAndOrigin(New XYZ(0, 1, 0), cc_zerkalo)
                             ElementTransformUtils.MirrorElement(doc, elems1(i).Id, p_zerkalo)
                             txn1.Commit()
 
@@ -564,7 +565,7 @@ L2:
                         End If
                         If s_zerkalo = "Y" Then
                             txn1.Start()
-                            p_zerkalo = Plane.CreateByNormalAndOrigin(New XYZ(1, 0, 0), c_zerkalo)
+                            p_zerkalo = Plane.CreateByNormalAndOrigin(New XYZ(1, 0, 0), cc_zerkalo)
                             ElementTransformUtils.MirrorElement(doc, elems1(i).Id, p_zerkalo)
                             txn1.Commit()
 

@@ -190,6 +190,10 @@ Namespace Autodesk.Revit.DB
         Public Function Close() As Boolean
             Return True
         End Function
+
+        Public Function Close(saveModified As Boolean) As Boolean
+            Return True
+        End Function
     End Class
 
     Public Class Transaction
