@@ -499,7 +499,7 @@ Partial Public Class NextSampleCommand
             Dim p As XYZ = New XYZ(dxgipro, dygipro, 0)
             ' The instance is placed at the plan offset at height 0 on level1, so level1 must be
             ' set before this call.
-            newFamilyInstance = document.Create.NewFamilyInstance(p, FS, level1, StructuralType.UnknownFraming)
+            newFamilyInstance = document.Create.NewFamilyInstance(p, FS, level1, StructuralType.Footing)
         End If
         Return newFamilyInstance
     End Function

@@ -4,6 +4,7 @@ Namespace Autodesk.Revit.DB.Structure
 
     Public Enum StructuralType
         UnknownFraming
+        Footing
     End Enum
 
     Public Enum RebarStyle
