@@ -38,9 +38,9 @@ Partial Public Class NextSampleCommand
                 ' Round bars take il as diameter and ih as length. For example, d = 20 mm and h =
                 ' 1000 mm gives about 0.00338 ft² times 3.281 ft, which is about 0.0111 ft³.
                 vb_sv = vb_sv + Math.PI * (il / _foot_to_mm) ^ 2 / 4 * ih / _foot_to_mm
-                ' s_sv keeps only the latest round bar's cross-section, and sv counts every round
+                ' s_sv sums the cross-sections of all round bars, and sv counts every round
                 ' bar.
-                sv = sv + 1 : s_sv = Math.PI * (il / _foot_to_mm) ^ 2 / 4
+                sv = sv + 1 : s_sv = s_sv + Math.PI * (il / _foot_to_mm) ^ 2 / 4
             End If
         Loop
 
@@ -49,9 +49,9 @@ Partial Public Class NextSampleCommand
             Input(1, ix) : Input(1, iy) : Input(1, iz) : Input(1, il)
             Input(1, ib) : Input(1, ih)
             CrExtrusion(family, New XYZ(ix / _foot_to_mm, iy / _foot_to_mm, iz / _foot_to_mm), il / _foot_to_mm, ib / _foot_to_mm, ih / _foot_to_mm)
-            ' Plate volume minus the holes: sv bars, each with area s_sv, pass through the plate's
+            ' Plate volume minus the holes: sv bars, with total area s_sv, pass through the plate's
             ' full thickness ih.
-            vb_podg = il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm - sv * s_sv * ih / _foot_to_mm
+            vb_podg = il / _foot_to_mm * ib / _foot_to_mm * ih / _foot_to_mm - s_sv * ih / _foot_to_mm
             ' Both assignments are inside the single-line If, so a plate thicker than 100 mm is
             ' moved from vb_podg to vb_podb.
             If ih > 100 Then vb_podb = vb_podg : vb_podg = 0
@@ -178,8 +178,8 @@ l2_3: If skod <> "podk" Then
             End If
             If stip = "kol" Or stip = "fund" Then
                 CrExtrusion(family, New XYZ(ix / _foot_to_mm, iy / _foot_to_mm, (iz + ih) / _foot_to_mm), il / _foot_to_mm, ib / _foot_to_mm, 50 / _foot_to_mm)
+                vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
             End If
-            vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
             Input(1, skod)
             If skod = "end" Or istatus = -1 Or skod = "next" Then Exit Sub
             'чтение 3_й подкладки
@@ -193,8 +193,8 @@ l2_3: If skod <> "podk" Then
                 End If
                 If stip = "kol" Or stip = "fund" Then
                     CrExtrusion(family, New XYZ(ix / _foot_to_mm, iy / _foot_to_mm, (iz + ih) / _foot_to_mm), il / _foot_to_mm, ib / _foot_to_mm, 50 / _foot_to_mm)
+                    vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
                 End If
-                vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
                 Input(1, skod)
                 If skod = "end" Or istatus = -1 Or skod = "next" Then Exit Sub
                 'чтение 4_й подкладки
@@ -208,8 +208,8 @@ l2_3: If skod <> "podk" Then
                     End If
                     If stip = "kol" Or stip = "fund" Then
                         CrExtrusion(family, New XYZ(ix / _foot_to_mm, iy / _foot_to_mm, (iz + ih) / _foot_to_mm), il / _foot_to_mm, ib / _foot_to_mm, 50 / _foot_to_mm)
+                        vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
                     End If
-                    vb_podl = vb_podl + il / _foot_to_mm * ib / _foot_to_mm * 50 / _foot_to_mm
                 End If
             End If
         End If
