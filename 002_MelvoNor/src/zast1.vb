@@ -57,6 +57,7 @@ Public Class zast1
             dgv1.ReadOnly = False
         Else
             dgv1.ReadOnly = True
+            e.Cancel = True
         End If
     End Sub
 
