@@ -47,6 +47,7 @@ Partial Friend Class BoreholeForm
 			If slsk = MsgBoxResult.No Then
 				Exit Sub
 			End If
+			Dim bcol As Boolean = False
 			
 			' The flag stays set even if the file dialog is then cancelled.
 			b_contr_skvaj = True
@@ -95,6 +96,7 @@ Partial Friend Class BoreholeForm
             ' This extra column exists only while loading. Label 97 removes it on both the normal
             ' path and the error path.
             ExtendedGrid.Cols = ExtendedGrid.Cols + 1
+            bcol = True
 353:        For slsk = 0 To ExtendedGrid.Cols + 1
                 If slsk = 2 Then
                     slsk = 3
@@ -557,7 +559,7 @@ Partial Friend Class BoreholeForm
                 ExtendedGrid.Row = slsk
                 ExtendedGrid.Text = Str(slsk)
             Next slsk
-97:         ExtendedGrid.Cols = ExtendedGrid.Cols - 1
+97:         If bcol Then ExtendedGrid.Cols = ExtendedGrid.Cols - 1
             ms1_ms6()
             ExtendedGrid.Visible = False
             ms_color()
