@@ -15,6 +15,7 @@ Partial Class BoreholeForm
         Dim cvet As String
 
         Dim km As Short  'km - коэффициент пересчета в мм (если в м km=1000, если в мм - km=1)
+        Dim colAdded As Boolean
 
         km = MsgBox("Загрузить данные по геологии из файла ?", 4 + 32, "Геология")
         ' 7 is the No answer of a Yes/No box.
@@ -51,6 +52,7 @@ read11:
         ' This temporary column takes the last value of each soil record, the above/below water
         ' table flag; it is removed again at fvars on both the normal and the error path.
         FallbackGrid.Cols = FallbackGrid.Cols + 1
+        colAdded = True
 read4:
         For c = 0 To FallbackGrid.Cols + 1
             If c = 2 Then
@@ -475,7 +477,7 @@ finish:
             FallbackGrid.Text = Str(r)
         Next r
 fvars:
-        FallbackGrid.Cols = FallbackGrid.Cols - 1
+        If colAdded Then FallbackGrid.Cols = FallbackGrid.Cols - 1
         ms6_ms1()
         FallbackGrid.Visible = False
         ms_color()
