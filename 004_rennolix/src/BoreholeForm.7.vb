@@ -236,7 +236,7 @@ Partial Class BoreholeForm
             End If
         Next
 
-        ProgressBar.Value = 45
+        ProgressBar.Value = 40
         Label7.Text = "40 %"
         Label7.Refresh()
         ProgressBar.Refresh()
@@ -282,8 +282,9 @@ Partial Class BoreholeForm
 
         For i = 1 To ExtendedGrid.Rows - 2
             ExtendedGrid.Row = i
-            ExtendedGrid.Col = 21
+            ExtendedGrid.Col = 9
             jd = Val(ExtendedGrid.Text)
+            ExtendedGrid.Col = 21
             ' Column 21 holding one of these two exact strings marks a permafrost row. Any
             ' other text, including an empty cell, goes to the Else branch.
             If ExtendedGrid.Text = "< 0.2" Or ExtendedGrid.Text = "0.2<=Ii<=0.4" Then
