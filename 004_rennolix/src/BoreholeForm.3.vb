@@ -539,8 +539,8 @@ be_1:
         ' No insertion into a list with only one data row, or at the last row.
         If BoreholeLayerGrid.Rows = 2 Or BoreholeLayerGrid.Row = BoreholeLayerGrid.Rows - 1 Then Exit Sub
         BoreholeLayerGrid.Col = 0
-        ' 31 rows means the header plus 30 layers.
-        If BoreholeLayerGrid.Rows = 31 Then
+        ' 32 rows are the header, 30 layers and the blank input row.
+        If BoreholeLayerGrid.Rows = 32 Then
             MsgBox("Не более 30 слоев для одной скважины.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Состав скважины")
             Exit Sub
         End If

@@ -316,9 +316,9 @@ Partial Friend Class BoreholeForm
         If ExtendedGrid.Rows = 2 Then MsgBox("Набор грунтовых слоев пуст.", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
         If Not Frame8.Visible Then MsgBox("Откройте таблицу с составом скважины (кнопка <> ).", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
         If ExtendedGrid.Row >= ExtendedGrid.Rows - 1 Or ExtendedGrid.Row <= 0 Then MsgBox("Выберите предварительно грунтовый слой из набора.", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
-        ' 31 rows are the header plus 30 layers, the most LskvTable holds per borehole (slots
-        ' 2..31). This stops a 31st layer being added from the blank row.
-        If BoreholeLayerGrid.Rows = 31 And BoreholeLayerGrid.Row = BoreholeLayerGrid.Rows - 1 Then MsgBox("Не более 30 слоев для одной скважины.", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
+        ' 32 rows are the header, 30 layers and the blank input row; 30 is the most LskvTable holds
+        ' per borehole (slots 2..31). This stops a 31st layer being added from the blank row.
+        If BoreholeLayerGrid.Rows = 32 And BoreholeLayerGrid.Row = BoreholeLayerGrid.Rows - 1 Then MsgBox("Не более 30 слоев для одной скважины.", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
 
         Dim j, i_r, i_c As Short
 
