@@ -247,6 +247,8 @@ Partial Friend Class BoreholeForm
 		b_contr_skvaj = True
 	End Sub
 
+	Private Shared ReadOnly _profileLabelFont As New System.Drawing.Font("Arial", 7, System.Drawing.FontStyle.Regular)
+
 	Private Sub DrawProfile()
 		Dim h_zv, hwat, hyst As Single
 		Dim y0, y1 As Integer
@@ -260,7 +262,7 @@ Partial Friend Class BoreholeForm
 		Dim k_ir As Integer
 		Dim i_nras As Short
 		Dim irow, jcol, irow0, jcol0 As Short
-		Dim Shrift As New System.Drawing.Font("Arial", 7, System.Drawing.FontStyle.Regular)
+		Dim Shrift As System.Drawing.Font = _profileLabelFont
 		Dim hatsl As System.Drawing.Drawing2D.HatchBrush
 
 		' Drawing moves the Row/Col of ExtendedGrid and BoreholeGrid. Their cursor is saved here
@@ -430,6 +432,7 @@ Partial Friend Class BoreholeForm
 			If i_nras = 5 Or i_nras = 10 Then
 				hatsl = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.Vertical, _borderPen.Color, Color.White)
 				Graf.FillRectangle(hatsl, CInt((k_reszr - k_sv) / 2), CInt((k_ir - k_sl) / 2 + y1 * hskv), k_sv, (y0 - y1) * hskv)
+				hatsl.Dispose()
 				_borderPen.Width = 2
 				Graf.DrawRectangle(_borderPen, CInt((k_reszr - k_sv) / 2), CInt((k_ir - k_sl) / 2 + y1 * hskv), k_sv, (y0 - y1) * hskv)
 				_borderPen.Width = 1
@@ -437,6 +440,7 @@ Partial Friend Class BoreholeForm
 			If i_nras = 6 Or i_nras = 13 Or i_nras = 14 Then
 				hatsl = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.DarkUpwardDiagonal, _borderPen.Color, Color.White)
 				Graf.FillRectangle(hatsl, CInt((k_reszr - k_sv) / 2), CInt((k_ir - k_sl) / 2 + y1 * hskv), k_sv, (y0 - y1) * hskv)
+				hatsl.Dispose()
 				_borderPen.Width = 2
 				Graf.DrawRectangle(_borderPen, CInt((k_reszr - k_sv) / 2), CInt((k_ir - k_sl) / 2 + y1 * hskv), k_sv, (y0 - y1) * hskv)
 				_borderPen.Width = 1
@@ -444,6 +448,7 @@ Partial Friend Class BoreholeForm
 			If i_nras = 7 Or i_nras = 11 Or i_nras = 12 Then
 				hatsl = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.DarkHorizontal, _borderPen.Color, Color.White)
 				Graf.FillRectangle(hatsl, CInt((k_reszr - k_sv) / 2), CInt((k_ir - k_sl) / 2 + y1 * hskv), k_sv, (y0 - y1) * hskv)
+				hatsl.Dispose()
 				_borderPen.Width = 2
 				Graf.DrawRectangle(_borderPen, CInt((k_reszr - k_sv) / 2), CInt((k_ir - k_sl) / 2 + y1 * hskv), k_sv, (y0 - y1) * hskv)
 				_borderPen.Width = 1

@@ -47,6 +47,8 @@ Partial Friend Class PileCapacityForm
         i = MsgBox("Вы работаете с демонстрационной версией программы !", 48, "Сообщение программы")
     End Sub
 
+    Private Shared ReadOnly _pileLabelFont As New Font("Arial", 7, FontStyle.Regular)
+
     ''' <summary>
     ''' Draws the borehole selected in Combo9. Combo9 index n maps to BoreholeGrid row n+1. For that row,
     ''' LskvTable column 1 holds the layer count. Columns 2.. hold each layer's row in ExtendedGrid, and
@@ -54,7 +56,7 @@ Partial Friend Class PileCapacityForm
     ''' drop.
     ''' </summary>
     Private Sub DrawPile()
-        Dim Font2 As New Font("Arial", 7, FontStyle.Regular)
+        Dim Font2 As Font = _pileLabelFont
         Dim zsvaj_trak As Single
         Dim zsvaj As Single
         Dim osadka As Single
@@ -223,6 +225,7 @@ Partial Friend Class PileCapacityForm
                 ' colour chosen above. The band is then outlined 2 px wide.
                 Dim habrush5 As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Vertical, _graphPen.Color, Color.White)
                 Graf.FillRectangle(habrush5, CInt((s - i_w) / 2), CInt(((t - i_h) / 2) + son_sum * ni), i_w, (summa1 - son_sum) * ni)
+                habrush5.Dispose()
                 _graphPen.Width = 2
                 Graf.DrawRectangle(_graphPen, CInt((s - i_w) / 2), CInt(((t - i_h) / 2) + son_sum * ni), i_w, (summa1 - son_sum) * ni)
                 _graphPen.Width = 1
@@ -230,6 +233,7 @@ Partial Friend Class PileCapacityForm
             If ngr = 6 Or ngr = 13 Or ngr = 14 Then
                 Dim habrush7 As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.DarkUpwardDiagonal, _graphPen.Color, Color.White)
                 Graf.FillRectangle(habrush7, CInt((s - i_w) / 2), CInt(((t - i_h) / 2) + son_sum * ni), i_w, (summa1 - son_sum) * ni)
+                habrush7.Dispose()
                 _graphPen.Width = 2
                 Graf.DrawRectangle(_graphPen, CInt((s - i_w) / 2), CInt(((t - i_h) / 2) + son_sum * ni), i_w, (summa1 - son_sum) * ni)
                 _graphPen.Width = 1
@@ -237,6 +241,7 @@ Partial Friend Class PileCapacityForm
             If ngr = 7 Or ngr = 11 Or ngr = 12 Then
                 Dim habrush7 As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.DarkHorizontal, _graphPen.Color, Color.White)
                 Graf.FillRectangle(habrush7, CInt((s - i_w) / 2), CInt(((t - i_h) / 2) + son_sum * ni), i_w, (summa1 - son_sum) * ni)
+                habrush7.Dispose()
                 _graphPen.Width = 2
                 Graf.DrawRectangle(_graphPen, CInt((s - i_w) / 2), CInt(((t - i_h) / 2) + son_sum * ni), i_w, (summa1 - son_sum) * ni)
                 _graphPen.Width = 1
