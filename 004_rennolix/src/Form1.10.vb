@@ -320,9 +320,6 @@ Partial Friend Class Form1
                 End If
             End If
 
-            If Not Child = 0 Then CloseHandle(Child)
-            If Not pageHandle = 0 Then CloseHandle(pageHandle)
-
             MsgBox("Ошибка экспорта данных. Возможно не загружена программа ZENMETRO-Осадка.", MsgBoxStyle.Exclamation, "Отчет")
             If WrIndex = 20 Then WrIndex = 23
             Exit Sub

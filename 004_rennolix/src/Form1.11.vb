@@ -221,12 +221,6 @@ Partial Friend Class Form1
                     hWnd3 = SendMessageSTRING(hWnd2, &HC, 3, "end")
                 End If
             End If
-            If hWnd2 Then
-                CloseHandle(hWnd2)
-            End If
-            If hWnd1 Then
-                CloseHandle(hWnd1)
-            End If
 
             On Error GoTo 0
         End If
@@ -252,12 +246,6 @@ Partial Friend Class Form1
                 If hWnd2 Then
                     hWnd3 = SendMessageSTRING(hWnd2, &HC, 3, "end")
                 End If
-            End If
-            If hWnd2 Then
-                CloseHandle(hWnd2)
-            End If
-            If hWnd1 Then
-                CloseHandle(hWnd1)
             End If
 
             On Error GoTo 0

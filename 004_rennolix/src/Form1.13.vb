@@ -276,8 +276,6 @@ Partial Friend Class Form1
 				End If
 			End If
 			
-			If ib2 <> 0 Then CloseHandle(CInt(ib2))
-			If ib3 <> 0 Then CloseHandle(CInt(ib3))
 		Else
 			' Every other index, and index 6 when m_astra is checked, only flips the item's check
 			' mark.

@@ -334,12 +334,6 @@ tm14:
                 Exit Sub
             End If
         End If
-        If hwndd Then
-            CloseHandle(hwndd)
-        End If
-        If hwnd Then
-            CloseHandle(hwnd)
-        End If
         MsgBox("Ошибка экспорта данных. Возможно не загружена программа ZENMETRO-ЖБК.", MsgBoxStyle.Exclamation, "Отчет")
         Exit Sub
 ddde_err:
