@@ -129,8 +129,10 @@ Partial Friend Class Form1
         ' Either one leaves the cell unchanged.
         If mksva = "" Then Exit Sub
         sv5 = Grid1.Col
-        ' Val reads only a leading number, so "-", "+" and text give "0.0". Format uses the
-        ' current culture, so a comma separator is turned into a dot, e.g. "1,25" becomes "1.25".
+        ' Val reads only a leading number, so "-", "+" and text give "0.0". A comma separator in
+        ' the input is turned into a dot first, e.g. "1,25" becomes "1.25".
+        X = InStr(1, mksva, ",", CompareMethod.Text)
+        If X > 0 Then mksva = Strings.Left(mksva, X - 1) & "." & Strings.Right(mksva, Len(mksva) - X)
         Grid1.Text = Format(Val(mksva), "0.0##")
         X = InStr(1, Grid1.Text, ",", CompareMethod.Text)
         If X > 0 Then Grid1.Text = Strings.Left(Grid1.Text, X - 1) & "." & Strings.Right(Grid1.Text, Len(Grid1.Text) - X)
@@ -279,8 +281,8 @@ j911:
                             X = InStr(1, Grid1.Text, ",", CompareMethod.Text)
                             If X > 0 Then Grid1.Text = Strings.Left(Grid1.Text, X - 1) & "." & Strings.Right(Grid1.Text, Len(Grid1.Text) - X)
                         End If
-                        Grid1.Col = 0
 j912:
+                        Grid1.Col = 0
                     Next
                 End If
 kaaa1:
