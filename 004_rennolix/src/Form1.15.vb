@@ -121,9 +121,10 @@ schema_koll:
 		Call prisvoenie()
 
 		isxod_marka1 = ""
+		On Error GoTo man
 		FileOpen(1, stempdir_ & "rloads.lsp", OpenMode.Output)
 
-		On Error GoTo 0
+		On Error GoTo man2
 		PrintLine(1, "(command " & Chr(34) & "_osnap" & Chr(34) & " " & Chr(34) & "_non" & Chr(34) & ")")
 		PrintLine(1, "(setq collr (getvar " & Chr(34) & "cecolor" & Chr(34) & "))")
 		PrintLine(1, "(print)")
@@ -234,10 +235,9 @@ l_or1:
 
 					If nachfrom = 1 Then
 						For i3 = 1 To Combo12(3).Items.Count
-							' The key repeats only the N value and its marker. A later combination
-							' in the same group with an equal N is skipped whatever its other
-							' values are.
-							If VB6.GetItemString(Combo12(3), i3 - 1) = stenka & prizn & "/" & stenka & prizn & "/" & stenka & prizn & "/" & stenka & prizn & "/" & stenka & prizn Then GoTo metka_num
+							' The key holds all five values and their marker. A later combination
+							' in the same group is skipped only when all five values are equal.
+							If VB6.GetItemString(Combo12(3), i3 - 1) = stenka & prizn & "/" & punktir & prizn & "/" & lentm_ & prizn & "/" & Mx & prizn & "/" & My_ & prizn Then GoTo metka_num
 						Next
 					End If
 
@@ -260,7 +260,7 @@ l_or1:
 					PrintLine(1, "(command " & Chr(34) & "_text" & Chr(34) & " (list (- x1 55) (- y1 7)) " & Chr(34) & "3.5" & Chr(34) & " " & Chr(34) & "0" & Chr(34) & " " & Chr(34) & Mx & prizn & Chr(34) & ")")
 					PrintLine(1, "(command " & Chr(34) & "_text" & Chr(34) & " (list (- x1 25) (- y1 7)) " & Chr(34) & "3.5" & Chr(34) & " " & Chr(34) & "0" & Chr(34) & " " & Chr(34) & My_ & prizn & Chr(34) & ")")
 					If nachfrom = 1 Then
-						Combo12(3).Items.Add(stenka & prizn & "/" & stenka & prizn & "/" & stenka & prizn & "/" & stenka & prizn & "/" & stenka & prizn)
+						Combo12(3).Items.Add(stenka & prizn & "/" & punktir & prizn & "/" & lentm_ & prizn & "/" & Mx & prizn & "/" & My_ & prizn)
 					End If
 
 
