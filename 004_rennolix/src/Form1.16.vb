@@ -164,7 +164,7 @@ Partial Friend Class Form1
             ' And binds tighter than Or, so this reads QaXValue > 1 Or (QaXValue = 0 And QaYValue
             ' = 0 And QValue > 1). A zero Qx is red only while Q is above 1.
             If QaXValue > 1 Or QaXValue = 0 And QaYValue = 0 And QValue > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
-            If QaXValue > 1 Or QaXValue > 1 Or QaXValue = 0 And QValue > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
+            If QaXValue < 0 Or QaXValue > 1 Or QaXValue = 0 And QValue > 1 Then .CellBackColor = ColorTranslator.FromOle(&HFF)
             If a = "^" Then .CellBackColor = ColorTranslator.FromOle(&HE0E0E0)
             .Col = 0
             a = ""
@@ -485,7 +485,7 @@ m2:     End With
                     .Text = "Gs > Rs,ser"
                     sna = .Text
                     .Col = 2
-                    .CellBackColor = ColorTranslator.FromOle(&H80FF80)
+                    .CellBackColor = ColorTranslator.FromOle(&HFF)
                     GoTo m3
                 End If
 
@@ -537,7 +537,7 @@ m3:     End With
                     .Text = "Gs > Rs,ser"
                     sna = .Text
                     .Col = 2
-                    .CellBackColor = ColorTranslator.FromOle(&H80FF80)
+                    .CellBackColor = ColorTranslator.FromOle(&HFF)
                     GoTo m4
                 End If
                 If nkif(zi, 24) >= 0 Then .Text = Format(nkif(zi, 24), "0.00")
@@ -642,6 +642,7 @@ m4:     End With
         End With
         With CoefficientsForm.ResultGrid
             .Col = 0
+            a = ""
             .Row = 21
             .CellBackColor = Color.White
             .Text = "MAX допустимая нагрузка на сваю (Mсв, по испытаниям)"
