@@ -343,7 +343,7 @@ met2:
 
             ' Column 1 holds the name and is not copied; the new name set above is kept.
             For j = 1 To 165
-                If j > 1 And j <> 135 Then sros(imaxims1 + 1 + istran1 - istrans, j) = sros(istran1, j)
+                If j > 1 And (j <> 135 Or Timer13Index <> 2) Then sros(imaxims1 + 1 + istran1 - istrans, j) = sros(istran1, j)
             Next j
 
             For j = 0 To 165
