@@ -295,12 +295,12 @@ metka2:
         End If
         'количество сержней сетки
         If xog - axb < 50 Then
-            ssx = xog - (50 - (xog - axb))
+            ssx = xog - 50
         Else
             ssx = axb
         End If
         If yog - bxb < 50 Then
-            ssy = yog - (50 - (yog - bxb))
+            ssy = yog - 50
         Else
             ssy = bxb
         End If
