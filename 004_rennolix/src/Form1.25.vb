@@ -31,7 +31,7 @@ Partial Friend Class Form1
                 End If
             Else
                 If CShort(nkarst_cilindr) = -2 Then KarstTextBox.Text = "Ц:" & "скала"
-                If CShort(nkarst_cilindr) = -2 Then KarstTextBox.Text = "Ц: " & "-"
+                If CShort(nkarst_cilindr) <> -2 Then KarstTextBox.Text = "Ц: " & "-"
                 KarstTextBox.BackColor = Color.Aquamarine
             End If
         Else
