@@ -13,7 +13,7 @@ Partial Friend Class Form1
 		Dim i, j As Short
 		' A spacing that exceeds the 10d limit by no more than 1e-6 is not flagged. This check
 		' runs only when Combo14 index 5 is selected.
-		If _pileAxisSpacing - 0.000001 > 10 * Val(Text2(3).Text) And Combo14.SelectedIndex = 5 Then
+		If ddmr_max - 0.000001 > 10 * Val(Text2(3).Text) And Combo14.SelectedIndex = 5 Then
 			HelpText.Text = HelpText.Text & "Расстояние между осями свай больше 10d ! = " & Format(ddmr_max, "0.000") & vbCrLf
 			HelpText.BackColor = Color.Red
 			_linePen.Color = ColorTranslator.FromOle(12583104)
@@ -27,7 +27,7 @@ Partial Friend Class Form1
 					' Pairs are drawn in the first pen colour. The segment from _spacingStart to
 					' _spacingEnd is drawn afterwards in the second colour, so it stays on top.
 					' The pen is left in the second colour.
-					If distance + 0.000001 > 10 * Val(Text2(3).Text) Then
+					If distance - 0.000001 > 10 * Val(Text2(3).Text) Then
 						x1 = coorx1(j)
 						x2 = coorx1(i)
 						y1 = coory1(j)
@@ -402,7 +402,7 @@ Partial Friend Class Form1
 					End If
 				End If
 				' The sub-column table caption is added only when MS5 has more than 4 rows.
-				If My.Forms.polez.MS5.Rows > 4 Then report = report & vbLf & vbCr & "Таблица. Дополнительные нагрузки на подколонник (для расчета самого подколонника), приведенные к осям симметрии подколонника в уровне низа подколонника" & vbCrLf & vbCrLf & vbCrLf & vbCrLf
+				If My.Forms.polez.MS5.Rows > 4 Then report = report & vbCrLf & "Таблица. Дополнительные нагрузки на подколонник (для расчета самого подколонника), приведенные к осям симметрии подколонника в уровне низа подколонника" & vbCrLf & vbCrLf & vbCrLf & vbCrLf
 				report = report & vbCrLf & vbCrLf
 				My.Forms.polez.Text13.Text = report
 			End If
