@@ -84,7 +84,7 @@ Partial Friend Class Form1
 
             WriteLine(1, quantity)
 
-            _coefficientN = (_coefficientN * (Val(Text2(1).Text) / 4 + fndop_g) + (_coefficientMa * Math.Abs(Val(Text2(2).Text) / Val(sros(PileGrid.Row, 127)) * 1000)) + (_coefficientMb * Math.Abs(Val(Text2(7).Text) / Val(sros(PileGrid.Row, 128)) * 1000))) / quantity * 1000
+            _coefficientN = (_coefficientN * (Val(Text2(1).Text) / 4 + fndop_g) + (_coefficientMa * Math.Abs((Val(Text2(2).Text) / 2) / Val(sros(PileGrid.Row, 127)) * 1000)) + (_coefficientMb * Math.Abs((Val(Text2(7).Text) / 2) / Val(sros(PileGrid.Row, 128)) * 1000))) / quantity * 1000
 
             WriteLine(1, _coefficientN)
             quantity = Math.Abs(Val(Text2(22).Text) * 100 * Val(Text2(9).Text) / 4 * 1000 + ExtraFmbG * 100000)
@@ -179,7 +179,7 @@ Partial Friend Class Form1
             quantity = (Val(Text2(1).Text) / 4 + fndop_g - Math.Abs((Val(Text2(2).Text) / 2) / Val(sros(PileGrid.Row, 127)) * 1000) - Math.Abs((Val(Text2(7).Text) / 2) / Val(sros(PileGrid.Row, 128)) * 1000)) * 1000
 
             WriteLine(1, quantity)
-            _coefficientN = (_coefficientN * (Val(Text2(1).Text) / 4 + fndop_g) - (_coefficientMa * Math.Abs(Val(Text2(2).Text) / Val(sros(PileGrid.Row, 127)) * 1000)) - (_coefficientMb * Math.Abs(Val(Text2(7).Text) / Val(sros(PileGrid.Row, 128)) * 1000))) / quantity * 1000
+            _coefficientN = (_coefficientN * (Val(Text2(1).Text) / 4 + fndop_g) - (_coefficientMa * Math.Abs((Val(Text2(2).Text) / 2) / Val(sros(PileGrid.Row, 127)) * 1000)) - (_coefficientMb * Math.Abs((Val(Text2(7).Text) / 2) / Val(sros(PileGrid.Row, 128)) * 1000))) / quantity * 1000
 
             WriteLine(1, _coefficientN)
             quantity = Math.Abs(Val(Text2(22).Text) * 100 * Val(Text2(8).Text) / 4 * 1000 + fmadop_g * 100000)
@@ -263,7 +263,7 @@ Partial Friend Class Form1
 
 
             WriteLine(1, quantity)
-            _coefficientN = (_coefficientN * (Val(Text2(1).Text) / 4 + fndop_g) - (_coefficientMa * Math.Abs((Val(Text2(2).Text)) / Val(sros(PileGrid.Row, 127)) * 1000)) - (_coefficientMb * Math.Abs((Val(Text2(7).Text)) / Val(sros(PileGrid.Row, 128)) * 1000))) / quantity * 1000
+            _coefficientN = (_coefficientN * (Val(Text2(1).Text) / 4 + fndop_g) - (_coefficientMa * Math.Abs((Val(Text2(2).Text) / 2) / Val(sros(PileGrid.Row, 127)) * 1000)) - (_coefficientMb * Math.Abs((Val(Text2(7).Text) / 2) / Val(sros(PileGrid.Row, 128)) * 1000))) / quantity * 1000
 
             WriteLine(1, _coefficientN)
 
@@ -362,9 +362,9 @@ Partial Friend Class Form1
 
         End If
 
-        ' This guard tests nqnt, not quantity. When nqnt is zero, 1.0 is written even if the shear
-        ' term is not zero.
-        If (_momentMaxX <> 0 And nqnt <> 0) Then
+        ' When either value is zero, 1.0 is written so the record still has this field and no
+        ' division by zero occurs.
+        If (_momentMaxX <> 0 And quantity <> 0) Then
             WriteLine(1, Format((_momentMaxX / quantity), "0.0#####"))
         Else
             WriteLine(1, "1.0")

@@ -63,7 +63,7 @@ Partial Friend Class Form1
             quantity = (Val(Text2(1).Text) / 4 + fndop_g + Math.Abs((Val(Text2(2).Text) / 2) / Val(sros(PileGrid.Row, 127)) * 1000) + Math.Abs((Val(Text2(7).Text) / 2) / Val(sros(PileGrid.Row, 128)) * 1000)) * 1000
 
             WriteLine(1, quantity)
-            _coefficientN = (_coefficientN * (Val(Text2(1).Text) / 4 + fndop_g) + (_coefficientMa * Math.Abs(Val(Text2(2).Text) / Val(sros(PileGrid.Row, 127)) * 1000)) + (_coefficientMb * Math.Abs(Val(Text2(7).Text) / Val(sros(PileGrid.Row, 128)) * 1000))) / quantity * 1000
+            _coefficientN = (_coefficientN * (Val(Text2(1).Text) / 4 + fndop_g) + (_coefficientMa * Math.Abs((Val(Text2(2).Text) / 2) / Val(sros(PileGrid.Row, 127)) * 1000)) + (_coefficientMb * Math.Abs((Val(Text2(7).Text) / 2) / Val(sros(PileGrid.Row, 128)) * 1000))) / quantity * 1000
 
             WriteLine(1, _coefficientN)
             quantity = Math.Abs(Val(Text2(22).Text) * 100 * Val(Text2(8).Text) / 4 * 1000 + fmadop_g * 100000)
@@ -160,7 +160,7 @@ Partial Friend Class Form1
             _momentMaxY = ((Math.Abs(nqnt) * _coefficientMb) + (Math.Abs(ngga) * _coefficientTb * Val(Text2(22).Text))) * 100000
         End If
 
-        If (_momentMaxY <> 0 And nqnt <> 0) Then
+        If (_momentMaxY <> 0 And quantity <> 0) Then
             WriteLine(1, Format((_momentMaxY / quantity), "0.0#####"))
         Else
             WriteLine(1, "1.0")
