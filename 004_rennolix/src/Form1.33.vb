@@ -128,6 +128,7 @@ L1:
 L2:
         ' Output mode empties an existing file at once, so every backup has to be taken before
         ' this line.
+        On Error GoTo L8
         FileOpen(1, _pendingFilter, OpenMode.Output)
         ' The row-change handler is run for the current PileGrid row before any per-row data is
         ' written.
@@ -1808,7 +1809,7 @@ L6:
         FileClose(1)
 L7:
         Exit Sub
-' Any write error after the file is opened lands here. The message is shown once and the file is
+' Any error in opening or writing the file lands here. The message is shown once and the file is
 ' closed at L6.
 L8:
         MsgBox("Ошибка записи файла", vbCritical, "Сохранение данных")
