@@ -157,6 +157,7 @@ Partial Friend Class Form1
             If iksr = 0 Then
                 ik1 = MsgBox("Укажите количество рядов !", MsgBoxStyle.Critical, "Исходные данные")
                 ierror = 1
+                ReleasePlanImage(gr1, p1)
                 Exit Sub
             End If
             ' Staggered layout shifts every even row by half a spacing and drops its last pile. It
@@ -164,6 +165,7 @@ Partial Friend Class Form1
             If Fix(iksr / 2) = iksr / 2 And ArrangementMenuItems(1).Checked = True Then
                 ik1 = MsgBox("При шахматной раскладке количество рядов должно быть нечетным !", MsgBoxStyle.Critical, "Исходные данные")
                 ierror = 1
+                ReleasePlanImage(gr1, p1)
                 Exit Sub
             End If
         End If
@@ -201,7 +203,7 @@ Partial Friend Class Form1
                 ik1 = MsgBox("Нехватает данных по высотам !", MsgBoxStyle.Critical, "Исходные данные")
                 ierror = 1
                 ier = 1
-
+                ReleasePlanImage(gr1, p1)
                 Exit Sub
             End If
         End If
@@ -283,13 +285,14 @@ Partial Friend Class Form1
                     ik1 = MsgBox("Размер подколонника больше размера подошвы ростверка !", MsgBoxStyle.Critical, "Исходные данные")
                     ierror = 1
                     ier = 1
-
+                    ReleasePlanImage(gr1, p1)
                     Exit Sub
                 End If
                 If regb > 0 And regb < 5 Then
                     ik1 = MsgBox("Размер вертикальной стенки в плане больше размера подошвы !", MsgBoxStyle.Critical, "Исходные данные")
                     ierror = 1
                     ier = 1
+                    ReleasePlanImage(gr1, p1)
                     Exit Sub
                 End If
             End If
@@ -659,9 +662,9 @@ Partial Friend Class Form1
                 ' stand past the edge.
                 If ArrangementMenuItems(1).Checked = True And i_q / 2 = Fix(i_q / 2) And i_q0 = iksv1 Then Exit For
 
-                ' Once the entered number of piles is placed, the layout jumps to the shortage
-                ' message even if positions remain.
-                If iks1 = iks Then GoTo 1
+                ' Once the entered number of piles is placed, the first pass ends even if
+                ' positions remain; the second pass then reaches the shortage message.
+                If iks1 = iks Then GoTo 456
 
                 If Not dsys6 = 1 Then GoTo 92386
 
@@ -1649,7 +1652,7 @@ Partial Friend Class Form1
 
         ' With bper set, only the pile loads are wanted; drawing of the report and checks stops
         ' here.
-        If bper = True Then Exit Sub
+        If bper = True Then ReleasePlanImage(gr1, p1) : Exit Sub
 
         If _handlingSuspended = 1 Then
             If Check1.CheckState = CheckState.Unchecked Then
@@ -1673,13 +1676,14 @@ Partial Friend Class Form1
         End If
 
 
-        ' Skips the shortage message, which is reached only through the GoTo 1 jumps in the loops.
+        ' Skips the shortage message, which is reached only through the GoTo 1 jump in the second
+        ' pass.
         GoTo 3
 1:
         HelpText.Text = "Не хватило свай !" + Chr(13) + Chr(10)
         If _handlingSuspended = 0 Then Beep()
 3:
-        If _handlingSuspended = 1 Then Exit Sub
+        If _handlingSuspended = 1 Then ReleasePlanImage(gr1, p1) : Exit Sub
 
         If (_offsetX > 1.5 Or _offsetY > 1.5) And (dsyss <> Val(SysText99) And dsyss + 1 <> Val(SysText99) And dsyss - 1 <> Val(SysText99)) Then GoTo 92386
 
@@ -1785,6 +1789,7 @@ Partial Friend Class Form1
                 If Val(Text2(24).Text) = 0 Or Val(Text2(25).Text) = 0 Then
                     ReportBox.BackColor = Color.Red
                     ReportBox.Text = ReportBox.Text + "Не задан класс бетона !" + Chr(13) + Chr(10)
+                    ReleasePlanImage(gr1, p1)
                     Exit Sub
                 End If
 
@@ -1801,6 +1806,7 @@ Partial Friend Class Form1
                 If dh01 <= 0 Then
                     ReportBox.BackColor = Color.Red
                     ReportBox.Text = ReportBox.Text + "Неверная рабочая высота сечения !" + Chr(13) + Chr(10)
+                    ReleasePlanImage(gr1, p1)
                     Exit Sub
 
                 End If
@@ -1975,7 +1981,7 @@ Partial Friend Class Form1
 
                         End If
 
-                        z1 = z1 + dss / 2
+                        z1 = Math.Abs(coory1(i_q0) - dysv_mp)
                         dsvp_mp = dsvp_mp + coorp(i_q0)
                         ' Piles between the faces act on a span L = _firstCoordX + 2·nry as point
                         ' loads at a = z1 + nry, b = L - a. These are the fixed-end moments
@@ -2032,7 +2038,7 @@ Partial Friend Class Form1
 
                         End If
 
-                        z1 = z1 + dss / 2
+                        z1 = Math.Abs(coorx1(i_q0) - dxsl_mp)
                         dslp_mp = dslp_mp + coorp(i_q0)
 
                         dslpm_mp = dslpm_mp + (coorp(i_q0) - dqz) * ((z1) + (nrx)) * (_secondCoordX - (z1) + nrx) ^ 2 / ((_secondCoordX) + (nrx * 2)) ^ 2
@@ -2082,7 +2088,7 @@ Partial Friend Class Form1
 
                         End If
 
-                        z1 = z1 + dss / 2
+                        z1 = Math.Abs(coory1(i_q0) - dysn_mp)
                         dsnp_mp = dsnp_mp + coorp(i_q0)
                         dsnpm_mp = dsnpm_mp + (coorp(i_q0) - dqz) * ((z1) + (nry)) * (_firstCoordX - (z1) + nry) ^ 2 / ((_firstCoordX) + (nry * 2)) ^ 2
                         dsvpm_mp = dsvpm_mp + ((coorp(i_q0) - dqz) * ((z1) + (nry)) ^ 2 * (_firstCoordX - (z1) + nry)) / ((_firstCoordX) + (nry * 2)) ^ 2
@@ -2132,7 +2138,7 @@ Partial Friend Class Form1
 
                         End If
 
-                        z1 = z1 + dss / 2
+                        z1 = Math.Abs(coorx1(i_q0) - dxsp_mp)
                         dspp_mp = dspp_mp + coorp(i_q0)
                         dsppm_mp = dsppm_mp + (coorp(i_q0) - dqz) * ((z1) + (nrx)) * (_secondCoordX - (z1) + nrx) ^ 2 / ((_secondCoordX) + (nrx * 2)) ^ 2
 
@@ -2518,7 +2524,7 @@ Partial Friend Class Form1
                 End If
                 If Timer18Index = 900 Then kust.SchemePicture.Refresh()
             End If
-            If b_ms1_click = True Then Exit Sub
+            If b_ms1_click = True Then ReleasePlanImage(gr1, p1) : Exit Sub
             If bindxx = True Then Call setka1()
             sros19 = Mid(sros(PileGrid.Row, 93), 50, 1)
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Расчетная нагрузка на угловую сваю :" & Format(dysnp1, "0.00") & "т" & Chr(13) & Chr(10)
@@ -3034,7 +3040,7 @@ Partial Friend Class Form1
 49533:
             ' A failed punching check stops before setka2 and cosven. dss is then left at the
             ' reduced bored-pile size.
-            If nkipps > 1 And ReportBox.BackColor = Color.Red Then Exit Sub
+            If nkipps > 1 And ReportBox.BackColor = Color.Red Then ReleasePlanImage(gr1, p1) : Exit Sub
             Call setka2()
             ' Restores the full pile size from field 3 after the 0.89 reduction used for the
             ' checks.
@@ -3044,6 +3050,7 @@ Partial Friend Class Form1
 
 56785:
         If b_contr_rasch_plita = False Then Picture1.Image = img_
+        ReleasePlanImage(gr1, p1)
         Exit Sub
 
 835:
@@ -3051,6 +3058,12 @@ Partial Friend Class Form1
         ' set, which blocks later calls.
         MsgBox("Ошибка вычислений. " + Err.Description, MsgBoxStyle.Critical, "Ошибка вычислений")
         ierror = 1
+        ReleasePlanImage(gr1, p1)
 
+    End Sub
+
+    Private Sub ReleasePlanImage(ByVal gr As Graphics, ByVal bmp As Bitmap)
+        gr.Dispose()
+        If kust.SchemePicture.Image IsNot bmp Then bmp.Dispose()
     End Sub
 End Class
