@@ -136,7 +136,14 @@ M1:
 		If _coefficientTa = 0 Then _coefficientTa = 1
 		If _coefficientTb = 0 Then _coefficientTb = 1
 		' ierror may be set by the reruns above and stops the run before any file is touched.
-		If ierror = 1 Then Exit Sub
+		If ierror = 1 Then
+			For k = 1 To 18
+				If k = 3 Then k = 7
+				If k = 10 Then k = 14
+				Text2(k).Text = stext2(k)
+			Next k
+			Exit Sub
+		End If
 		If (Combo14.SelectedIndex = 1 Or Combo14.SelectedIndex = 2) Then
 			If Combo14.SelectedIndex = 2 Then
 				' считаем, что проверка по моменту My уже выполнена
@@ -283,6 +290,7 @@ label1:
 		llenf0 = FileLen(stempdir_ & "2.rmo")
 		On Error GoTo iii
 		Kill(stempdir_ & "1.rms")
+112:
 		On Error GoTo iiii
 		Kill(stempdir_ & "1.rmo")
 		On Error GoTo iiiii
@@ -684,7 +692,7 @@ M2:
 			Else
 				WriteLine(1, "1.0")
 			End If
-			If Not nsvamdl = 0 Then
+			If Not nsvamdl = 0 And Not nsvam = 0 Then
 				WriteLine(1, Format(nsvamdl / nsvam, "0.0#####"))
 			Else
 				WriteLine(1, "1.0")
@@ -1156,10 +1164,11 @@ iii:
 					p.FileName = stempdir_ & "Kill_file.exe"
 					p.Arguments = "1.rms"
 					p.Verb = "runas" ' Запрос прав администратора на UAC Windows Vista и выше
-					System.Diagnostics.Process.Start(p)
-					' After the elevated helper starts, writing continues at label 111. This
-					' skips the Kill calls for 1.rmo and 2.rmo.
-					Resume 111
+					Dim pr As System.Diagnostics.Process = System.Diagnostics.Process.Start(p)
+					If pr IsNot Nothing Then pr.WaitForExit()
+					' After the elevated helper finishes, the run continues at label 112 with
+					' the Kill calls for 1.rmo and 2.rmo.
+					Resume 112
 				End If
 			Else
 				a = MsgBox(Err.Description & " Ошибка удаления файла " & stempdir_ & "1.rms", MsgBoxStyle.Exclamation, "Расчет армирования")
@@ -1180,6 +1189,7 @@ iiiii:
 		End If
 		Resume Next
 err1:
+		FileClose(1)
 		a = MsgBox("Ошибка записи файла !", MsgBoxStyle.Exclamation, "Расчет армирования")
 		Exit Sub
 err3:
