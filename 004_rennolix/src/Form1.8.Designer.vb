@@ -211,7 +211,7 @@ Partial Class Form1
 		Me.ToolStripSeparator1.Size = New System.Drawing.Size(1074, 6)
 		Me.m_sort.Image = CType(resources.GetObject("m_sort.Image"), System.Drawing.Image)
 		Me.m_sort.Name = "m_sort"
-		Me.m_sort.ShortcutKeys = CType(System.Windows.Forms.Keys.Control + System.Windows.Forms.Keys.D, System.Windows.Forms.Keys)
+		Me.m_sort.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) Or System.Windows.Forms.Keys.D, System.Windows.Forms.Keys)
 		Me.m_sort.Size = New System.Drawing.Size(1077, 26)
 		Me.m_sort.Text = "Используемый сортамент арматуры по диаметрам"
 		Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
