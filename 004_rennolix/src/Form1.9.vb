@@ -477,8 +477,8 @@ Partial Friend Class Form1
 
             v = (1 + iksy) * ((Nyo / nh) ^ 2 + Nyo * dmpf / nh / dmpx - ((w / nh) ^ 2) * (1 + Nyo * dmpf / nh / dmpx))
             ah = ((w / nh) ^ 4) + (1 + iksy) * ((Nyo / nh) ^ 2 - ((w / nh) ^ 2) * (1 + ((Nyo / nh) ^ 2) + 4 * dmpx * dmpf * Nyo / nh))
-            s4k = k + 1
-            s3k = 1 + k * (1 - (w / nh) ^ 2)
+            s4k = 0
+            s3k = 0
             ahf = (1 + iksy) * Nyo * dmpf / nh / dmpx + iksy * (1 + k)
             akf = (1 + iksy) * ((Nyo / nh) ^ 2) + iksy * (1 + k) - ((w / nh) ^ 2)
             alet_ty = ahf + iksy * zet_ksi / Zpf * s4k
