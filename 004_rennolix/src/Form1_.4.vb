@@ -10,15 +10,15 @@ Partial Friend Class Form1_
 		If Check3.CheckState = System.Windows.Forms.CheckState.Checked Then
 			Text20.Visible = False
 			Text21.Visible = False
+			' These are kept so the uncheck branch can restore Text20 and Text21.
+			stext20 = Text20.Text
+			stext21 = Text21.Text
 			' Index 4 is the manual class that unlocks the fields. Text20 and Text21 are written
 			' after it so its handler does not blank them.
 			Combo3.SelectedIndex = 4
 			InputBoxes(29).Visible = True
 			Label35.Visible = True
 			Image1.Image = Image4.Image
-			' These are kept so the uncheck branch can restore Text20 and Text21.
-			stext20 = Text20.Text
-			stext21 = Text21.Text
 			Text20.Text = "0"
 			Text21.Text = "100"
 			Combo3.Enabled = False
