@@ -203,7 +203,7 @@ Partial Class Form1_
             If _iter = 0 And Check1.CheckState = CheckState.Checked Then
                 ExtraBox.Text = ExtraBox.Text & "Коэффициент, учитывающий сцепление грунта по плоскости скольжения призмы обрушения (для угла Е) по II группе ПС (формула 3):" & NewLine
             End If
-            z1r = _yy * (Math.Sin(_ti22 - _ee) * Math.Cos(_ti22 + _po) / Math.Sin(_ti22) / Math.Cos(_po - _ee) / Math.Sin(_ti22 + _ee)) + Math.Tan(_ee)
+            z1r = _yyRef * (Math.Sin(_ti22 - _ee) * Math.Cos(_ti22 + _po) / Math.Sin(_ti22) / Math.Cos(_po - _ee) / Math.Sin(_ti22 + _ee)) + Math.Tan(_ee)
             If _iter = 0 And Check1.CheckState = CheckState.Checked Then
                 ExtraBox.Text = ExtraBox.Text & "K2 = Y" & w & "*[sin(Э0''-E)*cos(Э0''+p)/sin(Э0'')/cos(p-E)/sin(Э0''+E)]+tg(E) = " & Format(z1r, "0.0##") & NewLine
             End If

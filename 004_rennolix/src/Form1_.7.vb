@@ -236,7 +236,7 @@ Partial Friend Class Form1_
         k1r = 2 * _yyRef * Math.Cos(_ti22) * Math.Cos(_ee) / Math.Sin(_ee + _ti22)
         If Not SettingsMenuItem.Checked Then
             k1 = k1 + _yy * (Math.Sin(_ti2 - _ee) * Math.Cos(_ti2 + _po) / Math.Sin(_ti2) / Math.Cos(_po - _ee) / Math.Sin(_ti2 + _ee)) + Math.Tan(_ee)
-            k1r = k1r + _yy * (Math.Sin(_ti22 - _ee) * Math.Cos(_ti22 + _po) / Math.Sin(_ti22) / Math.Cos(_po - _ee) / Math.Sin(_ti22 + _ee)) + Math.Tan(_ee)
+            k1r = k1r + _yyRef * (Math.Sin(_ti22 - _ee) * Math.Cos(_ti22 + _po) / Math.Sin(_ti22) / Math.Cos(_po - _ee) / Math.Sin(_ti22 + _ee)) + Math.Tan(_ee)
         End If
         sg = h2 * Val(InputBoxes(25).Text) * _yy * 1.15 - k1 * ci
         sgr = h2 * Val(InputBoxes(9).Text) * _yyRef - k1r * cii
