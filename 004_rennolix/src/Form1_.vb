@@ -45,7 +45,7 @@ sh_:            sh_f.MS1.Col = 1
 
                 FileOpen(1, RevitString, OpenMode.Append)
                 If s1 <> "" Then WriteLine(1, s1)
-                If fact_m.Check2.Checked = False Then WriteLine(1, PileGrid.Text) Else WriteLine(1, SfmTable(k, 1))
+                If fact_m.Check2.Checked = False Then WriteLine(1, PileGrid.Text) Else WriteLine(1, SfmTable(PileGrid.Row, 1))
                 If Combo14.SelectedIndex = 0 Or Combo14.SelectedIndex = 5 Then WriteLine(1, "kol")
                 If Combo14.SelectedIndex = 1 Then WriteLine(1, "wall")
                 If Combo14.SelectedIndex = 2 Then WriteLine(1, "wall")
