@@ -79,8 +79,8 @@ Partial Friend Class Form44
             Next
             If j = 0 Then j = 1 Else j = 0
         Next
-        ' The saved cursor is restored only when it was below row 1.
-        If iii > 1 Then
+        ' The saved cursor is restored only when it was below the header row.
+        If iii > 0 Then
             CalcResultGrid.Row = iii
             CalcResultGrid.Col = ggg
         End If
