@@ -323,7 +323,7 @@ Partial Friend Class Form44
                             GoTo 466
                         End If
                     End If
-                    If (fa > 1000) And fa < 2500 Then B1 = 0
+                    If (fa >= 1000) And fa < 2500 Then B1 = 0
                     If (fa >= 2500) And fa < 5000 Then B1 = 0
                     If (fa >= 5000) And fa < 7500 Then B1 = 30 + 10 * (fa - 5000) / 2500
                     If (fa >= 7500) And fa < 10000 Then B1 = 40 + 10 * (fa - 7500) / 2500
@@ -342,7 +342,7 @@ Partial Friend Class Form44
                             GoTo 466
                         End If
                     End If
-                    If (fa > 1000) And fa < 2500 Then B1 = 15 + 10 * (fa - 1000) / 1500
+                    If (fa >= 1000) And fa < 2500 Then B1 = 15 + 10 * (fa - 1000) / 1500
                     If (fa >= 2500) And fa < 5000 Then B1 = 25 + 10 * (fa - 2500) / 2500
                     If (fa >= 5000) And fa < 7500 Then B1 = 35 + 10 * (fa - 5000) / 2500
                     If (fa >= 7500) And fa < 10000 Then B1 = 45 + 15 * (fa - 7500) / 2500
@@ -476,7 +476,7 @@ Partial Friend Class Form44
                     ElseIf fa >= 30000 Then
                         b_qs = 0.2
                     Else
-                        If (fa > 1000) And fa < 2500 Then b_qs = 0.9 - 0.1 * (fa - 1000) / 1500
+                        If (fa >= 1000) And fa < 2500 Then b_qs = 0.9 - 0.1 * (fa - 1000) / 1500
                         If (fa >= 2500) And fa < 5000 Then b_qs = 0.8 - 0.15 * (fa - 2500) / 2500
                         If (fa >= 5000) And fa < 7500 Then b_qs = 0.65 - 0.1 * (fa - 5000) / 2500
                         If (fa >= 7500) And fa < 10000 Then b_qs = 0.55 - 0.1 * (fa - 7500) / 2500
@@ -511,7 +511,7 @@ Partial Friend Class Form44
                             If fa >= 20000 Then
                                 i = 1400
                             Else
-                                If (fa > 1000) And fa < 2500 Then i = 200 + 380 * (fa - 1000) / 1500
+                                If (fa >= 1000) And fa < 2500 Then i = 200 + 380 * (fa - 1000) / 1500
                                 If (fa >= 2500) And fa < 5000 Then i = 580 + 320 * (fa - 2500) / 2500
                                 If (fa >= 5000) And fa < 7500 Then i = 900 + 300 * (fa - 5000) / 2500
                                 If (fa >= 7500) And fa < 10000 Then i = 1200 + 200 * (fa - 7500) / 2500
@@ -589,6 +589,8 @@ Partial Friend Class Form44
                 ' Converts kN to tonne-force (1/9.81). Example: 1000 kN gives 101.94 t.
                 If Option4.Checked = True Then FU = FU * 0.10194
                 ' Leaves the loop at the first tip layer, so deeper layers never contribute.
+                FU1 = fis
+                If Option4.Checked = True Then FU1 = FU1 * 0.10194
                 GoTo 4
             End If
             ' Uplift capacity is the full side friction without the zone multiplier. It is
@@ -718,8 +720,7 @@ Partial Friend Class Form44
             If Option1.Checked = True And Combo2.SelectedIndex >= 1 Then
                 rrr = rrr + "Коэффициенты В1 и Bi приняты по таблице 7.16" + al
                 rrr = rrr + "Периметр сечения u = " + Format(d_sv / 1000 * 4, "0.0##") + "м" + al
-                If ze >= 0 Then rrr = rrr + "Длина сваи в грунте h = " + Format(u / 1000, "0.0##") + "м" + al
-                If ze < 0 Then rrr = rrr + "Длина сваи в грунте h = " + Format((u + ze) / 1000, "0.0##") + "м" + al
+                rrr = rrr + "Длина сваи в грунте h = " + Format(iu1 / 1000, "0.0##") + "м" + al
 
                 If InStr(1, Command40.Text, "стойк") = 0 Then
                     If Option3.Checked = True Then rrr = rrr + "По формуле (7.27) Fu = Rs*A+Bi*fsi*hi*u = " + Format(FU, "0.0##") + "kH" + al
@@ -733,8 +734,7 @@ Partial Friend Class Form44
             If Option2.Checked = True Then
                 rrr = rrr + "Значения R и fi приняты по таблице 7.17" + al
                 rrr = rrr + "Периметр сечения u = " + Format(d_sv / 1000 * 3.1415, "0.0##") + "м" + al
-                If ze >= 0 Then rrr = rrr + "Длина сваи в грунте h = " + Format(u / 1000, "0.0##") + "м" + al
-                If ze < 0 Then rrr = rrr + "Длина сваи в грунте h = " + Format((u + ze) / 1000, "0.0##") + "м" + al
+                rrr = rrr + "Длина сваи в грунте h = " + Format(iu1 / 1000, "0.0##") + "м" + al
 
                 If InStr(1, Command40.Text, "стойк") = 0 Then
                     If Option3.Checked = True Then rrr = rrr + "По формуле (7.31) Fu = R*A+Yr,f*fi*hi*u = " + Format(FU, "0.0##") + "kH" + al
