@@ -183,7 +183,7 @@ Partial Friend Class Form44
 		End If
 		Combo9.Items.Add(sss)
 		' StzTable is 1-based, so the new item's row equals the new item count.
-		StzTable(Combo9.Items.Count, 1) = Combo9.Text
+		StzTable(Combo9.Items.Count, 1) = sss
 		StzTable(Combo9.Items.Count, 2) = Text1.Item(3).Text
 		For i = 0 To Combo9.Items.Count - 1
 			If LCase(sss) = LCase(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(Combo9, i)) Then
@@ -340,8 +340,8 @@ Partial Friend Class Form44
 			If Sf44String = "" Then Exit Sub
 			Me.Text = "ZENMETRO - " & "зондирование (" & Sf44String & ")"
 		End If
-		On Error GoTo 1
 		On Error GoTo 0
+		On Error GoTo 1
 		Dim i, j, k, k7 As Short
 		Dim ks As String
 		Dim ik2, ik3 As Short
