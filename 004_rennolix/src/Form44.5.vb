@@ -110,11 +110,13 @@ Partial Friend Class Form44
             ' Whichever marker starts first wins. "<<...>>" gets the OLE colour and "[...]" gets
             ' blue, both bold. InStr is 1-based and SelectionStart 0-based, hence the "- 1".
             If (l < k And l <> 0 And k <> 0) Or (l <> 0 And k = 0) Then
+                If l1 = 0 Then l1 = XX - 1 : Exit For
                 ReportRichText.SelectionStart = l - 1
                 ReportRichText.SelectionLength = l1 - l + 3
                 ReportRichText.SelectionColor = System.Drawing.ColorTranslator.FromOle(&HC000C0)
                 ReportRichText.SelectionFont = VB6.FontChangeBold(ReportRichText.SelectionFont, True)
             Else
+                If k1 = 0 Then l1 = XX - 1 : Exit For
                 ReportRichText.SelectionStart = k - 1
                 ReportRichText.SelectionLength = k1 - k + 3
                 ReportRichText.SelectionColor = System.Drawing.Color.Blue
@@ -225,8 +227,8 @@ lfrm0:
 
             For XX = 1 To Combo9.Items.Count
                 If Microsoft.VisualBasic.Compatibility.VB6.GetItemString(Combo9, I - 1) = Microsoft.VisualBasic.Compatibility.VB6.GetItemString(Combo5, XX - 1) Then
-                    StzTable(XX, 1) = Microsoft.VisualBasic.Compatibility.VB6.GetItemString(Combo5, XX - 1)
-                    StzTable(XX, 2) = Microsoft.VisualBasic.Compatibility.VB6.GetItemString(Combo6, XX - 1)
+                    StzTable(I, 1) = Microsoft.VisualBasic.Compatibility.VB6.GetItemString(Combo5, XX - 1)
+                    StzTable(I, 2) = Microsoft.VisualBasic.Compatibility.VB6.GetItemString(Combo6, XX - 1)
                     Exit For
                 End If
             Next XX
