@@ -157,6 +157,12 @@ Partial Friend Class MainForm2
                         ' ipoi is checked right after poiskm_2. A value of -1 ends the whole
                         ' method with the script as built so far.
                         If ipoi = -1 Then
+                            If _columnX = 1 Then
+                                iobm = 2
+                                obmen()
+                                obmen2()
+                                CrIndex = 1
+                            End If
                             Exit Sub
                         End If
 
@@ -607,14 +613,14 @@ uu_found:
 
                     UlString = UlString & """_leader"""
                     UlString = UlString & " (list (+ x1 " & Format((KTable6(CfIndex, ab) - PxTable(CfIndex, ab) / 3) / VscValue + VshValue4, "0") & ") (+ y1 " & Format(150 / VscValue, "0") & "))"
-                    UlString = UlString & " (list (+ x1 " & Format((KTable6(CfIndex, ab) + 3 * VscValue1 / VscValue) + VshValue4, "0") & ") (+ y1 " & Format(-11 * VscValue1 / VscValue, "0") & "))"
-                    UlString = UlString & " (list (+ x1 " & Format((KTable6(CfIndex, ab) + 3 * VscValue1 / VscValue + 5 * VscValue1 / VscValue) + VshValue4, "0") & ") (+ y1 " & Format(-11 * VscValue1 / VscValue, "0") & "))"
+                    UlString = UlString & " (list (+ x1 " & Format((KTable6(CfIndex, ab) / VscValue + 3 * VscValue1 / VscValue) + VshValue4, "0") & ") (+ y1 " & Format(-11 * VscValue1 / VscValue, "0") & "))"
+                    UlString = UlString & " (list (+ x1 " & Format((KTable6(CfIndex, ab) / VscValue + 3 * VscValue1 / VscValue + 5 * VscValue1 / VscValue) + VshValue4, "0") & ") (+ y1 " & Format(-11 * VscValue1 / VscValue, "0") & "))"
                     UlString = UlString & " ""_f"" ""_n"" """" """" ""_n""" & UkString
                 Else
                     UlString = UlString & """_leader"""
                     If Val(Mid$(sros(ipoi, 93), 67, 2)) = 1 Or Val(Mid$(sros(ipoi, 93), 67, 2)) = 2 Then UlString = UlString & " (list (+ x1 " & Format((KTable6(CfIndex, ab) - PxTable(CfIndex, ab) / 2) / VscValue + VshValue4, "0") & ") (+ y1 " & Format((HTable(CfIndex, ab) - 1200) / VscValue, "0") & "))"
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) - 5 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue, "0") & "))"
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) - 5 * VscValue1 / VscValue - 15 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue, "0") & "))"
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue - 5 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue, "0") & "))"
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue - 5 * VscValue1 / VscValue - 15 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue, "0") & "))"
                     UlString = UlString & " ""_f"" ""_n"" """" """" ""_n""" & UkString
                 End If
 
@@ -628,30 +634,30 @@ uu_found:
                 Else
                     UlString = UlString & "(command ""_-lweight"" """ & acad.Text2(11).Text & """ )" & UkString
                     UlString = UlString & """_line"""
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 + 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 100) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 - 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 100) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 + 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 100) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 - 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 100) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
 
                     If (HTable(CfIndex, ab) - 100 - C2Index) > 300 Then
                         UlString = UlString & """_line"""
-                        UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 + 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 400) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
-                        UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 - 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 400) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
+                        UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 + 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 400) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
+                        UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 - 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 400) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
                     End If
 
                     UlString = UlString & """_line"""
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 + 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((C2Index - 100) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 - 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((C2Index - 100) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 + 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((C2Index - 100) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 - 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((C2Index - 100) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
 
                     If (HTable(CfIndex, ab) - 100 - C2Index - 200) > 300 Then
                         UlString = UlString & """_line"""
-                        UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 + 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((C2Index + 200) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
-                        UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 - 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((C2Index + 200) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
+                        UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 + 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((C2Index + 200) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
+                        UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4 - 1 * VscValue1 / VscValue, "0") & ") (+ y1 " & Format(((C2Index + 200) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
                     End If
                     UlString = UlString & """_line"""
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 75) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index - 125) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((HTable(CfIndex, ab) - 75) / VscValue) + 1 * VscValue1 / VscValue, "0") & "))"
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index - 125) / VscValue) - 1 * VscValue1 / VscValue, "0") & ")) _c" & UkString
                     UlString = UlString & """_line"""
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) - 5 * VscValue1 / VscValue - 15 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue, "0") & "))"
-                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue, "0") & ")) _c" & UkString
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue - 5 * VscValue1 / VscValue - 15 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue, "0") & "))"
+                    UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue + ((KTable6(CfIndex, ab) - KTable5(CfIndex, ab)) / 4) / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue, "0") & ")) _c" & UkString
                 End If
                 ' r becomes a comma list of the distinct non-zero CarTable2 entries 1..5 of this
                 ' pile, in first-seen order. For example, 3, 3, 0, 5, 3 gives "3,5".
@@ -669,17 +675,17 @@ uu_found:
 uu_dup:
                 Next aa3
                 UlString = UlString & """_text"""
-                UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) - 5 * VscValue1 / VscValue - 15 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue + 2 * VscValue1 / VscValue, "0") & "))"
+                UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue - 5 * VscValue1 / VscValue - 15 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue + 2 * VscValue1 / VscValue, "0") & "))"
 
                 UlString = UlString & " """ & Str(Val(acad.Text1.Text) * VscValue1 / VscValue) & """ ""0"" """ & r & """" & UkString
                 If Val(Mid$(sros(ipoi, 93), 67, 2)) = 0 Then
                     UlString = UlString & """_text"""
-                    UlString = UlString & " (list (+ x1 " & Format(KTable6(CfIndex, ab) + 4 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(-10 * VscValue1 / VscValue, "0") & "))"
+                    UlString = UlString & " (list (+ x1 " & Format(KTable6(CfIndex, ab) / VscValue + 4 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(-10 * VscValue1 / VscValue, "0") & "))"
 
                     UlString = UlString & " """ & Str(Val(acad.Text1.Text) * VscValue1 / VscValue) & """ ""0"" """ & r & """" & UkString
                 End If
                 UlString = UlString & """_text"""
-                UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) - 5 * VscValue1 / VscValue - 15 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue - (2 + Val(acad.Text1.Text)) * VscValue1 / VscValue, "0") & "))"
+                UlString = UlString & " (list (+ x1 " & Format(KTable5(CfIndex, ab) / VscValue - 5 * VscValue1 / VscValue - 15 * VscValue1 / VscValue + VshValue4, "0") & ") (+ y1 " & Format(((C2Index + 100) / VscValue) + 15 * VscValue1 / VscValue - (2 + Val(acad.Text1.Text)) * VscValue1 / VscValue, "0") & "))"
                 If Val(Mid$(sros(ipoi, 93), 67, 2)) <= 0 Then UlString = UlString & " """ & Str(Val(acad.Text1.Text) * VscValue1 / VscValue) & """ ""0"" ""шаг 300""" & UkString
                 If Val(Mid$(sros(ipoi, 93), 67, 2)) = 1 Or Val(Mid$(sros(ipoi, 93), 67, 2)) = 2 Then UlString = UlString & " """ & Str(Val(acad.Text1.Text) * VscValue1 / VscValue) & """ ""0"" ""шаг 400x1000""" & UkString
                 UlString = Microsoft.VisualBasic.Left(UlString, Len(UlString) - 2) & " )" & vbCrLf
@@ -814,7 +820,7 @@ uu2:
 
                     vsh = vsh + 10 * VscValue1 / VscValue
                     If OoTable(CfIndex, ab, b) = 0 And ((KTable7(CfIndex, ab) + PyTable(CfIndex, ab) / 2 + OyTable(CfIndex, ab, b)) > (SyTable(CfIndex, 1) / 2 + Cr2Index)) Then GoTo uuu
-                    If OoTable(CfIndex, ab, b) = 33000 And ((KTable7(CfIndex, ab) + PyTable(CfIndex, ab) / 2 - OyTable(CfIndex, ab, b) + vsho / VscValue) > (SyTable(CfIndex, 1) / 2 + Cr2Index)) Then GoTo uuu
+                    If OoTable(CfIndex, ab, b) = 33000 And ((KTable7(CfIndex, ab) + PyTable(CfIndex, ab) / 2 - OyTable(CfIndex, ab, b) + OsTable(CfIndex, ab, b)) > (SyTable(CfIndex, 1) / 2 + Cr2Index)) Then GoTo uuu
                     UlString = UlString & "(setvar ""celtype"" """ & acad.Combo1(1).Text & """)" & UkString
                     UlString = UlString & t & UkString
                     UlString = UlString & "(command ""_-lweight"" """ & acad.Text2(10).Text & """ )" & UkString
