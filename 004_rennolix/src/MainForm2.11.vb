@@ -192,9 +192,9 @@ L2:
         ' reads like " 8".
         If p = Text1(16).Text Then Text1(16).Text = Str(1 + Val(Text1(16).Text))
 
-        ' The second bar on this side is drawn only when CarTable5(CfIndex, 4) is positive,
-        ' whichever order the sides are drawn in.
-        If CarTable5(CfIndex, 4) > 0 Then
+        ' The second bar on this side is drawn only when its own column 4 is positive: CarTable5
+        ' when this side is drawn first, CarTable6 when it is drawn second.
+        If (_columnX = 0 And CarTable5(CfIndex, 4) > 0) Or (_columnX = 1 And CarTable6(CfIndex, 4) > 0) Then
 
             UlString = UlString & Chr(34) & "_leader" & Chr(34)
 
@@ -332,6 +332,16 @@ L1:
                     Exit For
 
                 End If
+                If CarTable5(prgX, 1) <> 0 And CarTable5(prgX, 2) = CarTable3(CfIndex, 2) And CarTable5(prgX, 3) = CarTable3(CfIndex, 3) And CarTable3(CfIndex, 4) <> 0 And CarTable5(prgX, 4) <> 0 Then
+                    p = Str(CarTable5(prgX, 1))
+                    Exit For
+
+                End If
+                If CarTable6(prgX, 1) <> 0 And CarTable6(prgX, 2) = CarTable3(CfIndex, 2) And CarTable6(prgX, 3) = CarTable3(CfIndex, 3) And CarTable3(CfIndex, 4) <> 0 And CarTable6(prgX, 4) <> 0 Then
+                    p = Str(CarTable6(prgX, 1))
+                    Exit For
+
+                End If
             End If
             If _columnX = 0 Then
                 If CarTable3(prgX, 1) <> 0 And CarTable3(prgX, 2) = CarTable4(CfIndex, 2) And CarTable3(prgX, 3) = CarTable4(CfIndex, 3) And CarTable4(CfIndex, 4) <> 0 And CarTable3(prgX, 4) <> 0 Then
@@ -341,6 +351,16 @@ L1:
                 End If
                 If CarTable4(prgX, 1) <> 0 And CarTable4(prgX, 2) = CarTable4(CfIndex, 2) And CarTable4(prgX, 3) = CarTable4(CfIndex, 3) And CarTable4(CfIndex, 4) <> 0 And CarTable4(prgX, 4) <> 0 Then
                     p = Str(CarTable4(prgX, 1))
+                    Exit For
+
+                End If
+                If CarTable5(prgX, 1) <> 0 And CarTable5(prgX, 2) = CarTable4(CfIndex, 2) And CarTable5(prgX, 3) = CarTable4(CfIndex, 3) And CarTable4(CfIndex, 4) <> 0 And CarTable5(prgX, 4) <> 0 Then
+                    p = Str(CarTable5(prgX, 1))
+                    Exit For
+
+                End If
+                If CarTable6(prgX, 1) <> 0 And CarTable6(prgX, 2) = CarTable4(CfIndex, 2) And CarTable6(prgX, 3) = CarTable4(CfIndex, 3) And CarTable4(CfIndex, 4) <> 0 And CarTable6(prgX, 4) <> 0 Then
+                    p = Str(CarTable6(prgX, 1))
                     Exit For
 
                 End If
@@ -358,7 +378,7 @@ L4:
         If _columnX = 0 Then CarTable4(CfIndex, 1) = CShort(Val(p))
         If p = Text1(16).Text Then Text1(16).Text = Str(1 + Val(Text1(16).Text))
 
-        If CarTable6(CfIndex, 4) > 0 Then
+        If (_columnX = 0 And CarTable6(CfIndex, 4) > 0) Or (_columnX = 1 And CarTable5(CfIndex, 4) > 0) Then
 
             UlString = UlString & Chr(34) & "_leader" & Chr(34)
 
