@@ -19,6 +19,7 @@ dim shab,blsh,sh as short
         If Cr1Index = 1 Then
             Cr1Index = 0
             ris()
+            MyBrush.Dispose()
             Exit Sub
         End If
         ' The flag is set before any drawing, so a failure still leaves it at 1 and the next click
@@ -27,7 +28,7 @@ dim shab,blsh,sh as short
         If CfIndex = 0 Then
             ' With no frame selected, only the grid is drawn, at unit scale. The flag stays 1, so
             ' the following click calls ris().
-            VscValue = 1 : setka() : Exit Sub
+            VscValue = 1 : setka() : MyBrush.Dispose() : Exit Sub
         End If
         obmen1()
         C2Index = 0
@@ -216,6 +217,7 @@ skipPoint1:
         End If
         Picture1.Image = AutPictureBitmap
         obmen1()
+        MyBrush.Dispose()
         Exit Sub
 390:    C2Index = 0
         ' The Y section repeats the X steps with KTable3 and KTable4 for layer edges, KTable7 and
@@ -343,8 +345,10 @@ skipPoint2:
         End If
         obmen1()
         On Error GoTo 0
+        MyBrush.Dispose()
         Exit Sub
 err_:   MsgBox("Ошибка исполнения.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Ошибка")
+        MyBrush.Dispose()
     End Sub
 #End Region
 End Class

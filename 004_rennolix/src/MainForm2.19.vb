@@ -17,7 +17,7 @@ Partial Friend Class MainForm2
 
         Cr1Index = 0
         If CfIndex = 0 Or CfIndex > Combo1.Items.Count Then
-            VscValue = 1 : setka() : Exit Sub
+            VscValue = 1 : setka() : penK.Dispose() : brushK.Dispose() : Exit Sub
         End If
         ' Масштаб по размерам подошвы, с полем 10 точек
         w = Picture1.ClientRectangle.Width : hh = Picture1.ClientRectangle.Height
