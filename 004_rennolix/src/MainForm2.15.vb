@@ -101,9 +101,10 @@ Partial Friend Class MainForm2
 					_keyIndexB = CarTable1(CfIndex, k0, 7) / 2
 				End If
 				' A count of 0 or 1 is raised by 2, which keeps the (count − 1) divisor used
-				' for the pitch at 1 or more. Only the first matching count is raised.
+				' for the pitch at 1 or more. Both counts are checked and raised as needed.
 				If _keyIndexA = 0 Or _keyIndexA = 1 Then
 					_keyIndexA = _keyIndexA + 2
+					If _keyIndexB = 0 Or _keyIndexB = 1 Then _keyIndexB = _keyIndexB + 2
 				ElseIf _keyIndexB = 0 Or _keyIndexB = 1 Then
 					_keyIndexB = _keyIndexB + 2
 				Else
@@ -358,7 +359,7 @@ Metka21:
 				_pendingCommands = _pendingCommands & "(command " & Chr(34) & "_line" & Chr(34)
 				_pendingCommands = _pendingCommands & " (list (+ x1 " & Format((_baseOffset / VscValue), "0") & ")"
 				_pendingCommands = _pendingCommands & " (+ y1 " & Format(((_drawHeight - _baseOffset - _quantityX / 2 - _deltaPop / 2) / VscValue), "0") & "))"
-				_pendingCommands = _pendingCommands & " (list (+ x1 " & Format(((_baseOffset / VscValue) + _quantityX * 2), "0") & ")"
+				_pendingCommands = _pendingCommands & " (list (+ x1 " & Format(((_baseOffset + _quantityX * 2) / VscValue), "0") & ")"
 				_pendingCommands = _pendingCommands & " (+ y1 " & Format(((_drawHeight - _baseOffset - _quantityX / 2 - _deltaPop / 2) / VscValue), "0") & ")) _c)" & UkString
 				' For a split stirrup (isog0), the top-right corner also gets both hooks,
 				' closing the second piece.
@@ -387,7 +388,7 @@ Metka21:
 					_pendingCommands = _pendingCommands & "(command " & Chr(34) & "_line" & Chr(34)
 					_pendingCommands = _pendingCommands & " (list (+ x1 " & Format(((_drawWidth - _baseOffset) / VscValue), "0") & ")"
 					_pendingCommands = _pendingCommands & " (+ y1 " & Format(((_drawHeight - _baseOffset - _quantityX / 2 - _deltaPop / 2) / VscValue), "0") & "))"
-					_pendingCommands = _pendingCommands & " (list (+ x1 " & Format(((_drawWidth - _baseOffset) / VscValue - _quantityX * 2), "0") & ")"
+					_pendingCommands = _pendingCommands & " (list (+ x1 " & Format(((_drawWidth - _baseOffset - _quantityX * 2) / VscValue), "0") & ")"
 					_pendingCommands = _pendingCommands & " (+ y1 " & Format(((_drawHeight - _baseOffset - _quantityX / 2 - _deltaPop / 2) / VscValue), "0") & ")) _c)" & UkString
 				End If
 				' For a split stirrup (btor), the bottom-left corner also gets both hooks.
@@ -416,7 +417,7 @@ Metka21:
 					_pendingCommands = _pendingCommands & "(command " & Chr(34) & "_line" & Chr(34)
 					_pendingCommands = _pendingCommands & " (list (+ x1 " & Format(((_baseOffset) / VscValue), "0") & ")"
 					_pendingCommands = _pendingCommands & " (+ y1 " & Format(((_baseOffset + _quantityX / 2 + _deltaPop / 2) / VscValue), "0") & "))"
-					_pendingCommands = _pendingCommands & " (list (+ x1 " & Format(((_baseOffset) / VscValue + _quantityX * 2), "0") & ")"
+					_pendingCommands = _pendingCommands & " (list (+ x1 " & Format(((_baseOffset + _quantityX * 2) / VscValue), "0") & ")"
 					_pendingCommands = _pendingCommands & " (+ y1 " & Format(((_baseOffset + _quantityX / 2 + _deltaPop / 2) / VscValue), "0") & ")) _c)" & UkString
 				End If
 				' The plain corners get a single quarter arc. The top-right arc is still drawn
@@ -449,8 +450,14 @@ Metka21:
 			' Small grids (at most 3 × 3, or at most 4 × 4 on a cap no larger than 400 × 400)
 			' with both pitches ≤ 200 get only the perimeter stirrup. All intermediate,
 			' diagonal and ladder bars are skipped.
-			If kps1 <= 200 And ktt <= 200 And _keyIndexB <= 3 And _keyIndexA <= 3 Then GoTo metka16
-			If kps1 <= 200 And ktt <= 200 And _keyIndexB <= 4 And _keyIndexA <= 4 And _drawWidth <= 400 And _drawHeight <= 400 Then GoTo metka16
+			If kps1 <= 200 And ktt <= 200 And _keyIndexB <= 3 And _keyIndexA <= 3 Then
+				If RevIndex = 1 Then Exit For
+				GoTo metka16
+			End If
+			If kps1 <= 200 And ktt <= 200 And _keyIndexB <= 4 And _keyIndexA <= 4 And _drawWidth <= 400 And _drawHeight <= 400 Then
+				If RevIndex = 1 Then Exit For
+				GoTo metka16
+			End If
 			' With a pitch ≤ 200, every second position from the third is used (step 2);
 			' otherwise every position from the second is used. Example for 7 positions: pitch
 			' ≤ 200 gives 3 and 5, otherwise 2 to 6.
@@ -467,6 +474,13 @@ Metka21:
 				' which divide height by (_keyIndexA - 1) and width by (_keyIndexB - 1).
 				_shiftValueB = (isogsy1_ - Val(Form1._Text1_20.Text) * 20) / (_keyIndexB - 1)
 				_shiftValueA = (IsogsX1Index - Val(Form1._Text1_20.Text) * 20) / (_keyIndexA - 1)
+				If _shiftValueA <= 200 Then
+					isog1 = 2
+					dlinpal = 3
+				Else
+					isog1 = 1
+					dlinpal = 2
+				End If
 				For kk = dlinpal To _keyIndexA - 1 Step isog1
 					' Type "13" records give two opposite corners of an intermediate stirrup,
 					' shifted one pitch per position.
@@ -516,6 +530,9 @@ Metka21:
 			' isogFlag is cleared again after it.
 			If Val(Mid(sros(ipoi, 93), 67, 2)) = 1 Or Val(Mid(sros(ipoi, 93), 67, 2)) = 2 Then
 				isogFlag = 1
+				jj = 0
+				ghk = 0
+				ikarn1 = 0
 				GoTo metka14
 			End If
 			' The corner-diagonal layout applies only when both pitches are ≤ 200, one count
@@ -948,7 +965,7 @@ metka9:
 			' so the diagonal is not counted twice.
 			If _drawHeight <= _drawWidth And _keyIndexA = 5 And irisg = 0 Then
 				If _drawWidth = _drawHeight And _keyIndexB = 5 Then GoTo metka10
-				telg = "2_" & Format((_drawHeight - 2 * Val(DistributionBarDiameterItem.Text)), "0") & "_" & Format((_shiftValueA * 2 + _quantityX + _deltaPop), "0") & "_" & Format(2 * Math.Sqrt((((_drawHeight - 2 * Val(DistributionBarDiameterItem.Text)) / 2) ^ 2) + ((_shiftValueA * 2 + _quantityX + _deltaPop) ^ 2)) + 6.25 * 2 * _quantityX, "0")
+				telg = "2_" & Format((_drawHeight - 2 * _baseOffset + _quantityX), "0") & "_" & Format((_shiftValueA * 2 + _quantityX + _deltaPop), "0") & "_" & Format(2 * Math.Sqrt((((_drawHeight - 2 * _baseOffset + _quantityX + _deltaPop) / 2) ^ 2) + ((_shiftValueA * 2 + _quantityX + _deltaPop) ^ 2)) + 6.25 * 2 * _quantityX, "0")
 				Combo5.Items.Add(telg & Format(Val(Text1(16).Text), "_0000"))
 				okrug()
 				telg = VB6.GetItemString(Combo5, Combo5.Items.Count - 1)
