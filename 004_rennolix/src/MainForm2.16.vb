@@ -21,7 +21,7 @@ Partial Friend Class MainForm2
         ' The label is read from slot _channelIndex + 1 before the increment below, so each call
         ' uses the next CarTable2 slot for the same CfIndex and ii_trans. Swapping the two steps
         ' would skip a slot.
-        _pendingCommands = _pendingCommands & " (list (+ x1 " & Format(-5 * _arrowSize / VscValue, "0") & ") (+ y1 " & Format((_drawHeight - _baseOffset - _shiftValueB + _deltaY) / VscValue + 5 * _arrowSize / VscValue, "0") & ")) " & Chr(34) & "_a" & Chr(34) & " " & Chr(34) & Format(CarTable2(CfIndex, ii_trans, _channelIndex + 1), "0") & Chr(34) & " " & Chr(34) & Chr(34) & ")" & UkString
+        _pendingCommands = _pendingCommands & " (list (+ x1 " & Format((_baseOffset + _shiftValueA - _deltaX) / VscValue - 5 * _arrowSize / VscValue, "0") & ") (+ y1 " & Format((_drawHeight - _baseOffset - _shiftValueB + _deltaY) / VscValue + 5 * _arrowSize / VscValue, "0") & ")) " & Chr(34) & "_a" & Chr(34) & " " & Chr(34) & Format(CarTable2(CfIndex, ii_trans, _channelIndex + 1), "0") & Chr(34) & " " & Chr(34) & Chr(34) & ")" & UkString
 
         ' The counter is a Short that is never reset in this file, so successive leaders keep
         ' moving along the third index of CarTable2, and going past 32767 would overflow.
