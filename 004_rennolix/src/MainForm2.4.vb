@@ -413,7 +413,9 @@ m1:
         CkbIndex = 0
         CbIndex = 0
         CkshIndex = 0
+        Dim oldImage As Image = Command11.Image
         Command11.Image = Image.FromFile(sdir_ & "arw05rt.ico")
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         Call ris()
         Call Command9_Click(Command9, New System.EventArgs())
         VynTable(CfIndex) = Val(Text1(19).Text)

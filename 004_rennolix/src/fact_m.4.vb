@@ -329,7 +329,9 @@ pm6:        Next ic
             Else
                 ' 05.07.2021
                 CplIndex = 11
+                Dim oldImage As System.Drawing.Image = MainForm2.Command11.Image
                 MainForm2.Command11.Image = System.Drawing.Image.FromFile(sdir_ + "arw05rt.ico")
+                If oldImage IsNot Nothing Then oldImage.Dispose()
 
                 ' 06.03.2023
                 MainForm2.Combo3.Items.Clear()
