@@ -6,6 +6,7 @@ Partial Friend Class MainForm2
 	Private Sub Command11_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command11.Click
 		' The last decimal digit of CplIndex picks the arrow and steps 1→2→3→4→1. Higher digits
 		' are kept, and a last digit outside 1–4 leaves both icon and index unchanged.
+		Dim oldImage As Image = Command11.Image
 		Select Case CplIndex - Fix(CplIndex / 10) * 10
 			Case 4
 				Command11.Image = Image.FromFile(sdir_ & "arw05rt.ico")
@@ -24,6 +25,7 @@ Partial Friend Class MainForm2
 				CplIndex = CplIndex + 1
 				
 		End Select
+		If oldImage IsNot Nothing AndAlso oldImage IsNot Command11.Image Then oldImage.Dispose()
 		Vc3Value = 555
 		Command9_Click(Command9, New System.EventArgs())
 	End Sub
