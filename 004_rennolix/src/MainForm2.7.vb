@@ -193,10 +193,12 @@ Partial Friend Class MainForm2
                 Next ig
                 If yValue = 1 Or yValue = 3 Or yValue = 5 Or yValue = 7 Or yValue = 9 Or yValue = 11 Or yValue = 13 Or yValue = 15 Or yValue = 17 Or yValue = 19 Or yValue = 21 Or yValue = 23 Then
                     str_dim_prg = MsgBox("Количество болтов на каждом подколонике должно быть четным", MsgBoxStyle.Critical, "DWG Конструктор")
+                    Text1(16).Text = tex : CfIndex = rc
                     Exit Sub
                 End If
                 If yValue = 25 Or yValue = 27 Or yValue = 29 Or yValue = 31 Or yValue = 33 Or yValue = 35 Or yValue = 37 Or yValue = 39 Or yValue = 41 Or yValue = 43 Or yValue = 45 Or yValue = 47 Then
                     str_dim_prg = MsgBox("Количество болтов на каждом подколонике должно быть четным", MsgBoxStyle.Critical, "DWG Конструктор")
+                    Text1(16).Text = tex : CfIndex = rc
                     Exit Sub
                 End If
             Next ij
@@ -219,6 +221,9 @@ Partial Friend Class MainForm2
                 u = Microsoft.VisualBasic.Right(u, Len(u) - InStr(1, u, "/"))
             Else
 2391:               str_dim_prg = MsgBox("Не задан масштаб видового окна в пространстве модели для ростверка.", MsgBoxStyle.Exclamation, "DWG Конструктор")
+                vsho = savedVsho
+                Text1(16).Text = tex
+                CfIndex = rc
                 Exit Sub
             End If
 
@@ -383,7 +388,7 @@ Partial Friend Class MainForm2
                     UlString = UlString & "(command " & Chr(34) & "_dimlinear" & Chr(34)
                     UlString = UlString & " (list (+ x1 " & Format((VshValue2 - 10 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1)) / 2 / VscValue), "0") & "))"
                     UlString = UlString & " (list (+ x1 " & Format((VshValue2 - 10 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) - (KTable7(CfIndex, ij) + PyTable(CfIndex, ij) / 2)) / VscValue), "0") & "))"
-                    UlString = UlString & " (list (+ x1 " & Format((VshValue2 - 10 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) - (KTable5(CfIndex, 1) / 2 + (KTable7(CfIndex, ij) + PyTable(CfIndex, ij) / 2 - KTable5(CfIndex, 1) / 2) / 2)) / VscValue), "0") & ")))" & UkString
+                    UlString = UlString & " (list (+ x1 " & Format((VshValue2 - 10 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) - (SyTable(CfIndex, 1) / 2 + (KTable7(CfIndex, ij) + PyTable(CfIndex, ij) / 2 - SyTable(CfIndex, 1) / 2) / 2)) / VscValue), "0") & ")))" & UkString
                 Next ij
             End If
             If sideFlagY = 1 Then VshValue2 = VshValue2 - 20 * VscValue1 / VscValue Else VshValue2 = VshValue2 - 10 * VscValue1 / VscValue
@@ -652,8 +657,8 @@ Partial Friend Class MainForm2
                     UlString = UlString & " (list (+ x1 " & Format(((KTable5(CfIndex, ij) + PxTable(CfIndex, ij) / 2 - OxTable(CfIndex, ij, ik)) / VscValue + vsho), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) - (KTable7(CfIndex, ij) + PyTable(CfIndex, ij) / 2 + OyTable(CfIndex, ij, ik))) / VscValue + 2 * VscValue1 / VscValue * 0.8), "0") & "))"
                     UlString = UlString & " (list (+ x1 " & Format(((KTable5(CfIndex, ij) + PxTable(CfIndex, ij) / 2 - OxTable(CfIndex, ij, ik) / 2) / VscValue + vsho), "0") & ") (+ y1 " & Format((VshValue3), "0") & ")))" & UkString
                     ' No shift dimension is drawn when the shifted position already lands on
-                    ' half of SxTable for this sub-column, or when there is no shift.
-                    If SxTable(CfIndex, ij) / 2 = KTable5(CfIndex, ij) + PxTable(CfIndex, ij) / 2 + vsho Then GoTo 847
+                    ' the cap centre, or when there is no shift.
+                    If SxTable(CfIndex, 1) / 2 / VscValue = (KTable5(CfIndex, ij) + PxTable(CfIndex, ij) / 2) / VscValue + vsho Then GoTo 847
                     If vsho = 0 Then GoTo 847
                     VshValue3 = VshValue3 + 10 * VscValue1 / VscValue
                     UlString = UlString & "(command " & Chr(34) & "_dimlinear" & Chr(34)
@@ -886,7 +891,7 @@ Partial Friend Class MainForm2
                 UlString = UlString & " (list (+ x1 " & Format((C2Index - 15 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) / 2 / VscValue) - C22Index / VscValue), "0") & "))"
                 UlString = UlString & " (list (+ x1 " & Format((C2Index - 5 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) / 2 / VscValue) - C22Index / VscValue), "0") & "))"
                 UlString = UlString & " (list (+ x1 " & Format((C2Index - 10 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) / 2 / VscValue) - C22Index / VscValue - 5 * VscValue1 / VscValue), "0") & "))"
-                UlString = UlString & " (list (+ x1 " & Format((C2Index - 5 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) / 2 / VscValue) - C22Index / VscValue - 5), "0") & "))"
+                UlString = UlString & " (list (+ x1 " & Format((C2Index - 5 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) / 2 / VscValue) - C22Index / VscValue - 5 * VscValue1 / VscValue), "0") & "))"
                 UlString = UlString & " (list (+ x1 " & Format((C2Index), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) / 2 / VscValue) - C22Index / VscValue - 5 * VscValue1 / VscValue), "0") & "))"
                 UlString = UlString & " (list (+ x1 " & Format((C2Index - 5 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) / 2 / VscValue) - C22Index / VscValue), "0") & "))"
                 UlString = UlString & " (list (+ x1 " & Format((C2Index - 5 * VscValue1 / VscValue), "0") & ") (+ y1 " & Format(((SyTable(CfIndex, 1) / 2 / VscValue) - C22Index / VscValue - 20 * VscValue1 / VscValue), "0") & ")) _c)" & UkString
