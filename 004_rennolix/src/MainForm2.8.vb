@@ -459,6 +459,7 @@ Partial Friend Class MainForm2
                     UlString = UlString + """_text"""
                     UlString = UlString + " (list (+ x1 " + Format(-182, "0") + ") (+ y1 " + Format(-6, "0") + "))"
                     UlString = UlString + " ""3.5"" ""0"" """ + Str$(CshvTable(CfIndex, k, z1)) + """" + UkString
+                    UlString = UlString + """_text"""
                     UlString = UlString + " (list (+ x1 " + Format(-165, "0") + ") (+ y1 " + Format(-6, "0") + "))"
                     UlString = UlString + " ""3.5"" ""0"" ""Лист""" + UkString
                     UlString = UlString + """_text"""
@@ -622,7 +623,7 @@ Partial Friend Class MainForm2
             Next z1
         Next k
         '-- запомнил количество марки "К1"
-        If dli_f <> 0 Then vybm37 = _pendingCommands : kol_vo_st_1 = pom11 : kol_vo_mar_1 = Math.Abs(pom2) : _quantityValues(dli_f) = _quantityValues(dli_f) + dl3 : dl_1 = dl3
+        If dli_f <> 0 AndAlso _pendingCommands <> "" Then vybm37 = _pendingCommands : kol_vo_st_1 = pom11 : kol_vo_mar_1 = Math.Abs(pom2) : _quantityValues(dli_f) = _quantityValues(dli_f) + dl3 : dl_1 = dl3
 
         m_st1 = ""
         k = 1
@@ -740,7 +741,7 @@ Partial Friend Class MainForm2
         Next k
         ' Subtracting cold_ prevents double counting. For example, with K1 at 10 kg and a merged
         ' row at 25 kg, the slot grows by 15 kg, giving 25 kg in all.
-        If dli_f <> 0 Then mk_2 = _pendingCommands : kol_vo_st_2 = pom11 : kol_vo_mar_2 = Math.Abs(pom2) : _quantityValues(dli_f) = _quantityValues(dli_f) + dl3 - cold_ : dl_2 = dl3
+        If dli_f <> 0 AndAlso _pendingCommands <> "" Then mk_2 = _pendingCommands : kol_vo_st_2 = pom11 : kol_vo_mar_2 = Math.Abs(pom2) : _quantityValues(dli_f) = _quantityValues(dli_f) + dl3 - cold_ : dl_2 = dl3
 
 
         '--- рисовка временных стержннй ---
@@ -1277,6 +1278,7 @@ Partial Friend Class MainForm2
                 dlina = 2 * (Val(sros(ipoi, 3)) + Val(sros(ipoi, 4))) * Val(_secondSegment)
             End If
 
+            m_st = ""
             UlString = UlString + """_text"""
             UlString = UlString + " (list (+ x1 " + Format(-108, "0") + ") (+ y1 " + Format(-6, "0") + "))"
             UlString = UlString + " ""3.5"" ""0"" ""Обмазка" + m_st + """" + UkString
