@@ -238,7 +238,7 @@ Partial Friend Class MainForm2
             Else
                 UlString = UlString + " (list (+ x1 " + Format(KTable1(CfIndex, k1 - 1) / VscValue + VshValue4, "0") + ")" + " (+ y1 " + Format(((C2Index - HcTable(CfIndex, k1)) / VscValue), "0") + "))"
                 UlString = UlString + " (list (+ x1 " + Format(KTable1(CfIndex, k1) / VscValue + VshValue4, "0") + ")" + " (+ y1 " + Format((C2Index / VscValue), "0") + "))"
-                UlString = UlString + " (list (+ x1 " + Format(VshValue4 - 20 * VscValue1 / VscValue, "0") + ")" + " (+ y1 " + Format(((C2Index - HcTable(CfIndex, k1) / 2) / VscValue), "0") + "))"
+                UlString = UlString + " (list (+ x1 " + Format(VshValue4 - 20 * VscValue1 / VscValue, "0") + ")" + " (+ y1 " + Format(((C2Index - HcTable(CfIndex, k1) / 2) / VscValue), "0") + "))" + UkString
             End If
             ' C2Index is lowered briefly so the line runs from the bottom to the top of this
             ' level.
