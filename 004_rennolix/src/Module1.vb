@@ -1035,8 +1035,9 @@ Module Module1
         sp = sp + "\Autodesk"
         Try
             ss = System.IO.Directory.GetDirectories(sp, "Addins", System.IO.SearchOption.AllDirectories)
-            If ss Is Nothing Then
+            If ss Is Nothing OrElse ss.Length = 0 Then
                 MsgBox("Не найдена папка Revit\Addins для установки плагина", 48, "Плагин для Revit")
+                Exit Sub
             Else
                 For i = 0 To ss.GetUpperBound(0)
                     If InStr(ss(i), "Revit") > 0 Then
