@@ -131,7 +131,7 @@ Partial Friend Class PileCapacityForm
         If irasfd = 0 Then ReportText = ReportText & NewLine & "Итого несущая способность по грунту висячей сваи:" & NewLine
         If irasfd = 0 Then ReportText = ReportText & "Fd = Yt*Yc*(Fd1+Fd2) = " & Format(((_fdValue1 + nfd2_lest) * _temperatureCoefficient * Val(MenuItem30.Text)), "0.0##") & "т" & NewLine
         If irasfd = 0 Then ReportText = ReportText & "где, температурный коэффициент Yt = " & Format(Val(MenuItem30.Text), "0.0##") & NewLine
-        Text2(1).Text = Format((_fdValue1 + nfd2_lest) * _temperatureCoefficient, "0.0##")
+        Text2(1).Text = Format((_fdValue1 + nfd2_lest) * _temperatureCoefficient * Val(MenuItem30.Text), "0.0##")
         ' This clamp has to run before Text2(1) is copied into Text2(6) below, so the copy is
         ' never negative.
         If Val(Text2(1).Text) < 0 Then
