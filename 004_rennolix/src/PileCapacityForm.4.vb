@@ -102,6 +102,8 @@ Partial Friend Class PileCapacityForm
             If m > 0 Then SendMessage(HelpTextBox.Handle.ToInt32, &H302, 0, 0)
             My.Computer.Clipboard.Clear()
         End If
+        g.Dispose()
+        m_image.Dispose()
 
         ' Columns 1 to 9 of this table take source columns 12 to 17 and then 20 to 22, skipping 18
         ' and 19. For example, k = 18 reads column 20 and k = 20 reads column 22. Row 0 comes from
@@ -140,6 +142,8 @@ Partial Friend Class PileCapacityForm
             If m > 0 Then SendMessage(HelpTextBox.Handle.ToInt32, &H302, 0, 0)
             My.Computer.Clipboard.Clear()
         End If
+        g.Dispose()
+        m_image.Dispose()
 
         If MrzIndex = 1 Then
             ' The columns for ice content and temperature (18 and 19) are shown only when MrzIndex
@@ -209,6 +213,8 @@ Partial Friend Class PileCapacityForm
             If m > 0 Then SendMessage(HelpTextBox.Handle.ToInt32, &H302, 0, 0)
             My.Computer.Clipboard.Clear()
         End If
+        g.Dispose()
+        m_image.Dispose()
 
         My.Computer.Clipboard.Clear()
         My.Computer.Clipboard.SetImage(_Pic1_0.Image)
