@@ -251,6 +251,7 @@ Erret:
                     k = trp
                     trp = nkprop_insert
                     nkprop_insert = (k + nkprop_insert) / 2
+                    If nkprop_insert = trp Then Exit Do
                 End If
             Else
                 Exit Do
@@ -345,7 +346,7 @@ Erret:
         transf = InputBox("Задайте глубину лидерной скважины (не более hсв-1м),мм:" & vbCrLf, "Лидерные скважины")
         If Val(transf) < 0 Then Exit Sub
         If ((_designLoad - n_skvaj_Text10_Text) * 1000 - 1000) < Val(transf) Then
-            MsgBox("Превышено максимально допустимое значение hсв-1м = " & Str((_designLoad * 1000 - 1000)) & "мм", MsgBoxStyle.Critical, "Лидерные скважины")
+            MsgBox("Превышено максимально допустимое значение hсв-1м = " & Str(((_designLoad - n_skvaj_Text10_Text) * 1000 - 1000)) & "мм", MsgBoxStyle.Critical, "Лидерные скважины")
             Exit Sub
         End If
         ' The caption states that 0 means the depth is taken automatically as hсв-1м.
