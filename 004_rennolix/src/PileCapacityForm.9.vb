@@ -296,8 +296,8 @@ Partial Friend Class PileCapacityForm
 
     ''' <summary>
     ''' The first comparison reads whatever column is current on entry; column 16 is selected only
-    ''' afterwards. The Else branch never changes the column, so its насыщен test reads the same
-    ''' cell that was not плотный. ises1 values other than 7, 8 and 9 leave _seismicFactor1
+    ''' afterwards. The Else branch also selects column 16, so its насыщен test reads the state
+    ''' cell. ises1 values other than 7, 8 and 9 leave _seismicFactor1
     ''' unchanged.
     ''' </summary>
     Private Sub plotn() ' для пылеватых и глинистых грунтов
@@ -323,6 +323,7 @@ Partial Friend Class PileCapacityForm
                 If ises1 = 9 And (Option4.Checked And Combo1.SelectedIndex >= 2) Then _seismicFactor1 = 0.35
             End If
         Else
+            Form1.MS7.Col = 16 'состояние грунта
             If Form1.MS7.Text <> "насыщен" Then
                 If ises1 = 7 And (Option2.Checked Or Option4.Checked And Combo1.SelectedIndex < 2) Then _seismicFactor1 = 0.95
                 If ises1 = 8 And (Option2.Checked Or Option4.Checked And Combo1.SelectedIndex < 2) Then _seismicFactor1 = 0.85
