@@ -231,7 +231,7 @@ Partial Friend Class PlanForm
                     GoTo 95
                 ElseIf OffsetY >= nkot3(1, 14) And OffsetY >= nkot3(1, 15) And OffsetY <= nkot3(1, 16) And OffsetY <= nkot3(1, 17) And alaa1 = alaa2 And alaa1n < alaa2n And alaa3n = alaa4n And alaa5n = alaa6n Then 'если проходит через сечение призмы
                     alx1 = alz3 + (alz1 - alz3) * (OffsetY - nkot3(1, 14)) / (nkot3(1, 16) - nkot3(1, 14))
-                    alx2 = alz3 + (alz2 - alz4) * (OffsetY - nkot3(1, 14)) / (nkot3(1, 16) - nkot3(1, 14))
+                    alx2 = alz4 + (alz2 - alz4) * (OffsetY - nkot3(1, 14)) / (nkot3(1, 16) - nkot3(1, 14))
                     _lineX1 = (nkot3(1, 10) * 1000 - _limit3DXDelta)
                     _lineX2 = (_lineX1 + (nkot3(1, 13) - nkot3(1, 12)) * (OffsetY - nkot3(1, 14)) / (nkot3(1, 16) - nkot3(1, 14)) * 1000)
                     _lineY1 = (alx1 * 1000) : _lineY2 = (alx2 * 1000)
@@ -282,9 +282,8 @@ Partial Friend Class PlanForm
             aline1 = file_r.ReadLine
             GoTo 95
         ElseIf ab_ = "3" Then
-            ' From here on, a read error is no longer caught by this routine and passes to the
-            ' caller.
-            On Error GoTo 0
+            ' A read error here is reported like any other read error on the 3D data file.
+            On Error GoTo 88842
             aax30 = file_r.ReadLine
             aay30 = file_r.ReadLine
             alz2 = file_r.ReadLine
