@@ -117,6 +117,7 @@ Partial Friend Class PlanForm
             MsgBox("Не построен грунтовый массив.", MsgBoxStyle.Exclamation, "Грунтовый массив")
             Exit Sub
         End If
+        On Error GoTo 1
         file_r = My.Computer.FileSystem.OpenTextFileReader(sfile)
         On Error GoTo 2
         i_ver2 = 0
@@ -126,6 +127,9 @@ Partial Friend Class PlanForm
         Do
 42:
             ss1 = CStr(file_r.ReadLine())
+            If ss1 Is Nothing Then
+                GoTo 2
+            End If
             If ss1 = "end" Then
                 Exit Do
             End If
@@ -431,6 +435,9 @@ Partial Friend Class PlanForm
                     End If
                     If _autoAnswer Then
                         MsgBox("Поверхность - импорт в Ревит", MsgBoxStyle.Exclamation)
+                        Do
+                            ss = file_r.ReadLine()
+                        Loop Until ss Is Nothing OrElse ss = "end"
                         Exit Do
                     End If
                     figure = FigureCreator.CreateTrian(New Vector4(nx1_3d, ny1_3d, nz1_3d, 1), New Vector4(nx2_3d, ny2_3d, nz2_3d, 1), New Vector4(nx3_3d, ny3_3d, nz3_3d, 1), col1, b_bor, True, result, ss)
@@ -442,9 +449,12 @@ Partial Friend Class PlanForm
                 If ss1 = "3" Then
                     If _autoAnswer Then
                         MsgBox("Цилиндр - импорт в Ревит", MsgBoxStyle.Exclamation)
+                        Do
+                            ss = file_r.ReadLine()
+                        Loop Until ss Is Nothing OrElse ss = "end"
                         Exit Do
                     End If
-                    On Error GoTo 0
+                    On Error GoTo 2
                     nx1_3d = CSng(file_r.ReadLine())
                     ny1_3d = CSng(file_r.ReadLine())
                     nz1_3d = CSng(file_r.ReadLine())
