@@ -283,6 +283,7 @@ Partial Class PlanForm
         gr1 = System.Drawing.Graphics.FromImage(oBitMap1)
 
         gr1.DrawImage(DrawingPanel.Image, New Rectangle(0, 0, ix, iy), New Rectangle(0, 0, DrawingPanel.ClientRectangle.Width, DrawingPanel.ClientRectangle.Height), GraphicsUnit.Pixel)
+        gr1.Dispose()
 
 
         Dim sjon As Integer = -10
@@ -296,6 +297,7 @@ Partial Class PlanForm
         oBitMap1.Save(stempdir_ & "$$$pic3.bmp")
         ' WrIndex is reset only after a successful save.
         WrIndex = 0
+        oBitMap1.Dispose()
         Exit Sub
 6:
         Resume Next
@@ -305,9 +307,10 @@ Partial Class PlanForm
                 zap = MsgBox(Err.Description + " Ошибка удаления файла " + stempdir_ + "$$$pic3.bmp. Для формирования отчета запустить удаление файла с правами администратора ?", 32 + 4, "Отчет")
                 If zap = 6 Then
                     Dim proc As System.Diagnostics.Process = System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo() With {.FileName = stempdir_ + "Kill_file.exe", .Arguments = "$$$pic3.bmp", .Verb = "runas"})
-                    ' This resumes at the save straight away, without waiting for the started
-                    ' process to exit. If the user declines, or the user is admin, the method ends
+                    ' This resumes at the save once the started process has exited. If the user
+                    ' declines, or the user is admin, the method ends
                     ' without saving the bitmap.
+                    If proc IsNot Nothing Then proc.WaitForExit()
                     Resume 61
                 End If
             Else
@@ -316,6 +319,7 @@ Partial Class PlanForm
         Else
             Resume Next
         End If
+        oBitMap1.Dispose()
 
     End Sub
 
