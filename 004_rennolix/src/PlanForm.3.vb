@@ -7,6 +7,13 @@ Partial Friend Class PlanForm
     Public WithEvents ToolBar As System.Windows.Forms.ToolStrip
     Public WithEvents DrawingPanel As System.Windows.Forms.PictureBox
 
+    Private mPanCursor As System.Windows.Forms.Cursor
+
+    Private Function GetPanCursor() As System.Windows.Forms.Cursor
+        If mPanCursor Is Nothing Then mPanCursor = New System.Windows.Forms.Cursor(sdir_ & "018.ico")
+        Return mPanCursor
+    End Function
+
     Private Sub P1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles DrawingPanel.MouseDown
         ' Button keeps the VB6 codes: Left &H100000 gives 1, Right &H200000 gives 2, Middle
         ' &H400000 gives 4.
@@ -61,12 +68,12 @@ Partial Friend Class PlanForm
         If iuvel > 1 And iive = 0 Then ' Режим увеличение
             lcormausx = X
             lcormausy = Y
-            DrawingPanel.Cursor = New System.Windows.Forms.Cursor(sdir_ & "018.ico")
+            DrawingPanel.Cursor = GetPanCursor()
         End If
         If iuvel > 1 And iive <> 0 And eventArgs.Button = MouseButtons.Middle Then ' Режим увеличение в режим работы с планом
             lcormausx = X
             lcormausy = Y
-            DrawingPanel.Cursor = New System.Windows.Forms.Cursor(sdir_ & "018.ico")
+            DrawingPanel.Cursor = GetPanCursor()
         End If
         ' The second-corner test must come before the first-corner test, otherwise one click would
         ' store both corners.
