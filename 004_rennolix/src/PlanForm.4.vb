@@ -6,6 +6,7 @@ Partial Friend Class PlanForm
     Public WithEvents ChannelCheck1 As System.Windows.Forms.CheckBox
     Public WithEvents ChannelCheck2 As System.Windows.Forms.CheckBox
     Public WithEvents Timer1 As System.Windows.Forms.Timer
+    Private _viewCursor As System.Windows.Forms.Cursor
 
     Private Sub P1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles DrawingPanel.MouseMove
         Dim ri6, ire6, sire6, stmp6 As String
@@ -43,6 +44,7 @@ Partial Friend Class PlanForm
             gr.DrawLine(_drawPen, lrabzonex1, lrabzoney1, lrabzonex1, Y)
             gr.DrawLine(_drawPen, X, lrabzoney1, X, Y)
             DrawingPanel.Image = bitMap
+            gr.Dispose()
             gr = Nothing
             bitMap = Nothing
         End If
@@ -80,6 +82,7 @@ Partial Friend Class PlanForm
                     ' The copy is shown only on a hit. With no hit the bitmap is dropped and the
                     ' image from ris() stays.
                     DrawingPanel.Image = bitMap
+                    gr.Dispose()
                     gr = Nothing
                     bitMap = Nothing
                     ' On a hit the grid row is left on that pile. On each miss it is put back to
@@ -88,6 +91,8 @@ Partial Friend Class PlanForm
                 Else : sh_f.MS1.Row = ii2
                 End If
 5622:       Next ii
+            If gr IsNot Nothing Then gr.Dispose()
+            If bitMap IsNot Nothing Then bitMap.Dispose()
         End If
 
         If (i_trans_plan = 3) Then
@@ -134,10 +139,11 @@ Partial Friend Class PlanForm
                         If _profileX(ii) < lrabzonex1_ Or _profileX(ii) > lrabzonex2_ Then GoTo 444
                         If lprsy(ii) < lrabzoney1_ Or lprsy(ii) > lrabzoney2_ Then GoTo 444
                     End If
-                    ' i6 is set before the "*" check. Starred wells inside the zone therefore
-                    ' count as found, although they are never picked.
-                    sh_skv.MS1.Row = ii : i6 = 1
+                    ' i6 is set after the "*" check, so only wells that can be picked count as
+                    ' found.
+                    sh_skv.MS1.Row = ii
                     If VB.Right(sh_skv.MS1.Text, 1) = "*" Then GoTo 444
+                    i6 = 1
                     lpl = CInt(Math.Sqrt((Math.Abs(_profileX(ii)) - Math.Abs(_planMouseX)) ^ 2 + (Math.Abs(lprsy(ii)) - Math.Abs(lypl)) ^ 2))
                     ' The first candidate seeds the minimum, and later rows replace it only when
                     ' strictly closer, so ties keep the earlier row. Column 1 is read for the name
@@ -233,6 +239,7 @@ Partial Friend Class PlanForm
 562:            Next ii
                 ' Unlike the first marker, the copy is shown whether or not a pile was hit.
                 DrawingPanel.Image = bitMap
+                gr.Dispose()
                 gr = Nothing
                 bitMap = Nothing
                 ' This is the same condition as the jump into the marker, so that path leaves here
@@ -257,6 +264,7 @@ Partial Friend Class PlanForm
                         gr1.DrawLine(_drawPen, CSng(_point1X), CSng(_point1Y), X, Y)
                     End If
                     DrawingPanel.Image = bitMap1
+                    gr1.Dispose()
                     gr1 = Nothing
                     bitMap1 = Nothing
                 End If
@@ -303,7 +311,8 @@ Partial Friend Class PlanForm
             LevelX = CInt(X - lcormausx)
             luvely = CInt(-(-Y + lcormausy))
             iuvcheck = 1 : ris()
-            DrawingPanel.Cursor = New System.Windows.Forms.Cursor(sdir_ & "view3.ico")
+            If _viewCursor Is Nothing Then _viewCursor = New System.Windows.Forms.Cursor(sdir_ & "view3.ico")
+            DrawingPanel.Cursor = _viewCursor
 
         Else : lcormausx = -1 : lcormausy = -1
         End If
