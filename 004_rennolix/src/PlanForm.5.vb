@@ -31,7 +31,7 @@ Partial Friend Class PlanForm
         ' Points are written as offsets added to x1 and y1 in the script. The dimension line sits
         ' 16*DwgScaleIndex + xd below _lineY1, and a zero width writes nothing.
         If DwgIndex <= 3 And _lineX1 <> _lineX2 Then PrintLine(1, "(command ""_dimlinear"" (list (+ x1 " & Format(_lineX1, "0") & ") (+ y1 " & Format(_lineY1, "0") & ")) (list (+ x1 " & Format(_lineX2, "0") & ") (+ y1 " & Format(_lineY1, "0") & ")) (list (+ x1 " & Format(((_lineX1 + _lineX2) / 2), "0") & ") (+ y1 " & Format(_lineY1 - 16 * DwgScaleIndex - xd, "0") & ")))")
-        If DwgIndex = 1 And _lineY1 <> _lineY2 Then PrintLine(1, "(command ""_dimlinear"" (list (+ x1 " & Format(_lineX2, "0") & ") (+ y1 " & Format(_lineY1, "0") & ")) (list (+ x1 " & Format(_lineX2, "0") & ") (+ y1 " & Format(_lineY2, "0") & ")) (list (+ x1 " & Format(_lineX2 + 16 * DwgScaleIndex + xd, "0") & ") (+ y1 " & Format(((_lineY1 + _lineY1) / 2), "0") & ")))")
+        If DwgIndex = 1 And _lineY1 <> _lineY2 Then PrintLine(1, "(command ""_dimlinear"" (list (+ x1 " & Format(_lineX2, "0") & ") (+ y1 " & Format(_lineY1, "0") & ")) (list (+ x1 " & Format(_lineX2, "0") & ") (+ y1 " & Format(_lineY2, "0") & ")) (list (+ x1 " & Format(_lineX2 + 16 * DwgScaleIndex + xd, "0") & ") (+ y1 " & Format(((_lineY1 + _lineY2) / 2), "0") & ")))")
 
 r2:
         ' With Check3 on, the label text comes from SfmTable; otherwise it comes from sros column
