@@ -226,6 +226,7 @@ lv:
                 k_bufer = k_bufer + 1
                 If k_bufer = 3 Then Call bufer()
             Loop
+            g3.Dispose()
 
 
             iwidth = DrawingPanel.ClientRectangle.Width
@@ -242,6 +243,7 @@ lv:
 
 
             g4.DrawImage(DrawingPanel.Image, New Rectangle(0, 0, iwidth, iheight), New Rectangle(0, 0, DrawingPanel.ClientRectangle.Width, DrawingPanel.ClientRectangle.Height), GraphicsUnit.Pixel)
+            g4.Dispose()
 
 
             sf1 = "$$$pic1.bmp"
@@ -259,7 +261,9 @@ lv:
             GoTo 40
         End If
 61:
+        On Error GoTo 134
         old.Save(stempdir_ & "$$$pic1.bmp")
+        old.Dispose()
         On Error GoTo 0
         GoTo 50
 40:
@@ -278,6 +282,7 @@ lv:
 
         Dim g2 As Graphics = Graphics.FromImage(bmp)
         g2.DrawImage(img, New Rectangle(0, 0, iwidth, iheight), New Rectangle(0, 0, GlControl1.ClientRectangle.Width, GlControl1.ClientRectangle.Height), GraphicsUnit.Pixel)
+        g2.Dispose()
 
 
         sf1 = "$$$pic2.bmp"
@@ -289,7 +294,9 @@ lv:
         On Error GoTo 5
         Kill(stempdir_ & sf1)
 62:
+        On Error GoTo 134
         bmp.Save(stempdir_ & "$$$pic2.bmp")
+        bmp.Dispose()
 
 50:     On Error GoTo 0
 
@@ -313,7 +320,11 @@ lv:
                     info.Arguments = sf1
                     info.Verb = "runas" 'will run as admin
 
-                    Diagnostics.Process.Start(info)
+                    Dim killProc As Diagnostics.Process = Diagnostics.Process.Start(info)
+                    If killProc IsNot Nothing Then
+                        killProc.WaitForExit()
+                        killProc.Dispose()
+                    End If
 
                     If sf1 = "$$$pic1.bmp" Then Resume 61
                     If sf1 = "$$$pic2.bmp" Then Resume 62
@@ -327,6 +338,8 @@ lv:
         End If
     End Sub
 
+    Private cursorView3 As System.Windows.Forms.Cursor
+
     Private Sub ToolStripButton31_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton31.Click
         'определение отметки в точке
         iuvcheck = 0
@@ -336,7 +349,8 @@ lv:
 
         If ToolStripButton31.Checked = True Then
 
-            DrawingPanel.Cursor = New System.Windows.Forms.Cursor(sdir_ & "view3.ico")
+            If cursorView3 Is Nothing Then cursorView3 = New System.Windows.Forms.Cursor(sdir_ & "view3.ico")
+            DrawingPanel.Cursor = cursorView3
             iive = 1
             ToolStripButton27.Checked = False
             ToolStripButton28.Checked = False
