@@ -88,7 +88,7 @@ Partial Friend Class PlanForm
                 _limit3DZMin = _limit3DZMax - Val(sros(d, 32)) * 1000 - Val(TextBox5.Text)
             Else
                 izm = Val(sros(d, 5)) * 1000
-                izm1 = _limit3DZMax - Val(sros(d, 32)) * 1000
+                izm1 = izm - Val(sros(d, 32)) * 1000
                 If izm > _limit3DZMax Then _limit3DZMax = izm
                 If izm1 < _limit3DZMin Then _limit3DZMin = izm1
             End If
@@ -353,6 +353,7 @@ Partial Friend Class PlanForm
 12:
 56:     MsgBox(Err.Description + " Ошибка создания файла построения котлована.", MsgBoxStyle.Critical, "Ошибка")
         On Error GoTo 0
+        file_z.Close()
         Exit Sub
 
     End Sub
