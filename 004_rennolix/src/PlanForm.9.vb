@@ -468,6 +468,7 @@ Partial Class PlanForm
                 If n4 = 10001 Then
                     MsgBox("Превышено предельное количество элементов !", MsgBoxStyle.Critical, "Котлован 2D")
                     file_r.Close()
+                    file_k.Close()
                     Panel1.Visible = False
                     Exit Sub
                 End If
