@@ -285,7 +285,7 @@ icen4:
                     _pointY2 = _pointY2 - 8
 
                 Case "7"
-                    _pointX2 = _pointX2 - 1
+                    _pointY2 = _pointY2 + 1
                     iparr(0) = New Point(_pointX2, _pointY2)
                     iparr(1) = New Point(_pointX2, _pointY2 - 4)
                     iparr(2) = New Point(_pointX2 + 8, _pointY2 - 4)
