@@ -285,7 +285,7 @@ Friend Class SoilWeightForm
 	Private Sub raschet1()
 
         Command1.Enabled = False
-		Command1.Visible = False
+		Command1.Visible = True
 
 		Dim i, j, g, h, s As Object
 		Dim b, c, bbb As Object
@@ -294,8 +294,12 @@ Friend Class SoilWeightForm
 		For i = 1 To SecondSoilGrid.Rows - 2
             SecondSoilGrid.Row = i
 			s = s + Val(SecondSoilGrid.Text)
-			If Int(s * 1000) = Math.Abs(Int(1000 * Val(Label3.Text))) Or Math.Abs(s * 1000 - Math.Abs(1000 * Val(Label3.Text))) < 1 Then Exit For
+			If Int(s * 1000) = Math.Abs(Int(1000 * Val(Label3.Text))) Or Math.Abs(s * 1000 - Math.Abs(1000 * Val(Label3.Text))) < 1 Then GoTo 1
 		Next i
+		Label4.BackColor = Color.Red
+		Label4.Text = " Общая высота слоев не равна заглублению !"
+		Exit Sub
+1:
 
 		If Not Val(Label5.Text) > 0 Or BoreholeForm.Check4.CheckState = System.Windows.Forms.CheckState.Unchecked Then GoTo 2
 		SecondSoilGrid.Col = 1 : SecondSoilGrid.Row = 1
