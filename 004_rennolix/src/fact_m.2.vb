@@ -141,8 +141,9 @@ izv1:			For iz = 1 To kss_prob
 					' mm do not split a group. Most tests below work the same way.
 					If Check1(8).CheckState = System.Windows.Forms.CheckState.Checked Then If Format(Val(sros(ik, 5)) * 1000 - Val(sros(ik, 32)) * 1000 + Val(sros(ik, 45)) * 1000, "0") <> Format(Val(sros(i_ch, 5)) * 1000 - Val(sros(i_ch, 32)) * 1000 + Val(sros(i_ch, 45)) * 1000, "0") Then GoTo gl65
 
-					' Only the first N entries are compared, where N is the count held in entry 1.
-					For i_k = 1 To Val(srosk(ik, 1))
+					' The count held in entry 1 is compared, then both coordinates of each pile,
+					' held at entries 2k and 2k+1.
+					For i_k = 1 To Val(srosk(ik, 1)) * 2 + 1
 						If srosk(ik, i_k) <> srosk(i_ch, i_k) Then GoTo gl65
 					Next i_k
 
