@@ -268,6 +268,7 @@ pm7:            MainForm2.Combo4.Items.Add(Str(Val(Mid(sros(jj, 93), 55, 4))))
                     KTable8(i, 2) = (Val(sros(jj, 4)) * 1000 / 2) + (Val(sros(jj, 43)) * 1000 / 2) + isogsy
                     If Mid(sros(jj, 93), 50, 1) = "3" Then
                         KTable7(i, 2) = KTable7(i, 2) + Val(sros(jj, 128)) / 2
+                        DyTable(i, 2) = isogsy + Val(sros(jj, 128)) / 2
                         KTable8(i, 2) = KTable8(i, 2) + Val(sros(jj, 128)) / 2
                         PxTable(i, 3) = Val(sros(jj, 42)) * 1000
                         PyTable(i, 3) = Val(sros(jj, 43)) * 1000
