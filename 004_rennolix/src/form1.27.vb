@@ -179,6 +179,7 @@ Partial Class Form1
                         'Определяем расчетное сопротивление пирамиды прорубания при
                         'Определении расчетного сопротивления грунта под подошвой ростверка
                         _bearingCheckCode = 0
+                        If Val(os.Text6(4).Text) <= 0 Then _groundResistance = 0
                         Call conver()
                         qb_karst = fhc_ini_
                         ql_karst = fhc_ini
@@ -308,6 +309,7 @@ Partial Class Form1
                         ' When the conditional base is larger than the grillage base, the extra
                         ' area is filled with ground to the grillage depth. For example, (3.0*2.0
                         ' - 2.4*1.6) * 1.5 * 1.8 = 5.832 t.
+                        w_txt2 = 0
                         If fhc_ini_ * fhc_ini > Val(_Text2_6.Text) * Val(_Text2_5.Text) Then
                             w_txt2 = fhc_ini_ * fhc_ini - Val(_Text2_6.Text) * Val(_Text2_5.Text)
                             w_txt2 = w_txt2 * _grillageDepth * Val(_Text2_30.Text)
@@ -1034,6 +1036,7 @@ Partial Class Form1
                 If os.Check11.CheckState = CheckState.Checked And os.Check2.CheckState = CheckState.Checked And i_k = 2 Then
                     ki1 = sh_f.MS1.Row
                     ki2 = sh_bt.MS1.Row
+                    b_qp_otr = False
 
                     sh_f.MS1.Col = 1
                     sh_f.MS1.Row = ivibor1
@@ -1243,7 +1246,7 @@ Partial Class Form1
                     ' The grid rows saved before the loop are restored here.
                     sh_f.MS1.Row = ki1
                     sh_bt.MS1.Row = ki2
-                    If Not b_qp_otr Then Text10.Text = Text10.Text & "0" & s2
+                    If Not b_qp_otr Then t = t & "0" & s2
                     GoTo 19
                 End If
 4585:
@@ -1405,6 +1408,7 @@ Partial Class Form1
                 On Error GoTo 8384
                 GoTo 8493
 8384:
+                FileClose(1)
                 Resume 8585
 8493:
                 ' Timer1 is given 10000 ms.
@@ -1789,6 +1793,8 @@ Partial Class Form1
                         If r1 > 0 Then SendMessage(Rb3.Handle.ToInt32(), &H302, 0, 0)
                         My.Computer.Clipboard.Clear()
                     End If
+                    graf111.Dispose()
+                    bmp111.Dispose()
 
 659:
                     On Error GoTo 44
@@ -1844,6 +1850,8 @@ Partial Class Form1
                         If r1 > 0 Then SendMessage(Rb3.Handle.ToInt32(), &H302, 0, 0)
                         My.Computer.Clipboard.Clear()
                     End If
+                    graf1111.Dispose()
+                    bmp1111.Dispose()
 661:
                     On Error GoTo 44
                     ' Columns, headers and the data from the copy are put back before graf1 runs.
@@ -1894,7 +1902,8 @@ Partial Class Form1
             ' The answer 6 is Yes, which starts Kill_file.exe with elevation.
             ret2 = MsgBox(Err.Description & " Ошибка удаления файла " & stempdir_ & "os_tr_xxx. Для расчета осадки запустить удаление файла с правами администратора ?", vbQuestion + vbYesNo, "Расчет осадки")
             If ret2 = 6 Then
-                Process.Start(New ProcessStartInfo() With {.FileName = stempdir_ & "Kill_file.exe", .Arguments = "os_tr_xxx", .Verb = "runas"})
+                Dim pr As Process = Process.Start(New ProcessStartInfo() With {.FileName = stempdir_ & "Kill_file.exe", .Arguments = "os_tr_xxx", .Verb = "runas"})
+                If pr IsNot Nothing Then pr.WaitForExit()
             End If
         End If
 
