@@ -145,7 +145,7 @@ Public Class plan_skv
 
         If i_ost > 0 And i_ost <= sh_f.MS1.Rows - 1 Then sh_f.MS1.Row = i_ost
         If i_ostkv > 0 And i_ostkv <= sh_skv.MS1.Rows - 1 Then sh_skv.MS1.Row = i_ostkv
-        If i_ostbt > 0 And i_ostbt <= sh_bt.MS1.Rows - 2 Then sh_bt.MS1.Row = i_ostbt
+        If i_ostbt > 0 And i_ostbt <= sh_bt.MS1.Rows - 1 Then sh_bt.MS1.Row = i_ostbt
 
         b_jd = False
     End Sub
