@@ -84,7 +84,7 @@ Friend Class sh_obj
 
         If PositionGrid.Row = 0 Then Return
         If PositionGrid.Rows = 1 Then Return
-        Dim ims1r7, ims1r6, ims1r5, ims1r4, ims1r3, ims1r2, ims1r1, s0 As String
+        Dim ims1r9, ims1r8, ims1r7, ims1r6, ims1r5, ims1r4, ims1r3, ims1r2, ims1r1, s0 As String
         Dim ims1row, ims1col, h As Short
         m1 = CShort(MsgBox("Удалить текущую позицию ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Удаление позиции"))
         ' 7 is the No answer of MsgBox.
@@ -94,7 +94,7 @@ Friend Class sh_obj
         PositionGrid.Col = 0
         s0 = PositionGrid.Text
 
-        ' Each row below the deleted one moves up. Texts of columns 0 to 6 are copied, and the
+        ' Each row below the deleted one moves up. Texts of columns 0 to 6, 8 and 9 are copied, and the
         ' colour of column 7 is carried through the hidden Text1 back colour.
         For m1 = h + 1 To PositionGrid.Rows - 1
             PositionGrid.Row = m1
@@ -112,6 +112,10 @@ Friend Class sh_obj
             ims1r6 = PositionGrid.Text
             PositionGrid.Col = 6
             ims1r7 = PositionGrid.Text
+            PositionGrid.Col = 8
+            ims1r8 = PositionGrid.Text
+            PositionGrid.Col = 9
+            ims1r9 = PositionGrid.Text
             PositionGrid.Col = 7
             Text1.BackColor = PositionGrid.CellBackColor
             PositionGrid.Row = m1 - 1
@@ -129,6 +133,10 @@ Friend Class sh_obj
             PositionGrid.Text = ims1r6
             PositionGrid.Col = 6
             PositionGrid.Text = ims1r7
+            PositionGrid.Col = 8
+            PositionGrid.Text = ims1r8
+            PositionGrid.Col = 9
+            PositionGrid.Text = ims1r9
             PositionGrid.Col = 7
             PositionGrid.CellBackColor = Text1.BackColor
         Next m1
@@ -172,6 +180,7 @@ Friend Class sh_obj
         End If
         If PositionGrid.Col = 1 Then
             s1 = InputBox("Задайте номер базовой точки (* - не прорисовывать фундамент):", "Дополнительные объекты")
+            If s1 = "" Then Return
             ' Two rows in sh_bt.MS1 means no base point is defined. Its last row is never
             ' searched.
             If sh_bt.MS1.Rows = 2 Then
