@@ -363,7 +363,7 @@ Friend Class stoim
 		Dim kol, k, kcol, krow As Short
 		Dim ff As String
 		'проверка на: редактирование заголовка или нужно открыть другую форму
-		If MS1(Index).Col = 0 And (Index = 0 Or Index = 1 Or Index = 3 Or Index = 5) Then Exit Sub
+		If MS1(Index).Col = 0 And (Index = 0 Or Index = 1 Or Index = 3 Or Index = 5 Or Index = 8) Then Exit Sub
 		
 		kcol = MS1(Index).Col
 		krow = MS1(Index).Row
@@ -383,7 +383,7 @@ Friend Class stoim
 		
 		
 		If Index = 0 Then
-			kol = MS1(0).Row
+			kol = MS1(0).Row - 1
 		End If
 		If Index = 1 Then
 			' These offsets must match the running counter n in stoim_Activated. MS1(1) uses 8–19,
