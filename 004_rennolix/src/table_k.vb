@@ -50,15 +50,20 @@ Public Class table_k
                 i_tch = 0
             End If
         Next i
+        If str_buf <> "" AndAlso Strings.Right(str_buf, 2) <> vbCrLf Then
+            If Strings.Right(str_buf, 1) = vbTab Then i_tch = i_tch + 1
+            If i_tch <> 2 Then
+                MsgBox("Каждая строка должна содержать номер узла, координату Х и Y !", vbExclamation, "Ошибка")
+                Exit Sub
+            End If
+            ' The last line needs no CrLf. One is added so it is cut like the others and counted
+            ' as a row.
+            str_buf = str_buf + vbCrLf
+            i_row1 = i_row1 + 1
+        End If
         'заменяем символы-разделители на символ "_"
         str_buf = Replace(str_buf, vbTab, "_")
         str_buf = Replace(str_buf, vbCrLf, "_")
-        ' The last line needs no CrLf. A closing "_" is added so it is cut like the others and
-        ' counted as a row.
-        If Strings.Right(str_buf, 1) <> "_" Then
-            str_buf = str_buf + "_"
-            i_row1 = i_row1 + 1
-        End If
         'проверка на случай пустого буфера
         If i_row1 = 0 Then
             MsgBox("Некорректные данные !", vbExclamation, "Ошибка")
@@ -258,6 +263,7 @@ no:
         Next i_lp
         'проверяем наличие марки прототипа
         i2r_bt = sh_bt.MS1.Row
+        i0_sh = sh_f.MS1.Row
         sh_bt.MS1.Col = 1
         sh_bt.MS1.Row = Val(BaseNodeComboBox.Text)
         i1c_bt = Val(sh_bt.MS1.Text)
@@ -493,6 +499,7 @@ yes2:
                 'проверяем наличие выбора узла и базовой точки
                 NodeGrid(8, i_lp).Value = "не задана привязка базовой точки к узлу"
                 NodeGrid(8, i_lp).Style.BackColor = Color.Coral
+                b_err = True
             Else
                 'проверяем ... если не встроенная в программу, по номеру узла... это уже проверее
                 'проверяем номер марки на наличие в схеме
