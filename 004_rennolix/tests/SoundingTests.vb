@@ -89,6 +89,14 @@ Public Class SoundingTests
             Dim report = Ui.Run(Function() If(MyProject.Forms.Form3.Visible, MyProject.Forms.Form3.RichTextBox1.Text, ""))
             Assert.Contains("= 611.25kH", report)
             Assert.Contains("= 489.0kH", report)
+
+            ' qc exactly 1000 kPa at the tip still takes B1 0.9: Fu = 240 + 0.9 * 1000 * 0.09.
+            Ui.Run(Sub()
+                       f.GridOne.TextMatrix(5, 1) = "1000"
+                       f.GridOne.TextMatrix(6, 1) = "1000"
+                   End Sub)
+            Ui.Answering(Sub() f.Command2.PerformClick())
+            Assert.Equal(" Fu = 321.0kH", Ui.Run(Function() f.Label10.Text))
         End Sub)
     End Sub
 
@@ -228,6 +236,8 @@ Public Class SoundingTests
                        End Sub)
                 Ui.Answering(Sub() f.Command2.PerformClick())
                 Assert.Equal(" Fu = 504.45kH", Ui.Run(Function() f.Label10.Text))
+                ' Uplift takes the side friction down to the tip, the tip layer's 0.2 m included.
+                Assert.Equal(" Fu(отрыв) = 133.2kH", Ui.Run(Function() f.Label100.Text))
             Finally
                 Ui.Run(Sub()
                            MyProject.Forms.PileCapacityForm.argreg.Checked = kept(0)
