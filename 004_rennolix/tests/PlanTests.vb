@@ -296,12 +296,14 @@ End Class
 Public Class PlanRevitExportTests
     ''' <summary>ToolStripButton48, "soil mass as blocks": the loaded mass goes to the .rtr that
     ''' 002 reads (shifted ±3), soil blocks only, with the offset back to the plan, and the
-    ''' family files are copied beside it.</summary>
-    <Fact>
-    Public Sub GeologyOfTheLoadedMassIsWrittenToTheRtr()
+    ''' family files are copied beside it; a surface in the mass is refused, the rest written.</summary>
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub GeologyOfTheLoadedMassIsWrittenToTheRtr(boxesOnly As Boolean)
         Dim dir = SoilMassFile.TempDir()
         Dim mass = IO.Path.Combine(dir, "mass.3dg"), rtr = IO.Path.Combine(dir, "geo.rtr")
-        SoilMassFile.Write(mass, True)
+        SoilMassFile.Write(mass, boxesOnly)
         ' The program's folder with its family files (stand-ins of the Revit stub's format).
         Dim prog = SoilMassFile.TempDir() & IO.Path.DirectorySeparatorChar
         For Each fam In {"Zenmetro-geo_3", "Zenmetro-geo_4"}
@@ -324,8 +326,9 @@ Public Class PlanRevitExportTests
                                         p.getfileSave.InitialDirectory = dir
                                         p.getfileSave.FileName = rtr
                                         p.ToolStripButton48.PerformClick()
-                                    End Sub, "Save")
+                                    End Sub, "Save", "OK")
             Assert.Contains("Генерация успешно завершена.", said.Last())
+            Assert.DoesNotContain(said, Function(s) s.Contains("Ошибка чтения файла."))
             Dim b = IO.File.ReadAllBytes(rtr)
             For i = 0 To b.Length - 1
                 b(i) = CByte((b(i) + If(i Mod 2 = 0, -3, 3) + 256) Mod 256)
@@ -336,6 +339,7 @@ Public Class PlanRevitExportTests
             Assert.Contains("$$kol:000000002", lines)
             Assert.Contains("Песок;R250G220B90#", lines)
             Assert.Contains("$$X:-000000005000", lines)
+            Assert.Contains("$$Y:-000000003000", lines)
             Assert.True(IO.File.Exists(IO.Path.Combine(dir, "Zenmetro-geo_4.rfa")))
         Finally
             Ui.Run(Sub()

@@ -112,6 +112,28 @@ Public Class SoilMassReaderTests
             IO.Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ''' <summary>A file cut off before its "end" line gives the read error, and the load ends.</summary>
+    <Fact>
+    Public Sub FileWithoutItsEndGivesTheReadError()
+        Dim dir = TempDir()
+        Dim file = IO.Path.Combine(dir, "cut.3dg")
+        SoilMassFile.Write(file, True)
+        Dim l = IO.File.ReadAllLines(file)
+        IO.File.WriteAllLines(file, l.Take(Array.IndexOf(l, "end")))
+        Dim p = PlanProject.OpenPlan()
+        Try
+            Dim load = Threading.Tasks.Task.Run(Function() SoilMassFile.Load(p, file))
+            Dim ended = load.Wait(30000)
+            ' A read that never ends is broken off by closing its reader, so the program goes on.
+            If Not ended Then PlanProject.Field(Of IO.StreamReader)(p, "file_r").Close() : load.Wait(30000)
+            Assert.True(ended, "the load of the file did not end")
+            Assert.Contains(load.Result, Function(s) s.Contains("Ошибка чтения файла."))
+        Finally
+            PlanProject.ClosePlan()
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
 
 Public Class SoilMassSaveTests
