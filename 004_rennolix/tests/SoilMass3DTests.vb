@@ -78,10 +78,8 @@ Public Class SoilMassReaderTests
         Dim file = IO.Path.Combine(dir, "mass.3dg")
         SoilMassFile.Write(file)
         Dim p = PlanProject.OpenPlan()
-        IO.File.WriteAllText("/tmp/mark.txt", "opened" & vbLf)
         Try
             Dim said = SoilMassFile.Load(p, file)
-            IO.File.AppendAllText("/tmp/mark.txt", "loaded " & String.Join("|", said) & vbLf)
             Ui.Run(Sub()
                        Dim figs = SoilMassFile.Figures(p)
                        Assert.Equal({"Parallel", "Parallel", "Parallel", "Prizm", "Trian", "Pipe"}, figs.Select(Function(f) f.GetType().Name))
