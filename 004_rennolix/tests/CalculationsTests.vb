@@ -185,7 +185,10 @@ Public Class ReinforcementRunTests
     End Sub
 End Class
 
-''' <summary>"Куст" shows the pile loads of the maximum set in kust; another N, another picture.</summary>
+''' <summary>
+''' "Куст" shows the pile loads of the maximum set in kust; another N, another picture; fewer piles
+''' than the layout's positions, the shortage and the loads of the piles placed.
+''' </summary>
 Public Class PileLoadPictureTests
     <Fact>
     Public Sub KustOpensWithThePileLoads()
@@ -206,6 +209,15 @@ Public Class PileLoadPictureTests
                         Assert.True(Ui.Run(Function() F.kust.Visible))
                         Assert.NotEqual(first, picture())
                         Ui.Run(Sub() F.kust.Close())
+                        ' Three piles of the four positions: the shortage message, and the corner pile
+                        ' (A) of the punching check takes more than of four piles.
+                        Dim corner = Function() Val(Ui.Run(Function() M.ReportBox.Text).Split({"угловую сваю :"}, StringSplitOptions.None)(1))
+                        Dim four = corner()
+                        Ui.Run(Sub() M.Text2(0).Text = "3")
+                        Ui.Answering(Sub() Ui.Press(M.Command1))
+                        Ui.Run(Sub() F.kust.Close())
+                        Assert.StartsWith("Не хватило свай !", Ui.Run(Function() M.HelpText.Text))
+                        Assert.True(corner() > four, four & " / " & corner())
                     End Sub)
     End Sub
 End Class
