@@ -181,6 +181,10 @@ Public Class ActualMarksTests
                    Assert.Equal({"Рсм1", "Кс1"}, {SfmTable(3, 1), SfmTable(3, 2)})
                    Assert.StartsWith("Р2|Рсм2/Кс2|0.9|1.5 (-0.3)|1.5x1.5|Б1|300|5000|5|300x300|", Row(F.fact_m.Grid1, 2))
                End Sub)
+        ' Р3 with the Y of its fourth pile moved (0.3 -> 0.4 m) is a pile group of its own.
+        Ui.Run(Sub() srosk(3, 9) = "0.4")
+        CapsProject.ShowMarks()
+        Ui.Run(Sub() Assert.Equal({"Кс1", "Кс3"}, {SfmTable(1, 2), SfmTable(3, 2)}))
     End Sub
 
     <Fact>

@@ -193,6 +193,30 @@ Public Class PileCapacityTests
             Ui.Run(Sub() MyProject.Forms.PileCapacityForm.PileCountItem.Text = "1 - количество свай в кусте, шт.")
         End Try
     End Sub
+
+    ' At 8 points (Option7(2)) the pile of the first test has its tip in sand of medium density, not
+    ' dense, that is saturated (Sr column "насыщен"): Yeq1 = 0.7 (0.85 for sand not saturated),
+    ' Yeq4 = 0.85, Yeq3 = 1, so Fd2,eq = 20.741*0.7*0.85 = 12.341 t, and with Fd1,eq = 13.984 t
+    ' Fd,eq = 26.325 t (the unsaturated factor would give 14.985 t and 28.969 t).
+    <Fact>
+    Public Sub SeismicYeq1OfSaturatedSandUnderTheTip()
+        Ui.PassKeyChecks()
+        Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000)
+        Try
+            Ui.Answering(Sub()
+                             TwoLayerBorehole()
+                             MyProject.Forms.BoreholeForm.ExtendedGrid.TextMatrix(2, 20) = "насыщен"
+                             Dim p = Pile("5")
+                             p.Option7(2).Checked = True
+                             p.Show()
+                             Ui.Press(p.Command1)
+                         End Sub, Answers("OK"))
+            Assert.Contains("Fd2,eq = Ycr*A*R*Yeq1*Yeq4*Yeq3 = 12.341т", Ui.Run(Function() MyProject.Forms.PileCapacityForm.HelpTextBox.Text))
+            Assert.Equal("26.325", Ui.Run(Function() MyProject.Forms.PileCapacityForm.Text2(6).Text))
+        Finally
+            Ui.Run(Sub() MyProject.Forms.PileCapacityForm.Option7(0).Checked = True)
+        End Try
+    End Sub
 End Class
 
 End Namespace
