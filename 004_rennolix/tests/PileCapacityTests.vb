@@ -175,6 +175,8 @@ Public Class PileCapacityTests
     Public Sub ClusterDividesByYkOfThePileCount()
         Ui.PassKeyChecks()
         Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000)
+        ' The start's one-shot Timer2 chooses СП 24; it ticks first, so that SNiP below stays.
+        Ui.WaitFor(Function() Not MyProject.Forms.PileCapacityForm.Timer2.Enabled)
         Try
             Dim said = Ui.Answering(Sub()
                                         TwoLayerBorehole()
