@@ -425,7 +425,7 @@ ErrorHandler:
     Private Sub Form1_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
         Dim hor As String
         Dim ver As String
-        If IsInitializing Then
+        If IsLoaded Then
             On Error GoTo ErrorHandler
 
             Dim wverr, wgorr As Integer

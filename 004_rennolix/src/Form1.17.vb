@@ -505,8 +505,8 @@ Partial Friend Class Form1
 
     Private Sub Text1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text1.TextChanged
         Dim Index As Short = Text1.GetIndex(eventSender)
-        ' The handler acts only while IsInitializing is True.
-        If IsInitializing = False Then Exit Sub
+        ' The handler acts only while IsLoaded is True.
+        If IsLoaded = False Then Exit Sub
         Dim s As Short
         ' Only the first comma is replaced. Setting Text raises TextChanged again, so later commas
         ' are replaced one per pass: "1,2,3" becomes "1.2,3", then "1.2.3".
@@ -543,8 +543,8 @@ Partial Friend Class Form1
     Private Sub Text15_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text15.TextChanged
         Dim m2 As Short
 
-        ' Changes made while IsInitializing is False are not counted in DvvValue.
-        If IsInitializing = False Then Exit Sub
+        ' Changes made while IsLoaded is False are not counted in DvvValue.
+        If IsLoaded = False Then Exit Sub
         ' The counter is raised before the comparison, so it already equals the length expected
         ' after this change.
         DvvValue = DvvValue + 1

@@ -13,10 +13,10 @@ Partial Friend Class Form1
 
     Private Sub Text2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text2.TextChanged
         Dim index As Short = Text2.GetIndex(eventSender)
-        ' The whole handler runs only while IsInitializing is set and b_text2_change is clear.
+        ' The whole handler runs only while IsLoaded is set and b_text2_change is clear.
         ' Writing to Text below raises TextChanged again, so each rewrite is handled once more
         ' with the new text.
-        If IsInitializing And Not b_text2_change Then
+        If IsLoaded And Not b_text2_change Then
             ' A trailing comma becomes a point, and the caret moves to the end so typing continues
             ' after it.
             If VB.Right(Text2(index).Text, 1) = "," Then

@@ -512,7 +512,7 @@ Partial Friend Class Form1
 	''' stempdir_common, in the user's temporary folder), the tables of load1, the saved colour
 	''' scheme and proxy; the registration check and the licence agreement start at the end of the
 	''' first activation. The field handlers work from
-	''' here on (IsInitializing).
+	''' here on (IsLoaded).
 	''' </summary>
 	Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		sdir_ = My.Application.Info.DirectoryPath
@@ -543,7 +543,7 @@ Partial Friend Class Form1
 		End If
 		On Error GoTo 0
 		m_fd_Click(Me, New System.EventArgs())
-		IsInitializing = True
+		IsLoaded = True
 	End Sub
 End Class
 

@@ -1082,7 +1082,7 @@
     Dim dclp1_mp(1000) As Single
     Dim dcpp1_mp(1000) As Single
 
-    Dim IsInitializing As Boolean
+    Dim IsLoaded As Boolean
 
     Dim ityparm As Short
 
