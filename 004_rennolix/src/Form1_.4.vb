@@ -36,9 +36,9 @@ Partial Friend Class Form1_
 	
 	Private Sub Combo3_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Combo3.SelectedIndexChanged
 		Dim iCur1 As Short
-		' IsInitializing is set True in Load, so index changes made while the form is being built
+		' IsLoaded is set True in Load, so index changes made while the form is being built
 		' do nothing.
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 		' FreeFile returns a number above 1 only while file number 1 is open, so selections made
 		' during file work are ignored. _combo3Flag swallows exactly one call, the one that
 		' replacing item 1 below can raise.
@@ -523,7 +523,7 @@ Partial Friend Class Form1_
 	End Sub
 	
 	Private Sub Form1__Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-		IsInitializing = true
+		IsLoaded = true
 		_iterM = 0
 		_iterMz = 0
 		NewLine = Chr(13) & Chr(10)
@@ -531,7 +531,7 @@ Partial Friend Class Form1_
 	
 	Private Sub Form1__Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
 		Dim ss, ss1 As String
-    If Not IsInitializing Then Exit Sub
+    If Not IsLoaded Then Exit Sub
     ' A minimized or maximized form can't be sized (VB6 raised error 384 here, which skipped the
     ' resize); a hidden form reads as minimized under Mono.
     If Me.WindowState <> System.Windows.Forms.FormWindowState.Normal Then Exit Sub

@@ -39,7 +39,7 @@ Partial Friend Class Form1_
         End If
     End Sub
     Private Sub Text2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text2.TextChanged
-        If Not IsInitializing Then Exit Sub
+        If Not IsLoaded Then Exit Sub
         Dim Index As Short = Text2.GetIndex(eventSender)
         Dim i As Short
         SsString = Text2(Index).Text
@@ -72,7 +72,7 @@ Partial Friend Class Form1_
         End If
     End Sub
     Private Sub Text20_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text20.TextChanged
-        If Not IsInitializing Then Exit Sub
+        If Not IsLoaded Then Exit Sub
         Dim i As Short
         SsString = Text20.Text
         i = InStr(1, SsString, ",", CompareMethod.Text)
@@ -84,7 +84,7 @@ Partial Friend Class Form1_
         End If
     End Sub
     Private Sub Text21_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text21.TextChanged
-        If Not IsInitializing Then Exit Sub
+        If Not IsLoaded Then Exit Sub
         Dim i As Short
         SsString = Text21.Text
         i = InStr(1, SsString, ",", CompareMethod.Text)
@@ -94,7 +94,7 @@ Partial Friend Class Form1_
         End If
     End Sub
     Private Sub Text3_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text3.TextChanged
-        If Not IsInitializing Then Exit Sub
+        If Not IsLoaded Then Exit Sub
         Dim i As Short
         SsString = Text3.Text
         SysText9 = SysText8
@@ -117,7 +117,7 @@ Partial Friend Class Form1_
         End If
     End Sub
     Private Sub Text4_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text4.TextChanged
-        If Not IsInitializing Then Exit Sub
+        If Not IsLoaded Then Exit Sub
         Dim i As Short
         SsString = Text4.Text
         SysText9 = SysText8
@@ -140,7 +140,7 @@ Partial Friend Class Form1_
         End If
     End Sub
     Private Sub Text5_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text5.TextChanged
-        If Not IsInitializing Then Exit Sub
+        If Not IsLoaded Then Exit Sub
         Dim i As Short
         SsString = Text5.Text
         SysText9 = SysText8
@@ -163,7 +163,7 @@ Partial Friend Class Form1_
         End If
     End Sub
     Private Sub Text6_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text6.TextChanged
-        If Not IsInitializing Then Exit Sub
+        If Not IsLoaded Then Exit Sub
         Dim i As Short
         SsString = Text6.Text
         i = InStr(1, SsString, ",", CompareMethod.Text)

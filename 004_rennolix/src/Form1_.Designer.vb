@@ -1,7 +1,7 @@
 Partial Class Form1_
     Inherits System.Windows.Forms.Form
 
-    Private IsInitializing As Boolean = False
+    Private IsLoaded As Boolean = False
     Private _combo3Flag As Boolean = False
     Private _factorIndex(8) As Single
     Private _factorNy(19, 7) As Single
