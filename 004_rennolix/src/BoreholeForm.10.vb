@@ -3,7 +3,7 @@ Partial Friend Class BoreholeForm
     Inherits System.Windows.Forms.Form
 
     Private Sub BoreholeForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        IsInitializing = True
+        IsLoaded = True
     End Sub
 
     ''' <summary>
@@ -318,7 +318,7 @@ Partial Friend Class BoreholeForm
     ''' </summary>
     Private Sub List1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles List1.SelectedIndexChanged
         Dim ic As Short
-        If Not IsInitializing Or _isListSyncing = 1 Then Exit Sub
+        If Not IsLoaded Or _isListSyncing = 1 Then Exit Sub
         If List1.SelectedIndex < 0 Then Exit Sub
         If ExtendedGrid.Row = 0 Or ExtendedGrid.Row = ExtendedGrid.Rows - 1 Then Exit Sub
         ic = ExtendedGrid.Col

@@ -10,7 +10,7 @@ Partial Friend Class BoreholeForm
 	Public WithEvents ProgressBar As AxComctlLib.AxProgressBar
 #End Region 
 	Private Sub Check2_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check2.CheckStateChanged
-		If IsInitializing Then
+		If IsLoaded Then
 			DrawProfile()
 		End If
 	End Sub

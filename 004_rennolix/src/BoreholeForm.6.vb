@@ -158,8 +158,8 @@ Partial Friend Class BoreholeForm
 
 	Private Sub Text6_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text6.TextChanged
 
-		' The text changes only while IsInitializing is True.
-		If Not IsInitializing Then Exit Sub
+		' The text changes only while IsLoaded is True.
+		If Not IsLoaded Then Exit Sub
 		Dim s As String
 		Dim pos As Short
 
@@ -178,7 +178,7 @@ Partial Friend Class BoreholeForm
 
 	Private Sub Text10_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text10.TextChanged
 
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 		Dim s As String
 		Dim pos As Short
 
@@ -196,7 +196,7 @@ Partial Friend Class BoreholeForm
 
 	Private Sub Text8_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text8.TextChanged
 
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 		Dim s As String
 		Dim pos As Short
 
@@ -211,7 +211,7 @@ Partial Friend Class BoreholeForm
 	End Sub
 
 	Private Sub Check4_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check4.CheckStateChanged
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 		Text4.Text = "0"
 		DrawProfile()
 	End Sub

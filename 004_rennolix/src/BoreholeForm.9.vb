@@ -226,9 +226,9 @@ Partial Friend Class BoreholeForm
 	End Sub
 
 	Private Sub Option5_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option5.CheckedChanged
-		' These handlers act only while IsInitializing is True. CheckedChanged fires on both check
+		' These handlers act only while IsLoaded is True. CheckedChanged fires on both check
 		' and uncheck, and only the newly checked button redraws.
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 
 		If eventSender.Checked Then
 			Call DrawProfile()
@@ -237,7 +237,7 @@ Partial Friend Class BoreholeForm
 	End Sub
 
 	Private Sub Text1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text1.TextChanged
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 		' Assigning Text raises TextChanged again. The second pass finds no trailing comma and
 		' redraws once more.
 		If Strings.Right(Text1.Text, 1) = "," Then Text1.Text = Strings.Left(Text1.Text, Len(Text1.Text) - 1) & "."
@@ -548,7 +548,7 @@ Partial Friend Class BoreholeForm
 
 
 	Private Sub Text7_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text7.TextChanged
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 		Dim s3 As String
 		Dim a As Short
 		s3 = Text7.Text
@@ -563,7 +563,7 @@ Partial Friend Class BoreholeForm
 	End Sub
 
 	Private Sub Text9_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text9.TextChanged
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 		Dim s3 As String
 		Dim a As Short
 		s3 = Text9.Text

@@ -7,7 +7,7 @@ Partial Friend Class BoreholeForm
     ''' </summary>
     Dim i_act As Boolean = False 'признак активного документа
     Dim _borderPen As New Pen(Color.White)  'регулярный цвет пера
-    Dim IsInitializing As Boolean = False
+    Dim IsLoaded As Boolean = False
     Dim drawFont1 As New Font("Arial", 8, FontStyle.Regular)
     Dim drawFont As New Font("Times New Roman", 7, FontStyle.Regular)
     ''' <summary>
