@@ -428,7 +428,7 @@ L3:
 
 
     Private Sub Option3_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option3.CheckedChanged
-        If Not IsInitializing Then
+        If Not IsLoaded Then
             Exit Sub
         End If
         ' Only one of Text1(18) and Text1(21) is left visible. Each is filled from its own
@@ -442,7 +442,7 @@ L3:
 
 
     Private Sub Option4_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option4.CheckedChanged
-        If Not IsInitializing Then
+        If Not IsLoaded Then
             Exit Sub
         End If
         If eventSender.Checked Then
@@ -454,7 +454,7 @@ L3:
 
 
     Private Sub Option5_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option5.CheckedChanged
-        If Not IsInitializing Then
+        If Not IsLoaded Then
             Exit Sub
         End If
         ' Option6 does the opposite: it shows Image3 together with the Label27(4)/Text2(4) field,
@@ -470,7 +470,7 @@ L3:
         End If
     End Sub
     Private Sub Option6_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option6.CheckedChanged
-        If Not IsInitializing Then
+        If Not IsLoaded Then
             Exit Sub
         End If
         If eventSender.Checked Then

@@ -5,7 +5,7 @@ Partial Friend Class MainForm2
 
     ' Обработчики Combo1/Combo3 и Option3-6 работают только после загрузки формы
     Private Sub MainForm2_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        IsInitializing = True
+        IsLoaded = True
     End Sub
 
     '--- План текущей марки в Picture1: сетка, ступени, подколонники, болты, упоры, разрез

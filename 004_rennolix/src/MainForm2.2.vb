@@ -1,7 +1,7 @@
 Partial Friend Class MainForm2
     Inherits System.Windows.Forms.Form
 
-    Dim IsInitializing As Boolean = False
+    Dim IsLoaded As Boolean = False
     Dim IsInitializing1 As Boolean = False
     Dim Pen1 As New Pen(Color.White)
     Dim drawFont1 As New Font("Arial", 7, FontStyle.Regular)

@@ -210,7 +210,7 @@ Partial Friend Class MainForm2
 
     End Sub
     Private Sub Combo1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Combo1.SelectedIndexChanged
-        If Me.IsInitializing Then
+        If Me.IsLoaded Then
 
             Dim i, i3 As Short
             ' The tables are 1-based, while the list index starts at 0.
@@ -280,7 +280,7 @@ Partial Friend Class MainForm2
         End If
     End Sub
     Private Sub Combo3_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Combo3.SelectedIndexChanged
-        If Me.IsInitializing Then
+        If Me.IsLoaded Then
 
             If Combo1.Items.Count = 0 Or Combo1.SelectedIndex < 0 Then Exit Sub
             If icmb = 1 Then Exit Sub
