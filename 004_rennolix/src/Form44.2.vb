@@ -89,9 +89,9 @@ Partial Friend Class Form44
 
 
     Private Sub Combo1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Combo1.SelectedIndexChanged
-        ' Text1(8) is set only while IsInitializing is True. Index 0 gives 1, index 1 gives 0.6
+        ' Text1(8) is set only while IsLoaded is True. Index 0 gives 1, index 1 gives 0.6
         ' and index 2 gives 0.8.
-        If IsInitializing Then
+        If IsLoaded Then
             If Combo1.SelectedIndex = 1 Then Text1(8).Text = "0.6"
             If Combo1.SelectedIndex = 2 Then Text1(8).Text = "0.8"
             If Combo1.SelectedIndex = 0 Then Text1(8).Text = "1"
@@ -99,7 +99,7 @@ Partial Friend Class Form44
     End Sub
 
     Private Sub Combo2_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Combo2.SelectedIndexChanged
-        If Not (IsInitializing) Then Exit Sub
+        If Not (IsLoaded) Then Exit Sub
         Dim ii As Short
         If Combo2.SelectedIndex > 0 Or Option2.Checked Then
             GridOne.Width = VB6.TwipsToPixelsX(9375)
@@ -150,7 +150,7 @@ Partial Friend Class Form44
     End Sub
 
     Private Sub Combo9_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Combo9.SelectedIndexChanged
-        If Not (IsInitializing) Then Exit Sub
+        If Not (IsLoaded) Then Exit Sub
 
         ' States 1 and 5 suppress reloading while a drop-down or another load is in progress.
         If _dropDownState = 1 Or _dropDownState = 5 Then Exit Sub

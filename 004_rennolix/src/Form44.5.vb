@@ -251,7 +251,7 @@ lfrm0:
 
     End Sub
     Private Sub Form44_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        IsInitializing = True
+        IsLoaded = True
     End Sub
 
     Private Sub argreg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles argreg.Click

@@ -144,7 +144,7 @@ Partial Friend Class Form44
     ''' method. The sounding table is then set to the columns the pile type needs.
     ''' </summary>
     Private Sub Option1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option1.CheckedChanged, Option2.CheckedChanged
-        If Not (IsInitializing) Then Exit Sub
+        If Not (IsLoaded) Then Exit Sub
         Label6.Visible = Option1.Checked
         Combo2.Visible = Option1.Checked
         Combo4.Enabled = Option2.Checked
@@ -153,7 +153,7 @@ Partial Friend Class Form44
 
     Private Sub Text1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text1.TextChanged
         Dim Index As Short = Text1.GetIndex(eventSender)
-        If IsInitializing = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         Dim K As Short
         ' Val reads only a point as the decimal separator, so a comma is turned into one.
         K = InStr(1, Text1(Index).Text, ",", CompareMethod.Text)

@@ -57,6 +57,6 @@ Partial Friend Class Form44
 	''' numbers has to convert them first.
 	''' </summary>
 	Dim _diameterText, _depthText, _downloadLink As String
-	Dim IsInitializing As Boolean = False
+	Dim IsLoaded As Boolean = False
 	Dim IsInitializing1 As Boolean = False
 End Class
