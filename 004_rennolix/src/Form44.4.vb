@@ -217,9 +217,9 @@ Partial Friend Class Form44
 	
 	
     Private Sub Form44_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
-        ' IsInitializing1 is set at the end, so the load and refresh below run only while it is
+        ' IsActivated is set at the end, so the load and refresh below run only while it is
         ' still false.
-        If IsInitializing1 Then Exit Sub
+        If IsActivated Then Exit Sub
         If load_f Then Exit Sub
         ' Cmb9Index = 0 means the point list has not been read yet. State 4 reads it from the temp
         ' copy without showing the dialog.
@@ -229,7 +229,7 @@ Partial Friend Class Form44
             Cmb9Index = 1
         End If
         fundu()
-		IsInitializing1 = True
+		IsActivated = True
     End Sub
 	
 	Private Sub Image9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Image9.Click

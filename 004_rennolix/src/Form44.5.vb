@@ -203,7 +203,7 @@ lfrm0:
         Dim K AS Short
         Dim XX AS Short
 
-        IsInitializing1 = False
+        IsActivated = False
 
         Form1.Combo13.Items.Clear()
 

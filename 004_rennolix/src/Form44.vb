@@ -58,5 +58,5 @@ Partial Friend Class Form44
 	''' </summary>
 	Dim _diameterText, _depthText, _downloadLink As String
 	Dim IsLoaded As Boolean = False
-	Dim IsInitializing1 As Boolean = False
+	Dim IsActivated As Boolean = False
 End Class
