@@ -32,7 +32,7 @@ L0:
 	End Sub
 	
 	Private Sub fact_m_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
-		If IsInitializing1 Then Exit Sub
+		If IsActivated Then Exit Sub
 		If iact4 = 1 Then Exit Sub
 		
 		Command1_Click(Command1, New System.EventArgs())
@@ -45,7 +45,7 @@ L0:
 		End If
 		Grid1.Col = 0
 		' This flag makes later activations skip the refresh.
-		IsInitializing1 = True
+		IsActivated = True
 	End Sub
 	Private Sub ms_color()
 		Dim s5txt As String

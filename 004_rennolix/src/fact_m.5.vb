@@ -42,7 +42,7 @@ Partial Friend Class fact_m
 	Private Sub fact_m_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
 		' окно открывается таблицей фактических марок (режим 1), пересчет - при активации
 		_colorIndex = 1
-		IsInitializing1 = False
+		IsActivated = False
 		Label4.Text = "Выполнение вычислений: 0%"
 	End Sub
 
@@ -50,7 +50,7 @@ Partial Friend Class fact_m
 		Timer1.Enabled = False
 		' Настройки окна сохраняются в проекте, поэтому окно только скрывается (кроме выхода из
 		' программы); при следующем показе таблица пересчитывается.
-		IsInitializing1 = False
+		IsActivated = False
 		If Form1.Text18.Text <> "end" Then
 			e.Cancel = True
 			Me.Visible = False

@@ -56,7 +56,7 @@ Imports System.Drawing.Imaging
     Public WithEvents Label5 As System.Windows.Forms.Label
 
     Dim IsInitializing As Boolean = False
-    Dim IsInitializing1 As Boolean = False
+    Dim IsActivated As Boolean = False
     Dim imss As Short
     Dim _colorIndex As Short
     Dim idim() As Short

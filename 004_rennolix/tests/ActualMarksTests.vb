@@ -131,7 +131,7 @@ Friend Module CapsProject
         ' Its first activation, which the window manager gives it once it is shown, fills the
         ' table too: the steps go on after it.
         Ui.Run(Sub() Fm.fact_m.Show())
-        Ui.WaitFor(Function() CBool(GetType(rennolix.fact_m).GetField("IsInitializing1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Fm.fact_m)))
+        Ui.WaitFor(Function() CBool(GetType(rennolix.fact_m).GetField("IsActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Fm.fact_m)))
         Return Ui.Answering(Sub() Fm.fact_m.Command1.PerformClick())
     End Function
 
