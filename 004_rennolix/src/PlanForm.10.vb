@@ -333,9 +333,9 @@ Partial Friend Class PlanForm
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox1.CheckedChanged
-        ' The handler acts only while IsInitializing1 is True. A checked ToolStripButton31 is
+        ' The handler acts only while IsLoaded is True. A checked ToolStripButton31 is
         ' re-applied before ris redraws.
-        If IsInitializing1 = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         If ToolStripButton31.Checked = True Then ToolStripButton31_Click(ToolStripButton31, New System.EventArgs)
         Call ris()
     End Sub

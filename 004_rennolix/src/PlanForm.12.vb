@@ -170,8 +170,8 @@ Partial Class PlanForm
     End Sub
 
     Private Sub CheckBox8_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox8.CheckedChanged
-        ' The figures are changed only while IsInitializing1 is True.
-        If IsInitializing1 = False Then Exit Sub
+        ' The figures are changed only while IsLoaded is True.
+        If IsLoaded = False Then Exit Sub
         Dim fig As ThreeDlib.Figures.Figure
 
         For Each fig In figures

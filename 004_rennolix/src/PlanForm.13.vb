@@ -6,9 +6,9 @@ Friend Partial Class PlanForm
 
     Private Sub CheckBox9_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox9.CheckedChanged
 
-        ' Runs only once IsInitializing1 is set, and returns at once while _isChannel49 is raised,
+        ' Runs only once IsLoaded is set, and returns at once while _isChannel49 is raised,
         ' which blocks re-entry during the CheckBox4 change below.
-        If Not Me.IsInitializing1 Or _isChannel49 Then Exit Sub
+        If Not Me.IsLoaded Or _isChannel49 Then Exit Sub
 
         If CheckBox2.Checked Then
             If figures Is Nothing Then Exit Sub
@@ -42,7 +42,7 @@ Friend Partial Class PlanForm
 
     Private Sub CheckBox10_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox10.CheckedChanged
 
-        If Not IsInitializing1 Then Exit Sub
+        If Not IsLoaded Then Exit Sub
 
         If ToolStripButton31.Checked Then ToolStripButton31_Click(ToolStripButton31, New EventArgs)
 
@@ -258,7 +258,7 @@ m1:
 
     Private Sub CheckBox11_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox11.CheckedChanged
 
-        If Not IsInitializing1 Then Exit Sub
+        If Not IsLoaded Then Exit Sub
 
         ris()
 

@@ -30,7 +30,7 @@ Partial Friend Class PlanForm
         ' Corners 10..13 (x) and 14..17 (y) of the body read by Button2_Click.
         ReDim nkot3(1, 17)
         b_3dplan = True
-        IsInitializing1 = True
+        IsLoaded = True
     End Sub
 
     Private Sub PlanForm_Shown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Shown

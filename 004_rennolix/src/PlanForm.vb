@@ -209,7 +209,7 @@ Partial Class PlanForm
     ''' </summary>
     Dim IsInitializing As Boolean
 
-    Dim IsInitializing1 As Boolean
+    Dim IsLoaded As Boolean
     Dim _drawMode As Int16
     Dim i_err As Int16
     Dim _inputIndex As Int16
