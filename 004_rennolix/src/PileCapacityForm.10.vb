@@ -200,7 +200,7 @@ Partial Friend Class PileCapacityForm
         _clientWidthPic2 = DiagramPicture2.ClientRectangle.Width
         _clientHeightPic2 = DiagramPicture2.ClientRectangle.Height
         ndsv_tabl()
-        IsInitializing = True
+        IsLoaded = True
     End Sub
 
     Private Sub Command9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command9.Click

@@ -191,8 +191,8 @@ Erret:
     End Sub
 
     Private Sub ur7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ur7.Click
-        ' Like the other option handlers here, this one acts only while IsInitializing is True.
-        If IsInitializing = False Then Exit Sub
+        ' Like the other option handlers here, this one acts only while IsLoaded is True.
+        If IsLoaded = False Then Exit Sub
         If ur7.Checked = True Then
             ur7.Checked = False
         Else
@@ -398,7 +398,7 @@ Erret:
     End Sub
 
     Private Sub Option10_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option10.CheckedChanged
-        If IsInitializing = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         ' CheckedChanged fires for the button being cleared as well as the one being set, so only
         ' the newly checked one acts. eventSender.Checked is late-bound under Option Strict Off.
         If eventSender.Checked Then
@@ -414,7 +414,7 @@ Erret:
     End Sub
 
     Private Sub Option11_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option11.CheckedChanged
-        If IsInitializing = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         If eventSender.Checked Then
             Dim Index As Short = Option11.GetIndex(eventSender)
             If Index = 0 Then Label18.Text = "Коэффициент К, т/м4 :"
@@ -423,35 +423,35 @@ Erret:
     End Sub
 
     Private Sub Option2_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option2.CheckedChanged
-        If IsInitializing = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         If eventSender.Checked Then
             Frame22.Enabled = False
         End If
     End Sub
 
     Private Sub Option3_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option3.CheckedChanged
-        If IsInitializing = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         If eventSender.Checked Then
             Call DrawPile()
         End If
     End Sub
 
     Private Sub Option4_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option4.CheckedChanged
-        If IsInitializing = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         If eventSender.Checked Then
             Frame22.Enabled = True
         End If
     End Sub
 
     Private Sub Option5_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option5.CheckedChanged
-        If IsInitializing = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         If eventSender.Checked Then
             Call DrawPile()
         End If
     End Sub
 
     Private Sub Option7_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option7.CheckedChanged
-        If IsInitializing = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         If eventSender.Checked Then
             Dim Index As Short = Option7.GetIndex(eventSender)
             ' With MrzIndex = 1, any choice other than index 0 is reverted. Setting Option7(0)
@@ -465,7 +465,7 @@ Erret:
 
 
     Private Sub Option9_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option9.CheckedChanged
-        If IsInitializing = False Then Exit Sub
+        If IsLoaded = False Then Exit Sub
         If eventSender.Checked Then
             If Option9.Checked Then
                 _Pic1_0.Visible = True
@@ -560,7 +560,7 @@ Erret:
     Private Sub Text2_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text2.TextChanged
         ' b_rqn_text2_change suppresses this handler while text is set in code. Every Text
         ' assignment below raises it again while that flag is off.
-        If IsInitializing = False Or b_rqn_text2_change Then Exit Sub
+        If IsLoaded = False Or b_rqn_text2_change Then Exit Sub
         Dim Index As Short = Text2.GetIndex(eventSender)
         Dim myStr As String
         Dim rr As Short

@@ -216,7 +216,7 @@ Partial Friend Class PileCapacityForm
 	''' </summary>
 	Private _isLoadApplied, _isLoadApplied1, _isLoadApplied2, b_nabuh_all As Boolean
 	Private PercentValue, _boringRadius As Single
-	Private IsInitializing As Boolean
+	Private IsLoaded As Boolean
 	Private _isDrawGrid As Boolean
 	Private nkprop_ As Single
 	''' <summary>
