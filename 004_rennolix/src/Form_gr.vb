@@ -8,7 +8,7 @@ Friend Class Form_gr
 	''' Stays False until Load runs; Resize and the option handlers ignore events raised during
 	''' InitializeComponent while it is False.
 	''' </summary>
-	Dim IsInitializing As Boolean = False
+	Dim IsLoaded As Boolean = False
 	
 	''' <summary>
 	''' Redraws the whole diagram into a new bitmap from the current input fields, the calculated
@@ -749,11 +749,11 @@ e1:
 	End Sub
 	
 	Private Sub Form_gr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-		IsInitializing = True
+		IsLoaded = True
 	End Sub
 	
 	Private Sub Form_gr_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
-		If IsInitializing = False Then Exit Sub
+		If IsLoaded = False Then Exit Sub
 		
 		' Minimum size 8100 x 6660 twips. Setting Width or Height here raises Resize again, and
 		' that pass finds the size within limits.
@@ -772,7 +772,7 @@ e1:
 	End Sub
 	
 	Private Sub Option1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option1.CheckedChanged
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 		
 		Dim Checked As Boolean = eventSender.Checked
 		
@@ -782,7 +782,7 @@ e1:
 	End Sub
 	
 	Private Sub Option2_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option2.CheckedChanged
-		If Not IsInitializing Then Exit Sub
+		If Not IsLoaded Then Exit Sub
 		
 		Dim Checked As Boolean = eventSender.Checked
 		
