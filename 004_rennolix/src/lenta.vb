@@ -3,7 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Friend Class lenta
     Inherits System.Windows.Forms.Form
-    Dim IsInitializing As Boolean = False
+    Dim IsLoaded As Boolean = False
     ''' <summary>
     ''' The value is read in two queries: first its length, then its text. The length includes the
     ''' terminating null, so one character is dropped. On any failure the function returns without a
@@ -400,7 +400,7 @@ ErrorHandler:
     End Sub
 
     Private Sub lenta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        IsInitializing = True
+        IsLoaded = True
 
     End Sub
 
