@@ -403,11 +403,11 @@ Partial Friend Class PlanForm
             _viewCx = (xmin + xmax) / 2 : _viewCy = (ymin + ymax) / 2
         ElseIf iuvcheck = 1 And oldScale <> 0 Then
             If lcormausx <> -1 Then
-                _viewCx = _viewCx - LevelX / oldScale
+                _viewCx = _viewCx - luvelx / oldScale
                 _viewCy = _viewCy + luvely / oldScale
                 lcormausx = -1 : lcormausy = -1
             Else
-                _viewCx = _viewCx + (LevelX - _orgX) / oldScale
+                _viewCx = _viewCx + (luvelx - _orgX) / oldScale
                 _viewCy = _viewCy - (luvely - _orgY) / oldScale
             End If
         End If

@@ -91,7 +91,7 @@ Partial Friend Class PlanForm
             irabzone = 2
         End If
         ' The click point is stored before the zoom steps below call ris().
-        LevelX = X
+        luvelx = X
         luvely = Y
 
         ' Any error in the zoom steps below jumps to 4 and ends the click without a redraw.

@@ -299,16 +299,16 @@ Partial Friend Class PlanForm
         ' lcormausx = -1 means no drag start was recorded; a release then only clears both values.
         If lcormausx <> -1 And iuvel > 1 And iive = 0 Then
 
-            LevelX = CInt(X - lcormausx)
+            luvelx = CInt(X - lcormausx)
             ' The double negation equals Y - lcormausy. Pressing at (100,50) and releasing at
-            ' (130,40) gives LevelX 30 and luvely -10.
+            ' (130,40) gives luvelx 30 and luvely -10.
             luvely = CInt(-(-Y + lcormausy))
             iuvcheck = 1 : ris()
             DrawingPanel.Cursor = Cursors.Default
 
         ElseIf lcormausx <> -1 And iuvel > 1 And iive <> 0 Then
 
-            LevelX = CInt(X - lcormausx)
+            luvelx = CInt(X - lcormausx)
             luvely = CInt(-(-Y + lcormausy))
             iuvcheck = 1 : ris()
             If _viewCursor Is Nothing Then _viewCursor = New System.Windows.Forms.Cursor(sdir_ & "view3.ico")
