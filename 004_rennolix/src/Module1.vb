@@ -391,7 +391,7 @@ Module Module1
     Public strans, istrans As String
     Public KztabIndex As Short
     Public ims11row As Short
-    Public luvelx, luvely, LevelXd, luvelyd As Integer
+    Public luvelx, luvely, luvelxd, luvelyd As Integer
     Public iudal As Short
     Public fplans, fplans1, fplans_s, fpans_kot_chistka As Single
     Public EdFlag As Boolean
