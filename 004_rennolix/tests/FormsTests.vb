@@ -6,7 +6,7 @@ Imports System.Text
 Imports System.Collections.Generic
 Namespace FormsGroup
 
-' The forms that callers show and read (issue 5), each opened the way its caller opens it.
+' The forms that callers show and read, each opened the way its caller opens it.
 Public MustInherit Class FormsTestSteps
     ' The program's default form instances live on its UI thread: use this only inside Ui.Run.
     Friend Shared ReadOnly Property F As Global.rennolix.My.MyProject.MyForms

@@ -154,7 +154,7 @@ Public Class SaveAndOpenTests
                     End Sub))
     End Sub
 
-    ''' <summary>Issue 35: a file that is no project is refused; the current cap Ф2 and the edit of its X stay.</summary>
+    ''' <summary>A file that is no project is refused; the current cap Ф2 and the edit of its X stay.</summary>
     <Fact>
     Public Sub AFileThatIsNoProjectIsRefusedAndTheCurrentCapKeepsItsEdit()
         WithProject(Sub() InFolder("opt_garbled", Sub(dir)
@@ -347,7 +347,7 @@ Public Class SettlementHandOverTests
 End Class
 
 ''' <summary>
-''' Issue 34: "Куст" takes the settlement from the module (started again by the modules item,
+''' "Куст" takes the settlement from the module (started again by the modules item,
 ''' Astra path), with the load factor the menu shows, and colours it by the window's limit.
 ''' </summary>
 Public Class SettlementFactorAndLimitTests
@@ -527,7 +527,7 @@ Public Class CalculationOptionsTests
     End Sub
 End Class
 
-''' <summary>Issue 10: the backup copies of the project (Файл → Резервные копии).</summary>
+''' <summary>The backup copies of the project (Файл → Резервные копии).</summary>
 Public Class SaveSlotsTests
     <Fact>
     Public Sub TheCountOfCopiesIsSetAndACopyIsOpenedInPlaceOfTheProject()
@@ -561,7 +561,7 @@ Public Class SaveSlotsTests
     End Sub
 End Class
 
-''' <summary>Issue 10: the karst items open and drive the karst form.</summary>
+''' <summary>The karst items open and drive the karst form.</summary>
 Public Class KarstTests
     <Fact>
     Public Sub TheKarstFormSetsTheDiameterAndTheVariantsAndGivesTheWindowBack()
@@ -603,7 +603,7 @@ Public Class KarstTests
     End Sub
 End Class
 
-''' <summary>Issue 10: the key menu and the work folders; the program stays unregistered.</summary>
+''' <summary>The key menu and the work folders; the program stays unregistered.</summary>
 Public Class KeyAndFoldersTests
     <Fact>
     Public Sub TheKeyItemsShowTheProgramsOwnKeyEntryAndLeaveTheDemoMode()
@@ -630,7 +630,7 @@ Public Class KeyAndFoldersTests
     End Sub
 End Class
 
-''' <summary>Issue 10: the option items and buttons of the main window.</summary>
+''' <summary>The option items and buttons of the main window.</summary>
 Public Class MainWindowItemsTests
     <Fact>
     Public Sub TheOptionItemsAndButtonsDoWhatTheirCaptionsSay()

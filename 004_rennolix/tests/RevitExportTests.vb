@@ -157,7 +157,7 @@ Public Class RevitCapExportTests
         End Try
     End Sub
 
-    ''' <summary>Issue 35: "3D" refuses a cap that is not placed on the scheme (Р2, with Р1 placed)
+    ''' <summary>"3D" refuses a cap that is not placed on the scheme (Р2, with Р1 placed)
     ''' before asking for the file; nothing is written and the main window stays enabled.</summary>
     <Fact>
     Public Sub ThreeDButtonRefusesACapNotPlacedOnTheScheme()

@@ -2,7 +2,7 @@ Imports System.Linq
 Imports rennolix.Tests.FormsGroup
 Namespace SmallWindowsGroup
 
-' The smaller windows of the main window (issue 18), each reached the way its caller reaches it.
+' The smaller windows of the main window, each reached the way its caller reaches it.
 Public MustInherit Class SmallWindowSteps
     Inherits FormsTestSteps
 
@@ -97,7 +97,7 @@ Public Class ReportViewerTests
         End Try
     End Sub
 
-    ''' <summary>Issue 35: "Открыть в другой программе" saves the report as projxxx.rtf and hands it on as
+    ''' <summary>"Открыть в другой программе" saves the report as projxxx.rtf and hands it on as
     ''' the main window's items hand theirs: with no opener under Mono, to explorer.exe beside the program.</summary>
     <Fact>
     Public Sub AReportOpenedInAnotherProgramIsSavedAndHandedOn()
