@@ -234,8 +234,8 @@ Partial Class Form1
         ' nonzero, one section from the pedestal face to the cap edge is checked. If the first
         ' entry is negative without that force, the side is skipped. Otherwise the rows are
         ' checked from 1 until an entry equal to -1.
-        If Not (_verticalPileLoads(1) < 0 And fndop_down + dsvnn <> 0) Then
-            If _verticalPileLoads(1) < 0 Then
+        If Not (dcv1(1) < 0 And fndop_down + dsvnn <> 0) Then
+            If dcv1(1) < 0 Then
                 If bindxx Then
                     If Combo14.SelectedIndex <= 0 Or Combo14.SelectedIndex = 5 Then
                         ReportBox.Text = ReportBox.Text & "сваи заходят под подколонник" & vbCrLf
@@ -252,7 +252,7 @@ Partial Class Form1
         End If
         Do
 3561:
-            If _verticalPileLoads(1) < 0 And fndop_down + dsvnn <> 0 Then
+            If dcv1(1) < 0 And fndop_down + dsvnn <> 0 Then
                 shearForce = Abs(fndop_down + dsvnn)
                 ' The projection runs from the pedestal face to the cap edge. dyogy is added on
                 ' this side and subtracted on the upper side (511), so an offset column lengthens
@@ -260,16 +260,16 @@ Partial Class Form1
                 projection = _offsetY / 2 - dyog / 2 + dyogy
             Else
                 shearForce = dcvp1(rowIndex)
-                projection = _verticalPileLoads(rowIndex)
+                projection = dcv1(rowIndex)
             End If
             If bindxx Then
                 ReportBox.Text = ReportBox.Text & "Расчетное значение поперечной силы Q = " & Format(shearForce, "0.000") & "т" & vbCrLf
                 ReportBox.Text = ReportBox.Text & "Длина проекции наклонного сечения с = " & Format(projection, "0.000") & "м" & vbCrLf
             End If
-            If rowIndex = 1 And _verticalPileLoads(1) >= 0 Then
+            If rowIndex = 1 And dcv1(1) >= 0 Then
                 ' The extreme-row moment is its shear times its projection plus half of Text2(3).
                 ' Example: Q = 150, c = 0.6, Text2(3) = 0.3 gives 150·0.75 = 112.5 t·m.
-                edgeMoment = dcvp1(rowIndex) * (_verticalPileLoads(rowIndex) + Val(Text2(3).Text) / 2)
+                edgeMoment = dcvp1(rowIndex) * (dcv1(rowIndex) + Val(Text2(3).Text) / 2)
                 If bindxx Then
                     ReportBox.Text = ReportBox.Text & "Расчетный момент от реакций свай крайнего ряда Мsec1 = " & Format(edgeMoment, "0.000") & "тм" & vbCrLf
                 End If
@@ -325,13 +325,13 @@ Partial Class Form1
             End If
             ' The single pedestal-face section passed, so go straight to the next side. The
             ' anchorage check applies only to pile rows.
-            If _verticalPileLoads(1) < 0 Then
+            If dcv1(1) < 0 Then
                 GoTo 8374
             End If
             rowIndex = rowIndex + 1
             ' The -1 entry ends the rows, so every such array must contain one after its last row.
             ' Otherwise the index runs past the end of the array.
-            If _verticalPileLoads(rowIndex) = -1 Then
+            If dcv1(rowIndex) = -1 Then
                 GoTo 3562
             End If
         Loop

@@ -1858,7 +1858,7 @@ Partial Friend Class Form1
                 _lateralLoad = -1000
                 _pileCompressionP = -1000
                 For i_q = 1 To 100
-                    _verticalPileLoads(i_q) = -1
+                    dcv1(i_q) = -1
                     _northPileLoads(i_q) = -1
                     _leftPileLoads(i_q) = -1
                     _pilePressures(i_q) = -1
@@ -1948,9 +1948,9 @@ Partial Friend Class Form1
                             For im = 1 To 100
                                 ' A new distance is added only if not already listed (exact
                                 ' match); it takes the first -1 slot.
-                                If _verticalPileLoads(im) = z1 Then Exit For
-                                If _verticalPileLoads(im) = -1 Then
-                                    _verticalPileLoads(im) = z1
+                                If dcv1(im) = z1 Then Exit For
+                                If dcv1(im) = -1 Then
+                                    dcv1(im) = z1
                                     Exit For
                                 End If
                             Next im
@@ -2158,8 +2158,8 @@ Partial Friend Class Form1
 
                         z1 = Math.Abs(coory1(i_q0) + dss / 2 - _upperOffsetY)
                         For im = 1 To 100
-                            If _verticalPileLoads(im) = -1 Then Exit For
-                            If _verticalPileLoads(im) - 0.000001 <= z1 Then
+                            If dcv1(im) = -1 Then Exit For
+                            If dcv1(im) - 0.000001 <= z1 Then
                                 dcvp1(im) = dcvp1(im) + coorp(i_q0)
 
                             End If

@@ -1061,7 +1061,7 @@
     ''' <summary>
     ''' Per row and per pile of the layout, indexed from 1 like the cap tables.
     ''' </summary>
-    Dim _verticalPileLoads(1000) As Single
+    Dim dcv1(1000) As Single
     Dim _northPileLoads(1000) As Single
     Dim _leftPileLoads(1000) As Single
     Dim _pilePressures(1000) As Single
