@@ -618,8 +618,8 @@ Partial Class Form1
                 ReportBox.Text = ReportBox.Text & "Расчетная поперечная сила от дополнительных нагрузок на границе крайней сваи Qд1 = " & Format(fndop_up1, "0.000") & "тм" & vbCrLf
             End If
         End If
-        If Not (_northPileLoads(1) < 0 And fndop_up + dsvnv <> 0) Then
-            If _northPileLoads(1) < 0 Then
+        If Not (dcn1(1) < 0 And fndop_up + dsvnv <> 0) Then
+            If dcn1(1) < 0 Then
                 If bindxx Then
                     If Combo14.SelectedIndex <= 0 Or Combo14.SelectedIndex = 5 Then
                         ReportBox.Text = ReportBox.Text & "сваи заходят под подколонник" & vbCrLf
@@ -635,14 +635,14 @@ Partial Class Form1
         End If
         Do
 3571:
-            If _northPileLoads(1) < 0 And fndop_up + dsvnv <> 0 Then
+            If dcn1(1) < 0 And fndop_up + dsvnv <> 0 Then
                 shearForce = Abs(fndop_up + dsvnv)
                 ' This mirrors 211: −dyogy makes this side shorter when the column is offset
                 ' toward it.
                 projection = _offsetY / 2 - dyog / 2 - dyogy
             Else
                 shearForce = dcnp1(rowIndex)
-                projection = _northPileLoads(rowIndex)
+                projection = dcn1(rowIndex)
             End If
             If bindxx Then
                 ReportBox.Text = ReportBox.Text & "Расчетное значение поперечной силы Q=" & Format(shearForce, "0.000") & "т" & vbCrLf
@@ -651,8 +651,8 @@ Partial Class Form1
             ' Unlike the lower and left sides, the extreme-row moment is taken at the last row
             ' before the -1 marker, not at row 1. The test reads index rowIndex + 1, so the array
             ' must hold the -1 marker directly after the last row.
-            If _northPileLoads(rowIndex + 1) = -1 And _northPileLoads(1) >= 0 Then
-                edgeMoment = dcnp1(rowIndex) * (_northPileLoads(rowIndex) + Val(Text2(3).Text) / 2)
+            If dcn1(rowIndex + 1) = -1 And dcn1(1) >= 0 Then
+                edgeMoment = dcnp1(rowIndex) * (dcn1(rowIndex) + Val(Text2(3).Text) / 2)
                 If bindxx Then
                     ReportBox.Text = ReportBox.Text & "Расчетный момент от реакций свай крайнего ряда Мsec1 = " & Format(edgeMoment, "0.000") & "тм" & vbCrLf
                 End If
@@ -693,11 +693,11 @@ Partial Class Form1
             If Not (concreteShear > Abs(shearForce)) Then
                 Exit Do
             End If
-            If _northPileLoads(1) < 0 Then
+            If dcn1(1) < 0 Then
                 GoTo 8375
             End If
             rowIndex = rowIndex + 1
-            If _northPileLoads(rowIndex) = -1 Then
+            If dcn1(rowIndex) = -1 Then
                 GoTo 3572
             End If
         Loop

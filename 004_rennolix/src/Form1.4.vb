@@ -1859,7 +1859,7 @@ Partial Friend Class Form1
                 _pileCompressionP = -1000
                 For i_q = 1 To 100
                     dcv1(i_q) = -1
-                    _northPileLoads(i_q) = -1
+                    dcn1(i_q) = -1
                     _leftPileLoads(i_q) = -1
                     _pilePressures(i_q) = -1
                 Next i_q
@@ -2055,9 +2055,9 @@ Partial Friend Class Form1
 
                             graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)))
                             For im = 1 To 100
-                                If _northPileLoads(im) = z1 Then Exit For
-                                If _northPileLoads(im) = -1 Then
-                                    _northPileLoads(im) = z1
+                                If dcn1(im) = z1 Then Exit For
+                                If dcn1(im) = -1 Then
+                                    dcn1(im) = z1
                                     Exit For
                                 End If
                             Next im
@@ -2223,8 +2223,8 @@ Partial Friend Class Form1
                         z1 = Math.Abs(coory1(i_q0) - dss / 2 - _lowerOffsetY)
                         For im = 1 To 100
 
-                            If _northPileLoads(im) = -1 Then Exit For
-                            If _northPileLoads(im) - 0.000001 <= z1 Then
+                            If dcn1(im) = -1 Then Exit For
+                            If dcn1(im) - 0.000001 <= z1 Then
                                 dcnp1(im) = dcnp1(im) + coorp(i_q0)
 
                             End If

@@ -989,13 +989,13 @@ M4:
 		End If
 		WriteLine(1, Str(Val(Text2(10).Text) - Val(Text2(22).Text) - Val(Text2(23).Text)))
 		WriteLine(1, Text1(20).Text)
-		If dcv1(1) < 0 Or _northPileLoads(1) < 0 Or (dcv1(1) < 0 And _northPileLoads(1) < 0) Then
-			If (dcv1(1) < 0 And _northPileLoads(1) >= 0) Or (dcv1(1) < 0 And _northPileLoads(1) < 0 And dsvnv <= dsvnn) Then
+		If dcv1(1) < 0 Or dcn1(1) < 0 Or (dcv1(1) < 0 And dcn1(1) < 0) Then
+			If (dcv1(1) < 0 And dcn1(1) >= 0) Or (dcv1(1) < 0 And dcn1(1) < 0 And dsvnv <= dsvnn) Then
 				If dsvnv <= 1 Then GoTo M7
 				WriteLine(1, dsvnv * 1000)
 				WriteLine(1, (_offsetY / 2 - dyog / 2) - dyogy)
 			End If
-			If (_northPileLoads(1) < 0 And dcv1(1) >= 0) Or (_northPileLoads(1) < 0 And dcv1(1) < 0 And dsvnn < dsvnv) Then
+			If (dcn1(1) < 0 And dcv1(1) >= 0) Or (dcn1(1) < 0 And dcv1(1) < 0 And dsvnn < dsvnv) Then
 				If dsvnn <= 1 Then GoTo M7
 				WriteLine(1, dsvnn * 1000)
 				WriteLine(1, (_offsetY / 2 - dyog / 2) + dyogy)

@@ -1062,7 +1062,7 @@
     ''' Per row and per pile of the layout, indexed from 1 like the cap tables.
     ''' </summary>
     Dim dcv1(1000) As Single
-    Dim _northPileLoads(1000) As Single
+    Dim dcn1(1000) As Single
     Dim _leftPileLoads(1000) As Single
     Dim _pilePressures(1000) As Single
     Dim dcv1_mp(1000) As Single
