@@ -937,8 +937,8 @@ Partial Class Form1
                 ReportBox.Text = ReportBox.Text & "Расчетная поперечная сила от дополнительных нагрузок на границе крайней сваи Qд1 = " & Format(fndop_left1, "0.000") & "тм" & vbCrLf
             End If
         End If
-        If Not (_leftPileLoads(1) < 0 And fndop_left + dsvnl <> 0) Then
-            If _leftPileLoads(1) < 0 Then
+        If Not (dcl1(1) < 0 And fndop_left + dsvnl <> 0) Then
+            If dcl1(1) < 0 Then
                 If bindxx Then
                     If Combo14.SelectedIndex <= 0 Or Combo14.SelectedIndex = 5 Then
                         ReportBox.Text = ReportBox.Text & "сваи заходят под подколонник" & vbCrLf
@@ -954,21 +954,21 @@ Partial Class Form1
         End If
         Do
 3581:
-            If _leftPileLoads(1) < 0 And fndop_left + dsvnl <> 0 Then
+            If dcl1(1) < 0 And fndop_left + dsvnl <> 0 Then
                 shearForce = Abs(fndop_left + dsvnl)
                 ' The projection runs from the pedestal face to the left cap edge, with +dxogx on
                 ' this side and −dxogx on the right (1119).
                 projection = _offsetX / 2 - dxog / 2 + dxogx
             Else
                 shearForce = dclp1(rowIndex)
-                projection = _leftPileLoads(rowIndex)
+                projection = dcl1(rowIndex)
             End If
             If bindxx Then
                 ReportBox.Text = ReportBox.Text & "Расчетное значение поперечной силы Q=" & Format(shearForce, "0.000") & "т" & vbCrLf
                 ReportBox.Text = ReportBox.Text & "Длина проекции наклонного сечения с=" & Format(projection, "0.000") & "м" & vbCrLf
             End If
-            If rowIndex = 1 And _leftPileLoads(1) >= 0 Then
-                edgeMoment = dclp1(rowIndex) * (_leftPileLoads(rowIndex) + Val(Text2(3).Text) / 2)
+            If rowIndex = 1 And dcl1(1) >= 0 Then
+                edgeMoment = dclp1(rowIndex) * (dcl1(rowIndex) + Val(Text2(3).Text) / 2)
                 If bindxx Then
                     ReportBox.Text = ReportBox.Text & "Расчетный момент от реакций свай крайнего ряда Мsec1 = " & Format(edgeMoment, "0.000") & "тм" & vbCrLf
                 End If
@@ -1009,11 +1009,11 @@ Partial Class Form1
             If Not (concreteShear > Abs(shearForce)) Then
                 Exit Do
             End If
-            If _leftPileLoads(1) < 0 Then
+            If dcl1(1) < 0 Then
                 GoTo 8376
             End If
             rowIndex = rowIndex + 1
-            If _leftPileLoads(rowIndex) = -1 Then
+            If dcl1(rowIndex) = -1 Then
                 GoTo 3582
             End If
         Loop

@@ -1860,7 +1860,7 @@ Partial Friend Class Form1
                 For i_q = 1 To 100
                     dcv1(i_q) = -1
                     dcn1(i_q) = -1
-                    _leftPileLoads(i_q) = -1
+                    dcl1(i_q) = -1
                     _pilePressures(i_q) = -1
                 Next i_q
 
@@ -2001,9 +2001,9 @@ Partial Friend Class Form1
 
                             graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
                             For im = 1 To 100
-                                If _leftPileLoads(im) = z1 Then Exit For
-                                If _leftPileLoads(im) = -1 Then
-                                    _leftPileLoads(im) = z1
+                                If dcl1(im) = z1 Then Exit For
+                                If dcl1(im) = -1 Then
+                                    dcl1(im) = z1
                                     Exit For
                                 End If
                             Next im
@@ -2190,8 +2190,8 @@ Partial Friend Class Form1
 
                         z1 = (Math.Abs(coorx1(i_q0) + dss / 2 - _leftOffsetX))
                         For im = 1 To 100
-                            If _leftPileLoads(im) = -1 Then Exit For
-                            If _leftPileLoads(im) - 0.000001 <= z1 Then
+                            If dcl1(im) = -1 Then Exit For
+                            If dcl1(im) - 0.000001 <= z1 Then
                                 dclp1(im) = dclp1(im) + coorp(i_q0)
                             End If
 
