@@ -1249,8 +1249,8 @@ Partial Class Form1
                 ReportBox.Text = ReportBox.Text & "Расчетная поперечная сила от дополнительных нагрузок на границе крайней сваи Qд1 = " & Format(fndop_right1, "0.000") & "тм" & vbCrLf
             End If
         End If
-        If Not (_pilePressures(1) < 0 And fndop_right + dsvnr <> 0) Then
-            If _pilePressures(1) < 0 Then
+        If Not (dcp1(1) < 0 And fndop_right + dsvnr <> 0) Then
+            If dcp1(1) < 0 Then
                 If bindxx Then
                     If Combo14.SelectedIndex <= 0 Or Combo14.SelectedIndex = 5 Then
                         ReportBox.Text = ReportBox.Text & "сваи заходят под подколонник" & vbCrLf
@@ -1266,20 +1266,20 @@ Partial Class Form1
         End If
         Do
 3591:
-            If _pilePressures(1) < 0 And fndop_right + dsvnr <> 0 Then
+            If dcp1(1) < 0 And fndop_right + dsvnr <> 0 Then
                 shearForce = Abs(fndop_right + dsvnr)
                 projection = _offsetX / 2 - dxog / 2 - dxogx
             Else
                 shearForce = dcpp1(rowIndex)
-                projection = _pilePressures(rowIndex)
+                projection = dcp1(rowIndex)
             End If
             If bindxx Then
                 ReportBox.Text = ReportBox.Text & "Расчетное значение поперечной силы Q = " & Format(shearForce, "0.000") & "т" & vbCrLf
                 ReportBox.Text = ReportBox.Text & "Длина проекции наклонного сечения с = " & Format(projection, "0.000") & "м" & vbCrLf
             End If
             ' As at 520, the extreme row on the right is the last row before the -1 marker.
-            If _pilePressures(rowIndex + 1) = -1 And _pilePressures(1) >= 0 Then
-                edgeMoment = dcpp1(rowIndex) * (_pilePressures(rowIndex) + Val(Text2(3).Text) / 2)
+            If dcp1(rowIndex + 1) = -1 And dcp1(1) >= 0 Then
+                edgeMoment = dcpp1(rowIndex) * (dcp1(rowIndex) + Val(Text2(3).Text) / 2)
                 If bindxx Then
                     ReportBox.Text = ReportBox.Text & "Расчетный момент от реакций свай крайнего ряда Мsec1 = " & Format(edgeMoment, "0.000") & "тм" & vbCrLf
                 End If
@@ -1318,11 +1318,11 @@ Partial Class Form1
             If Not (concreteShear > Abs(shearForce)) Then
                 Exit Do
             End If
-            If _pilePressures(1) < 0 Then
+            If dcp1(1) < 0 Then
                 GoTo 8377
             End If
             rowIndex = rowIndex + 1
-            If _pilePressures(rowIndex) = -1 Then
+            If dcp1(rowIndex) = -1 Then
                 GoTo 3592
             End If
         Loop

@@ -1861,7 +1861,7 @@ Partial Friend Class Form1
                     dcv1(i_q) = -1
                     dcn1(i_q) = -1
                     dcl1(i_q) = -1
-                    _pilePressures(i_q) = -1
+                    dcp1(i_q) = -1
                 Next i_q
 
                 If Not sros19 = "0" Then
@@ -2105,9 +2105,9 @@ Partial Friend Class Form1
 
                             graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
                             For im = 1 To 100
-                                If _pilePressures(im) = z1 Then Exit For
-                                If _pilePressures(im) = -1 Then
-                                    _pilePressures(im) = z1
+                                If dcp1(im) = z1 Then Exit For
+                                If dcp1(im) = -1 Then
+                                    dcp1(im) = z1
                                     Exit For
                                 End If
                             Next im
@@ -2256,8 +2256,8 @@ Partial Friend Class Form1
                         z1 = Math.Abs(coorx1(i_q0) - dss / 2 - _rightOffsetX)
                         For im = 1 To 100
 
-                            If _pilePressures(im) = -1 Then Exit For
-                            If _pilePressures(im) - 0.000001 <= z1 Then
+                            If dcp1(im) = -1 Then Exit For
+                            If dcp1(im) - 0.000001 <= z1 Then
                                 dcpp1(im) = dcpp1(im) + coorp(i_q0)
 
 

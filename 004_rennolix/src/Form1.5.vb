@@ -867,13 +867,13 @@ M2:
 		' Exactly one side is written: the one whose load is negative, or, if both are, the
 		' one with the smaller dsvn value. A value of 1 or less jumps to M4, whose record
 		' "-1000, 1" stands for no such force.
-		If _pilePressures(1) < 0 Or dcl1(1) < 0 Or (_pilePressures(1) < 0 And dcl1(1) < 0) Then
-			If (_pilePressures(1) < 0 And dcl1(1) >= 0) Or (_pilePressures(1) < 0 And dcl1(1) < 0 And dsvnr <= dsvnl) Then
+		If dcp1(1) < 0 Or dcl1(1) < 0 Or (dcp1(1) < 0 And dcl1(1) < 0) Then
+			If (dcp1(1) < 0 And dcl1(1) >= 0) Or (dcp1(1) < 0 And dcl1(1) < 0 And dsvnr <= dsvnl) Then
 				If dsvnr <= 1 Then GoTo M4
 				WriteLine(1, dsvnr * 1000)
 				WriteLine(1, (_offsetX / 2 - dxog / 2) - dxogx)
 			End If
-			If (dcl1(1) < 0 And _pilePressures(1) >= 0) Or (dcl1(1) < 0 And _pilePressures(1) < 0 And dsvnl < dsvnr) Then
+			If (dcl1(1) < 0 And dcp1(1) >= 0) Or (dcl1(1) < 0 And dcp1(1) < 0 And dsvnl < dsvnr) Then
 				If dsvnl <= 1 Then GoTo M4
 				WriteLine(1, dsvnl * 1000)
 				WriteLine(1, (_offsetX / 2 - dxog / 2) + dxogx)

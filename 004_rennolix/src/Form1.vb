@@ -1064,7 +1064,7 @@
     Dim dcv1(1000) As Single
     Dim dcn1(1000) As Single
     Dim dcl1(1000) As Single
-    Dim _pilePressures(1000) As Single
+    Dim dcp1(1000) As Single
     Dim dcv1_mp(1000) As Single
     Dim dcn1_mp(1000) As Single
     Dim dcl1_mp(1000) As Single
