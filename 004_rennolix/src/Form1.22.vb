@@ -523,7 +523,7 @@ Partial Class Form1
         ' side's.
         firstProjection = 0
         firstShear = 0
-        pileSum = _snowLoadP
+        pileSum = dsnp
         If bindxx Then
             ReportBox.Text = ReportBox.Text & "Расчетный момент от реакции свай М=" & Format(dsnpm, "0.000") & "тм" & vbCrLf
             ReportBox.Text = ReportBox.Text & "Расчетный момент от грунта, полезной и плиты Mгп =" & Format(-dsvmn, "0.000") & "тм" & vbCrLf

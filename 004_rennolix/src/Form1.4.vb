@@ -1906,7 +1906,7 @@ Partial Friend Class Form1
 
             End If
             _upperLoadP = 0
-            _snowLoadP = 0
+            dsnp = 0
             _leftLoadP = 0
             _sidePressureP = 0
             dsvpm = 0
@@ -2063,7 +2063,7 @@ Partial Friend Class Form1
                             Next im
                         End If
 
-                        _snowLoadP = _snowLoadP + coorp(i_q0)
+                        dsnp = dsnp + coorp(i_q0)
                         dsnpm = dsnpm + coorp(i_q0) * ((z1 + (dss / 2)) + (nry))
 
                     End If

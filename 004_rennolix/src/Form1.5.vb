@@ -1058,8 +1058,8 @@ M7:
 		End If
 		WriteLine(1, Str(Val(Text2(10).Text) - Val(Text2(22).Text) - Val(Text2(23).Text)))
 		WriteLine(1, Text1(20).Text)
-		If _snowLoadP >= _upperLoadP Then
-			WriteLine(1, _snowLoadP * 1000)
+		If dsnp >= _upperLoadP Then
+			WriteLine(1, dsnp * 1000)
 		Else
 			WriteLine(1, _upperLoadP * 1000)
 		End If
