@@ -1162,7 +1162,7 @@ Partial Class Form1
         End If
         firstProjection = 0
         firstShear = 0
-        pileSum = _sidePressureP
+        pileSum = dspp
         If bindxx Then
             ReportBox.Text = ReportBox.Text & "Расчетный момент от реакции свай М=" & Format(dsppm, "0.000") & "тм" & vbCrLf
             ReportBox.Text = ReportBox.Text & "Расчетный момент от грунта, полезной и плиты Mгп =" & Format(-dsvmr, "0.000") & "тм" & vbCrLf

@@ -1908,7 +1908,7 @@ Partial Friend Class Form1
             _upperLoadP = 0
             dsnp = 0
             _leftLoadP = 0
-            _sidePressureP = 0
+            dspp = 0
             dsvpm = 0
             dsnpm = 0
             dslpm = 0
@@ -2113,7 +2113,7 @@ Partial Friend Class Form1
                             Next im
                         End If
 
-                        _sidePressureP = _sidePressureP + coorp(i_q0)
+                        dspp = dspp + coorp(i_q0)
                         dsppm = dsppm + coorp(i_q0) * ((z1 + (dss / 2)) + (nrx))
                     End If
                 End If

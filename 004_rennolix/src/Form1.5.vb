@@ -936,8 +936,8 @@ M4:
 		End If
 		WriteLine(1, Str(Val(Text2(10).Text) - Val(Text2(22).Text) - Val(Text2(23).Text)))
 		WriteLine(1, Text1(20).Text)
-		If _sidePressureP >= _leftLoadP Then
-			WriteLine(1, _sidePressureP * 1000)
+		If dspp >= _leftLoadP Then
+			WriteLine(1, dspp * 1000)
 		Else
 			WriteLine(1, _leftLoadP * 1000)
 		End If
