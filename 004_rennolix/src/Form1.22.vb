@@ -127,7 +127,7 @@ Partial Class Form1
             ReportBox.Text = ReportBox.Text & "Расчетный момент от грунта, полезной и плиты Mгп =" & Format(-dsvmv, "0.000") & "тм" & vbCrLf
         End If
         ' pileSum is only printed on each side and never enters a check.
-        pileSum = _upperLoadP
+        pileSum = dsvp
         If fmbdop_d <> 0 Then
             If bindxx Then
                 ReportBox.Text = ReportBox.Text & "Расчетный момент от дополнительных нагрузок Mд = " & Format(-fmbdop_d, "0.000") & "тм" & vbCrLf
@@ -1511,7 +1511,7 @@ Partial Class Form1
                 If bindxx Then
                     ReportBox.Text = ReportBox.Text & vbCrLf & "Расчет плитной части между подколонниками по Y:" & vbCrLf
                 End If
-                pileSum = _upperLoadP
+                pileSum = dsvp
                 If bindxx Then
                     ReportBox.Text = ReportBox.Text & "Расчетный пролетный МАХ момент от реакции свай М = " & Format(dc_m_pry_max, "0.000") & "тм" & vbCrLf
                     ReportBox.Text = ReportBox.Text & "Расчетный  опорный МAX момент от реакции свай М = " & Format(dc_m_pry_min, "0.000") & "тм" & vbCrLf
@@ -1639,7 +1639,7 @@ Partial Class Form1
             If bindxx Then
                 ReportBox.Text = ReportBox.Text & vbCrLf & "Расчет плитной части между подколонниками по X:" & vbCrLf
             End If
-            pileSum = _upperLoadP
+            pileSum = dsvp
             If bindxx Then
                 ReportBox.Text = ReportBox.Text & "Расчетный пролетный МАХ момент от реакции свай М = " & Format(dc_m_prx_max, "0.000") & "тм" & vbCrLf
                 ReportBox.Text = ReportBox.Text & "Расчетный опорный МAX момент от реакции свай М = " & Format(dc_m_prx_min, "0.000") & "тм" & vbCrLf

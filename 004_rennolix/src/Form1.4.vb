@@ -1905,7 +1905,7 @@ Partial Friend Class Form1
                 Next i_q
 
             End If
-            _upperLoadP = 0
+            dsvp = 0
             dsnp = 0
             _leftLoadP = 0
             dspp = 0
@@ -1956,7 +1956,7 @@ Partial Friend Class Form1
                             Next im
                         End If
 
-                        _upperLoadP = _upperLoadP + coorp(i_q0)
+                        dsvp = dsvp + coorp(i_q0)
 
                         dsvpm = dsvpm + (coorp(i_q0) * ((z1 + (dss / 2)) + nry))
 

@@ -1058,10 +1058,10 @@ M7:
 		End If
 		WriteLine(1, Str(Val(Text2(10).Text) - Val(Text2(22).Text) - Val(Text2(23).Text)))
 		WriteLine(1, Text1(20).Text)
-		If dsnp >= _upperLoadP Then
+		If dsnp >= dsvp Then
 			WriteLine(1, dsnp * 1000)
 		Else
-			WriteLine(1, _upperLoadP * 1000)
+			WriteLine(1, dsvp * 1000)
 		End If
 		WriteLine(1, Combo2.Text)
 		WriteLine(1, Str(Val(Text2(24).Text) / 10))
