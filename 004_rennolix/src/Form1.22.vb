@@ -844,7 +844,7 @@ Partial Class Form1
         firstProjection = 0
         firstShear = 0
         ' The left side starts with cleared first-row values, like 405.
-        pileSum = _leftLoadP
+        pileSum = dslp
         If bindxx Then
             ReportBox.Text = ReportBox.Text & "Расчетный момент от реакции свай М=" & Format(dslpm, "0.000") & "тм" & vbCrLf
             ReportBox.Text = ReportBox.Text & "Расчетный момент от грунта, полезной и плиты Mгп =" & Format(-dsvml, "0.000") & "тм" & vbCrLf

@@ -1907,7 +1907,7 @@ Partial Friend Class Form1
             End If
             dsvp = 0
             dsnp = 0
-            _leftLoadP = 0
+            dslp = 0
             dspp = 0
             dsvpm = 0
             dsnpm = 0
@@ -2010,7 +2010,7 @@ Partial Friend Class Form1
 
                         End If
 
-                        _leftLoadP = _leftLoadP + coorp(i_q0)
+                        dslp = dslp + coorp(i_q0)
 
                         dslpm = dslpm + coorp(i_q0) * ((z1 + (dss / 2)) + (nrx))
 

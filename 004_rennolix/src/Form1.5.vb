@@ -936,10 +936,10 @@ M4:
 		End If
 		WriteLine(1, Str(Val(Text2(10).Text) - Val(Text2(22).Text) - Val(Text2(23).Text)))
 		WriteLine(1, Text1(20).Text)
-		If dspp >= _leftLoadP Then
+		If dspp >= dslp Then
 			WriteLine(1, dspp * 1000)
 		Else
-			WriteLine(1, _leftLoadP * 1000)
+			WriteLine(1, dslp * 1000)
 		End If
 		WriteLine(1, Combo2.Text)
 		WriteLine(1, Str(Val(Text2(24).Text) / 10))
