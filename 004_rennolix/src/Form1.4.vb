@@ -1853,7 +1853,7 @@ Partial Friend Class Form1
 
                 ' -1 marks the end of each list of distinct distances from a face, so the lists
                 ' start empty; at most 100 distinct values are kept per face.
-                _verticalLoad = -1000
+                dcv = -1000
                 _pileCompressionN = -1000
                 _lateralLoad = -1000
                 _pileCompressionP = -1000
