@@ -1854,7 +1854,7 @@ Partial Friend Class Form1
                 ' -1 marks the end of each list of distinct distances from a face, so the lists
                 ' start empty; at most 100 distinct values are kept per face.
                 dcv = -1000
-                _pileCompressionN = -1000
+                dcn = -1000
                 _lateralLoad = -1000
                 _pileCompressionP = -1000
                 For i_q = 1 To 100
