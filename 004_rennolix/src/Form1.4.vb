@@ -1855,7 +1855,7 @@ Partial Friend Class Form1
                 ' start empty; at most 100 distinct values are kept per face.
                 dcv = -1000
                 dcn = -1000
-                _lateralLoad = -1000
+                dcl = -1000
                 _pileCompressionP = -1000
                 For i_q = 1 To 100
                     dcv1(i_q) = -1
