@@ -1856,7 +1856,7 @@ Partial Friend Class Form1
                 dcv = -1000
                 dcn = -1000
                 dcl = -1000
-                _pileCompressionP = -1000
+                dcp = -1000
                 For i_q = 1 To 100
                     dcv1(i_q) = -1
                     dcn1(i_q) = -1

@@ -1043,7 +1043,7 @@
     ''' Single keeps about 7 significant digits. 1234567.8 stored in a Single becomes 1234567.75,
     ''' and assigning one of the Double fields here rounds it the same way.
     ''' </summary>
-    Dim _pileCompressionP, dcn, dh01, dsnp, dsvp, dslp, dcv, dcl, dspp As Single
+    Dim dcp, dcn, dh01, dsnp, dsvp, dslp, dcv, dcl, dspp As Single
 
     Dim dcp_mp, dcn_mp, dsnp_mp, dsvp_mp, dslp_mp, dcv_mp, dcl_mp, dspp_mp As Single
 
