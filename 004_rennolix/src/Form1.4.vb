@@ -1820,12 +1820,12 @@ Partial Friend Class Form1
                 If sros19 = "2" Or sros19 = "3" Then
 
                     ' Pedestal pairs widen the faces by half the column 128 or 127 size.
-                    ' _firstCoordX and _secondCoordX are that size in metres less the pedestal
+                    ' _spanY and _secondCoordX are that size in metres less the pedestal
                     ' extent; the span formulas below use them.
                     _upperOffsetY = _upperOffsetY - (Val(sros(PileGrid.Row, 128)) / 2000)
                     _lowerOffsetY = _lowerOffsetY + (Val(sros(PileGrid.Row, 128)) / 2000)
 
-                    _firstCoordX = (Val(sros(PileGrid.Row, 128)) / 1000) - dyog
+                    _spanY = (Val(sros(PileGrid.Row, 128)) / 1000) - dyog
 
                 End If
                 If sros19 = "1" Or sros19 = "3" Then
@@ -1983,12 +1983,12 @@ Partial Friend Class Form1
 
                         z1 = Math.Abs(coory1(i_q0) - dysv_mp)
                         dsvp_mp = dsvp_mp + coorp(i_q0)
-                        ' Piles between the faces act on a span L = _firstCoordX + 2·nry as point
+                        ' Piles between the faces act on a span L = _spanY + 2·nry as point
                         ' loads at a = z1 + nry, b = L - a. These are the fixed-end moments
                         ' P·a·b²/L² and P·a²·b/L². Example: P = 100, L = 2, a = 0.5 gives 28.1 and
                         ' 9.4.
-                        dsvpm_mp = dsvpm_mp + (coorp(i_q0) - dqz) * ((z1) + (nry)) * (_firstCoordX - (z1) + nry) ^ 2 / (((_firstCoordX) + (nry * 2)) ^ 2)
-                        dsnpm_mp = dsnpm_mp + ((coorp(i_q0) - dqz) * ((z1) + (nry)) ^ 2 * (_firstCoordX - (z1) + nry)) / (((_firstCoordX) + (nry * 2)) ^ 2)
+                        dsvpm_mp = dsvpm_mp + (coorp(i_q0) - dqz) * ((z1) + (nry)) * (_spanY - (z1) + nry) ^ 2 / (((_spanY) + (nry * 2)) ^ 2)
+                        dsnpm_mp = dsnpm_mp + ((coorp(i_q0) - dqz) * ((z1) + (nry)) ^ 2 * (_spanY - (z1) + nry)) / (((_spanY) + (nry * 2)) ^ 2)
                     End If
                 End If
 
@@ -2090,8 +2090,8 @@ Partial Friend Class Form1
 
                         z1 = Math.Abs(coory1(i_q0) - dysn_mp)
                         dsnp_mp = dsnp_mp + coorp(i_q0)
-                        dsnpm_mp = dsnpm_mp + (coorp(i_q0) - dqz) * ((z1) + (nry)) * (_firstCoordX - (z1) + nry) ^ 2 / ((_firstCoordX) + (nry * 2)) ^ 2
-                        dsvpm_mp = dsvpm_mp + ((coorp(i_q0) - dqz) * ((z1) + (nry)) ^ 2 * (_firstCoordX - (z1) + nry)) / ((_firstCoordX) + (nry * 2)) ^ 2
+                        dsnpm_mp = dsnpm_mp + (coorp(i_q0) - dqz) * ((z1) + (nry)) * (_spanY - (z1) + nry) ^ 2 / ((_spanY) + (nry * 2)) ^ 2
+                        dsvpm_mp = dsvpm_mp + ((coorp(i_q0) - dqz) * ((z1) + (nry)) ^ 2 * (_spanY - (z1) + nry)) / ((_spanY) + (nry * 2)) ^ 2
 
 
                     End If
@@ -2294,9 +2294,9 @@ Partial Friend Class Form1
                             End If
 
                             If ((dcv1_mp(im) + dss / 2) < z1) Then
-                                _momentRadiusY(im) = _momentRadiusY(im) + ((coorp(i_q0) - dqz) * (_firstCoordX - (z1) + nry) / ((_firstCoordX) + (nry * 2)) * ((dcv1_mp(im) + dss / 2) + (nry)))
+                                _momentRadiusY(im) = _momentRadiusY(im) + ((coorp(i_q0) - dqz) * (_spanY - (z1) + nry) / ((_spanY) + (nry * 2)) * ((dcv1_mp(im) + dss / 2) + (nry)))
                             Else
-                                _momentRadiusY(im) = _momentRadiusY(im) + ((coorp(i_q0) - dqz) * ((z1) + (nry)) / ((_firstCoordX) + (nry * 2))) * (_firstCoordX - ((dcv1_mp(im) + dss / 2)) + (nry))
+                                _momentRadiusY(im) = _momentRadiusY(im) + ((coorp(i_q0) - dqz) * ((z1) + (nry)) / ((_spanY) + (nry * 2))) * (_spanY - ((dcv1_mp(im) + dss / 2)) + (nry))
                             End If
                         Next im
 
@@ -2305,10 +2305,10 @@ Partial Friend Class Form1
                             If dcn1_mp(im) = -1 Then Exit For
 
                             If (((dcn1_mp(im) + dss / 2)) <= z1) Then
-                                _momentRadiusY(im + ikress_wall) = _momentRadiusY(im + ikress_wall) + ((coorp(i_q0) - dqz) * (_firstCoordX - (z1) + nry) / ((_firstCoordX) + (nry * 2)) * (((dcn1_mp(im) + dss / 2)) + (nry)))
+                                _momentRadiusY(im + ikress_wall) = _momentRadiusY(im + ikress_wall) + ((coorp(i_q0) - dqz) * (_spanY - (z1) + nry) / ((_spanY) + (nry * 2)) * (((dcn1_mp(im) + dss / 2)) + (nry)))
 
                             Else
-                                _momentRadiusY(im + ikress_wall) = _momentRadiusY(im + ikress_wall) + ((coorp(i_q0) - dqz) * ((z1) + (nry)) / ((_firstCoordX) + (nry * 2))) * (_firstCoordX - ((dcn1_mp(im) + dss / 2)) + (nry))
+                                _momentRadiusY(im + ikress_wall) = _momentRadiusY(im + ikress_wall) + ((coorp(i_q0) - dqz) * ((z1) + (nry)) / ((_spanY) + (nry * 2))) * (_spanY - ((dcn1_mp(im) + dss / 2)) + (nry))
 
                             End If
                         Next im

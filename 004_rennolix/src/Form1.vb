@@ -392,7 +392,7 @@
 
     Dim dxsp_mp As Single
 
-    Dim _firstCoordX As Single
+    Dim _spanY As Single
 
     Dim _secondCoordX As Single
 
