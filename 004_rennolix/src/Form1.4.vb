@@ -1820,7 +1820,7 @@ Partial Friend Class Form1
                 If sros19 = "2" Or sros19 = "3" Then
 
                     ' Pedestal pairs widen the faces by half the column 128 or 127 size.
-                    ' _spanY and _secondCoordX are that size in metres less the pedestal
+                    ' _spanY and _spanX are that size in metres less the pedestal
                     ' extent; the span formulas below use them.
                     _upperOffsetY = _upperOffsetY - (Val(sros(PileGrid.Row, 128)) / 2000)
                     _lowerOffsetY = _lowerOffsetY + (Val(sros(PileGrid.Row, 128)) / 2000)
@@ -1831,7 +1831,7 @@ Partial Friend Class Form1
                 If sros19 = "1" Or sros19 = "3" Then
                     _leftOffsetX = _leftOffsetX - (Val(sros(PileGrid.Row, 127)) / 2000)
                     _rightOffsetX = _rightOffsetX + (Val(sros(PileGrid.Row, 127)) / 2000)
-                    _secondCoordX = (Val(sros(PileGrid.Row, 127)) / 1000) - dxog
+                    _spanX = (Val(sros(PileGrid.Row, 127)) / 1000) - dxog
                 End If
 
 
@@ -2041,8 +2041,8 @@ Partial Friend Class Form1
                         z1 = Math.Abs(coorx1(i_q0) - dxsl_mp)
                         dslp_mp = dslp_mp + coorp(i_q0)
 
-                        dslpm_mp = dslpm_mp + (coorp(i_q0) - dqz) * ((z1) + (nrx)) * (_secondCoordX - (z1) + nrx) ^ 2 / ((_secondCoordX) + (nrx * 2)) ^ 2
-                        dsppm_mp = dsppm_mp + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) ^ 2 * (_secondCoordX - (z1) + nrx)) / ((_secondCoordX) + (nrx * 2)) ^ 2
+                        dslpm_mp = dslpm_mp + (coorp(i_q0) - dqz) * ((z1) + (nrx)) * (_spanX - (z1) + nrx) ^ 2 / ((_spanX) + (nrx * 2)) ^ 2
+                        dsppm_mp = dsppm_mp + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) ^ 2 * (_spanX - (z1) + nrx)) / ((_spanX) + (nrx * 2)) ^ 2
 
                     End If
                 End If
@@ -2140,9 +2140,9 @@ Partial Friend Class Form1
 
                         z1 = Math.Abs(coorx1(i_q0) - dxsp_mp)
                         dspp_mp = dspp_mp + coorp(i_q0)
-                        dsppm_mp = dsppm_mp + (coorp(i_q0) - dqz) * ((z1) + (nrx)) * (_secondCoordX - (z1) + nrx) ^ 2 / ((_secondCoordX) + (nrx * 2)) ^ 2
+                        dsppm_mp = dsppm_mp + (coorp(i_q0) - dqz) * ((z1) + (nrx)) * (_spanX - (z1) + nrx) ^ 2 / ((_spanX) + (nrx * 2)) ^ 2
 
-                        dslpm_mp = dslpm_mp + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) ^ 2 * (_secondCoordX - (z1) + nrx)) / ((_secondCoordX) + (nrx * 2)) ^ 2
+                        dslpm_mp = dslpm_mp + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) ^ 2 * (_spanX - (z1) + nrx)) / ((_spanX) + (nrx * 2)) ^ 2
 
                     End If
                 End If
@@ -2328,10 +2328,10 @@ Partial Friend Class Form1
                             If ((dcl1_mp(im) + dss / 2) <= z1) Then
 
 
-                                _momentRadiusX(im) = _momentRadiusX(im) + ((coorp(i_q0) - dqz) * (_secondCoordX - (z1) + nrx) / ((_secondCoordX) + (nrx * 2))) * ((dcl1_mp(im) + dss / 2) + (nrx))
+                                _momentRadiusX(im) = _momentRadiusX(im) + ((coorp(i_q0) - dqz) * (_spanX - (z1) + nrx) / ((_spanX) + (nrx * 2))) * ((dcl1_mp(im) + dss / 2) + (nrx))
                             Else
 
-                                _momentRadiusX(im) = _momentRadiusX(im) + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) / ((_secondCoordX) + (nrx * 2))) * (_secondCoordX - ((dcl1_mp(im) + dss / 2)) + (nrx))
+                                _momentRadiusX(im) = _momentRadiusX(im) + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) / ((_spanX) + (nrx * 2))) * (_spanX - ((dcl1_mp(im) + dss / 2)) + (nrx))
 
                             End If
                         Next im
@@ -2342,10 +2342,10 @@ Partial Friend Class Form1
 
                             If ((dcp1_mp(im) + dss / 2) <= z1) Then
 
-                                _momentRadiusX(im + ikress_wall) = _momentRadiusX(im + ikress_wall) + ((coorp(i_q0) - dqz) * (_secondCoordX - (z1) + nrx) / ((_secondCoordX) + (nrx * 2))) * ((dcp1_mp(im) + dss / 2) + (nrx))
+                                _momentRadiusX(im + ikress_wall) = _momentRadiusX(im + ikress_wall) + ((coorp(i_q0) - dqz) * (_spanX - (z1) + nrx) / ((_spanX) + (nrx * 2))) * ((dcp1_mp(im) + dss / 2) + (nrx))
                             Else
 
-                                _momentRadiusX(im + ikress_wall) = _momentRadiusX(im + ikress_wall) + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) / ((_secondCoordX) + (nrx * 2))) * (_secondCoordX - ((dcp1_mp(im) + dss / 2)) + (nrx))
+                                _momentRadiusX(im + ikress_wall) = _momentRadiusX(im + ikress_wall) + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) / ((_spanX) + (nrx * 2))) * (_spanX - ((dcp1_mp(im) + dss / 2)) + (nrx))
 
                             End If
                         Next im

@@ -394,7 +394,7 @@
 
     Dim _spanY As Single
 
-    Dim _secondCoordX As Single
+    Dim _spanX As Single
 
     Dim KRatio As Single
 
