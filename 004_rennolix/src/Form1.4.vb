@@ -1898,7 +1898,7 @@ Partial Friend Class Form1
                     dcnp1_mp(i_q) = 0
                     dclp1_mp(i_q) = 0
                     dcpp1_mp(i_q) = 0
-                    _momentRadiusX(i_q) = 0
+                    _sectionMomentX(i_q) = 0
 
                     _momentRadiusY(i_q) = 0
 
@@ -2328,10 +2328,10 @@ Partial Friend Class Form1
                             If ((dcl1_mp(im) + dss / 2) <= z1) Then
 
 
-                                _momentRadiusX(im) = _momentRadiusX(im) + ((coorp(i_q0) - dqz) * (_spanX - (z1) + nrx) / ((_spanX) + (nrx * 2))) * ((dcl1_mp(im) + dss / 2) + (nrx))
+                                _sectionMomentX(im) = _sectionMomentX(im) + ((coorp(i_q0) - dqz) * (_spanX - (z1) + nrx) / ((_spanX) + (nrx * 2))) * ((dcl1_mp(im) + dss / 2) + (nrx))
                             Else
 
-                                _momentRadiusX(im) = _momentRadiusX(im) + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) / ((_spanX) + (nrx * 2))) * (_spanX - ((dcl1_mp(im) + dss / 2)) + (nrx))
+                                _sectionMomentX(im) = _sectionMomentX(im) + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) / ((_spanX) + (nrx * 2))) * (_spanX - ((dcl1_mp(im) + dss / 2)) + (nrx))
 
                             End If
                         Next im
@@ -2342,10 +2342,10 @@ Partial Friend Class Form1
 
                             If ((dcp1_mp(im) + dss / 2) <= z1) Then
 
-                                _momentRadiusX(im + ikress_wall) = _momentRadiusX(im + ikress_wall) + ((coorp(i_q0) - dqz) * (_spanX - (z1) + nrx) / ((_spanX) + (nrx * 2))) * ((dcp1_mp(im) + dss / 2) + (nrx))
+                                _sectionMomentX(im + ikress_wall) = _sectionMomentX(im + ikress_wall) + ((coorp(i_q0) - dqz) * (_spanX - (z1) + nrx) / ((_spanX) + (nrx * 2))) * ((dcp1_mp(im) + dss / 2) + (nrx))
                             Else
 
-                                _momentRadiusX(im + ikress_wall) = _momentRadiusX(im + ikress_wall) + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) / ((_spanX) + (nrx * 2))) * (_spanX - ((dcp1_mp(im) + dss / 2)) + (nrx))
+                                _sectionMomentX(im + ikress_wall) = _sectionMomentX(im + ikress_wall) + ((coorp(i_q0) - dqz) * ((z1) + (nrx)) / ((_spanX) + (nrx * 2))) * (_spanX - ((dcp1_mp(im) + dss / 2)) + (nrx))
 
                             End If
                         Next im
@@ -2372,10 +2372,10 @@ Partial Friend Class Form1
             End If
             If sros19 = "3" Or sros19 = "1" Then
                 For im = 1 To 100
-                    If _momentRadiusX(im) = -1 Then Exit For
-                    If dc_m_prx_max < _momentRadiusX(im) Then
+                    If _sectionMomentX(im) = -1 Then Exit For
+                    If dc_m_prx_max < _sectionMomentX(im) Then
 
-                        dc_m_prx_max = _momentRadiusX(im)
+                        dc_m_prx_max = _sectionMomentX(im)
                     End If
                 Next im
             End If

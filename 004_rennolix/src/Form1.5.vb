@@ -227,9 +227,9 @@ M1:
 		End If
 		If nm = "3" Or nm = "1" Then
 			For ind_sor = 1 To 100
-				If _momentRadiusX(ind_sor) = -1 Then Exit For
-				If dm_prx_max < _momentRadiusX(ind_sor) Then
-					dm_prx_max = _momentRadiusX(ind_sor)
+				If _sectionMomentX(ind_sor) = -1 Then Exit For
+				If dm_prx_max < _sectionMomentX(ind_sor) Then
+					dm_prx_max = _sectionMomentX(ind_sor)
 				End If
 			Next ind_sor
 		End If

@@ -1070,7 +1070,7 @@
     Dim dcl1_mp(1000) As Single
     Dim dcp1_mp(1000) As Single
 
-    Dim _momentRadiusX(1000) As Single
+    Dim _sectionMomentX(1000) As Single
     Dim _momentRadiusY(1000) As Single
 
     Dim dcvp1(1000) As Single
