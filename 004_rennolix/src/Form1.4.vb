@@ -1900,7 +1900,7 @@ Partial Friend Class Form1
                     dcpp1_mp(i_q) = 0
                     _sectionMomentX(i_q) = 0
 
-                    _momentRadiusY(i_q) = 0
+                    _sectionMomentY(i_q) = 0
 
                 Next i_q
 
@@ -2294,9 +2294,9 @@ Partial Friend Class Form1
                             End If
 
                             If ((dcv1_mp(im) + dss / 2) < z1) Then
-                                _momentRadiusY(im) = _momentRadiusY(im) + ((coorp(i_q0) - dqz) * (_spanY - (z1) + nry) / ((_spanY) + (nry * 2)) * ((dcv1_mp(im) + dss / 2) + (nry)))
+                                _sectionMomentY(im) = _sectionMomentY(im) + ((coorp(i_q0) - dqz) * (_spanY - (z1) + nry) / ((_spanY) + (nry * 2)) * ((dcv1_mp(im) + dss / 2) + (nry)))
                             Else
-                                _momentRadiusY(im) = _momentRadiusY(im) + ((coorp(i_q0) - dqz) * ((z1) + (nry)) / ((_spanY) + (nry * 2))) * (_spanY - ((dcv1_mp(im) + dss / 2)) + (nry))
+                                _sectionMomentY(im) = _sectionMomentY(im) + ((coorp(i_q0) - dqz) * ((z1) + (nry)) / ((_spanY) + (nry * 2))) * (_spanY - ((dcv1_mp(im) + dss / 2)) + (nry))
                             End If
                         Next im
 
@@ -2305,10 +2305,10 @@ Partial Friend Class Form1
                             If dcn1_mp(im) = -1 Then Exit For
 
                             If (((dcn1_mp(im) + dss / 2)) <= z1) Then
-                                _momentRadiusY(im + ikress_wall) = _momentRadiusY(im + ikress_wall) + ((coorp(i_q0) - dqz) * (_spanY - (z1) + nry) / ((_spanY) + (nry * 2)) * (((dcn1_mp(im) + dss / 2)) + (nry)))
+                                _sectionMomentY(im + ikress_wall) = _sectionMomentY(im + ikress_wall) + ((coorp(i_q0) - dqz) * (_spanY - (z1) + nry) / ((_spanY) + (nry * 2)) * (((dcn1_mp(im) + dss / 2)) + (nry)))
 
                             Else
-                                _momentRadiusY(im + ikress_wall) = _momentRadiusY(im + ikress_wall) + ((coorp(i_q0) - dqz) * ((z1) + (nry)) / ((_spanY) + (nry * 2))) * (_spanY - ((dcn1_mp(im) + dss / 2)) + (nry))
+                                _sectionMomentY(im + ikress_wall) = _sectionMomentY(im + ikress_wall) + ((coorp(i_q0) - dqz) * ((z1) + (nry)) / ((_spanY) + (nry * 2))) * (_spanY - ((dcn1_mp(im) + dss / 2)) + (nry))
 
                             End If
                         Next im
@@ -2363,10 +2363,10 @@ Partial Friend Class Form1
             ' larger of the two fixed-end moment totals.
             If sros19 = "3" Or sros19 = "2" Then
                 For im = 1 To 100
-                    If _momentRadiusY(im) = -1 Then Exit For
-                    If dc_m_pry_max < _momentRadiusY(im) Then
+                    If _sectionMomentY(im) = -1 Then Exit For
+                    If dc_m_pry_max < _sectionMomentY(im) Then
 
-                        dc_m_pry_max = _momentRadiusY(im)
+                        dc_m_pry_max = _sectionMomentY(im)
                     End If
                 Next im
             End If

@@ -219,9 +219,9 @@ M1:
 		If nm = "3" Or nm = "2" Then
 			For ind_sor = 1 To 100
 				' -1 ends the used part of the list, and at most 100 entries are scanned.
-				If _momentRadiusY(ind_sor) = -1 Then Exit For
-				If dm_pry_max < _momentRadiusY(ind_sor) Then
-					dm_pry_max = _momentRadiusY(ind_sor)
+				If _sectionMomentY(ind_sor) = -1 Then Exit For
+				If dm_pry_max < _sectionMomentY(ind_sor) Then
+					dm_pry_max = _sectionMomentY(ind_sor)
 				End If
 			Next ind_sor
 		End If

@@ -1071,7 +1071,7 @@
     Dim dcp1_mp(1000) As Single
 
     Dim _sectionMomentX(1000) As Single
-    Dim _momentRadiusY(1000) As Single
+    Dim _sectionMomentY(1000) As Single
 
     Dim dcvp1(1000) As Single
     Dim dcnp1(1000) As Single
