@@ -385,17 +385,17 @@ Partial Friend Class Form1
                 qm1 = Math.Abs(RqnMcMomentX1 + RqnMcShearX1 * (_grillageLength + Val(Text2(10).Text))) : qm1_1 = qm1
                 qm2 = Math.Abs(RqnMcMomentY1 + RqnMcShearY1 * (_grillageLength + Val(Text2(10).Text))) : qm2_1 = qm2
             End If
-            ' For base type 5, the same total is kept without the 1.1 factors. _fomDistanceN1 is
+            ' For base type 5, the same total is kept without the 1.1 factors. _totalLoadN1 is
             ' that total with the column load taken out.
             If regb = 5 Then
                 If i_q = 1 And ireg = 1 Then
                     _fomDistanceN = Val(Text2(1).Text) + fndop + dsro * Val(LayerMenuArray(0).Text) + dsrog * Val(Text2(30).Text) - n_davlen_vody
-                    _fomDistanceN1 = _fomDistanceN - Val(Text2(1).Text)
+                    _totalLoadN1 = _fomDistanceN - Val(Text2(1).Text)
                 End If
 
                 If i_q = 1 And ireg = 0 Then
                     _fomDistanceN = Val(Text2(14).Text) + fndop + dsro * Val(LayerMenuArray(0).Text) + dsrog * Val(Text2(30).Text) - n_davlen_vody
-                    _fomDistanceN1 = _fomDistanceN - Val(Text2(14).Text)
+                    _totalLoadN1 = _fomDistanceN - Val(Text2(14).Text)
 
                 End If
 

@@ -280,7 +280,7 @@ Partial Friend Class Form1
 
         ' The protruding pedestal mass is removed from mz because it is added separately with its
         ' own centroid; otherwise it would be counted twice.
-        mz = _fomDistanceN1 - dvizg
+        mz = _totalLoadN1 - dvizg
 
 
         nh = Math.Sqrt(gnu / np_koleb)
