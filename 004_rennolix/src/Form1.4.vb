@@ -389,13 +389,13 @@ Partial Friend Class Form1
             ' that total with the column load taken out.
             If regb = 5 Then
                 If i_q = 1 And ireg = 1 Then
-                    _fomDistanceN = Val(Text2(1).Text) + fndop + dsro * Val(LayerMenuArray(0).Text) + dsrog * Val(Text2(30).Text) - n_davlen_vody
-                    _totalLoadN1 = _fomDistanceN - Val(Text2(1).Text)
+                    _totalLoadN = Val(Text2(1).Text) + fndop + dsro * Val(LayerMenuArray(0).Text) + dsrog * Val(Text2(30).Text) - n_davlen_vody
+                    _totalLoadN1 = _totalLoadN - Val(Text2(1).Text)
                 End If
 
                 If i_q = 1 And ireg = 0 Then
-                    _fomDistanceN = Val(Text2(14).Text) + fndop + dsro * Val(LayerMenuArray(0).Text) + dsrog * Val(Text2(30).Text) - n_davlen_vody
-                    _totalLoadN1 = _fomDistanceN - Val(Text2(14).Text)
+                    _totalLoadN = Val(Text2(14).Text) + fndop + dsro * Val(LayerMenuArray(0).Text) + dsrog * Val(Text2(30).Text) - n_davlen_vody
+                    _totalLoadN1 = _totalLoadN - Val(Text2(14).Text)
 
                 End If
 

@@ -276,7 +276,7 @@ Partial Friend Class Form1
 
 
         ' mx,red is stored in the form-level field np_koleb, not in a local.
-        np_koleb = _fomDistanceN + Bx * sm12 + sm22
+        np_koleb = _totalLoadN + Bx * sm12 + sm22
 
         ' The protruding pedestal mass is removed from mz because it is added separately with its
         ' own centroid; otherwise it would be counted twice.
@@ -289,7 +289,7 @@ Partial Friend Class Form1
         If bindxx = True Then sgrup = sgrup & "Масса всех свай в грунте:" & vbCrLf
         If bindxx = True Then sgrup = sgrup & "Sm1 = " & VB.Format(sm12, "0.0###") & "т" & vbCrLf
         If bindxx = True Then sgrup = sgrup & "Масса всей установки (ростверка с засыпкой грунта на его обрезах и выступах и машины):" & vbCrLf
-        If bindxx = True Then sgrup = sgrup & "mr = " & VB.Format(_fomDistanceN, "0.0###") & "т" & vbCrLf
+        If bindxx = True Then sgrup = sgrup & "mr = " & VB.Format(_totalLoadN, "0.0###") & "т" & vbCrLf
         If bindxx = True Then sgrup = sgrup & "По формуле (88):" & vbCrLf
         If bindxx = True Then sgrup = sgrup & "mx,red = mr+Bx*Sm1+Sm2 = " & VB.Format(np_koleb, "0.0###") & "т" & vbCrLf
         If bindxx = True Then sgrup = sgrup & "Угловая частота горизонтальных колебаний по формуле (47):" & vbCrLf

@@ -353,7 +353,7 @@
 
     Dim ddmr_max As Single
 
-    Dim _fomDistanceN As Single
+    Dim _totalLoadN As Single
     Dim _totalLoadN1 As Single
 
     Dim np_koleb As Single
