@@ -290,9 +290,9 @@ Partial Class Form1
                 projection = 0.6 * h0
             End If
             ' This is in tonnes with metre lengths and Rbt in t/m². Sections across Y use the cap
-            ' width _offsetX; the left and right sides use _offsetY. Example: 1.5·105·2·1.08²/0.8
+            ' width _capSideX; the left and right sides use _offsetY. Example: 1.5·105·2·1.08²/0.8
             ' ≈ 459 t.
-            concreteShear = 1.5 * Val(Text2(25).Text) * _offsetX * h0 ^ 2 / projection
+            concreteShear = 1.5 * Val(Text2(25).Text) * _capSideX * h0 ^ 2 / projection
             ' Only the first row checked on this side is kept. firstProjection is reset before
             ' each side, and a clamped projection is never 0 while h0 > 0. Row 1 is this side's
             ' extreme row, matching edgeMoment at 221.
@@ -389,13 +389,13 @@ Partial Class Form1
                     ' The bar count is Int(clear width in mm / spacing + 1). Example: X = 2.0 m,
                     ' cover 5 cm, spacing 200 mm gives Int(1900/200 + 1) = 10 bars. With d = 16
                     ' each bar is 2.011 cm², so factArea = 20.11 cm².
-                    factArea = (Val(Combo3.Text) / 10) ^ 2 * 3.14159265 / 4 * Int((_offsetX - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
+                    factArea = (Val(Combo3.Text) / 10) ^ 2 * 3.14159265 / 4 * Int((_capSideX - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "Фактическая площадь арматуры Аs,fac=" & Format(factArea, "0.000") & "см2 (сетка d=" & Combo3.Text & "мм, шаг " & Text1(2).Text & "мм  Rs=" & Str(Val(Combo2.Text)) & "кг/см2)" & vbCrLf
                     End If
                     ' This uses the same bar count as factArea. Example: 1.6 cm · π · 10 = 50.27
                     ' cm.
-                    barPerimeter = Val(Combo3.Text) / 10 * 3.14159265 * Int((_offsetX - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
+                    barPerimeter = Val(Combo3.Text) / 10 * 3.14159265 * Int((_capSideX - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "Периметр сечений арматуры Us = " & Format(barPerimeter, "0.0##") & "см" & vbCrLf
                     End If
@@ -669,7 +669,7 @@ Partial Class Form1
                 End If
                 projection = 0.6 * h0
             End If
-            concreteShear = 1.5 * Val(Text2(25).Text) * _offsetX * h0 ^ 2 / projection
+            concreteShear = 1.5 * Val(Text2(25).Text) * _capSideX * h0 ^ 2 / projection
             ' These three are overwritten on every pass, so after the loop they describe the last
             ' row, the same row edgeMoment uses. The lower and left loops keep row 1 instead by
             ' guarding on firstProjection = 0.
@@ -742,11 +742,11 @@ Partial Class Form1
                         ReportBox.BackColor = Color.Red
                         Exit Sub
                     End If
-                    factArea = (Val(Combo3.Text) / 10) ^ 2 * 3.14159265 / 4 * Int((_offsetX - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
+                    factArea = (Val(Combo3.Text) / 10) ^ 2 * 3.14159265 / 4 * Int((_capSideX - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "Фактическая площадь арматуры Аs,fac = " & Format(factArea, "0.000") & "см2 (сетка d=" & Combo3.Text & "мм, шаг " & Text1(2).Text & "мм  Rs=" & Str(Val(Combo2.Text)) & "кг/см2)" & vbCrLf
                     End If
-                    barPerimeter = Val(Combo3.Text) / 10 * 3.14159265 * Int((_offsetX - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
+                    barPerimeter = Val(Combo3.Text) / 10 * 3.14159265 * Int((_capSideX - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "Периметр сечений арматуры Us = " & Format(barPerimeter, "0.0##") & "см" & vbCrLf
                     End If
@@ -958,7 +958,7 @@ Partial Class Form1
                 shearForce = Abs(fndop_left + dsvnl)
                 ' The projection runs from the pedestal face to the left cap edge, with +dxogx on
                 ' this side and −dxogx on the right (1119).
-                projection = _offsetX / 2 - dxog / 2 + dxogx
+                projection = _capSideX / 2 - dxog / 2 + dxogx
             Else
                 shearForce = dclp1(rowIndex)
                 projection = dcl1(rowIndex)
@@ -1130,7 +1130,7 @@ Partial Class Form1
                         Next
                         Grid1.Row = savedRow
                         Grid1.Col = savedCol
-                        edgeCoord = _offsetX / 2 - Abs(edgeCoord)
+                        edgeCoord = _capSideX / 2 - Abs(edgeCoord)
                         factLength = (edgeCoord + dss / 2 - Val(Text1(20).Text) / 100) * 1000
                     Else
                         ' Text2(12) stands in for edgeCoord on the left and right sides when Grid1
@@ -1268,7 +1268,7 @@ Partial Class Form1
 3591:
             If dcp1(1) < 0 And fndop_right + dsvnr <> 0 Then
                 shearForce = Abs(fndop_right + dsvnr)
-                projection = _offsetX / 2 - dxog / 2 - dxogx
+                projection = _capSideX / 2 - dxog / 2 - dxogx
             Else
                 shearForce = dcpp1(rowIndex)
                 projection = dcp1(rowIndex)
@@ -1438,7 +1438,7 @@ Partial Class Form1
                         Next
                         Grid1.Row = savedRow
                         Grid1.Col = savedCol
-                        edgeCoord = _offsetX / 2 - Abs(edgeCoord)
+                        edgeCoord = _capSideX / 2 - Abs(edgeCoord)
                         factLength = (edgeCoord + dss / 2 - Val(Text1(20).Text) / 100) * 1000
                     Else
                         factLength = (Val(Text2(12).Text) + dss / 2 - Val(Text1(20).Text) / 100) * 1000
@@ -1540,8 +1540,8 @@ Partial Class Form1
                             End If
                             projection = 0.6 * h0
                         End If
-                        ' The Y sections between pedestals span the cap width _offsetX.
-                        concreteShear = 1.5 * Val(Text2(25).Text) * _offsetX * h0 ^ 2 / projection
+                        ' The Y sections between pedestals span the cap width _capSideX.
+                        concreteShear = 1.5 * Val(Text2(25).Text) * _capSideX * h0 ^ 2 / projection
                         If firstProjection = 0 Then
                             firstProjection = projection
                             firstCapacity = concreteShear
@@ -1599,7 +1599,7 @@ Partial Class Form1
                         End If
                         projection = 0.6 * h0
                     End If
-                    concreteShear = 1.5 * Val(Text2(25).Text) * _offsetX * h0 ^ 2 / projection
+                    concreteShear = 1.5 * Val(Text2(25).Text) * _capSideX * h0 ^ 2 / projection
                     If firstProjection = 0 Then
                         firstProjection = projection
                         firstCapacity = concreteShear
@@ -1875,8 +1875,8 @@ Partial Class Form1
                 End If
                 ' Each contour edge starts at the cap boundary and moves in only when a pile face
                 ' lies between the boundary and the pedestal.
-                edgeLeft = -_offsetX / 2
-                edgeRight = _offsetX / 2
+                edgeLeft = -_capSideX / 2
+                edgeRight = _capSideX / 2
                 edgeBottom = -_offsetY / 2
                 edgeTop = _offsetY / 2
                 punchForce = 0
@@ -1926,15 +1926,15 @@ Partial Class Form1
                 If c2Top = _offsetY / 2 - dyog / 2 - dyogy Then
                     openTop = 1
                 End If
-                If c1Left = _offsetX / 2 - dxog / 2 + dxogx Then
+                If c1Left = _capSideX / 2 - dxog / 2 + dxogx Then
                     openLeft = 1
                 End If
-                If c1Right = _offsetX / 2 - dxog / 2 - dxogx Then
+                If c1Right = _capSideX / 2 - dxog / 2 - dxogx Then
                     openRight = 1
                 End If
                 ' If all four edges are still at the cap boundary, no pile lies outside the
                 ' pedestal and nothing is checked.
-                If edgeLeft = -_offsetX / 2 And edgeRight = _offsetX / 2 And edgeBottom = -_offsetY / 2 And edgeTop = _offsetY / 2 Then
+                If edgeLeft = -_capSideX / 2 And edgeRight = _capSideX / 2 And edgeBottom = -_offsetY / 2 And edgeTop = _offsetY / 2 Then
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "расчет не производится -" & vbCrLf
                         If Combo14.SelectedIndex <= 0 Or Combo14.SelectedIndex = 5 Then
@@ -2014,11 +2014,11 @@ Partial Class Form1
                         End If
                     End If
                     ' The raised edges may pass the cap boundary, so they are clamped back to it.
-                    If edgeLeft < -_offsetX / 2 Then
-                        edgeLeft = -_offsetX / 2
+                    If edgeLeft < -_capSideX / 2 Then
+                        edgeLeft = -_capSideX / 2
                     End If
-                    If edgeRight > _offsetX / 2 Then
-                        edgeRight = _offsetX / 2
+                    If edgeRight > _capSideX / 2 Then
+                        edgeRight = _capSideX / 2
                     End If
                     If edgeBottom < -_offsetY / 2 Then
                         edgeBottom = -_offsetY / 2
@@ -2028,7 +2028,7 @@ Partial Class Form1
                     End If
                     ' If every edge reaches the boundary after the limits, the pyramid falls
                     ' outside the cap and the check is skipped.
-                    If edgeLeft = -_offsetX / 2 And edgeRight = _offsetX / 2 And edgeBottom = -_offsetY / 2 And edgeTop = _offsetY / 2 Then
+                    If edgeLeft = -_capSideX / 2 And edgeRight = _capSideX / 2 And edgeBottom = -_offsetY / 2 And edgeTop = _offsetY / 2 Then
                         If bindxx Then
                             ReportBox.Text = ReportBox.Text & "расчет не производится - " & vbCrLf
                             ReportBox.Text = ReportBox.Text & "пирамида продавливания вышла" & vbCrLf
@@ -2040,7 +2040,7 @@ Partial Class Form1
                         _linePen.DashStyle = DashStyle.Dash
                         ' Coordinates are measured from the cap corner (−X/2, −Y/2) and scaled by
                         ' _drawScale. CInt rounds them to whole pixels.
-                        Module2.Graf_.DrawRectangle(_linePen, CInt((_offsetX / 2 + edgeLeft) * _drawScale), CInt((_offsetY / 2 + edgeBottom) * _drawScale), CInt((edgeRight - edgeLeft) * _drawScale), CInt((edgeTop - edgeBottom) * _drawScale))
+                        Module2.Graf_.DrawRectangle(_linePen, CInt((_capSideX / 2 + edgeLeft) * _drawScale), CInt((_offsetY / 2 + edgeBottom) * _drawScale), CInt((edgeRight - edgeLeft) * _drawScale), CInt((edgeTop - edgeBottom) * _drawScale))
                         _linePen.DashStyle = DashStyle.Solid
                         punchForce = 0
                         leftSum = 0
@@ -2165,14 +2165,14 @@ Partial Class Form1
                             c1Left = Abs(edgeLeft - (-dxog / 2 + dxogx))
                             ' A side can also become open here when the clamp at 1815 pushed its
                             ' edge to the cap boundary after the test at 1734.
-                            If openLeft = 0 And c1Left = _offsetX / 2 - dxog / 2 + dxogx Then
+                            If openLeft = 0 And c1Left = _capSideX / 2 - dxog / 2 + dxogx Then
                                 openLeft = 1
                             End If
                             If bindxx Then
                                 ReportBox.Text = ReportBox.Text & "Окончательно с1(слева)=" & Format(c1Left, "0.0##") & vbCrLf
                             End If
                             c1Right = Abs(edgeRight - (dxog / 2 + dxogx))
-                            If openRight = 0 And c1Right = _offsetX / 2 - dxog / 2 - dxogx Then
+                            If openRight = 0 And c1Right = _capSideX / 2 - dxog / 2 - dxogx Then
                                 openRight = 1
                             End If
                             If bindxx Then

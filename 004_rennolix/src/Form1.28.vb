@@ -112,9 +112,9 @@ lf3:
         If (Grid1.Visible = False) And bgrid = False Then
             ' srosk(j, 1) holds the point count, and point k occupies columns 2k and 2k+1.
             srosk(j, 1) = CStr(kol65)
-            ' Coordinates are shifted by half the offset and always written with a dot
-            ' separator. For example, x = 3.25 and _offsetX = 0.5 give "3.0".
-            st = Replace(Format(x - _offsetX / 2, "0.0##"), ",", ".")
+            ' Coordinates are shifted by half the cap side and always written with a dot
+            ' separator. For example, x = 3.25 and _capSideX = 0.5 give "3.0".
+            st = Replace(Format(x - _capSideX / 2, "0.0##"), ",", ".")
             srosk(j, kol65 * 2) = st
             st = Replace(Format(y - _offsetY / 2, "0.0##"), ",", ".")
             srosk(j, kol65 * 2 + 1) = st
@@ -129,7 +129,7 @@ lf3:
             irsv1 = Grid1.Col
             Grid1.Row = kol65
 
-            st = Replace(Format(x - _offsetX / 2, "0.0##"), ",", ".")
+            st = Replace(Format(x - _capSideX / 2, "0.0##"), ",", ".")
             srosk(j, kol65 * 2) = st
             Grid1.Col = 0
             ' The grid text replaces the computed coordinate, but a cell holding only "-"

@@ -374,15 +374,15 @@ bad:
 		' Ledge widths from the pedestal faces (with its offset) to the cap edges.
 		lu = _offsetY / 2 - (dyog / 2 + dyogy)
 		ld = _offsetY / 2 - (dyog / 2 - dyogy)
-		lr = _offsetX / 2 - (dxog / 2 + dxogx)
-		ll = _offsetX / 2 - (dxog / 2 - dxogx)
+		lr = _capSideX / 2 - (dxog / 2 + dxogx)
+		ll = _capSideX / 2 - (dxog / 2 - dxogx)
 		If lu < 0 Then lu = 0
 		If ld < 0 Then ld = 0
 		If lr < 0 Then lr = 0
 		If ll < 0 Then ll = 0
-		dsvnv = nq_na_m2 * lu * _offsetX
+		dsvnv = nq_na_m2 * lu * _capSideX
 		dsvmv = dsvnv * lu / 2
-		dsvnn = nq_na_m2 * ld * _offsetX
+		dsvnn = nq_na_m2 * ld * _capSideX
 		dsvmn = dsvnn * ld / 2
 		dsvnl = nq_na_m2 * ll * _offsetY
 		dsvml = dsvnl * ll / 2
@@ -398,20 +398,20 @@ bad:
 	Private Sub risog()
 		Dim w, h, x0, y0, i As Single
 		Dim np As Short
-		If _offsetX <= 0 Or _offsetY <= 0 Then Exit Sub
+		If _capSideX <= 0 Or _offsetY <= 0 Then Exit Sub
 		w = Picture1.ClientRectangle.Width - 2
 		h = Picture1.ClientRectangle.Height - 2
-		_drawScale = Math.Min(w / _offsetX, h / _offsetY)
+		_drawScale = Math.Min(w / _capSideX, h / _offsetY)
 		_canvasHeight = CInt(_offsetY * _drawScale)
 		w = kust.SchemePicture.ClientRectangle.Width - 2
 		h = kust.SchemePicture.ClientRectangle.Height - 2
-		ds1 = Math.Min(w / _offsetX, h / _offsetY)
+		ds1 = Math.Min(w / _capSideX, h / _offsetY)
 		i_zh1 = _offsetY * ds1
 		_linePen = New Pen(Color.Black, 1)
 		OutlinePen = New Pen(Color.Blue, 2)
 		FillBrush = New SolidBrush(Color.LightGray)
 		drawFont1 = New Font("Arial", 7, FontStyle.Regular)
-		Module2.Graf_.DrawRectangle(OutlinePen, 0, CInt(Module2.img_.Height - _canvasHeight), CInt(_offsetX * _drawScale), CInt(_canvasHeight) - 1)
+		Module2.Graf_.DrawRectangle(OutlinePen, 0, CInt(Module2.img_.Height - _canvasHeight), CInt(_capSideX * _drawScale), CInt(_canvasHeight) - 1)
 		If Val(Text2(22).Text) > 0 And dxog > 0 And dyog > 0 Then
 			np = Val(Command30(1).Text)
 			If np < 1 Then np = 1
@@ -420,7 +420,7 @@ bad:
 				If (Command30(1).Text = "2X" Or Command30(1).Text = "4") Then x0 = x0 + IIf(i Mod 2 = 1, -1, 1) * Val(sros(PileGrid.Row, 127)) / 2000
 				If (Command30(1).Text = "2Y") Then y0 = y0 + IIf(i = 1, -1, 1) * Val(sros(PileGrid.Row, 128)) / 2000
 				If Command30(1).Text = "4" Then y0 = y0 + IIf(i <= 2, -1, 1) * Val(sros(PileGrid.Row, 128)) / 2000
-				Module2.Graf_.DrawRectangle(_linePen, CInt((x0 + _offsetX / 2) * _drawScale), CInt(Module2.img_.Height - (y0 + dyog + _offsetY / 2) * _drawScale), CInt(dxog * _drawScale), CInt(dyog * _drawScale))
+				Module2.Graf_.DrawRectangle(_linePen, CInt((x0 + _capSideX / 2) * _drawScale), CInt(Module2.img_.Height - (y0 + dyog + _offsetY / 2) * _drawScale), CInt(dxog * _drawScale), CInt(dyog * _drawScale))
 			Next i
 		End If
 	End Sub

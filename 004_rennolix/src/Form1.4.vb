@@ -92,7 +92,7 @@ Partial Friend Class Form1
             End If
             Picture1.BackgroundImageLayout = ImageLayout.None
         End If
-        _offsetX = Val(Text2(6).Text)
+        _capSideX = Val(Text2(6).Text)
         _offsetY = Val(Text2(5).Text)
 
         Call smeshen()
@@ -133,7 +133,7 @@ Partial Friend Class Form1
 
             ' A zero cap size would give zero spacing and a zero plan area below, so it is refused
             ' on full runs.
-            If _offsetX = 0 Or _offsetY = 0 Then
+            If _capSideX = 0 Or _offsetY = 0 Then
                 ik1 = MsgBox("Укажите размеры ростверка !", MsgBoxStyle.Critical, "Исходные данные")
                 ierror = 1
                 Exit Sub
@@ -215,7 +215,7 @@ Partial Friend Class Form1
             ' Spacing between piles in a row: the cap width minus both edge distances (field 12),
             ' shared over the gaps. Example: width 3.0, edge 0.3, 4 piles gives (3.0 - 0.6) / 3 =
             ' 0.8. A single pile per row has no gap, so the spacing is zero.
-            drms = (_offsetX - 2 * Val(Text2(12).Text)) / (iksv1 - 1)
+            drms = (_capSideX - 2 * Val(Text2(12).Text)) / (iksv1 - 1)
         Else
             drms = 0
         End If
@@ -236,7 +236,7 @@ Partial Friend Class Form1
         ' Concrete volume. The plate is plan area times (field 10 minus field 22). The pedestals
         ' are field 22 times the field 20 by field 21 section, times the count in Command30(1).
         ' Val reads "2X" and "2Y" as 2 and "4" as 4.
-        dsro = (_offsetX * _offsetY) * (Val(Text2(10).Text) - Val(Text2(22).Text)) + (Val(Text2(22).Text)) * (Val(Text2(20).Text) * Val(Text2(21).Text)) * Val(Command30(1).Text)
+        dsro = (_capSideX * _offsetY) * (Val(Text2(10).Text) - Val(Text2(22).Text)) + (Val(Text2(22).Text)) * (Val(Text2(20).Text) * Val(Text2(21).Text)) * Val(Command30(1).Text)
 
         If m_podbor1(8).Checked = True Then
             ' Pile volume is added to the cap volume. Square piles use side squared, and round
@@ -245,7 +245,7 @@ Partial Friend Class Form1
             If DrivenPileItem.Checked = False Then dsro2 = dsro + (Val(Text2(3).Text) ^ 2) * 3.1415 / 4 * _grillageLength * Val(Text2(0).Text)
         End If
         ' In this mode dsro2 is only the plan area of the cap, not a volume.
-        If m_podbor1(9).Checked = True Then dsro2 = _offsetX * _offsetY
+        If m_podbor1(9).Checked = True Then dsro2 = _capSideX * _offsetY
 
         On Error GoTo 0
         ' dsro2 is saved around the cost routine and restored if that routine unchecked option 10,
@@ -264,7 +264,7 @@ Partial Friend Class Form1
         ' dgl exceeds the plate height. Example: 3 x 3 cap, 0.8 x 0.8 pedestal, dgl 2.0, plate
         ' height 0.6 gives 8.36 x 1.4 = 11.7. If dgl does not exceed the plate height, there is no
         ' soil load.
-        dsrog = _offsetX * _offsetY - dxog * dyog
+        dsrog = _capSideX * _offsetY - dxog * dyog
 
 
         If dgl - (Val(Text2(10).Text) - Val(Text2(22).Text)) > 0 Then
@@ -279,7 +279,7 @@ Partial Friend Class Form1
             ' A negative free area means the pedestal or wall is larger than the cap. It is
             ' reported only while the progress bar is hidden, with wording that depends on the
             ' base type. Otherwise it flows on as a negative load.
-            dsrop = _offsetX * _offsetY - dxog * dyog
+            dsrop = _capSideX * _offsetY - dxog * dyog
             If dsrop < 0 And ProgressBar.Visible = False Then
                 If regb <= 0 Or regb = 5 Then
                     ik1 = MsgBox("Размер подколонника больше размера подошвы ростверка !", MsgBoxStyle.Critical, "Исходные данные")
@@ -653,7 +653,7 @@ Partial Friend Class Form1
             If ikolp = 1 Then dyogy = dyogy1
 
             ' dxk and dyk record the offset of the first pile from the cap centre.
-            If i_q = 1 Then dxk = Math.Abs(a1 - _offsetX / 2)
+            If i_q = 1 Then dxk = Math.Abs(a1 - _capSideX / 2)
             If i_q = 1 Then dyk = Math.Abs(b - _offsetY / 2)
 
             For i_q0 = 1 To iksv1
@@ -683,7 +683,7 @@ Partial Friend Class Form1
                         dz0 = 1
                     Else
 
-                        dzz = a1 + (Val(Grid1.Text) - (a1 - _offsetX / 2))
+                        dzz = a1 + (Val(Grid1.Text) - (a1 - _capSideX / 2))
                         Grid1.Col = 1
                         If Grid1.Text = "-" Then
                             dzz = 0
@@ -696,8 +696,8 @@ Partial Friend Class Form1
                             If Math.Abs(dztt - _offsetY / 2) >= dyk1 Then
                                 dyk1 = Math.Abs(dztt - _offsetY / 2)
                             End If
-                            If Math.Abs(dzz - _offsetX / 2) >= dxk1 Then
-                                dxk1 = Math.Abs(dzz - _offsetX / 2)
+                            If Math.Abs(dzz - _capSideX / 2) >= dxk1 Then
+                                dxk1 = Math.Abs(dzz - _capSideX / 2)
                             End If
 
                             If b_contr_rasch_plita = False Then
@@ -790,8 +790,8 @@ Partial Friend Class Form1
                     ReDim Preserve coorx(Grid1.Row), coory(Grid1.Row)
 
 
-                    Grid1.Text = Replace(Format(a1 - _offsetX / 2, "0.0##"), ",", ".")
-                    coorx(Grid1.Row) = Format(a1 - _offsetX / 2, "0.0##")
+                    Grid1.Text = Replace(Format(a1 - _capSideX / 2, "0.0##"), ",", ".")
+                    coorx(Grid1.Row) = Format(a1 - _capSideX / 2, "0.0##")
                     srosk(ia, Grid1.Row * 2) = Grid1.Text
                     Grid1.Col = 1
                     Grid1.Text = Replace(Format(b - _offsetY / 2, "0.0##"), ",", ".")
@@ -837,7 +837,7 @@ Partial Friend Class Form1
 
                     ' Sums of squared lever arms for the moment terms, measured from the point
                     ' shifted by nsmx/nsmy. The largest single arm on each axis is kept as well.
-                    z1 = Math.Abs((dzz - _offsetX / 2) - nsmx)
+                    z1 = Math.Abs((dzz - _capSideX / 2) - nsmx)
                     dsumx = dsumx + z1 ^ 2
                     If z1 > dsumx_max Then dsumx_max = z1
                     z1 = Math.Abs((dztt - _offsetY / 2) - nsmy)
@@ -849,8 +849,8 @@ Partial Friend Class Form1
                     ' for the pedestal offset and the nxg/nyg half-sizes.
                     dxl = (dztt - _offsetY / 2) - dyogy - nyg
                     dyp = _offsetY / 2 + dyogy - nyg - (dztt)
-                    dxp = (dzz - _offsetX / 2) - dxogx - nxg
-                    dyl = _offsetX / 2 + dxogx - nxg - (dzz)
+                    dxp = (dzz - _capSideX / 2) - dxogx - nxg
+                    dyl = _capSideX / 2 + dxogx - nxg - (dzz)
 
 
                     ' ifns1–ifns4 flag that at least one pile lies on or beyond both faces of a
@@ -888,29 +888,29 @@ Partial Friend Class Form1
                     ' has X positive and Y negative (B), 13 has X negative and Y positive (C), and
                     ' 14 has both positive (D). A pile exactly on an axis belongs to no quadrant,
                     ' and on equal distance the first found stays.
-                    If dzz - _offsetX / 2 < 0 And dztt - _offsetY / 2 < 0 Then
-                        If Math.Sqrt(ddmrx11 ^ 2 + ddmry11 ^ 2) < Math.Sqrt((dzz - _offsetX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
-                            ddmrx11 = dzz - _offsetX / 2
+                    If dzz - _capSideX / 2 < 0 And dztt - _offsetY / 2 < 0 Then
+                        If Math.Sqrt(ddmrx11 ^ 2 + ddmry11 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
+                            ddmrx11 = dzz - _capSideX / 2
                             ddmry11 = dztt - _offsetY / 2
                         End If
                     End If
 
-                    If dzz - _offsetX / 2 > 0 And dztt - _offsetY / 2 < 0 Then
-                        If Math.Sqrt(ddmrx12 ^ 2 + ddmry12 ^ 2) < Math.Sqrt((dzz - _offsetX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
-                            ddmrx12 = dzz - _offsetX / 2
+                    If dzz - _capSideX / 2 > 0 And dztt - _offsetY / 2 < 0 Then
+                        If Math.Sqrt(ddmrx12 ^ 2 + ddmry12 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
+                            ddmrx12 = dzz - _capSideX / 2
                             ddmry12 = dztt - _offsetY / 2
                         End If
                     End If
 
-                    If dzz - _offsetX / 2 < 0 And dztt - _offsetY / 2 > 0 Then
-                        If Math.Sqrt(ddmrx13 ^ 2 + ddmry13 ^ 2) < Math.Sqrt((dzz - _offsetX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
-                            ddmrx13 = dzz - _offsetX / 2
+                    If dzz - _capSideX / 2 < 0 And dztt - _offsetY / 2 > 0 Then
+                        If Math.Sqrt(ddmrx13 ^ 2 + ddmry13 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
+                            ddmrx13 = dzz - _capSideX / 2
                             ddmry13 = dztt - _offsetY / 2
                         End If
                     End If
-                    If dzz - _offsetX / 2 > 0 And dztt - _offsetY / 2 > 0 Then
-                        If Math.Sqrt(ddmrx14 ^ 2 + ddmry14 ^ 2) < Math.Sqrt((dzz - _offsetX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
-                            ddmrx14 = dzz - _offsetX / 2
+                    If dzz - _capSideX / 2 > 0 And dztt - _offsetY / 2 > 0 Then
+                        If Math.Sqrt(ddmrx14 ^ 2 + ddmry14 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
+                            ddmrx14 = dzz - _capSideX / 2
                             ddmry14 = dztt - _offsetY / 2
                         End If
                     End If
@@ -918,12 +918,12 @@ Partial Friend Class Form1
                     ' stores loads in coorp in the same order, so the two passes must skip exactly
                     ' the same piles.
                     iksvcoor = iksvcoor + 1
-                    coorx1(iksvcoor) = dzz - _offsetX / 2
+                    coorx1(iksvcoor) = dzz - _capSideX / 2
                     coory1(iksvcoor) = dztt - _offsetY / 2
 
 
                 Else
-                    z1 = Math.Abs(a1 - _offsetX / 2)
+                    z1 = Math.Abs(a1 - _capSideX / 2)
                     dsumx = dsumx + z1 ^ 2
                     If z1 > dsumx_max Then dsumx_max = z1
                     z1 = Math.Abs(b - _offsetY / 2)
@@ -933,8 +933,8 @@ Partial Friend Class Form1
 
                     dxl = (b) - _offsetY / 2 - dyogy - nyg
                     dyp = _offsetY / 2 + dyogy - nyg - (b)
-                    dxp = a1 - _offsetX / 2 - dxogx - nxg
-                    dyl = _offsetX / 2 + dxogx - nxg - (a1)
+                    dxp = a1 - _capSideX / 2 - dxogx - nxg
+                    dyl = _capSideX / 2 + dxogx - nxg - (a1)
 
 
                     If dxp >= 0 And dxl >= 0 Then ifns1 = 1
@@ -965,35 +965,35 @@ Partial Friend Class Form1
                     End If
 
 
-                    If a1 - _offsetX / 2 < 0 And b - _offsetY / 2 < 0 Then
-                        If Math.Sqrt(ddmrx11 ^ 2 + ddmry11 ^ 2) < Math.Sqrt((a1 - _offsetX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
-                            ddmrx11 = a1 - _offsetX / 2
+                    If a1 - _capSideX / 2 < 0 And b - _offsetY / 2 < 0 Then
+                        If Math.Sqrt(ddmrx11 ^ 2 + ddmry11 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
+                            ddmrx11 = a1 - _capSideX / 2
                             ddmry11 = b - _offsetY / 2
                         End If
                     End If
 
-                    If a1 - _offsetX / 2 > 0 And b - _offsetY / 2 < 0 Then
-                        If Math.Sqrt(ddmrx12 ^ 2 + ddmry12 ^ 2) < Math.Sqrt((a1 - _offsetX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
-                            ddmrx12 = a1 - _offsetX / 2
+                    If a1 - _capSideX / 2 > 0 And b - _offsetY / 2 < 0 Then
+                        If Math.Sqrt(ddmrx12 ^ 2 + ddmry12 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
+                            ddmrx12 = a1 - _capSideX / 2
                             ddmry12 = b - _offsetY / 2
                         End If
                     End If
 
-                    If a1 - _offsetX / 2 < 0 And b - _offsetY / 2 > 0 Then
-                        If Math.Sqrt(ddmrx13 ^ 2 + ddmry13 ^ 2) < Math.Sqrt((a1 - _offsetX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
-                            ddmrx13 = a1 - _offsetX / 2
+                    If a1 - _capSideX / 2 < 0 And b - _offsetY / 2 > 0 Then
+                        If Math.Sqrt(ddmrx13 ^ 2 + ddmry13 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
+                            ddmrx13 = a1 - _capSideX / 2
                             ddmry13 = b - _offsetY / 2
                         End If
                     End If
-                    If a1 - _offsetX / 2 > 0 And b - _offsetY / 2 > 0 Then
-                        If Math.Sqrt(ddmrx14 ^ 2 + ddmry14 ^ 2) < Math.Sqrt((a1 - _offsetX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
-                            ddmrx14 = a1 - _offsetX / 2
+                    If a1 - _capSideX / 2 > 0 And b - _offsetY / 2 > 0 Then
+                        If Math.Sqrt(ddmrx14 ^ 2 + ddmry14 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
+                            ddmrx14 = a1 - _capSideX / 2
                             ddmry14 = b - _offsetY / 2
                         End If
                     End If
 
                     iksvcoor = iksvcoor + 1
-                    coorx1(iksvcoor) = (a1) - _offsetX / 2
+                    coorx1(iksvcoor) = (a1) - _capSideX / 2
                     coory1(iksvcoor) = (b) - _offsetY / 2
 
                 End If
@@ -1009,13 +1009,13 @@ Partial Friend Class Form1
                 ' sets all four, and later piles can only reduce them.
                 If Not b_rast Then
                     drast_sleva = dxkc - (dss / 2)
-                    drast_sprava = _offsetX - dxkc - (dss / 2)
+                    drast_sprava = _capSideX - dxkc - (dss / 2)
                     drast_snizu = dykc - (dss / 2)
                     drast_sverhu = _offsetY - dykc - (dss / 2)
                     b_rast = True
                 Else
                     dxx = dxkc - (dss / 2)
-                    dxx1 = _offsetX - dxkc - (dss / 2)
+                    dxx1 = _capSideX - dxkc - (dss / 2)
                     dyy1 = dykc - (dss / 2)
                     dyy = _offsetY - dykc - (dss / 2)
 
@@ -1047,7 +1047,7 @@ Partial Friend Class Form1
             ' Smallest and largest distance between any two pile centres, taken over every pair. X
             ' + Y is never less than the cap diagonal, so any pair inside the cap replaces the
             ' start value. The closest pair's coordinates are kept as well.
-            _pileAxisSpacing = _offsetX + _offsetY
+            _pileAxisSpacing = _capSideX + _offsetY
             ddmr_max = 0
 
             For i_q = 1 To iksvcoor
@@ -1119,7 +1119,7 @@ Partial Friend Class Form1
             If ArrangementMenuItems(1).Checked = True And i_q / 2 = Fix(i_q / 2) Then a1 = a1 + drms / 2
             If i_q > 1 Then b = b + drmr
 
-            If i_q = 1 Then dxk = Math.Abs(a1 - _offsetX / 2)
+            If i_q = 1 Then dxk = Math.Abs(a1 - _capSideX / 2)
             If i_q = 1 Then dyk = Math.Abs(b - _offsetY / 2)
 
             If Not dsys44 = 4 Or Not dsys77 = 4 And Math.Abs(Minute(TimeOfDay) - Minute(ttime)) > 5 Then GoTo 83484
@@ -1166,7 +1166,7 @@ Partial Friend Class Form1
                         dz0 = 1
                     Else
 
-                        dzz = a1 + (Val(Grid1.Text) - (a1 - _offsetX / 2))
+                        dzz = a1 + (Val(Grid1.Text) - (a1 - _capSideX / 2))
                         Grid1.Col = 1
                         If Grid1.Text = "-" Then
                             dzz = 0
@@ -1177,8 +1177,8 @@ Partial Friend Class Form1
                             If Math.Abs(dztt - _offsetY / 2) >= dyk1 Then
                                 dyk1 = Math.Abs(dztt - _offsetY / 2)
                             End If
-                            If Math.Abs(dzz - _offsetX / 2) >= dxk1 Then
-                                dxk1 = Math.Abs(dzz - _offsetX / 2)
+                            If Math.Abs(dzz - _capSideX / 2) >= dxk1 Then
+                                dxk1 = Math.Abs(dzz - _capSideX / 2)
                             End If
 
                             If b_contr_rasch_plita = False Then
@@ -1212,9 +1212,9 @@ Partial Friend Class Form1
                                 ' Y moment.
                                 If CombinedModeItem.Checked = False Then
                                     If Microsoft.VisualBasic.Right(Command11.Text, 4) = "аво)" Then
-                                        y = dzz - _offsetX / 2
+                                        y = dzz - _capSideX / 2
                                     Else
-                                        y = _offsetX / 2 - dzz
+                                        y = _capSideX / 2 - dzz
                                     End If
                                     If Microsoft.VisualBasic.Right(Command12.Text, 8) = "на себя)" Then
                                         x = _offsetY / 2 - dztt
@@ -1223,9 +1223,9 @@ Partial Friend Class Form1
                                     End If
                                 Else
                                     If dmx_ > 0 Then
-                                        y = dzz - _offsetX / 2
+                                        y = dzz - _capSideX / 2
                                     Else
-                                        y = _offsetX / 2 - dzz
+                                        y = _capSideX / 2 - dzz
                                     End If
                                     If dmy_ < 0 Then
                                         x = _offsetY / 2 - dztt
@@ -1233,7 +1233,7 @@ Partial Friend Class Form1
                                         x = dztt - _offsetY / 2
                                     End If
                                 End If
-                                rx1 = dzz - _offsetX / 2
+                                rx1 = dzz - _capSideX / 2
                                 ry1 = dztt - _offsetY / 2
 
                                 ' Per-pile load by the rigid-cap rule N/n + M·x/Σx² on each axis.
@@ -1312,9 +1312,9 @@ Partial Friend Class Form1
                                 If CombinedModeItem.Checked = False Then
 
                                     If Microsoft.VisualBasic.Right(Command11.Text, 4) = "аво)" Then
-                                        y = dzz - _offsetX / 2
+                                        y = dzz - _capSideX / 2
                                     Else
-                                        y = _offsetX / 2 - dzz
+                                        y = _capSideX / 2 - dzz
                                     End If
 
                                     If Microsoft.VisualBasic.Right(Command12.Text, 8) = "на себя)" Then
@@ -1327,9 +1327,9 @@ Partial Friend Class Form1
 
 
                                     If dmx_ > 0 Then
-                                        y = dzz - _offsetX / 2
+                                        y = dzz - _capSideX / 2
                                     Else
-                                        y = _offsetX / 2 - dzz
+                                        y = _capSideX / 2 - dzz
                                     End If
                                     If dmy_ < 0 Then
                                         x = _offsetY / 2 - dztt
@@ -1337,7 +1337,7 @@ Partial Friend Class Form1
                                         x = dztt - _offsetY / 2
                                     End If
                                 End If
-                                rx1 = dzz - _offsetX / 2
+                                rx1 = dzz - _capSideX / 2
                                 ry1 = dztt - _offsetY / 2
 
                                 If dsumx1 < 0.0000001 And dsumy1 < 0.0000001 Then
@@ -1437,9 +1437,9 @@ Partial Friend Class Form1
                         End If
                         If CombinedModeItem.Checked = False Then
                             If Microsoft.VisualBasic.Right(Command11.Text, 4) = "аво)" Then
-                                y = a1 - _offsetX / 2
+                                y = a1 - _capSideX / 2
                             Else
-                                y = _offsetX / 2 - a1
+                                y = _capSideX / 2 - a1
                             End If
                             If Microsoft.VisualBasic.Right(Command12.Text, 8) = "на себя)" Then
                                 x = _offsetY / 2 - b
@@ -1448,9 +1448,9 @@ Partial Friend Class Form1
                             End If
                         Else
                             If dmx_ > 0 Then
-                                y = a1 - _offsetX / 2
+                                y = a1 - _capSideX / 2
                             Else
-                                y = _offsetX / 2 - a1
+                                y = _capSideX / 2 - a1
                             End If
                             If dmy_ < 0 Then
                                 x = _offsetY / 2 - b
@@ -1460,7 +1460,7 @@ Partial Friend Class Form1
                         End If
 
 
-                        rx1 = a1 - _offsetX / 2
+                        rx1 = a1 - _capSideX / 2
                         ry1 = b - _offsetY / 2
 
 
@@ -1528,9 +1528,9 @@ Partial Friend Class Form1
                         If CombinedModeItem.Checked = False Then
 
                             If Microsoft.VisualBasic.Right(Command11.Text, 4) = "аво)" Then
-                                y = a1 - _offsetX / 2
+                                y = a1 - _capSideX / 2
                             Else
-                                y = _offsetX / 2 - a1
+                                y = _capSideX / 2 - a1
                             End If
 
                             If Microsoft.VisualBasic.Right(Command12.Text, 8) = "на себя)" Then
@@ -1540,9 +1540,9 @@ Partial Friend Class Form1
                             End If
                         Else
                             If dmx_ > 0 Then
-                                y = a1 - _offsetX / 2
+                                y = a1 - _capSideX / 2
                             Else
-                                y = _offsetX / 2 - a1
+                                y = _capSideX / 2 - a1
                             End If
                             If dmy_ < 0 Then
                                 x = _offsetY / 2 - b
@@ -1551,7 +1551,7 @@ Partial Friend Class Form1
                             End If
                         End If
 
-                        rx1 = a1 - _offsetX / 2
+                        rx1 = a1 - _capSideX / 2
                         ry1 = b - _offsetY / 2
 
 
@@ -1613,7 +1613,7 @@ Partial Friend Class Form1
 
                     Else
 
-                        z1 = Math.Abs((dzz - _offsetX / 2) - nsmx)
+                        z1 = Math.Abs((dzz - _capSideX / 2) - nsmx)
                         dsumx = dsumx + z1 ^ 2
                         If z1 > dsumx_max Then dsumx_max = z1
                         z1 = Math.Abs((dztt - _offsetY / 2) - nsmy)
@@ -1627,7 +1627,7 @@ Partial Friend Class Form1
 66:
                 Else
 
-                    z1 = Math.Abs(a1 - _offsetX / 2)
+                    z1 = Math.Abs(a1 - _capSideX / 2)
                     dsumx = dsumx + z1 ^ 2
                     If z1 > dsumx_max Then dsumx_max = z1
 
@@ -1685,7 +1685,7 @@ Partial Friend Class Form1
 3:
         If _handlingSuspended = 1 Then ReleasePlanImage(gr1, p1) : Exit Sub
 
-        If (_offsetX > 1.5 Or _offsetY > 1.5) And (dsyss <> Val(SysText99) And dsyss + 1 <> Val(SysText99) And dsyss - 1 <> Val(SysText99)) Then GoTo 92386
+        If (_capSideX > 1.5 Or _offsetY > 1.5) And (dsyss <> Val(SysText99) And dsyss + 1 <> Val(SysText99) And dsyss - 1 <> Val(SysText99)) Then GoTo 92386
 
         If b_contr_rasch_plita = False Then HelpText.BackColor = Color.White
 
@@ -1742,7 +1742,7 @@ Partial Friend Class Form1
             n_rqn_rminy = _pileAxisSpacing
         End If
 
-        If (_offsetX > 2.1 Or _offsetY > 2.1) And (dsyss <> Val(SysText999) And dsysss + 1 <> Val(SysText99) And dsysss - 1 <> Val(SysText999)) Then GoTo 83484
+        If (_capSideX > 2.1 Or _offsetY > 2.1) And (dsyss <> Val(SysText999) And dsysss + 1 <> Val(SysText99) And dsysss - 1 <> Val(SysText999)) Then GoTo 83484
 
         If Val(_Text2_0.Text) > 1 And b_contr_rasch_plita = False Then Call drawline()
         If b_cmd1_press = True Then
@@ -1942,9 +1942,9 @@ Partial Friend Class Form1
 
 
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)))
                             For im = 1 To 100
                                 ' A new distance is added only if not already listed (exact
                                 ' match); it takes the first -1 slot.
@@ -1966,9 +1966,9 @@ Partial Friend Class Form1
                     If _handlingSuspended = 0 Then
 
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)))
 
                             z1 = (Math.Abs(coory1(i_q0) - dysv_mp)) - dss / 2
                             For im = 1 To 100
@@ -1997,9 +1997,9 @@ Partial Friend Class Form1
 
                         z1 = (Math.Abs(coorx1(i_q0) + dss / 2 - _leftOffsetX))
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
                             For im = 1 To 100
                                 If dcl1(im) = z1 Then Exit For
                                 If dcl1(im) = -1 Then
@@ -2022,9 +2022,9 @@ Partial Friend Class Form1
 
                         If b_contr_rasch_plita = False Then
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
 
                             z1 = (Math.Abs((coorx1(i_q0) - dxsl_mp))) - dss / 2
 
@@ -2051,9 +2051,9 @@ Partial Friend Class Form1
                     If _handlingSuspended = 0 Then
                         z1 = (Math.Abs(coory1(i_q0) - dss / 2 - _lowerOffsetY))
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)))
                             For im = 1 To 100
                                 If dcn1(im) = z1 Then Exit For
                                 If dcn1(im) = -1 Then
@@ -2072,9 +2072,9 @@ Partial Friend Class Form1
                     If _handlingSuspended = 0 Then
 
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)))
 
                             z1 = (Math.Abs(coory1(i_q0) - dysn_mp)) - dss / 2
 
@@ -2101,9 +2101,9 @@ Partial Friend Class Form1
                     If _handlingSuspended = 0 Then
                         z1 = (Math.Abs(coorx1(i_q0) - dss / 2 - _rightOffsetX))
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
                             For im = 1 To 100
                                 If dcp1(im) = z1 Then Exit For
                                 If dcp1(im) = -1 Then
@@ -2123,9 +2123,9 @@ Partial Friend Class Form1
 
                         If b_contr_rasch_plita = False Then
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_offsetX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
 
                             z1 = (Math.Abs(coorx1(i_q0) - dxsp_mp)) - dss / 2
                             For im = 1 To 100
@@ -2395,12 +2395,12 @@ Partial Friend Class Form1
                     If ddmrx11 = 0 And ddmry11 = 0 Then
                     Else
                         FillBrush.Color = Color.Lime
-                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_offsetX / 2 + (ddmrx11) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
+                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx11) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("A", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_offsetX / 2 + (ddmrx11) + (dss / 5)) + 9, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11) + (dss / 5)) - 7))
+                            graf_.DrawString("A", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx11) + (dss / 5)) + 9, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11) + (dss / 5)) - 7))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2409,11 +2409,11 @@ Partial Friend Class Form1
 
                     If ddmrx12 = 0 And ddmry12 = 0 Then
                     Else
-                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_offsetX / 2 + (ddmrx12) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
+                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx12) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("B", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_offsetX / 2 + (ddmrx12) + (dss / 5)) - dss * _drawScale - 15, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12) + (dss / 5)) - 7))
+                            graf_.DrawString("B", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx12) + (dss / 5)) - dss * _drawScale - 15, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12) + (dss / 5)) - 7))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2423,12 +2423,12 @@ Partial Friend Class Form1
                     If ddmrx13 = 0 And ddmry13 = 0 Then
                     Else
 
-                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_offsetX / 2 + (ddmrx13) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
+                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx13) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("C", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_offsetX / 2 + (ddmrx13) + (dss / 5)) + 9, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13) + (dss / 5)) - 7))
+                            graf_.DrawString("C", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx13) + (dss / 5)) + 9, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13) + (dss / 5)) - 7))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2437,12 +2437,12 @@ Partial Friend Class Form1
 766:
                     If ddmrx14 = 0 And ddmry14 = 0 Then
                     Else
-                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_offsetX / 2 + (ddmrx14) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
+                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx14) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("D", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_offsetX / 2 + (ddmrx14) + (dss / 5)) - dss * _drawScale - 15, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14) + (dss / 5)) - 7))
+                            graf_.DrawString("D", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx14) + (dss / 5)) - dss * _drawScale - 15, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14) + (dss / 5)) - 7))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2456,11 +2456,11 @@ Partial Friend Class Form1
                     Else
 
                         _linePen.Color = Color.Lime
-                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_offsetX / 2 + (ddmrx11))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
+                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx11))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("A", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_offsetX / 2 + (ddmrx11)) + dss * _drawScale - 2, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11)) - 5))
+                            graf_.DrawString("A", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx11)) + dss * _drawScale - 2, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11)) - 5))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2470,12 +2470,12 @@ Partial Friend Class Form1
                     If ddmrx12 = 0 And ddmry12 = 0 Then
                     Else
 
-                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_offsetX / 2 + (ddmrx12))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
+                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx12))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("B", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_offsetX / 2 + (ddmrx12)) - dss * _drawScale - 10, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12)) - 5))
+                            graf_.DrawString("B", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx12)) - dss * _drawScale - 10, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12)) - 5))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2484,12 +2484,12 @@ Partial Friend Class Form1
                     If ddmrx13 = 0 And ddmry13 = 0 Then
                     Else
 
-                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_offsetX / 2 + (ddmrx13))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
+                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx13))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("C", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_offsetX / 2 + (ddmrx13)) + dss * _drawScale - 2, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13)) - 5))
+                            graf_.DrawString("C", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx13)) + dss * _drawScale - 2, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13)) - 5))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2499,11 +2499,11 @@ Partial Friend Class Form1
                     If ddmrx14 = 0 And ddmry14 = 0 Then
                     Else
 
-                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_offsetX / 2 + (ddmrx14))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
+                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx14))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("D", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_offsetX / 2 + (ddmrx14)) - dss * _drawScale - 10, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14)) - 5))
+                            graf_.DrawString("D", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx14)) - dss * _drawScale - 10, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14)) - 5))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2540,7 +2540,7 @@ Partial Friend Class Form1
             End If
             ' b01 is the distance from the cap edge to the inner face of the corner pile. Example:
             ' width 3.0, pile at -1.2, dss 0.3 gives 1.5 - 1.2 + 0.15 = 0.45.
-            b01 = _offsetX / 2 - System.Math.Abs(ddmrx11) + (dss / 2)
+            b01 = _capSideX / 2 - System.Math.Abs(ddmrx11) + (dss / 2)
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение b01=" & Format(b01, "0.000") & "м" & Chr(13) & Chr(10)
             ' Val gives a number and the digit strings are converted for the comparison, so "0"
             ' matches 0.
@@ -2548,11 +2548,11 @@ Partial Friend Class Form1
                 ' c01 is the clear distance from the pile's inner face to the pedestal face. The
                 ' pedestal offset counts against piles on its side. Example: 1.5 - 0.4 - 0 - 0.45
                 ' = 0.65.
-                c01 = _offsetX / 2 - (dxog / 2) - (dxogx * System.Math.Sign(ddmrx11)) - b01
+                c01 = _capSideX / 2 - (dxog / 2) - (dxogx * System.Math.Sign(ddmrx11)) - b01
                 c0001 = c01
             End If
             If Val(sros19) = "1" Or Val(sros19) = "3" Then
-                c01 = _offsetX / 2 - (dxog / 2) - b01 - (Val(sros(PileGrid.Row, 127)) / 2000) + dxogx
+                c01 = _capSideX / 2 - (dxog / 2) - b01 - (Val(sros(PileGrid.Row, 127)) / 2000) + dxogx
                 c0001 = c01
             End If
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение c01=" & Format(c01, "0.000") & "м" & Chr(13) & Chr(10)
@@ -2679,17 +2679,17 @@ Partial Friend Class Form1
 
                 GoTo 4956
             End If
-            b01 = _offsetX / 2 - System.Math.Abs(ddmrx12) + (dss / 2)
+            b01 = _capSideX / 2 - System.Math.Abs(ddmrx12) + (dss / 2)
 
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение b01=" & Format(b01, "0.000") & "м" & Chr(13) & Chr(10)
             If Val(sros19) = "0" Or Val(sros19) = "2" Then
-                c01 = _offsetX / 2 - (dxog / 2) - (dxogx * System.Math.Sign(ddmrx12)) - b01
+                c01 = _capSideX / 2 - (dxog / 2) - (dxogx * System.Math.Sign(ddmrx12)) - b01
                 c0001 = c01
             End If
             If Val(sros19) = "1" Or Val(sros19) = "3" Then
                 ' Same check for pile B on the positive-X side. Here the pedestal offset is
                 ' subtracted instead of added.
-                c01 = _offsetX / 2 - (dxog / 2) - b01 - (Val(sros(PileGrid.Row, 127)) / 2000) - dxogx
+                c01 = _capSideX / 2 - (dxog / 2) - b01 - (Val(sros(PileGrid.Row, 127)) / 2000) - dxogx
                 c0001 = c01
             End If
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение c01=" & Format(c01, "0.000") & "м" & Chr(13) & Chr(10)
@@ -2805,15 +2805,15 @@ Partial Friend Class Form1
 
                 GoTo 4953
             End If
-            b01 = _offsetX / 2 - System.Math.Abs(ddmrx13) + (dss / 2)
+            b01 = _capSideX / 2 - System.Math.Abs(ddmrx13) + (dss / 2)
 
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение b01=" & Format(b01, "0.000") & "м" & Chr(13) & Chr(10)
             If Val(sros19) = "0" Or Val(sros19) = "2" Then
-                c01 = _offsetX / 2 - (dxog / 2) - (dxogx * System.Math.Sign(ddmrx13)) - b01
+                c01 = _capSideX / 2 - (dxog / 2) - (dxogx * System.Math.Sign(ddmrx13)) - b01
                 c0001 = c01
             End If
             If Val(sros19) = "1" Or Val(sros19) = "3" Then
-                c01 = _offsetX / 2 - (dxog / 2) - b01 - (Val(sros(PileGrid.Row, 127)) / 2000) + dxogx
+                c01 = _capSideX / 2 - (dxog / 2) - b01 - (Val(sros(PileGrid.Row, 127)) / 2000) + dxogx
                 c0001 = c01
             End If
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение c01=" & Format(c01, "0.000") & "м" & Chr(13) & Chr(10)
@@ -2930,15 +2930,15 @@ Partial Friend Class Form1
 
                 GoTo 49533
             End If
-            b01 = _offsetX / 2 - System.Math.Abs(ddmrx14) + (dss / 2)
+            b01 = _capSideX / 2 - System.Math.Abs(ddmrx14) + (dss / 2)
 
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение b01=" & Format(b01, "0.000") & "м" & Chr(13) & Chr(10)
             If Val(sros19) = "0" Or Val(sros19) = "2" Then
-                c01 = _offsetX / 2 - (dxog / 2) - (dxogx * System.Math.Sign(ddmrx14)) - b01
+                c01 = _capSideX / 2 - (dxog / 2) - (dxogx * System.Math.Sign(ddmrx14)) - b01
                 c0001 = c01
             End If
             If Val(sros19) = "1" Or Val(sros19) = "3" Then
-                c01 = _offsetX / 2 - (dxog / 2) - b01 - (Val(sros(PileGrid.Row, 127)) / 2000) - dxogx
+                c01 = _capSideX / 2 - (dxog / 2) - b01 - (Val(sros(PileGrid.Row, 127)) / 2000) - dxogx
                 c0001 = c01
             End If
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение c01=" & Format(c01, "0.000") & "м" & Chr(13) & Chr(10)

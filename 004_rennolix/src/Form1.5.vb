@@ -871,12 +871,12 @@ M2:
 			If (dcp1(1) < 0 And dcl1(1) >= 0) Or (dcp1(1) < 0 And dcl1(1) < 0 And dsvnr <= dsvnl) Then
 				If dsvnr <= 1 Then GoTo M4
 				WriteLine(1, dsvnr * 1000)
-				WriteLine(1, (_offsetX / 2 - dxog / 2) - dxogx)
+				WriteLine(1, (_capSideX / 2 - dxog / 2) - dxogx)
 			End If
 			If (dcl1(1) < 0 And dcp1(1) >= 0) Or (dcl1(1) < 0 And dcp1(1) < 0 And dsvnl < dsvnr) Then
 				If dsvnl <= 1 Then GoTo M4
 				WriteLine(1, dsvnl * 1000)
-				WriteLine(1, (_offsetX / 2 - dxog / 2) + dxogx)
+				WriteLine(1, (_capSideX / 2 - dxog / 2) + dxogx)
 			End If
 		Else
 M4:

@@ -1079,7 +1079,7 @@ Partial Friend Class Form1
             HelpText.Text = HelpText.Text + "Расход бетона (ростверк) : " + Format(dsro, "0.0##") + "м3" & vbCrLf
             HelpText.Text = HelpText.Text + "---------------------------------------" & vbCrLf & vbCrLf
             HelpText.Text = HelpText.Text + "Рисунок. Схема нагрузок" & vbCrLf & vbCrLf
-            HelpText.Text = HelpText.Text + "Сторона X ростверка, м : " + Format(_offsetX, "0.0##") & vbCrLf
+            HelpText.Text = HelpText.Text + "Сторона X ростверка, м : " + Format(_capSideX, "0.0##") & vbCrLf
             HelpText.Text = HelpText.Text + "Сторона Y ростверка, м : " + Format(_offsetY, "0.0##") & vbCrLf
             HelpText.Text = HelpText.Text + "Высота ростверка hрос, м : " + Format(Val(Text2(10).Text), "0.0##") & vbCrLf
         End If
