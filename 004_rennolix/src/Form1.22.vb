@@ -257,7 +257,7 @@ Partial Class Form1
                 ' The projection runs from the pedestal face to the cap edge. dyogy is added on
                 ' this side and subtracted on the upper side (511), so an offset column lengthens
                 ' one side and shortens the other.
-                projection = _offsetY / 2 - dyog / 2 + dyogy
+                projection = _capSideY / 2 - dyog / 2 + dyogy
             Else
                 shearForce = dcvp1(rowIndex)
                 projection = dcv1(rowIndex)
@@ -290,7 +290,7 @@ Partial Class Form1
                 projection = 0.6 * h0
             End If
             ' This is in tonnes with metre lengths and Rbt in t/m². Sections across Y use the cap
-            ' width _capSideX; the left and right sides use _offsetY. Example: 1.5·105·2·1.08²/0.8
+            ' width _capSideX; the left and right sides use _capSideY. Example: 1.5·105·2·1.08²/0.8
             ' ≈ 459 t.
             concreteShear = 1.5 * Val(Text2(25).Text) * _capSideX * h0 ^ 2 / projection
             ' Only the first row checked on this side is kept. firstProjection is reset before
@@ -484,7 +484,7 @@ Partial Class Form1
                         Grid1.Col = savedCol
                         ' This is the distance from the extreme pile axis to the cap edge.
                         ' Example: Y = 3.0 and a pile at −1.1 give 0.4 m.
-                        edgeCoord = _offsetY / 2 - Abs(edgeCoord)
+                        edgeCoord = _capSideY / 2 - Abs(edgeCoord)
                         ' The available length runs from the cap edge to half a pile beyond the
                         ' axis, less the cover, in mm. Example: (0.4 + 0.15 − 0.05)·1000 = 500 mm.
                         factLength = (edgeCoord + dss / 2 - Val(Text1(20).Text) / 100) * 1000
@@ -639,7 +639,7 @@ Partial Class Form1
                 shearForce = Abs(fndop_up + dsvnv)
                 ' This mirrors 211: −dyogy makes this side shorter when the column is offset
                 ' toward it.
-                projection = _offsetY / 2 - dyog / 2 - dyogy
+                projection = _capSideY / 2 - dyog / 2 - dyogy
             Else
                 shearForce = dcnp1(rowIndex)
                 projection = dcn1(rowIndex)
@@ -813,7 +813,7 @@ Partial Class Form1
                         Next
                         Grid1.Row = savedRow
                         Grid1.Col = savedCol
-                        edgeCoord = _offsetY / 2 - Abs(edgeCoord)
+                        edgeCoord = _capSideY / 2 - Abs(edgeCoord)
                         factLength = (edgeCoord + dss / 2 - Val(Text1(20).Text) / 100) * 1000
                     Else
                         factLength = (Val(Text2(11).Text) + dss / 2 - Val(Text1(20).Text) / 100) * 1000
@@ -985,8 +985,8 @@ Partial Class Form1
                 End If
                 projection = 0.6 * h0
             End If
-            ' Sections on the left and right span the cap length _offsetY.
-            concreteShear = 1.5 * Val(Text2(25).Text) * _offsetY * h0 ^ 2 / projection
+            ' Sections on the left and right span the cap length _capSideY.
+            concreteShear = 1.5 * Val(Text2(25).Text) * _capSideY * h0 ^ 2 / projection
             If firstProjection = 0 Then
                 firstProjection = projection
                 firstCapacity = concreteShear
@@ -1058,12 +1058,12 @@ Partial Class Form1
                         ReportBox.BackColor = Color.Red
                         Exit Sub
                     End If
-                    ' The bar count across the left and right edges uses _offsetY.
-                    factArea = (Val(Combo3.Text) / 10) ^ 2 * 3.14159265 / 4 * Int((_offsetY - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
+                    ' The bar count across the left and right edges uses _capSideY.
+                    factArea = (Val(Combo3.Text) / 10) ^ 2 * 3.14159265 / 4 * Int((_capSideY - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "Фактическая площадь арматуры Аs,fac=" & Format(factArea, "0.000") & "см2 (сетка d=" & Combo3.Text & "мм, шаг " & Text1(2).Text & "мм  Rs=" & Str(Val(Combo2.Text)) & "кг/см2)" & vbCrLf
                     End If
-                    barPerimeter = Val(Combo3.Text) / 10 * 3.14159265 * Int((_offsetY - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
+                    barPerimeter = Val(Combo3.Text) / 10 * 3.14159265 * Int((_capSideY - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "Периметр сечений арматуры Us = " & Format(barPerimeter, "0.0##") & "см" & vbCrLf
                     End If
@@ -1296,7 +1296,7 @@ Partial Class Form1
                 End If
                 projection = 0.6 * h0
             End If
-            concreteShear = 1.5 * Val(Text2(25).Text) * _offsetY * h0 ^ 2 / projection
+            concreteShear = 1.5 * Val(Text2(25).Text) * _capSideY * h0 ^ 2 / projection
             ' As at 539, these hold the last row after the loop.
             firstProjection = projection
             firstCapacity = concreteShear
@@ -1367,11 +1367,11 @@ Partial Class Form1
                         ReportBox.BackColor = Color.Red
                         Exit Sub
                     End If
-                    factArea = (Val(Combo3.Text) / 10) ^ 2 * 3.14159265 / 4 * Int((_offsetY - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
+                    factArea = (Val(Combo3.Text) / 10) ^ 2 * 3.14159265 / 4 * Int((_capSideY - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "Фактическая площадь арматуры Аs,fac=" & Format(factArea, "0.000") & "см2 (сетка d=" & Combo3.Text & "мм, шаг " & Text1(2).Text & "мм  Rs=" & Str(Val(Combo2.Text)) & "кг/см2)" & vbCrLf
                     End If
-                    barPerimeter = Val(Combo3.Text) / 10 * 3.14159265 * Int((_offsetY - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
+                    barPerimeter = Val(Combo3.Text) / 10 * 3.14159265 * Int((_capSideY - Val(Text1(20).Text) * 2 / 100) / Val(Text1(2).Text) * 1000 + 1)
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "Периметр сечений арматуры Us = " & Format(barPerimeter, "0.0##") & "см" & vbCrLf
                     End If
@@ -1666,9 +1666,9 @@ Partial Class Form1
                         End If
                         projection = 0.6 * h0
                     End If
-                    ' The X sections between pedestals span _offsetY, as on the left and right
+                    ' The X sections between pedestals span _capSideY, as on the left and right
                     ' sides.
-                    concreteShear = 1.5 * Val(Text2(25).Text) * _offsetY * h0 ^ 2 / projection
+                    concreteShear = 1.5 * Val(Text2(25).Text) * _capSideY * h0 ^ 2 / projection
                     If firstProjection = 0 Then
                         firstProjection = projection
                         firstCapacity = concreteShear
@@ -1726,7 +1726,7 @@ Partial Class Form1
                     End If
                     projection = 0.6 * h0
                 End If
-                concreteShear = 1.5 * Val(Text2(25).Text) * _offsetY * h0 ^ 2 / projection
+                concreteShear = 1.5 * Val(Text2(25).Text) * _capSideY * h0 ^ 2 / projection
                 If firstProjection = 0 Then
                     firstProjection = projection
                     firstCapacity = concreteShear
@@ -1877,8 +1877,8 @@ Partial Class Form1
                 ' lies between the boundary and the pedestal.
                 edgeLeft = -_capSideX / 2
                 edgeRight = _capSideX / 2
-                edgeBottom = -_offsetY / 2
-                edgeTop = _offsetY / 2
+                edgeBottom = -_capSideY / 2
+                edgeTop = _capSideY / 2
                 punchForce = 0
                 For counter = 1 To iksvcoor
                     ' Each edge becomes the pile face nearest the pedestal on that side. The
@@ -1920,10 +1920,10 @@ Partial Class Form1
                 End If
                 ' A side is open when its distance equals the full distance from the pedestal face
                 ' to the cap edge, meaning no pile lies on that side.
-                If c2Bottom = _offsetY / 2 - dyog / 2 + dyogy Then
+                If c2Bottom = _capSideY / 2 - dyog / 2 + dyogy Then
                     openBottom = 1
                 End If
-                If c2Top = _offsetY / 2 - dyog / 2 - dyogy Then
+                If c2Top = _capSideY / 2 - dyog / 2 - dyogy Then
                     openTop = 1
                 End If
                 If c1Left = _capSideX / 2 - dxog / 2 + dxogx Then
@@ -1934,7 +1934,7 @@ Partial Class Form1
                 End If
                 ' If all four edges are still at the cap boundary, no pile lies outside the
                 ' pedestal and nothing is checked.
-                If edgeLeft = -_capSideX / 2 And edgeRight = _capSideX / 2 And edgeBottom = -_offsetY / 2 And edgeTop = _offsetY / 2 Then
+                If edgeLeft = -_capSideX / 2 And edgeRight = _capSideX / 2 And edgeBottom = -_capSideY / 2 And edgeTop = _capSideY / 2 Then
                     If bindxx Then
                         ReportBox.Text = ReportBox.Text & "расчет не производится -" & vbCrLf
                         If Combo14.SelectedIndex <= 0 Or Combo14.SelectedIndex = 5 Then
@@ -2020,15 +2020,15 @@ Partial Class Form1
                     If edgeRight > _capSideX / 2 Then
                         edgeRight = _capSideX / 2
                     End If
-                    If edgeBottom < -_offsetY / 2 Then
-                        edgeBottom = -_offsetY / 2
+                    If edgeBottom < -_capSideY / 2 Then
+                        edgeBottom = -_capSideY / 2
                     End If
-                    If edgeTop > _offsetY / 2 Then
-                        edgeTop = _offsetY / 2
+                    If edgeTop > _capSideY / 2 Then
+                        edgeTop = _capSideY / 2
                     End If
                     ' If every edge reaches the boundary after the limits, the pyramid falls
                     ' outside the cap and the check is skipped.
-                    If edgeLeft = -_capSideX / 2 And edgeRight = _capSideX / 2 And edgeBottom = -_offsetY / 2 And edgeTop = _offsetY / 2 Then
+                    If edgeLeft = -_capSideX / 2 And edgeRight = _capSideX / 2 And edgeBottom = -_capSideY / 2 And edgeTop = _capSideY / 2 Then
                         If bindxx Then
                             ReportBox.Text = ReportBox.Text & "расчет не производится - " & vbCrLf
                             ReportBox.Text = ReportBox.Text & "пирамида продавливания вышла" & vbCrLf
@@ -2040,7 +2040,7 @@ Partial Class Form1
                         _linePen.DashStyle = DashStyle.Dash
                         ' Coordinates are measured from the cap corner (−X/2, −Y/2) and scaled by
                         ' _drawScale. CInt rounds them to whole pixels.
-                        Module2.Graf_.DrawRectangle(_linePen, CInt((_capSideX / 2 + edgeLeft) * _drawScale), CInt((_offsetY / 2 + edgeBottom) * _drawScale), CInt((edgeRight - edgeLeft) * _drawScale), CInt((edgeTop - edgeBottom) * _drawScale))
+                        Module2.Graf_.DrawRectangle(_linePen, CInt((_capSideX / 2 + edgeLeft) * _drawScale), CInt((_capSideY / 2 + edgeBottom) * _drawScale), CInt((edgeRight - edgeLeft) * _drawScale), CInt((edgeTop - edgeBottom) * _drawScale))
                         _linePen.DashStyle = DashStyle.Solid
                         punchForce = 0
                         leftSum = 0
@@ -2187,14 +2187,14 @@ Partial Class Form1
                                 End If
                             End If
                             c2Bottom = Abs(edgeBottom - (-dyog / 2 + dyogy))
-                            If openBottom = 0 And c2Bottom = _offsetY / 2 - dyog / 2 + dyogy Then
+                            If openBottom = 0 And c2Bottom = _capSideY / 2 - dyog / 2 + dyogy Then
                                 openBottom = 1
                             End If
                             If bindxx Then
                                 ReportBox.Text = ReportBox.Text & "Окончательно с2(снизу)=" & Format(c2Bottom, "0.0##") & vbCrLf
                             End If
                             c2Top = Abs(edgeTop - (dyog / 2 + dyogy))
-                            If openTop = 0 And c2Top = _offsetY / 2 - dyog / 2 - dyogy Then
+                            If openTop = 0 And c2Top = _capSideY / 2 - dyog / 2 - dyogy Then
                                 openTop = 1
                             End If
                             If bindxx Then

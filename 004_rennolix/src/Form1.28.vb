@@ -116,7 +116,7 @@ lf3:
             ' separator. For example, x = 3.25 and _capSideX = 0.5 give "3.0".
             st = Replace(Format(x - _capSideX / 2, "0.0##"), ",", ".")
             srosk(j, kol65 * 2) = st
-            st = Replace(Format(y - _offsetY / 2, "0.0##"), ",", ".")
+            st = Replace(Format(y - _capSideY / 2, "0.0##"), ",", ".")
             srosk(j, kol65 * 2 + 1) = st
             kol65 = kol65 + 1
         End If
@@ -139,7 +139,7 @@ lf3:
             Else
                 srosk(j, Grid1.Row * 2) = Grid1.Text
             End If
-            st = Replace(Format(y - _offsetY / 2, "0.0##"), ",", ".")
+            st = Replace(Format(y - _capSideY / 2, "0.0##"), ",", ".")
             srosk(j, kol65 * 2 + 1) = st
             Grid1.Col = 1
             If Grid1.Text = "-" Then

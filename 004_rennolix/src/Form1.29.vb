@@ -32,14 +32,14 @@ Partial Friend Class Form1
 						x2 = coorx1(i)
 						y1 = coory1(j)
 						y2 = coory1(i)
-						' Plan to screen: shift by half the offset, scale, then flip Y against
+						' Plan to screen: shift by half the cap side, scale, then flip Y against
 						' _canvasHeight, because screen Y grows downward.
-						Module2.Graf_.DrawLine(_linePen, CInt((x1 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y1 + _offsetY / 2) * _drawScale), CInt((x2 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y2 + _offsetY / 2) * _drawScale))
+						Module2.Graf_.DrawLine(_linePen, CInt((x1 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y1 + _capSideY / 2) * _drawScale), CInt((x2 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y2 + _capSideY / 2) * _drawScale))
 					End If
 				Next
 			Next
 			_linePen.Color = ColorTranslator.FromOle(16744703)
-			Module2.Graf_.DrawLine(_linePen, CInt((_spacingStartX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingStartY + _offsetY / 2) * _drawScale), CInt((_spacingEndX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingEndY + _offsetY / 2) * _drawScale))
+			Module2.Graf_.DrawLine(_linePen, CInt((_spacingStartX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingStartY + _capSideY / 2) * _drawScale), CInt((_spacingEndX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingEndY + _capSideY / 2) * _drawScale))
 		End If
 		' The checks are independent and each appends its own line to HelpText. With isvsto = 1
 		' and no exemption, a spacing under 1.5d produces both this warning and the 3d one.
@@ -57,12 +57,12 @@ Partial Friend Class Form1
 						x2 = coorx1(i)
 						y1 = coory1(j)
 						y2 = coory1(i)
-						Module2.Graf_.DrawLine(_linePen, CInt((x1 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y1 + _offsetY / 2) * _drawScale), CInt((x2 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y2 + _offsetY / 2) * _drawScale))
+						Module2.Graf_.DrawLine(_linePen, CInt((x1 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y1 + _capSideY / 2) * _drawScale), CInt((x2 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y2 + _capSideY / 2) * _drawScale))
 					End If
 				Next
 			Next
 			_linePen.Color = ColorTranslator.FromOle(16744703)
-			Module2.Graf_.DrawLine(_linePen, CInt((_spacingStartX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingStartY + _offsetY / 2) * _drawScale), CInt((_spacingEndX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingEndY + _offsetY / 2) * _drawScale))
+			Module2.Graf_.DrawLine(_linePen, CInt((_spacingStartX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingStartY + _capSideY / 2) * _drawScale), CInt((_spacingEndX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingEndY + _capSideY / 2) * _drawScale))
 		End If
 		' VB And binds tighter than Or, so this reads isvsto = 0 Or (isvsto = 1 And Not exempt).
 		' VB And and Or evaluate every operand.
@@ -82,12 +82,12 @@ Partial Friend Class Form1
 						x2 = coorx1(i)
 						y1 = coory1(j)
 						y2 = coory1(i)
-						Module2.Graf_.DrawLine(_linePen, CInt((x1 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y1 + _offsetY / 2) * _drawScale), CInt((x2 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y2 + _offsetY / 2) * _drawScale))
+						Module2.Graf_.DrawLine(_linePen, CInt((x1 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y1 + _capSideY / 2) * _drawScale), CInt((x2 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y2 + _capSideY / 2) * _drawScale))
 					End If
 				Next
 			Next
 			_linePen.Color = ColorTranslator.FromOle(16744703)
-			Module2.Graf_.DrawLine(_linePen, CInt((_spacingStartX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingStartY + _offsetY / 2) * _drawScale), CInt((_spacingEndX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingEndY + _offsetY / 2) * _drawScale))
+			Module2.Graf_.DrawLine(_linePen, CInt((_spacingStartX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingStartY + _capSideY / 2) * _drawScale), CInt((_spacingEndX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingEndY + _capSideY / 2) * _drawScale))
 		End If
 		' Bored piles are checked on clear distance, which is axis spacing minus d, against 1 m.
 		' This is not a multiple of d.
@@ -105,12 +105,12 @@ Partial Friend Class Form1
 						x2 = coorx1(i)
 						y1 = coory1(j)
 						y2 = coory1(i)
-						Module2.Graf_.DrawLine(_linePen, CInt((x1 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y1 + _offsetY / 2) * _drawScale), CInt((x2 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y2 + _offsetY / 2) * _drawScale))
+						Module2.Graf_.DrawLine(_linePen, CInt((x1 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y1 + _capSideY / 2) * _drawScale), CInt((x2 + _capSideX / 2) * _drawScale), _canvasHeight - CInt((y2 + _capSideY / 2) * _drawScale))
 					End If
 				Next
 			Next
 			_linePen.Color = ColorTranslator.FromOle(16744703)
-			Module2.Graf_.DrawLine(_linePen, CInt((_spacingStartX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingStartY + _offsetY / 2) * _drawScale), CInt((_spacingEndX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingEndY + _offsetY / 2) * _drawScale))
+			Module2.Graf_.DrawLine(_linePen, CInt((_spacingStartX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingStartY + _capSideY / 2) * _drawScale), CInt((_spacingEndX + _capSideX / 2) * _drawScale), _canvasHeight - CInt((_spacingEndY + _capSideY / 2) * _drawScale))
 		End If
 	End Sub
 

@@ -67,18 +67,18 @@ Partial Friend Class Form1
         End If
 
         _capSideX = Val(Text2(6).Text)
-        _offsetY = Val(Text2(5).Text)
+        _capSideY = Val(Text2(5).Text)
 
-        If MenuItems(1).Checked = True And Math.Abs(_capSideX - _offsetY) > 0.00001 Then
+        If MenuItems(1).Checked = True And Math.Abs(_capSideX - _capSideY) > 0.00001 Then
             i = MsgBox("Измените значение отношения сторон в верхнем меню программы сторон !", MsgBoxStyle.Critical, "Исходные данные")
             Exit Sub
         End If
         ' dot is the long side over the short side, so it is at least 1. For example, 3.0 and 2.0
         ' give 1.5, which still passes the 1.5 limit because of the small tolerance.
-        If _capSideX > _offsetY Or _capSideX = _offsetY Then
-            dot = _capSideX / _offsetY
+        If _capSideX > _capSideY Or _capSideX = _capSideY Then
+            dot = _capSideX / _capSideY
         Else
-            dot = _offsetY / _capSideX
+            dot = _capSideY / _capSideX
         End If
         If MenuItems(2).Checked = True And dot > 1.5000001 Then
             i = MsgBox("Измените значение отношения сторон в верхнем меню программы сторон !", MsgBoxStyle.Critical, "Исходные данные")

@@ -372,8 +372,8 @@ bad:
 		If dgl - slab > 0 Then nq_na_m2 = nq_na_m2 + Val(Text2(30).Text) * (dgl - slab) * 1.1
 		nq_na_m2 = nq_na_m2 + Val(LayerMenuArray(0).Text) * slab * 1.1 + Val(Text2(31).Text)
 		' Ledge widths from the pedestal faces (with its offset) to the cap edges.
-		lu = _offsetY / 2 - (dyog / 2 + dyogy)
-		ld = _offsetY / 2 - (dyog / 2 - dyogy)
+		lu = _capSideY / 2 - (dyog / 2 + dyogy)
+		ld = _capSideY / 2 - (dyog / 2 - dyogy)
 		lr = _capSideX / 2 - (dxog / 2 + dxogx)
 		ll = _capSideX / 2 - (dxog / 2 - dxogx)
 		If lu < 0 Then lu = 0
@@ -384,9 +384,9 @@ bad:
 		dsvmv = dsvnv * lu / 2
 		dsvnn = nq_na_m2 * ld * _capSideX
 		dsvmn = dsvnn * ld / 2
-		dsvnl = nq_na_m2 * ll * _offsetY
+		dsvnl = nq_na_m2 * ll * _capSideY
 		dsvml = dsvnl * ll / 2
-		dsvnr = nq_na_m2 * lr * _offsetY
+		dsvnr = nq_na_m2 * lr * _capSideY
 		dsvmr = dsvnr * lr / 2
 	End Sub
 
@@ -398,15 +398,15 @@ bad:
 	Private Sub risog()
 		Dim w, h, x0, y0, i As Single
 		Dim np As Short
-		If _capSideX <= 0 Or _offsetY <= 0 Then Exit Sub
+		If _capSideX <= 0 Or _capSideY <= 0 Then Exit Sub
 		w = Picture1.ClientRectangle.Width - 2
 		h = Picture1.ClientRectangle.Height - 2
-		_drawScale = Math.Min(w / _capSideX, h / _offsetY)
-		_canvasHeight = CInt(_offsetY * _drawScale)
+		_drawScale = Math.Min(w / _capSideX, h / _capSideY)
+		_canvasHeight = CInt(_capSideY * _drawScale)
 		w = kust.SchemePicture.ClientRectangle.Width - 2
 		h = kust.SchemePicture.ClientRectangle.Height - 2
-		ds1 = Math.Min(w / _capSideX, h / _offsetY)
-		i_zh1 = _offsetY * ds1
+		ds1 = Math.Min(w / _capSideX, h / _capSideY)
+		i_zh1 = _capSideY * ds1
 		_linePen = New Pen(Color.Black, 1)
 		OutlinePen = New Pen(Color.Blue, 2)
 		FillBrush = New SolidBrush(Color.LightGray)
@@ -420,7 +420,7 @@ bad:
 				If (Command30(1).Text = "2X" Or Command30(1).Text = "4") Then x0 = x0 + IIf(i Mod 2 = 1, -1, 1) * Val(sros(PileGrid.Row, 127)) / 2000
 				If (Command30(1).Text = "2Y") Then y0 = y0 + IIf(i = 1, -1, 1) * Val(sros(PileGrid.Row, 128)) / 2000
 				If Command30(1).Text = "4" Then y0 = y0 + IIf(i <= 2, -1, 1) * Val(sros(PileGrid.Row, 128)) / 2000
-				Module2.Graf_.DrawRectangle(_linePen, CInt((x0 + _capSideX / 2) * _drawScale), CInt(Module2.img_.Height - (y0 + dyog + _offsetY / 2) * _drawScale), CInt(dxog * _drawScale), CInt(dyog * _drawScale))
+				Module2.Graf_.DrawRectangle(_linePen, CInt((x0 + _capSideX / 2) * _drawScale), CInt(Module2.img_.Height - (y0 + dyog + _capSideY / 2) * _drawScale), CInt(dxog * _drawScale), CInt(dyog * _drawScale))
 			Next i
 		End If
 	End Sub

@@ -76,7 +76,7 @@ Partial Friend Class Form1
         dslp2 = 0
         dspp2 = 0
         iksvcoor = 0
-        ' Field 5 becomes _offsetY, the cap size in Y. It is also halved as the Y position of a
+        ' Field 5 becomes _capSideY, the cap size in Y. It is also halved as the Y position of a
         ' single row, so it is rejected here even before the other size checks.
         If Val(Text2(5).Text) = 0 Then
             ik1 = MsgBox("Введите значение Y !", MsgBoxStyle.Critical, "Исходные данные")
@@ -93,7 +93,7 @@ Partial Friend Class Form1
             Picture1.BackgroundImageLayout = ImageLayout.None
         End If
         _capSideX = Val(Text2(6).Text)
-        _offsetY = Val(Text2(5).Text)
+        _capSideY = Val(Text2(5).Text)
 
         Call smeshen()
 
@@ -133,7 +133,7 @@ Partial Friend Class Form1
 
             ' A zero cap size would give zero spacing and a zero plan area below, so it is refused
             ' on full runs.
-            If _capSideX = 0 Or _offsetY = 0 Then
+            If _capSideX = 0 Or _capSideY = 0 Then
                 ik1 = MsgBox("Укажите размеры ростверка !", MsgBoxStyle.Critical, "Исходные данные")
                 ierror = 1
                 Exit Sub
@@ -222,7 +222,7 @@ Partial Friend Class Form1
         If Not iksr = 1 Then
             ' Row spacing is found the same way from the cap size in Y and the edge distance in
             ' field 11.
-            drmr = (_offsetY - 2 * Val(Text2(11).Text)) / (iksr - 1)
+            drmr = (_capSideY - 2 * Val(Text2(11).Text)) / (iksr - 1)
         Else
             drmr = 0
         End If
@@ -236,7 +236,7 @@ Partial Friend Class Form1
         ' Concrete volume. The plate is plan area times (field 10 minus field 22). The pedestals
         ' are field 22 times the field 20 by field 21 section, times the count in Command30(1).
         ' Val reads "2X" and "2Y" as 2 and "4" as 4.
-        dsro = (_capSideX * _offsetY) * (Val(Text2(10).Text) - Val(Text2(22).Text)) + (Val(Text2(22).Text)) * (Val(Text2(20).Text) * Val(Text2(21).Text)) * Val(Command30(1).Text)
+        dsro = (_capSideX * _capSideY) * (Val(Text2(10).Text) - Val(Text2(22).Text)) + (Val(Text2(22).Text)) * (Val(Text2(20).Text) * Val(Text2(21).Text)) * Val(Command30(1).Text)
 
         If m_podbor1(8).Checked = True Then
             ' Pile volume is added to the cap volume. Square piles use side squared, and round
@@ -245,7 +245,7 @@ Partial Friend Class Form1
             If DrivenPileItem.Checked = False Then dsro2 = dsro + (Val(Text2(3).Text) ^ 2) * 3.1415 / 4 * _grillageLength * Val(Text2(0).Text)
         End If
         ' In this mode dsro2 is only the plan area of the cap, not a volume.
-        If m_podbor1(9).Checked = True Then dsro2 = _capSideX * _offsetY
+        If m_podbor1(9).Checked = True Then dsro2 = _capSideX * _capSideY
 
         On Error GoTo 0
         ' dsro2 is saved around the cost routine and restored if that routine unchecked option 10,
@@ -264,7 +264,7 @@ Partial Friend Class Form1
         ' dgl exceeds the plate height. Example: 3 x 3 cap, 0.8 x 0.8 pedestal, dgl 2.0, plate
         ' height 0.6 gives 8.36 x 1.4 = 11.7. If dgl does not exceed the plate height, there is no
         ' soil load.
-        dsrog = _capSideX * _offsetY - dxog * dyog
+        dsrog = _capSideX * _capSideY - dxog * dyog
 
 
         If dgl - (Val(Text2(10).Text) - Val(Text2(22).Text)) > 0 Then
@@ -279,7 +279,7 @@ Partial Friend Class Form1
             ' A negative free area means the pedestal or wall is larger than the cap. It is
             ' reported only while the progress bar is hidden, with wording that depends on the
             ' base type. Otherwise it flows on as a negative load.
-            dsrop = _capSideX * _offsetY - dxog * dyog
+            dsrop = _capSideX * _capSideY - dxog * dyog
             If dsrop < 0 And ProgressBar.Visible = False Then
                 If regb <= 0 Or regb = 5 Then
                     ik1 = MsgBox("Размер подколонника больше размера подошвы ростверка !", MsgBoxStyle.Critical, "Исходные данные")
@@ -654,7 +654,7 @@ Partial Friend Class Form1
 
             ' dxk and dyk record the offset of the first pile from the cap centre.
             If i_q = 1 Then dxk = Math.Abs(a1 - _capSideX / 2)
-            If i_q = 1 Then dyk = Math.Abs(b - _offsetY / 2)
+            If i_q = 1 Then dyk = Math.Abs(b - _capSideY / 2)
 
             For i_q0 = 1 To iksv1
 
@@ -689,12 +689,12 @@ Partial Friend Class Form1
                             dzz = 0
                             dztt = 0
                         Else
-                            dztt = b + (Val(Grid1.Text) - (b - _offsetY / 2))
+                            dztt = b + (Val(Grid1.Text) - (b - _capSideY / 2))
 
                             ' dxk1 and dyk1 keep the largest distance of any kept pile from the
                             ' cap centre.
-                            If Math.Abs(dztt - _offsetY / 2) >= dyk1 Then
-                                dyk1 = Math.Abs(dztt - _offsetY / 2)
+                            If Math.Abs(dztt - _capSideY / 2) >= dyk1 Then
+                                dyk1 = Math.Abs(dztt - _capSideY / 2)
                             End If
                             If Math.Abs(dzz - _capSideX / 2) >= dxk1 Then
                                 dxk1 = Math.Abs(dzz - _capSideX / 2)
@@ -794,8 +794,8 @@ Partial Friend Class Form1
                     coorx(Grid1.Row) = Format(a1 - _capSideX / 2, "0.0##")
                     srosk(ia, Grid1.Row * 2) = Grid1.Text
                     Grid1.Col = 1
-                    Grid1.Text = Replace(Format(b - _offsetY / 2, "0.0##"), ",", ".")
-                    coory(Grid1.Row) = Format(b - _offsetY / 2, "0.0##")
+                    Grid1.Text = Replace(Format(b - _capSideY / 2, "0.0##"), ",", ".")
+                    coory(Grid1.Row) = Format(b - _capSideY / 2, "0.0##")
                     srosk(ia, Grid1.Row * 2 + 1) = Grid1.Text
 
                     Grid1.Col = 2
@@ -840,15 +840,15 @@ Partial Friend Class Form1
                     z1 = Math.Abs((dzz - _capSideX / 2) - nsmx)
                     dsumx = dsumx + z1 ^ 2
                     If z1 > dsumx_max Then dsumx_max = z1
-                    z1 = Math.Abs((dztt - _offsetY / 2) - nsmy)
+                    z1 = Math.Abs((dztt - _capSideY / 2) - nsmy)
                     dsumy = dsumy + z1 ^ 2
                     If z1 > dsumy_max Then dsumy_max = z1
 
 
                     ' Signed distances from the pile centre to the four pedestal faces, allowing
                     ' for the pedestal offset and the nxg/nyg half-sizes.
-                    dxl = (dztt - _offsetY / 2) - dyogy - nyg
-                    dyp = _offsetY / 2 + dyogy - nyg - (dztt)
+                    dxl = (dztt - _capSideY / 2) - dyogy - nyg
+                    dyp = _capSideY / 2 + dyogy - nyg - (dztt)
                     dxp = (dzz - _capSideX / 2) - dxogx - nxg
                     dyl = _capSideX / 2 + dxogx - nxg - (dzz)
 
@@ -888,30 +888,30 @@ Partial Friend Class Form1
                     ' has X positive and Y negative (B), 13 has X negative and Y positive (C), and
                     ' 14 has both positive (D). A pile exactly on an axis belongs to no quadrant,
                     ' and on equal distance the first found stays.
-                    If dzz - _capSideX / 2 < 0 And dztt - _offsetY / 2 < 0 Then
-                        If Math.Sqrt(ddmrx11 ^ 2 + ddmry11 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
+                    If dzz - _capSideX / 2 < 0 And dztt - _capSideY / 2 < 0 Then
+                        If Math.Sqrt(ddmrx11 ^ 2 + ddmry11 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _capSideY / 2) ^ 2) Then
                             ddmrx11 = dzz - _capSideX / 2
-                            ddmry11 = dztt - _offsetY / 2
+                            ddmry11 = dztt - _capSideY / 2
                         End If
                     End If
 
-                    If dzz - _capSideX / 2 > 0 And dztt - _offsetY / 2 < 0 Then
-                        If Math.Sqrt(ddmrx12 ^ 2 + ddmry12 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
+                    If dzz - _capSideX / 2 > 0 And dztt - _capSideY / 2 < 0 Then
+                        If Math.Sqrt(ddmrx12 ^ 2 + ddmry12 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _capSideY / 2) ^ 2) Then
                             ddmrx12 = dzz - _capSideX / 2
-                            ddmry12 = dztt - _offsetY / 2
+                            ddmry12 = dztt - _capSideY / 2
                         End If
                     End If
 
-                    If dzz - _capSideX / 2 < 0 And dztt - _offsetY / 2 > 0 Then
-                        If Math.Sqrt(ddmrx13 ^ 2 + ddmry13 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
+                    If dzz - _capSideX / 2 < 0 And dztt - _capSideY / 2 > 0 Then
+                        If Math.Sqrt(ddmrx13 ^ 2 + ddmry13 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _capSideY / 2) ^ 2) Then
                             ddmrx13 = dzz - _capSideX / 2
-                            ddmry13 = dztt - _offsetY / 2
+                            ddmry13 = dztt - _capSideY / 2
                         End If
                     End If
-                    If dzz - _capSideX / 2 > 0 And dztt - _offsetY / 2 > 0 Then
-                        If Math.Sqrt(ddmrx14 ^ 2 + ddmry14 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _offsetY / 2) ^ 2) Then
+                    If dzz - _capSideX / 2 > 0 And dztt - _capSideY / 2 > 0 Then
+                        If Math.Sqrt(ddmrx14 ^ 2 + ddmry14 ^ 2) < Math.Sqrt((dzz - _capSideX / 2) ^ 2 + (dztt - _capSideY / 2) ^ 2) Then
                             ddmrx14 = dzz - _capSideX / 2
-                            ddmry14 = dztt - _offsetY / 2
+                            ddmry14 = dztt - _capSideY / 2
                         End If
                     End If
                     ' Kept piles are stored with coordinates from the cap centre. The second pass
@@ -919,20 +919,20 @@ Partial Friend Class Form1
                     ' the same piles.
                     iksvcoor = iksvcoor + 1
                     coorx1(iksvcoor) = dzz - _capSideX / 2
-                    coory1(iksvcoor) = dztt - _offsetY / 2
+                    coory1(iksvcoor) = dztt - _capSideY / 2
 
 
                 Else
                     z1 = Math.Abs(a1 - _capSideX / 2)
                     dsumx = dsumx + z1 ^ 2
                     If z1 > dsumx_max Then dsumx_max = z1
-                    z1 = Math.Abs(b - _offsetY / 2)
+                    z1 = Math.Abs(b - _capSideY / 2)
                     dsumy = dsumy + z1 ^ 2
                     If z1 > dsumy_max Then dsumy_max = z1
 
 
-                    dxl = (b) - _offsetY / 2 - dyogy - nyg
-                    dyp = _offsetY / 2 + dyogy - nyg - (b)
+                    dxl = (b) - _capSideY / 2 - dyogy - nyg
+                    dyp = _capSideY / 2 + dyogy - nyg - (b)
                     dxp = a1 - _capSideX / 2 - dxogx - nxg
                     dyl = _capSideX / 2 + dxogx - nxg - (a1)
 
@@ -965,36 +965,36 @@ Partial Friend Class Form1
                     End If
 
 
-                    If a1 - _capSideX / 2 < 0 And b - _offsetY / 2 < 0 Then
-                        If Math.Sqrt(ddmrx11 ^ 2 + ddmry11 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
+                    If a1 - _capSideX / 2 < 0 And b - _capSideY / 2 < 0 Then
+                        If Math.Sqrt(ddmrx11 ^ 2 + ddmry11 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _capSideY / 2) ^ 2) Then
                             ddmrx11 = a1 - _capSideX / 2
-                            ddmry11 = b - _offsetY / 2
+                            ddmry11 = b - _capSideY / 2
                         End If
                     End If
 
-                    If a1 - _capSideX / 2 > 0 And b - _offsetY / 2 < 0 Then
-                        If Math.Sqrt(ddmrx12 ^ 2 + ddmry12 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
+                    If a1 - _capSideX / 2 > 0 And b - _capSideY / 2 < 0 Then
+                        If Math.Sqrt(ddmrx12 ^ 2 + ddmry12 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _capSideY / 2) ^ 2) Then
                             ddmrx12 = a1 - _capSideX / 2
-                            ddmry12 = b - _offsetY / 2
+                            ddmry12 = b - _capSideY / 2
                         End If
                     End If
 
-                    If a1 - _capSideX / 2 < 0 And b - _offsetY / 2 > 0 Then
-                        If Math.Sqrt(ddmrx13 ^ 2 + ddmry13 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
+                    If a1 - _capSideX / 2 < 0 And b - _capSideY / 2 > 0 Then
+                        If Math.Sqrt(ddmrx13 ^ 2 + ddmry13 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _capSideY / 2) ^ 2) Then
                             ddmrx13 = a1 - _capSideX / 2
-                            ddmry13 = b - _offsetY / 2
+                            ddmry13 = b - _capSideY / 2
                         End If
                     End If
-                    If a1 - _capSideX / 2 > 0 And b - _offsetY / 2 > 0 Then
-                        If Math.Sqrt(ddmrx14 ^ 2 + ddmry14 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _offsetY / 2) ^ 2) Then
+                    If a1 - _capSideX / 2 > 0 And b - _capSideY / 2 > 0 Then
+                        If Math.Sqrt(ddmrx14 ^ 2 + ddmry14 ^ 2) < Math.Sqrt((a1 - _capSideX / 2) ^ 2 + (b - _capSideY / 2) ^ 2) Then
                             ddmrx14 = a1 - _capSideX / 2
-                            ddmry14 = b - _offsetY / 2
+                            ddmry14 = b - _capSideY / 2
                         End If
                     End If
 
                     iksvcoor = iksvcoor + 1
                     coorx1(iksvcoor) = (a1) - _capSideX / 2
-                    coory1(iksvcoor) = (b) - _offsetY / 2
+                    coory1(iksvcoor) = (b) - _capSideY / 2
 
                 End If
                 If bpole = True Then
@@ -1011,13 +1011,13 @@ Partial Friend Class Form1
                     drast_sleva = dxkc - (dss / 2)
                     drast_sprava = _capSideX - dxkc - (dss / 2)
                     drast_snizu = dykc - (dss / 2)
-                    drast_sverhu = _offsetY - dykc - (dss / 2)
+                    drast_sverhu = _capSideY - dykc - (dss / 2)
                     b_rast = True
                 Else
                     dxx = dxkc - (dss / 2)
                     dxx1 = _capSideX - dxkc - (dss / 2)
                     dyy1 = dykc - (dss / 2)
-                    dyy = _offsetY - dykc - (dss / 2)
+                    dyy = _capSideY - dykc - (dss / 2)
 
                     If dxx < drast_sleva Then drast_sleva = dxx
                     If dxx1 < drast_sprava Then drast_sprava = dxx1
@@ -1047,7 +1047,7 @@ Partial Friend Class Form1
             ' Smallest and largest distance between any two pile centres, taken over every pair. X
             ' + Y is never less than the cap diagonal, so any pair inside the cap replaces the
             ' start value. The closest pair's coordinates are kept as well.
-            _pileAxisSpacing = _capSideX + _offsetY
+            _pileAxisSpacing = _capSideX + _capSideY
             ddmr_max = 0
 
             For i_q = 1 To iksvcoor
@@ -1120,7 +1120,7 @@ Partial Friend Class Form1
             If i_q > 1 Then b = b + drmr
 
             If i_q = 1 Then dxk = Math.Abs(a1 - _capSideX / 2)
-            If i_q = 1 Then dyk = Math.Abs(b - _offsetY / 2)
+            If i_q = 1 Then dyk = Math.Abs(b - _capSideY / 2)
 
             If Not dsys44 = 4 Or Not dsys77 = 4 And Math.Abs(Minute(TimeOfDay) - Minute(ttime)) > 5 Then GoTo 83484
 
@@ -1172,10 +1172,10 @@ Partial Friend Class Form1
                             dzz = 0
                             dztt = 0
                         Else
-                            dztt = b + (Val(Grid1.Text) - (b - _offsetY / 2))
+                            dztt = b + (Val(Grid1.Text) - (b - _capSideY / 2))
 
-                            If Math.Abs(dztt - _offsetY / 2) >= dyk1 Then
-                                dyk1 = Math.Abs(dztt - _offsetY / 2)
+                            If Math.Abs(dztt - _capSideY / 2) >= dyk1 Then
+                                dyk1 = Math.Abs(dztt - _capSideY / 2)
                             End If
                             If Math.Abs(dzz - _capSideX / 2) >= dxk1 Then
                                 dxk1 = Math.Abs(dzz - _capSideX / 2)
@@ -1217,9 +1217,9 @@ Partial Friend Class Form1
                                         y = _capSideX / 2 - dzz
                                     End If
                                     If Microsoft.VisualBasic.Right(Command12.Text, 8) = "на себя)" Then
-                                        x = _offsetY / 2 - dztt
+                                        x = _capSideY / 2 - dztt
                                     Else
-                                        x = dztt - _offsetY / 2
+                                        x = dztt - _capSideY / 2
                                     End If
                                 Else
                                     If dmx_ > 0 Then
@@ -1228,13 +1228,13 @@ Partial Friend Class Form1
                                         y = _capSideX / 2 - dzz
                                     End If
                                     If dmy_ < 0 Then
-                                        x = _offsetY / 2 - dztt
+                                        x = _capSideY / 2 - dztt
                                     Else
-                                        x = dztt - _offsetY / 2
+                                        x = dztt - _capSideY / 2
                                     End If
                                 End If
                                 rx1 = dzz - _capSideX / 2
-                                ry1 = dztt - _offsetY / 2
+                                ry1 = dztt - _capSideY / 2
 
                                 ' Per-pile load by the rigid-cap rule N/n + M·x/Σx² on each axis.
                                 ' Example: dn = 400 on 4 piles at ±0.9 in X gives Σx² = 3.24; with
@@ -1318,9 +1318,9 @@ Partial Friend Class Form1
                                     End If
 
                                     If Microsoft.VisualBasic.Right(Command12.Text, 8) = "на себя)" Then
-                                        x = _offsetY / 2 - dztt
+                                        x = _capSideY / 2 - dztt
                                     Else
-                                        x = dztt - _offsetY / 2
+                                        x = dztt - _capSideY / 2
                                     End If
 
                                 Else
@@ -1332,13 +1332,13 @@ Partial Friend Class Form1
                                         y = _capSideX / 2 - dzz
                                     End If
                                     If dmy_ < 0 Then
-                                        x = _offsetY / 2 - dztt
+                                        x = _capSideY / 2 - dztt
                                     Else
-                                        x = dztt - _offsetY / 2
+                                        x = dztt - _capSideY / 2
                                     End If
                                 End If
                                 rx1 = dzz - _capSideX / 2
-                                ry1 = dztt - _offsetY / 2
+                                ry1 = dztt - _capSideY / 2
 
                                 If dsumx1 < 0.0000001 And dsumy1 < 0.0000001 Then
                                     cosn2 = dn / iksv_all
@@ -1442,9 +1442,9 @@ Partial Friend Class Form1
                                 y = _capSideX / 2 - a1
                             End If
                             If Microsoft.VisualBasic.Right(Command12.Text, 8) = "на себя)" Then
-                                x = _offsetY / 2 - b
+                                x = _capSideY / 2 - b
                             Else
-                                x = b - _offsetY / 2
+                                x = b - _capSideY / 2
                             End If
                         Else
                             If dmx_ > 0 Then
@@ -1453,15 +1453,15 @@ Partial Friend Class Form1
                                 y = _capSideX / 2 - a1
                             End If
                             If dmy_ < 0 Then
-                                x = _offsetY / 2 - b
+                                x = _capSideY / 2 - b
                             Else
-                                x = b - _offsetY / 2
+                                x = b - _capSideY / 2
                             End If
                         End If
 
 
                         rx1 = a1 - _capSideX / 2
-                        ry1 = b - _offsetY / 2
+                        ry1 = b - _capSideY / 2
 
 
                         ' Automatic layout divides by every placed position (iks_all), with no
@@ -1534,9 +1534,9 @@ Partial Friend Class Form1
                             End If
 
                             If Microsoft.VisualBasic.Right(Command12.Text, 8) = "на себя)" Then
-                                x = _offsetY / 2 - b
+                                x = _capSideY / 2 - b
                             Else
-                                x = b - _offsetY / 2
+                                x = b - _capSideY / 2
                             End If
                         Else
                             If dmx_ > 0 Then
@@ -1545,14 +1545,14 @@ Partial Friend Class Form1
                                 y = _capSideX / 2 - a1
                             End If
                             If dmy_ < 0 Then
-                                x = _offsetY / 2 - b
+                                x = _capSideY / 2 - b
                             Else
-                                x = b - _offsetY / 2
+                                x = b - _capSideY / 2
                             End If
                         End If
 
                         rx1 = a1 - _capSideX / 2
-                        ry1 = b - _offsetY / 2
+                        ry1 = b - _capSideY / 2
 
 
                         If dsumx1 < 0.0000001 And dsumy1 < 0.0000001 Then
@@ -1616,7 +1616,7 @@ Partial Friend Class Form1
                         z1 = Math.Abs((dzz - _capSideX / 2) - nsmx)
                         dsumx = dsumx + z1 ^ 2
                         If z1 > dsumx_max Then dsumx_max = z1
-                        z1 = Math.Abs((dztt - _offsetY / 2) - nsmy)
+                        z1 = Math.Abs((dztt - _capSideY / 2) - nsmy)
                         dsumy = dsumy + z1 ^ 2
                         If z1 > dsumy_max Then dsumy_max = z1
                         iksvcoor = iksvcoor + 1
@@ -1632,7 +1632,7 @@ Partial Friend Class Form1
                     If z1 > dsumx_max Then dsumx_max = z1
 
 
-                    z1 = Math.Abs(b - _offsetY / 2)
+                    z1 = Math.Abs(b - _capSideY / 2)
                     dsumy = dsumy + z1 ^ 2
                     If z1 > dsumy_max Then dsumy_max = z1
 
@@ -1685,7 +1685,7 @@ Partial Friend Class Form1
 3:
         If _handlingSuspended = 1 Then ReleasePlanImage(gr1, p1) : Exit Sub
 
-        If (_capSideX > 1.5 Or _offsetY > 1.5) And (dsyss <> Val(SysText99) And dsyss + 1 <> Val(SysText99) And dsyss - 1 <> Val(SysText99)) Then GoTo 92386
+        If (_capSideX > 1.5 Or _capSideY > 1.5) And (dsyss <> Val(SysText99) And dsyss + 1 <> Val(SysText99) And dsyss - 1 <> Val(SysText99)) Then GoTo 92386
 
         If b_contr_rasch_plita = False Then HelpText.BackColor = Color.White
 
@@ -1742,7 +1742,7 @@ Partial Friend Class Form1
             n_rqn_rminy = _pileAxisSpacing
         End If
 
-        If (_capSideX > 2.1 Or _offsetY > 2.1) And (dsyss <> Val(SysText999) And dsysss + 1 <> Val(SysText99) And dsysss - 1 <> Val(SysText999)) Then GoTo 83484
+        If (_capSideX > 2.1 Or _capSideY > 2.1) And (dsyss <> Val(SysText999) And dsysss + 1 <> Val(SysText99) And dsysss - 1 <> Val(SysText999)) Then GoTo 83484
 
         If Val(_Text2_0.Text) > 1 And b_contr_rasch_plita = False Then Call drawline()
         If b_cmd1_press = True Then
@@ -1942,9 +1942,9 @@ Partial Friend Class Form1
 
 
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 4 + dss / 2)))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 4 + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 2)))
                             For im = 1 To 100
                                 ' A new distance is added only if not already listed (exact
                                 ' match); it takes the first -1 slot.
@@ -1966,9 +1966,9 @@ Partial Friend Class Form1
                     If _handlingSuspended = 0 Then
 
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 2 - dss / 4)))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 2 - dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 2)))
 
                             z1 = (Math.Abs(coory1(i_q0) - dysv_mp)) - dss / 2
                             For im = 1 To 100
@@ -1997,9 +1997,9 @@ Partial Friend Class Form1
 
                         z1 = (Math.Abs(coorx1(i_q0) + dss / 2 - _leftOffsetX))
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0))))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 4)))
                             For im = 1 To 100
                                 If dcl1(im) = z1 Then Exit For
                                 If dcl1(im) = -1 Then
@@ -2022,9 +2022,9 @@ Partial Friend Class Form1
 
                         If b_contr_rasch_plita = False Then
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0))))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 4)))
 
                             z1 = (Math.Abs((coorx1(i_q0) - dxsl_mp))) - dss / 2
 
@@ -2051,9 +2051,9 @@ Partial Friend Class Form1
                     If _handlingSuspended = 0 Then
                         z1 = (Math.Abs(coory1(i_q0) - dss / 2 - _lowerOffsetY))
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 2 - dss / 4)))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2 - dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 2 - dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 2)))
                             For im = 1 To 100
                                 If dcn1(im) = z1 Then Exit For
                                 If dcn1(im) = -1 Then
@@ -2072,9 +2072,9 @@ Partial Friend Class Form1
                     If _handlingSuspended = 0 Then
 
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 4 + dss / 2)))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4 + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 2)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 4 + dss / 2)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 2)))
 
                             z1 = (Math.Abs(coory1(i_q0) - dysn_mp)) - dss / 2
 
@@ -2101,9 +2101,9 @@ Partial Friend Class Form1
                     If _handlingSuspended = 0 Then
                         z1 = (Math.Abs(coorx1(i_q0) - dss / 2 - _rightOffsetX))
                         If b_contr_rasch_plita = False Then
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0))))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2 - dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) - dss / 2)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 4)))
                             For im = 1 To 100
                                 If dcp1(im) = z1 Then Exit For
                                 If dcp1(im) = -1 Then
@@ -2123,9 +2123,9 @@ Partial Friend Class Form1
 
                         If b_contr_rasch_plita = False Then
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) + dss / 4)), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0))))
 
-                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + coory1(i_q0) - dss / 4)))
+                            graf_.DrawLine(_linePen, CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2 + dss / 4)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0))), CInt(_drawScale * (_capSideX / 2 + coorx1(i_q0) + dss / 2)), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + coory1(i_q0) - dss / 4)))
 
                             z1 = (Math.Abs(coorx1(i_q0) - dxsp_mp)) - dss / 2
                             For im = 1 To 100
@@ -2395,12 +2395,12 @@ Partial Friend Class Form1
                     If ddmrx11 = 0 And ddmry11 = 0 Then
                     Else
                         FillBrush.Color = Color.Lime
-                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx11) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
+                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx11) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry11) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("A", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx11) + (dss / 5)) + 9, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11) + (dss / 5)) - 7))
+                            graf_.DrawString("A", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx11) + (dss / 5)) + 9, (_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry11) + (dss / 5)) - 7))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2409,11 +2409,11 @@ Partial Friend Class Form1
 
                     If ddmrx12 = 0 And ddmry12 = 0 Then
                     Else
-                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx12) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
+                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx12) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry12) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("B", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx12) + (dss / 5)) - dss * _drawScale - 15, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12) + (dss / 5)) - 7))
+                            graf_.DrawString("B", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx12) + (dss / 5)) - dss * _drawScale - 15, (_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry12) + (dss / 5)) - 7))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2423,12 +2423,12 @@ Partial Friend Class Form1
                     If ddmrx13 = 0 And ddmry13 = 0 Then
                     Else
 
-                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx13) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
+                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx13) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry13) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("C", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx13) + (dss / 5)) + 9, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13) + (dss / 5)) - 7))
+                            graf_.DrawString("C", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx13) + (dss / 5)) + 9, (_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry13) + (dss / 5)) - 7))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2437,12 +2437,12 @@ Partial Friend Class Form1
 766:
                     If ddmrx14 = 0 And ddmry14 = 0 Then
                     Else
-                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx14) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
+                        graf_.FillRectangle(FillBrush, CInt(_drawScale * (_capSideX / 2 + (ddmrx14) - (dss / 5))), CInt(_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry14) + (dss / 5))), CInt(dss / 5 * 2 * _drawScale), CInt(dss / 5 * 2 * _drawScale))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("D", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx14) + (dss / 5)) - dss * _drawScale - 15, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14) + (dss / 5)) - 7))
+                            graf_.DrawString("D", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx14) + (dss / 5)) - dss * _drawScale - 15, (_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry14) + (dss / 5)) - 7))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2456,11 +2456,11 @@ Partial Friend Class Form1
                     Else
 
                         _linePen.Color = Color.Lime
-                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx11))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
+                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx11))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry11))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("A", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx11)) + dss * _drawScale - 2, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry11)) - 5))
+                            graf_.DrawString("A", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx11)) + dss * _drawScale - 2, (_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry11)) - 5))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2470,12 +2470,12 @@ Partial Friend Class Form1
                     If ddmrx12 = 0 And ddmry12 = 0 Then
                     Else
 
-                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx12))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
+                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx12))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry12))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("B", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx12)) - dss * _drawScale - 10, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry12)) - 5))
+                            graf_.DrawString("B", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx12)) - dss * _drawScale - 10, (_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry12)) - 5))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2484,12 +2484,12 @@ Partial Friend Class Form1
                     If ddmrx13 = 0 And ddmry13 = 0 Then
                     Else
 
-                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx13))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
+                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx13))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry13))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
 
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("C", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx13)) + dss * _drawScale - 2, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry13)) - 5))
+                            graf_.DrawString("C", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx13)) + dss * _drawScale - 2, (_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry13)) - 5))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2499,11 +2499,11 @@ Partial Friend Class Form1
                     If ddmrx14 = 0 And ddmry14 = 0 Then
                     Else
 
-                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx14))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
+                        graf_.DrawEllipse(_linePen, CInt((_drawScale * (_capSideX / 2 + (ddmrx14))) - ((dss / 7 * _drawScale))), CInt((_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry14))) - ((dss / 7 * _drawScale))), CInt(dss / 7 * _drawScale * 2), CInt(dss / 7 * _drawScale * 2))
                         If iregs = 0 Then
                             Picture1.ForeColor = Color.Red
                             _linePen.Color = Color.Red
-                            graf_.DrawString("D", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx14)) - dss * _drawScale - 10, (_canvasHeight - _drawScale * (_offsetY / 2 + (ddmry14)) - 5))
+                            graf_.DrawString("D", drawFont1, System.Drawing.Brushes.Red, _drawScale * (_capSideX / 2 + (ddmrx14)) - dss * _drawScale - 10, (_canvasHeight - _drawScale * (_capSideY / 2 + (ddmry14)) - 5))
                             Picture1.ForeColor = Color.Lime
                             _linePen.Color = Color.Lime
                         End If
@@ -2588,14 +2588,14 @@ Partial Friend Class Form1
 
             End If
 5645:
-            b02 = _offsetY / 2 - System.Math.Abs(ddmry11) + (dss / 2)
+            b02 = _capSideY / 2 - System.Math.Abs(ddmry11) + (dss / 2)
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение b02=" & Format(b02, "0.000") & "м" & Chr(13) & Chr(10)
             If Val(sros19) = "0" Or Val(sros19) = "1" Then
-                c02 = _offsetY / 2 - (dyog / 2) - (dyogy * System.Math.Sign(ddmry11)) - b02
+                c02 = _capSideY / 2 - (dyog / 2) - (dyogy * System.Math.Sign(ddmry11)) - b02
                 c0002 = c02
             End If
             If Val(sros19) = "2" Or Val(sros19) = "3" Then
-                c02 = _offsetY / 2 - (dyog / 2) - b02 - (Val(sros(PileGrid.Row, 128)) / 2000) + dyogy
+                c02 = _capSideY / 2 - (dyog / 2) - b02 - (Val(sros(PileGrid.Row, 128)) / 2000) + dyogy
                 c0002 = c02
             End If
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение c02=" & Format(c02, "0.000") & "м" & Chr(13) & Chr(10)
@@ -2722,14 +2722,14 @@ Partial Friend Class Form1
 
             End If
 3645:
-            b02 = _offsetY / 2 - System.Math.Abs(ddmry12) + (dss / 2)
+            b02 = _capSideY / 2 - System.Math.Abs(ddmry12) + (dss / 2)
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение b02=" & Format(b02, "0.000") & "м" & Chr(13) & Chr(10)
             If Val(sros19) = "0" Or Val(sros19) = "1" Then
-                c02 = _offsetY / 2 - (dyog / 2) - (dyogy * System.Math.Sign(ddmry12)) - b02
+                c02 = _capSideY / 2 - (dyog / 2) - (dyogy * System.Math.Sign(ddmry12)) - b02
                 c0002 = c02
             End If
             If Val(sros19) = "2" Or Val(sros19) = "3" Then
-                c02 = _offsetY / 2 - (dyog / 2) - b02 - (Val(sros(PileGrid.Row, 128)) / 2000) + dyogy
+                c02 = _capSideY / 2 - (dyog / 2) - b02 - (Val(sros(PileGrid.Row, 128)) / 2000) + dyogy
                 c0002 = c02
             End If
 
@@ -2847,16 +2847,16 @@ Partial Friend Class Form1
 
             End If
 3643:
-            b02 = _offsetY / 2 - System.Math.Abs(ddmry13) + (dss / 2)
+            b02 = _capSideY / 2 - System.Math.Abs(ddmry13) + (dss / 2)
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение b02=" & Format(b02, "0.000") & "м" & Chr(13) & Chr(10)
             If Val(sros19) = "0" Or Val(sros19) = "1" Then
-                c02 = _offsetY / 2 - (dyog / 2) - (dyogy * System.Math.Sign(ddmry13)) - b02
+                c02 = _capSideY / 2 - (dyog / 2) - (dyogy * System.Math.Sign(ddmry13)) - b02
                 c0002 = c02
             End If
             If Val(sros19) = "2" Or Val(sros19) = "3" Then
                 ' Piles C and D lie on the positive-Y side, so the Y offset of the pedestal pair
                 ' is subtracted.
-                c02 = _offsetY / 2 - (dyog / 2) - b02 - (Val(sros(PileGrid.Row, 128)) / 2000) - dyogy
+                c02 = _capSideY / 2 - (dyog / 2) - b02 - (Val(sros(PileGrid.Row, 128)) / 2000) - dyogy
                 c0002 = c02
             End If
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение c02=" & Format(c02, "0.000") & "м" & Chr(13) & Chr(10)
@@ -2970,14 +2970,14 @@ Partial Friend Class Form1
 
             End If
 3633:
-            b02 = _offsetY / 2 - System.Math.Abs(ddmry14) + (dss / 2)
+            b02 = _capSideY / 2 - System.Math.Abs(ddmry14) + (dss / 2)
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение b02=" & Format(b02, "0.000") & "м" & Chr(13) & Chr(10)
             If Val(sros19) = "0" Or Val(sros19) = "1" Then
-                c02 = _offsetY / 2 - (dyog / 2) - (dyogy * System.Math.Sign(ddmry14)) - b02
+                c02 = _capSideY / 2 - (dyog / 2) - (dyogy * System.Math.Sign(ddmry14)) - b02
                 c0002 = c02
             End If
             If Val(sros19) = "2" Or Val(sros19) = "3" Then
-                c02 = _offsetY / 2 - (dyog / 2) - b02 - (Val(sros(PileGrid.Row, 128)) / 2000) - dyogy
+                c02 = _capSideY / 2 - (dyog / 2) - b02 - (Val(sros(PileGrid.Row, 128)) / 2000) - dyogy
                 c0002 = c02
             End If
             If bindxx = True Then ReportBox.Text = ReportBox.Text & "Значение c02=" & Format(c02, "0.000") & "м" & Chr(13) & Chr(10)

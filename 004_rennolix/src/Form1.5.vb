@@ -993,12 +993,12 @@ M4:
 			If (dcv1(1) < 0 And dcn1(1) >= 0) Or (dcv1(1) < 0 And dcn1(1) < 0 And dsvnv <= dsvnn) Then
 				If dsvnv <= 1 Then GoTo M7
 				WriteLine(1, dsvnv * 1000)
-				WriteLine(1, (_offsetY / 2 - dyog / 2) - dyogy)
+				WriteLine(1, (_capSideY / 2 - dyog / 2) - dyogy)
 			End If
 			If (dcn1(1) < 0 And dcv1(1) >= 0) Or (dcn1(1) < 0 And dcv1(1) < 0 And dsvnn < dsvnv) Then
 				If dsvnn <= 1 Then GoTo M7
 				WriteLine(1, dsvnn * 1000)
-				WriteLine(1, (_offsetY / 2 - dyog / 2) + dyogy)
+				WriteLine(1, (_capSideY / 2 - dyog / 2) + dyogy)
 			End If
 		Else
 M7:

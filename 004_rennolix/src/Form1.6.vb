@@ -1080,7 +1080,7 @@ Partial Friend Class Form1
             HelpText.Text = HelpText.Text + "---------------------------------------" & vbCrLf & vbCrLf
             HelpText.Text = HelpText.Text + "Рисунок. Схема нагрузок" & vbCrLf & vbCrLf
             HelpText.Text = HelpText.Text + "Сторона X ростверка, м : " + Format(_capSideX, "0.0##") & vbCrLf
-            HelpText.Text = HelpText.Text + "Сторона Y ростверка, м : " + Format(_offsetY, "0.0##") & vbCrLf
+            HelpText.Text = HelpText.Text + "Сторона Y ростверка, м : " + Format(_capSideY, "0.0##") & vbCrLf
             HelpText.Text = HelpText.Text + "Высота ростверка hрос, м : " + Format(Val(Text2(10).Text), "0.0##") & vbCrLf
         End If
         If Combo14.SelectedIndex <= 0 Or Combo14.SelectedIndex = 5 Then

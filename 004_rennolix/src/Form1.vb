@@ -1027,7 +1027,7 @@
 
     Dim dsrop, dsumx, dsumy, dsumx_max, dsumy_max As Single
 
-    Dim _capSideX, _offsetY, _spacingStartY, _spacingStartX, _pileAxisSpacing, _spacingEndX, _spacingEndY As Single
+    Dim _capSideX, _capSideY, _spacingStartY, _spacingStartX, _pileAxisSpacing, _spacingEndX, _spacingEndY As Single
 
     Dim dxogx_, dxogx, dxog, dyog, dyogy, dyogy_ As Single
 
