@@ -419,9 +419,9 @@ Partial Friend Class PlanForm
         For i = 1 To UBound(_capX)
             _pileXs(i) = PxX(_capX(i)) : lprfy(i) = PxY(_capY(i))
         Next i
-        ReDim _profileX(UBound(_skvX)) : ReDim lprsy(UBound(_skvX))
+        ReDim lprsx(UBound(_skvX)) : ReDim lprsy(UBound(_skvX))
         For i = 1 To UBound(_skvX)
-            _profileX(i) = PxX(_skvX(i)) : lprsy(i) = PxY(_skvY(i))
+            lprsx(i) = PxX(_skvX(i)) : lprsy(i) = PxY(_skvY(i))
         Next i
         If sh_bt.MS1.Rows > 1 Then
             sh_bt.MS1.Row = 1
@@ -550,9 +550,9 @@ Partial Friend Class PlanForm
                 If _skvX(i) < _zoneX1 Or _skvX(i) > _zoneX2 Or _skvY(i) < _zoneY1 Or _skvY(i) > _zoneY2 Then Continue For
             End If
             If Strings.Right(_skvName(i), 1) = "*" Then _drawPen.Color = Color.Red Else _drawPen.Color = Color.DarkGreen
-            g.DrawEllipse(_drawPen, _profileX(i) - 5, lprsy(i) - 5, 10, 10)
-            g.DrawLine(_drawPen, _profileX(i) - 7, lprsy(i), _profileX(i) + 7, lprsy(i))
-            g.DrawString(_skvName(i), drawFont1, Brushes.DarkGreen, _profileX(i) + 6, lprsy(i) - 14)
+            g.DrawEllipse(_drawPen, lprsx(i) - 5, lprsy(i) - 5, 10, 10)
+            g.DrawLine(_drawPen, lprsx(i) - 7, lprsy(i), lprsx(i) + 7, lprsy(i))
+            g.DrawString(_skvName(i), drawFont1, Brushes.DarkGreen, lprsx(i) + 6, lprsy(i) - 14)
         Next i
 
         ' Working area.

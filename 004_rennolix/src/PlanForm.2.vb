@@ -101,7 +101,7 @@ Partial Friend Class PlanForm
             sh_skv.MS1.Row = isbl
             st = sh_skv.MS1.Text
             sh_skv.MS1.Row = sh_skv.MS1.Rows - 1
-            sh_skv.MS1.Text = Format(Val(st) + (_planMouseX - _profileX(isbl)) / _scale, "0")
+            sh_skv.MS1.Text = Format(Val(st) + (_planMouseX - lprsx(isbl)) / _scale, "0")
             sh_skv.MS1.Col = 3
             sh_skv.MS1.Row = isbl
             st = sh_skv.MS1.Text

@@ -136,7 +136,7 @@ Partial Friend Class PlanForm
                     ' Work-zone filter with inclusive bounds. When lrabzonex1 is -1 or irabzone is
                     ' not 0, all rows are searched.
                     If lrabzonex1 <> -1 And irabzone = 0 Then
-                        If _profileX(ii) < lrabzonex1_ Or _profileX(ii) > lrabzonex2_ Then GoTo 444
+                        If lprsx(ii) < lrabzonex1_ Or lprsx(ii) > lrabzonex2_ Then GoTo 444
                         If lprsy(ii) < lrabzoney1_ Or lprsy(ii) > lrabzoney2_ Then GoTo 444
                     End If
                     ' i6 is set after the "*" check, so only wells that can be picked count as
@@ -144,12 +144,12 @@ Partial Friend Class PlanForm
                     sh_skv.MS1.Row = ii
                     If VB.Right(sh_skv.MS1.Text, 1) = "*" Then GoTo 444
                     i6 = 1
-                    lpl = CInt(Math.Sqrt((Math.Abs(_profileX(ii)) - Math.Abs(_planMouseX)) ^ 2 + (Math.Abs(lprsy(ii)) - Math.Abs(lypl)) ^ 2))
+                    lpl = CInt(Math.Sqrt((Math.Abs(lprsx(ii)) - Math.Abs(_planMouseX)) ^ 2 + (Math.Abs(lprsy(ii)) - Math.Abs(lypl)) ^ 2))
                     ' The first candidate seeds the minimum, and later rows replace it only when
                     ' strictly closer, so ties keep the earlier row. Column 1 is read for the name
                     ' and column 0 is restored, because the loop compares column 0.
-                    If ri6 = "" Then _distance1 = lpl : _point1X = _profileX(ii) : _point1Y = lprsy(ii) : ri6 = sh_skv.MS1.Text : isbl = ii : sh_skv.MS1.Col = 1 : sisbl = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _firstWellIndex = ii : GoTo 444
-                    If lpl < _distance1 Then _distance1 = lpl : _point1X = _profileX(ii) : _point1Y = lprsy(ii) : ri6 = sh_skv.MS1.Text : isbl = ii : sh_skv.MS1.Col = 1 : sisbl = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _firstWellIndex = ii
+                    If ri6 = "" Then _distance1 = lpl : _point1X = lprsx(ii) : _point1Y = lprsy(ii) : ri6 = sh_skv.MS1.Text : isbl = ii : sh_skv.MS1.Col = 1 : sisbl = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _firstWellIndex = ii : GoTo 444
+                    If lpl < _distance1 Then _distance1 = lpl : _point1X = lprsx(ii) : _point1Y = lprsy(ii) : ri6 = sh_skv.MS1.Text : isbl = ii : sh_skv.MS1.Col = 1 : sisbl = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _firstWellIndex = ii
 444:            Next ii
 
                 ' When no well is in the zone, both measuring buttons are turned off and b_mouse
@@ -169,20 +169,20 @@ Partial Friend Class PlanForm
                 _secondWellIndex = -1
                 For ii = 1 To sh_skv.MS1.Rows - 1
                     If lrabzonex1 <> -1 And irabzone = 0 Then
-                        If _profileX(ii) < lrabzonex1_ Or _profileX(ii) > lrabzonex2_ Then GoTo 4445
+                        If lprsx(ii) < lrabzonex1_ Or lprsx(ii) > lrabzonex2_ Then GoTo 4445
                         If lprsy(ii) < lrabzoney1_ Or lprsy(ii) > lrabzoney2_ Then GoTo 4445
                     End If
                     sh_skv.MS1.Row = ii
                     ' The first well is excluded by its column-0 text, so any other row with the
                     ' same text is excluded too.
                     If VB.Right(sh_skv.MS1.Text, 1) = "*" Or ri6 = sh_skv.MS1.Text Then GoTo 4445
-                    lpl = CInt(Math.Sqrt((Math.Abs(_profileX(ii)) - Math.Abs(_planMouseX)) ^ 2 + (Math.Abs(lprsy(ii)) - Math.Abs(lypl)) ^ 2))
-                    _thirdDistance = CInt(Math.Sqrt((Math.Abs(_point1X) - Math.Abs(_profileX(ii))) ^ 2 + (Math.Abs(_point1Y) - Math.Abs(lprsy(ii))) ^ 2))
+                    lpl = CInt(Math.Sqrt((Math.Abs(lprsx(ii)) - Math.Abs(_planMouseX)) ^ 2 + (Math.Abs(lprsy(ii)) - Math.Abs(lypl)) ^ 2))
+                    _thirdDistance = CInt(Math.Sqrt((Math.Abs(_point1X) - Math.Abs(lprsx(ii))) ^ 2 + (Math.Abs(_point1Y) - Math.Abs(lprsy(ii))) ^ 2))
                     ' With ChannelCheck1 checked, a candidate that is closer to the first well
                     ' than to the cursor is skipped.
                     If _thirdDistance < lpl And ChannelCheck1.Checked = True Then GoTo 4445
-                    If ire6 = "" Then _distance2 = lpl : _point2X = _profileX(ii) : _point2Y = lprsy(ii) : ire6 = sh_skv.MS1.Text : iivar = ii : sh_skv.MS1.Col = 1 : sire6 = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _secondWellIndex = ii : GoTo 4445
-                    If lpl < _distance2 Then _distance2 = lpl : _point2X = _profileX(ii) : _point2Y = lprsy(ii) : ire6 = sh_skv.MS1.Text : iivar = ii : sh_skv.MS1.Col = 1 : sire6 = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _secondWellIndex = ii
+                    If ire6 = "" Then _distance2 = lpl : _point2X = lprsx(ii) : _point2Y = lprsy(ii) : ire6 = sh_skv.MS1.Text : iivar = ii : sh_skv.MS1.Col = 1 : sire6 = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _secondWellIndex = ii : GoTo 4445
+                    If lpl < _distance2 Then _distance2 = lpl : _point2X = lprsx(ii) : _point2Y = lprsy(ii) : ire6 = sh_skv.MS1.Text : iivar = ii : sh_skv.MS1.Col = 1 : sire6 = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _secondWellIndex = ii
 4445:           Next ii
                 _thirdDistance = CInt(Math.Sqrt((Math.Abs(_point1X) - Math.Abs(_point2X)) ^ 2 + (Math.Abs(_point1Y) - Math.Abs(_point2Y)) ^ 2))
                 ' When no second well is found, _distance2 and _thirdDistance take _distance1's

@@ -292,7 +292,7 @@ Partial Class PlanForm
     ''' Every name here is an Integer array of unset size and stays Nothing until ReDim gives it
     ''' bounds.
     ''' </summary>
-    Dim _profileX(), lprsy(), lprsx1(), lprsy1(), _pileXs(), lprfy() As Integer
+    Dim lprsx(), lprsy(), lprsx1(), lprsy1(), _pileXs(), lprfy() As Integer
 
     Dim _baseX, lprby, _planMouseX, lypl As Integer
     Dim isbl As String

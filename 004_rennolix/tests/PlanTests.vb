@@ -142,7 +142,7 @@ Public Class PlanDrawingTests
                        Assert.Equal(Color.FromArgb(168, 196, 220).ToArgb(), Pixel(p, xs(1), ys(1)).ToArgb())
                        Assert.Equal(Color.FromArgb(168, 196, 220).ToArgb(), Pixel(p, xs(2), ys(2)).ToArgb())
                        ' The three boreholes, each marked in green where the project puts them.
-                       Dim bx = Field(Of Integer())(p, "_profileX"), by = Field(Of Integer())(p, "lprsy")
+                       Dim bx = Field(Of Integer())(p, "lprsx"), by = Field(Of Integer())(p, "lprsy")
                        Assert.Equal(3, bx.Length - 1)
                        Assert.Equal(10000 * sc, bx(2) - bx(1), 1.0)
                        For i = 1 To 3
