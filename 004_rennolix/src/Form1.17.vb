@@ -357,7 +357,7 @@ Partial Friend Class Form1
         ' The plan window's settings and FiguresGrid rows are copied before Close and written back
         ' afterwards, so reopening keeps them.
         If b_3dplan = True Then
-            fr1 = PlanForm.ChannelCheck1.Checked
+            fr1 = PlanForm.TwoWellSectionCheck.Checked
             fr2 = PlanForm.ChannelCheck2.Checked
             fr3 = PlanForm.CheckBox1.Checked
             fr4 = PlanForm.CheckBox2.Checked
@@ -399,7 +399,7 @@ Partial Friend Class Form1
                 PlanForm.FiguresGrid.Item(1, i).Value = s(1, i)
                 PlanForm.FiguresGrid.Item(1, i).Style.BackColor = stc(i)
             Next
-            PlanForm.ChannelCheck1.Checked = fr1
+            PlanForm.TwoWellSectionCheck.Checked = fr1
             PlanForm.ChannelCheck2.Checked = fr2
             PlanForm.CheckBox1.Checked = fr3
             PlanForm.CheckBox2.Checked = fr4

@@ -132,7 +132,7 @@ Friend Partial Class PlanForm
             ProgressBar.Value = 0
             ProgressBar.Max = ix
             ProgressBar.Visible = True
-            ChannelCheck1.Checked = True
+            TwoWellSectionCheck.Checked = True
 
             For ir = 1 To plan_skv.dgv1.RowCount
 

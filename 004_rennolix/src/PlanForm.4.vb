@@ -3,7 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Friend Class PlanForm
     Inherits System.Windows.Forms.Form
-    Public WithEvents ChannelCheck1 As System.Windows.Forms.CheckBox
+    Public WithEvents TwoWellSectionCheck As System.Windows.Forms.CheckBox
     Public WithEvents ChannelCheck2 As System.Windows.Forms.CheckBox
     Public WithEvents Timer1 As System.Windows.Forms.Timer
     Private _viewCursor As System.Windows.Forms.Cursor
@@ -178,9 +178,9 @@ Partial Friend Class PlanForm
                     If VB.Right(sh_skv.MS1.Text, 1) = "*" Or ri6 = sh_skv.MS1.Text Then GoTo 4445
                     lpl = CInt(Math.Sqrt((Math.Abs(lprsx(ii)) - Math.Abs(_planMouseX)) ^ 2 + (Math.Abs(lprsy(ii)) - Math.Abs(lypl)) ^ 2))
                     _thirdDistance = CInt(Math.Sqrt((Math.Abs(_point1X) - Math.Abs(lprsx(ii))) ^ 2 + (Math.Abs(_point1Y) - Math.Abs(lprsy(ii))) ^ 2))
-                    ' With ChannelCheck1 checked, a candidate that is closer to the first well
+                    ' With TwoWellSectionCheck checked, a candidate that is closer to the first well
                     ' than to the cursor is skipped.
-                    If _thirdDistance < lpl And ChannelCheck1.Checked = True Then GoTo 4445
+                    If _thirdDistance < lpl And TwoWellSectionCheck.Checked = True Then GoTo 4445
                     If ire6 = "" Then _distance2 = lpl : _point2X = lprsx(ii) : _point2Y = lprsy(ii) : ire6 = sh_skv.MS1.Text : iivar = ii : sh_skv.MS1.Col = 1 : sire6 = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _secondWellIndex = ii : GoTo 4445
                     If lpl < _distance2 Then _distance2 = lpl : _point2X = lprsx(ii) : _point2Y = lprsy(ii) : ire6 = sh_skv.MS1.Text : iivar = ii : sh_skv.MS1.Col = 1 : sire6 = sh_skv.MS1.Text : sh_skv.MS1.Col = 0 : _secondWellIndex = ii
 4445:           Next ii
@@ -188,10 +188,10 @@ Partial Friend Class PlanForm
                 ' When no second well is found, _distance2 and _thirdDistance take _distance1's
                 ' value and ire6 stays empty, so a single line to the nearest well is drawn.
                 If ire6 = "" Then _distance2 = _distance1 : _thirdDistance = _distance1
-                ' With ChannelCheck1 unchecked, only the nearest well is kept. Otherwise the pair
+                ' With TwoWellSectionCheck unchecked, only the nearest well is kept. Otherwise the pair
                 ' is dropped when the two wells are closer to each other than the second well is
                 ' to the cursor. _secondWellIndex keeps its value even when ire6 is cleared.
-                If _thirdDistance < _distance2 Or ChannelCheck1.CheckState = CheckState.Unchecked Then ire6 = ""
+                If _thirdDistance < _distance2 Or TwoWellSectionCheck.CheckState = CheckState.Unchecked Then ire6 = ""
                 ' The pile marker runs only when both ChannelCheck2 and ToolStripButton28 are
                 ' checked.
                 If ChannelCheck2.CheckState = CheckState.Unchecked Or ToolStripButton28.Checked = False Then GoTo 5673

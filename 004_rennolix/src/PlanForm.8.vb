@@ -365,7 +365,7 @@ Partial Friend Class PlanForm
         ToolBar.Enabled = True
         SettingsGroupBox.Enabled = True
         ChannelCheck2.Enabled = True
-        ChannelCheck1.Enabled = True
+        TwoWellSectionCheck.Enabled = True
         CheckBox1.Enabled = True
         CheckBox10.Enabled = True
         CheckBox11.Enabled = True
@@ -384,7 +384,7 @@ Partial Friend Class PlanForm
         ToolBar.Enabled = False
         SettingsGroupBox.Enabled = False
         ChannelCheck2.Enabled = False
-        ChannelCheck1.Enabled = False
+        TwoWellSectionCheck.Enabled = False
         CheckBox1.Enabled = False
         CheckBox10.Enabled = False
         CheckBox11.Enabled = False

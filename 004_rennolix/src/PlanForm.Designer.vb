@@ -128,7 +128,7 @@ Partial Friend Class PlanForm
         Me.WellGrid = New System.Windows.Forms.DataGridView()
         Me.PBox1 = New System.Windows.Forms.PictureBox()
         Me.Frame1 = New System.Windows.Forms.GroupBox()
-        Me.ChannelCheck1 = New System.Windows.Forms.CheckBox()
+        Me.TwoWellSectionCheck = New System.Windows.Forms.CheckBox()
         Me.ChannelCheck2 = New System.Windows.Forms.CheckBox()
         Me.CheckBox1 = New System.Windows.Forms.CheckBox()
         Me.CheckBox2 = New System.Windows.Forms.CheckBox()
@@ -849,7 +849,7 @@ Partial Friend Class PlanForm
         '
         'Frame1
         '
-        Me.Frame1.Controls.Add(Me.ChannelCheck1)
+        Me.Frame1.Controls.Add(Me.TwoWellSectionCheck)
         Me.Frame1.Controls.Add(Me.ChannelCheck2)
         Me.Frame1.Controls.Add(Me.CheckBox1)
         Me.Frame1.Controls.Add(Me.CheckBox2)
@@ -878,14 +878,14 @@ Partial Friend Class PlanForm
         Me.Frame1.Size = New System.Drawing.Size(1244, 120)
         Me.Frame1.Text = "Параметры"
         '
-        'ChannelCheck1
+        'TwoWellSectionCheck
         '
-        Me.ChannelCheck1.Location = New System.Drawing.Point(8, 18)
-        Me.ChannelCheck1.Name = "ChannelCheck1"
-        Me.ChannelCheck1.Size = New System.Drawing.Size(200, 20)
-        Me.ChannelCheck1.Checked = True
-        Me.ChannelCheck1.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.ChannelCheck1.Text = "Разрез по двум скважинам"
+        Me.TwoWellSectionCheck.Location = New System.Drawing.Point(8, 18)
+        Me.TwoWellSectionCheck.Name = "TwoWellSectionCheck"
+        Me.TwoWellSectionCheck.Size = New System.Drawing.Size(200, 20)
+        Me.TwoWellSectionCheck.Checked = True
+        Me.TwoWellSectionCheck.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.TwoWellSectionCheck.Text = "Разрез по двум скважинам"
         '
         'ChannelCheck2
         '
