@@ -358,7 +358,7 @@ Partial Friend Class Form1
         ' afterwards, so reopening keeps them.
         If b_3dplan = True Then
             fr1 = PlanForm.TwoWellSectionCheck.Checked
-            fr2 = PlanForm.ChannelCheck2.Checked
+            fr2 = PlanForm.CapsOnSectionCheck.Checked
             fr3 = PlanForm.CheckBox1.Checked
             fr4 = PlanForm.CheckBox2.Checked
             fr5 = PlanForm.CheckBox3.Checked
@@ -400,7 +400,7 @@ Partial Friend Class Form1
                 PlanForm.FiguresGrid.Item(1, i).Style.BackColor = stc(i)
             Next
             PlanForm.TwoWellSectionCheck.Checked = fr1
-            PlanForm.ChannelCheck2.Checked = fr2
+            PlanForm.CapsOnSectionCheck.Checked = fr2
             PlanForm.CheckBox1.Checked = fr3
             PlanForm.CheckBox2.Checked = fr4
             PlanForm.CheckBox3.Checked = fr5

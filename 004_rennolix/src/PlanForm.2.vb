@@ -215,8 +215,8 @@ Partial Friend Class PlanForm
             Graf10.DrawString("Скв." & spre1, drawFont1, Brushes.Black, DrawingPanel.ClientRectangle.Width / 2 - (_thirdDistance / 2) - CInt(liplans * _scale), 14)
             If spre2 <> "" Then Graf10.DrawString("Скв." & spre2, drawFont1, Brushes.Black, DrawingPanel.ClientRectangle.Width / 2 + (_thirdDistance / 2), 14)
 
-            ' The pile cap overlay is drawn only when ChannelCheck2 is checked.
-            If ChannelCheck2.CheckState = CheckState.Unchecked Then GoTo 5673
+            ' The pile cap overlay is drawn only when CapsOnSectionCheck is checked.
+            If CapsOnSectionCheck.CheckState = CheckState.Unchecked Then GoTo 5673
 
             sh_f.MS1.Col = 1
             hkk = sh_f.MS1.Row

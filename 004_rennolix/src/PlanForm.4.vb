@@ -4,7 +4,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class PlanForm
     Inherits System.Windows.Forms.Form
     Public WithEvents TwoWellSectionCheck As System.Windows.Forms.CheckBox
-    Public WithEvents ChannelCheck2 As System.Windows.Forms.CheckBox
+    Public WithEvents CapsOnSectionCheck As System.Windows.Forms.CheckBox
     Public WithEvents Timer1 As System.Windows.Forms.Timer
     Private _viewCursor As System.Windows.Forms.Cursor
 
@@ -192,9 +192,9 @@ Partial Friend Class PlanForm
                 ' is dropped when the two wells are closer to each other than the second well is
                 ' to the cursor. _secondWellIndex keeps its value even when ire6 is cleared.
                 If _thirdDistance < _distance2 Or TwoWellSectionCheck.CheckState = CheckState.Unchecked Then ire6 = ""
-                ' The pile marker runs only when both ChannelCheck2 and ToolStripButton28 are
+                ' The pile marker runs only when both CapsOnSectionCheck and ToolStripButton28 are
                 ' checked.
-                If ChannelCheck2.CheckState = CheckState.Unchecked Or ToolStripButton28.Checked = False Then GoTo 5673
+                If CapsOnSectionCheck.CheckState = CheckState.Unchecked Or ToolStripButton28.Checked = False Then GoTo 5673
 
 4534:           Dim bitMap As System.Drawing.Bitmap
                 Dim gr As System.Drawing.Graphics

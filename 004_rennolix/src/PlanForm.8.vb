@@ -364,7 +364,7 @@ Partial Friend Class PlanForm
     Private Sub EnableToolbar()
         ToolBar.Enabled = True
         SettingsGroupBox.Enabled = True
-        ChannelCheck2.Enabled = True
+        CapsOnSectionCheck.Enabled = True
         TwoWellSectionCheck.Enabled = True
         CheckBox1.Enabled = True
         CheckBox10.Enabled = True
@@ -383,7 +383,7 @@ Partial Friend Class PlanForm
     Private Sub tb_off()
         ToolBar.Enabled = False
         SettingsGroupBox.Enabled = False
-        ChannelCheck2.Enabled = False
+        CapsOnSectionCheck.Enabled = False
         TwoWellSectionCheck.Enabled = False
         CheckBox1.Enabled = False
         CheckBox10.Enabled = False

@@ -129,7 +129,7 @@ Partial Friend Class PlanForm
         Me.PBox1 = New System.Windows.Forms.PictureBox()
         Me.Frame1 = New System.Windows.Forms.GroupBox()
         Me.TwoWellSectionCheck = New System.Windows.Forms.CheckBox()
-        Me.ChannelCheck2 = New System.Windows.Forms.CheckBox()
+        Me.CapsOnSectionCheck = New System.Windows.Forms.CheckBox()
         Me.CheckBox1 = New System.Windows.Forms.CheckBox()
         Me.CheckBox2 = New System.Windows.Forms.CheckBox()
         Me.CheckBox4 = New System.Windows.Forms.CheckBox()
@@ -850,7 +850,7 @@ Partial Friend Class PlanForm
         'Frame1
         '
         Me.Frame1.Controls.Add(Me.TwoWellSectionCheck)
-        Me.Frame1.Controls.Add(Me.ChannelCheck2)
+        Me.Frame1.Controls.Add(Me.CapsOnSectionCheck)
         Me.Frame1.Controls.Add(Me.CheckBox1)
         Me.Frame1.Controls.Add(Me.CheckBox2)
         Me.Frame1.Controls.Add(Me.CheckBox4)
@@ -887,14 +887,14 @@ Partial Friend Class PlanForm
         Me.TwoWellSectionCheck.CheckState = System.Windows.Forms.CheckState.Checked
         Me.TwoWellSectionCheck.Text = "Разрез по двум скважинам"
         '
-        'ChannelCheck2
+        'CapsOnSectionCheck
         '
-        Me.ChannelCheck2.Location = New System.Drawing.Point(8, 40)
-        Me.ChannelCheck2.Name = "ChannelCheck2"
-        Me.ChannelCheck2.Size = New System.Drawing.Size(200, 20)
-        Me.ChannelCheck2.Checked = True
-        Me.ChannelCheck2.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.ChannelCheck2.Text = "Ростверки на разрезе"
+        Me.CapsOnSectionCheck.Location = New System.Drawing.Point(8, 40)
+        Me.CapsOnSectionCheck.Name = "CapsOnSectionCheck"
+        Me.CapsOnSectionCheck.Size = New System.Drawing.Size(200, 20)
+        Me.CapsOnSectionCheck.Checked = True
+        Me.CapsOnSectionCheck.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.CapsOnSectionCheck.Text = "Ростверки на разрезе"
         '
         'CheckBox1
         '
