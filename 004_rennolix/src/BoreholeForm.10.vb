@@ -29,11 +29,11 @@ Partial Friend Class BoreholeForm
     End Sub
 
     ''' <summary>
-    ''' Stripes the soil set (ExtendedGrid and its twin FallbackGrid) row by row. Column 13 holds
+    ''' Stripes the soil set (SoilGrid and its twin FallbackGrid) row by row. Column 13 holds
     ''' the colour of the soil and is left as it is; the row last clicked (ims1row) is grey.
     ''' </summary>
     Private Sub ms_color()
-        ms_color_grid(ExtendedGrid, ims1row, 13)
+        ms_color_grid(SoilGrid, ims1row, 13)
         ms_color_grid(FallbackGrid, ims1row, 13)
     End Sub
 
@@ -78,15 +78,15 @@ Partial Friend Class BoreholeForm
     End Sub
 
     ''' <summary>
-    ''' FallbackGrid shows the same soil set as ExtendedGrid: rows, columns, texts and the colour
+    ''' FallbackGrid shows the same soil set as SoilGrid: rows, columns, texts and the colour
     ''' of column 13 are copied over.
     ''' </summary>
     Private Sub ms1_ms6()
-        CopyGrid(ExtendedGrid, FallbackGrid)
+        CopyGrid(SoilGrid, FallbackGrid)
     End Sub
 
     Private Sub ms6_ms1()
-        CopyGrid(FallbackGrid, ExtendedGrid)
+        CopyGrid(FallbackGrid, SoilGrid)
     End Sub
 
     Private Sub CopyGrid(ByVal ms_from As AxMSFlexGridLib.AxMSFlexGrid, ByVal ms_to As AxMSFlexGridLib.AxMSFlexGrid)
@@ -158,8 +158,8 @@ Partial Friend Class BoreholeForm
         If r < 1 Or r >= BoreholeGrid.Rows - 1 Then Exit Sub
 
         ir = BoreholeLayerGrid.Row : ic = BoreholeLayerGrid.Col
-        ir1 = ExtendedGrid.Row : ic1 = ExtendedGrid.Col
-        ExtendedGrid.Col = 1
+        ir1 = SoilGrid.Row : ic1 = SoilGrid.Col
+        SoilGrid.Col = 1
         n = 0
         For i = 1 To BoreholeLayerGrid.Rows - 1
             BoreholeLayerGrid.Row = i
@@ -168,9 +168,9 @@ Partial Friend Class BoreholeForm
             ' The blank last row is the input row.
             If s = "" And i = BoreholeLayerGrid.Rows - 1 Then Exit For
             k = 0
-            For j = 1 To ExtendedGrid.Rows - 2
-                ExtendedGrid.Row = j
-                If ExtendedGrid.Text = s And s <> "" Then k = j : Exit For
+            For j = 1 To SoilGrid.Rows - 2
+                SoilGrid.Row = j
+                If SoilGrid.Text = s And s <> "" Then k = j : Exit For
             Next j
             BoreholeLayerGrid.Col = 1
             If k = 0 Or Val(BoreholeLayerGrid.Text) <= 0 Then
@@ -190,7 +190,7 @@ Partial Friend Class BoreholeForm
             LskvTable(r, 31 + n) = Val(BoreholeLayerGrid.Text)
         Next i
         LskvTable(r, 1) = n
-        ExtendedGrid.Row = ir1 : ExtendedGrid.Col = ic1
+        SoilGrid.Row = ir1 : SoilGrid.Col = ic1
         If ir < BoreholeLayerGrid.Rows Then BoreholeLayerGrid.Row = ir
         BoreholeLayerGrid.Col = ic
 
@@ -276,34 +276,34 @@ Partial Friend Class BoreholeForm
     ''' soil types, the others take a value. A value typed into the blank last row starts a new
     ''' soil.
     ''' </summary>
-    Private Sub MS1_dblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ExtendedGrid.DblClick
+    Private Sub MS1_dblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SoilGrid.DblClick
         Dim st As String
         Dim pos As Short
-        If ExtendedGrid.Row = 0 Or ExtendedGrid.Col = 0 Then Exit Sub
-        If ExtendedGrid.Col = 9 Then
+        If SoilGrid.Row = 0 Or SoilGrid.Col = 0 Then Exit Sub
+        If SoilGrid.Col = 9 Then
             MsgBox("Выберите тип грунта в списке.", MsgBoxStyle.Information, "Набор грунтовых слоев")
             Exit Sub
         End If
-        If ExtendedGrid.Col = 13 Then
-            If ExtendedGrid.Row = ExtendedGrid.Rows - 1 Then Exit Sub
-            Cdia1Color.Color = ExtendedGrid.CellBackColor
+        If SoilGrid.Col = 13 Then
+            If SoilGrid.Row = SoilGrid.Rows - 1 Then Exit Sub
+            Cdia1Color.Color = SoilGrid.CellBackColor
             If Cdia1Color.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
-            ExtendedGrid.CellBackColor = Cdia1Color.Color
+            SoilGrid.CellBackColor = Cdia1Color.Color
         Else
-            st = InputBox("Задайте новое значение", "Набор грунтовых слоев", ExtendedGrid.Text)
+            st = InputBox("Задайте новое значение", "Набор грунтовых слоев", SoilGrid.Text)
             If st = "" Then Exit Sub
             ' Val reads only a point as the decimal separator.
-            If ExtendedGrid.Col <> 1 Then
+            If SoilGrid.Col <> 1 Then
                 pos = InStr(1, st, ",", CompareMethod.Text)
                 If pos > 0 Then st = VB.Left(st, pos - 1) & "." & VB.Right(st, Len(st) - pos)
             End If
-            ExtendedGrid.Text = st
-            If ExtendedGrid.Row = ExtendedGrid.Rows - 1 Then
-                pos = ExtendedGrid.Col
-                ExtendedGrid.Col = 0
-                ExtendedGrid.Text = Str(ExtendedGrid.Row)
-                ExtendedGrid.Col = pos
-                ExtendedGrid.Rows = ExtendedGrid.Rows + 1
+            SoilGrid.Text = st
+            If SoilGrid.Row = SoilGrid.Rows - 1 Then
+                pos = SoilGrid.Col
+                SoilGrid.Col = 0
+                SoilGrid.Text = Str(SoilGrid.Row)
+                SoilGrid.Col = pos
+                SoilGrid.Rows = SoilGrid.Rows + 1
             End If
         End If
         b_contr_skvaj = True
@@ -320,11 +320,11 @@ Partial Friend Class BoreholeForm
         Dim ic As Short
         If Not IsLoaded Or _isListSyncing = 1 Then Exit Sub
         If List1.SelectedIndex < 0 Then Exit Sub
-        If ExtendedGrid.Row = 0 Or ExtendedGrid.Row = ExtendedGrid.Rows - 1 Then Exit Sub
-        ic = ExtendedGrid.Col
-        ExtendedGrid.Col = 9
-        ExtendedGrid.Text = Str(List1.SelectedIndex + 1)
-        ExtendedGrid.Col = ic
+        If SoilGrid.Row = 0 Or SoilGrid.Row = SoilGrid.Rows - 1 Then Exit Sub
+        ic = SoilGrid.Col
+        SoilGrid.Col = 9
+        SoilGrid.Text = Str(List1.SelectedIndex + 1)
+        SoilGrid.Col = ic
         b_contr_skvaj = True
         ms1_ms6()
         Text4.Text = "0"

@@ -19,7 +19,7 @@ Partial Friend Class BoreholeForm
         Me.Label25 = New System.Windows.Forms.Label()
         Me.Label31 = New System.Windows.Forms.Label()
         Me.Command6 = New System.Windows.Forms.Button()
-        Me.ExtendedGrid = New AxMSFlexGridLib.AxMSFlexGrid()
+        Me.SoilGrid = New AxMSFlexGridLib.AxMSFlexGrid()
         Me.FallbackGrid = New AxMSFlexGridLib.AxMSFlexGrid()
         Me.List1 = New System.Windows.Forms.ListBox()
         Me.Command3 = New System.Windows.Forms.Button()
@@ -101,7 +101,7 @@ Partial Friend Class BoreholeForm
         Me.Frame7.SuspendLayout()
         CType(Me.Image3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Image4, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ExtendedGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SoilGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.FallbackGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ReferenceGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Image5, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -145,7 +145,7 @@ Partial Friend Class BoreholeForm
         Me.Frame13.Controls.Add(Me.Label25)
         Me.Frame13.Controls.Add(Me.Label31)
         Me.Frame13.Controls.Add(Me.Command6)
-        Me.Frame13.Controls.Add(Me.ExtendedGrid)
+        Me.Frame13.Controls.Add(Me.SoilGrid)
         Me.Frame13.Controls.Add(Me.FallbackGrid)
         Me.Frame13.Controls.Add(Me.List1)
         Me.Frame13.Controls.Add(Me.Command3)
@@ -244,14 +244,14 @@ Partial Friend Class BoreholeForm
         Me.Command6.Size = New System.Drawing.Size(176, 24)
         Me.Command6.Text = "Справочник стоимости"
         '
-        'ExtendedGrid
+        'SoilGrid
         '
-        Me.ExtendedGrid.Location = New System.Drawing.Point(8, 44)
-        Me.ExtendedGrid.Name = "ExtendedGrid"
-        Me.ExtendedGrid.Size = New System.Drawing.Size(700, 280)
-        Me.ExtendedGrid.FormatString = "№|Наименование|2|E|YII|ФII|6|ν|Просадочность|Тип|YI|ФI|12|Цвет|IL|15|16|17|18|19|20|21|22|Esw|Esh|psw"
-        Me.ExtendedGrid.Rows = 2
-        Me.ExtendedGrid.Cols = 26
+        Me.SoilGrid.Location = New System.Drawing.Point(8, 44)
+        Me.SoilGrid.Name = "SoilGrid"
+        Me.SoilGrid.Size = New System.Drawing.Size(700, 280)
+        Me.SoilGrid.FormatString = "№|Наименование|2|E|YII|ФII|6|ν|Просадочность|Тип|YI|ФI|12|Цвет|IL|15|16|17|18|19|20|21|22|Esw|Esh|psw"
+        Me.SoilGrid.Rows = 2
+        Me.SoilGrid.Cols = 26
         '
         'FallbackGrid
         '
@@ -877,7 +877,7 @@ Partial Friend Class BoreholeForm
         CType(Me.Image5, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ReferenceGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.FallbackGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ExtendedGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SoilGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Image4, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Image3, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Frame7.ResumeLayout(False)

@@ -224,7 +224,7 @@ ERR_:
 	
 	
 	''' <summary>
-	''' Pastes into ExtendedGrid from several tagged layouts, and the tag decides how fields map to
+	''' Pastes into SoilGrid from several tagged layouts, and the tag decides how fields map to
 	''' columns. Column 13 holds an OLE colour number, which is applied as the cell background
 	''' instead of as text.
 	''' </summary>
@@ -251,8 +251,8 @@ ERR_:
 		
 		v = VB.Right(v, Len(v) - 13)
 		
-		text = "" : ExtendedGrid.Rows = 2
-		ExtendedGrid.Col = 0 : ExtendedGrid.Row = 1
+		text = "" : SoilGrid.Rows = 2
+		SoilGrid.Col = 0 : SoilGrid.Row = 1
 Str5: 
 		If v = "" Then GoTo Str7
 		
@@ -264,21 +264,21 @@ Str5:
 Str6: 
 		' In this layout a row has 14 fields (columns 0 to 13), and column 14 is cleared.
 		If VB.Left(vrem, 13) = "Zenmetro^002_" Then
-			If ExtendedGrid.Col < 13 Then
-				ExtendedGrid.Text = text
+			If SoilGrid.Col < 13 Then
+				SoilGrid.Text = text
 				
 			End If
-			If ExtendedGrid.Col = 13 Then
-				ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
-				ExtendedGrid.Col = 14 : ExtendedGrid.Text = ""
+			If SoilGrid.Col = 13 Then
+				SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
+				SoilGrid.Col = 14 : SoilGrid.Text = ""
 			End If
-			If ExtendedGrid.Col < 14 Then
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col < 14 Then
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 				GoTo Str5
-			ElseIf ExtendedGrid.Col = 14 Then 
-				ExtendedGrid.Col = 0
-				ExtendedGrid.Rows = ExtendedGrid.Rows + 1
-				ExtendedGrid.Row = ExtendedGrid.Row + 1
+			ElseIf SoilGrid.Col = 14 Then 
+				SoilGrid.Col = 0
+				SoilGrid.Rows = SoilGrid.Rows + 1
+				SoilGrid.Row = SoilGrid.Row + 1
 				text = ""
 				GoTo Str5
 			End If
@@ -286,20 +286,20 @@ Str6:
 		
 		' In this layout a row has 15 fields (columns 0 to 14), and column 15 is cleared.
 		If VB.Left(vrem, 13) = "Zenmetro^005_" Then
-			If ExtendedGrid.Col < 13 Or ExtendedGrid.Col = 14 Then
-				ExtendedGrid.Text = text
+			If SoilGrid.Col < 13 Or SoilGrid.Col = 14 Then
+				SoilGrid.Text = text
 			Else
-				ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
+				SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
 			End If
-			If ExtendedGrid.Col = 13 Then ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
-			If ExtendedGrid.Col < 14 Then
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 13 Then SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
+			If SoilGrid.Col < 14 Then
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 				GoTo Str5
-			ElseIf ExtendedGrid.Col = 14 Then 
-				ExtendedGrid.Col = 15 : ExtendedGrid.Text = ""
-				ExtendedGrid.Col = 0
-				ExtendedGrid.Rows = ExtendedGrid.Rows + 1
-				ExtendedGrid.Row = ExtendedGrid.Row + 1
+			ElseIf SoilGrid.Col = 14 Then 
+				SoilGrid.Col = 15 : SoilGrid.Text = ""
+				SoilGrid.Col = 0
+				SoilGrid.Rows = SoilGrid.Rows + 1
+				SoilGrid.Row = SoilGrid.Row + 1
 				text = ""
 				GoTo Str5
 			End If
@@ -310,104 +310,104 @@ Str6:
 		' columns 23 and 24, and, for 015, into column 14.
 		If VB.Left(vrem, 13) = "Zenmetro^006_" Or VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_" Then
 			
-			If ExtendedGrid.Col < 13 Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col < 13 Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 				GoTo Str5
-			ElseIf ExtendedGrid.Col = 13 Then 
-				ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
-				ExtendedGrid.Col = 14 : ExtendedGrid.Text = "" : text = ""
-				ExtendedGrid.Col = 15
+			ElseIf SoilGrid.Col = 13 Then 
+				SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
+				SoilGrid.Col = 14 : SoilGrid.Text = "" : text = ""
+				SoilGrid.Col = 15
 				GoTo Str5
 			End If
 			
-			If ExtendedGrid.Col = 15 Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
-				ExtendedGrid.Col = 16
+			If SoilGrid.Col = 15 Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
+				SoilGrid.Col = 16
 				GoTo Str5
 			End If
-			If ExtendedGrid.Col = 16 Then
+			If SoilGrid.Col = 16 Then
 				' The fragment must occur after the first character. A match is appended in
 				' parentheses to column 15, and column 16 stays as it was; otherwise column 16 is
 				' blanked.
 				If InStr(text, "етрел") > 1 Then
-					ExtendedGrid.Col = 15
-					ExtendedGrid.Text = ExtendedGrid.Text & " - (" & text & ")"
-					ExtendedGrid.Col = 16
+					SoilGrid.Col = 15
+					SoilGrid.Text = SoilGrid.Text & " - (" & text & ")"
+					SoilGrid.Col = 16
 				Else
-					ExtendedGrid.Text = ""
+					SoilGrid.Text = ""
 				End If
-				ExtendedGrid.Col = ExtendedGrid.Col + 1
+				SoilGrid.Col = SoilGrid.Col + 1
 				text = ""
 			End If
-			If ExtendedGrid.Col = 17 Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 17 Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 			End If
-			If ExtendedGrid.Col = 18 Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 18 Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 			End If
-			If ExtendedGrid.Col = 19 Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 19 Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 			End If
-			If ExtendedGrid.Col = 20 Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 20 Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 				ii = "0"
 			End If
-			If ExtendedGrid.Col = 21 Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 21 Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 			End If
-			If ExtendedGrid.Col = 22 Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 22 Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 			End If
-			If ExtendedGrid.Col = 23 And ii = "0" Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 23 And ii = "0" Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 			End If
-			If ExtendedGrid.Col = 24 And ii = "0" Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 24 And ii = "0" Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 			End If
 			
-			If ExtendedGrid.Col = 25 And VB.Left(vrem, 13) = "Zenmetro^006_" Then
-				ExtendedGrid.Text = ""
-				ExtendedGrid.Col = 0
-				ExtendedGrid.Rows = ExtendedGrid.Rows + 1
-				ExtendedGrid.Row = ExtendedGrid.Row + 1
+			If SoilGrid.Col = 25 And VB.Left(vrem, 13) = "Zenmetro^006_" Then
+				SoilGrid.Text = ""
+				SoilGrid.Col = 0
+				SoilGrid.Rows = SoilGrid.Rows + 1
+				SoilGrid.Row = SoilGrid.Row + 1
 				text = ""
 				GoTo Str5
 			End If
-			If ExtendedGrid.Col = 25 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "0" Then
-				ExtendedGrid.Text = ""
+			If SoilGrid.Col = 25 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "0" Then
+				SoilGrid.Text = ""
 				text = ""
 				ii = "1"
 				GoTo Str5
 			End If
-			If ExtendedGrid.Col = 25 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "1" Then
-				ExtendedGrid.Col = 23
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 25 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "1" Then
+				SoilGrid.Col = 23
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 				ii = "2"
 				GoTo Str5
 			End If
-			If ExtendedGrid.Col = 24 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "2" Then
-				ExtendedGrid.Text = text
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 24 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "2" Then
+				SoilGrid.Text = text
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 				ii = "3"
 				GoTo Str5
 			End If
-			If ExtendedGrid.Col = 25 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "3" Then
-				ExtendedGrid.Text = text
+			If SoilGrid.Col = 25 And (VB.Left(vrem, 13) = "Zenmetro^013_" Or VB.Left(vrem, 13) = "Zenmetro^015_") And ii = "3" Then
+				SoilGrid.Text = text
 				If VB.Left(vrem, 13) = "Zenmetro^013_" Then
-					ExtendedGrid.Col = 0
-					ExtendedGrid.Rows = ExtendedGrid.Rows + 1
-					ExtendedGrid.Row = ExtendedGrid.Row + 1
+					SoilGrid.Col = 0
+					SoilGrid.Rows = SoilGrid.Rows + 1
+					SoilGrid.Row = SoilGrid.Row + 1
 					text = ""
 					GoTo Str5
 				Else
@@ -417,10 +417,10 @@ Str6:
 				End If
 			End If
 			If VB.Left(vrem, 13) = "Zenmetro^015_" And ii = "4" Then
-				ExtendedGrid.Col = 14 : ExtendedGrid.Text = text
-				ExtendedGrid.Col = 0
-				ExtendedGrid.Rows = ExtendedGrid.Rows + 1
-				ExtendedGrid.Row = ExtendedGrid.Row + 1
+				SoilGrid.Col = 14 : SoilGrid.Text = text
+				SoilGrid.Col = 0
+				SoilGrid.Rows = SoilGrid.Rows + 1
+				SoilGrid.Row = SoilGrid.Row + 1
 				text = ""
 				GoTo Str5
 			End If
@@ -430,19 +430,19 @@ Str6:
 		
 		' In this layout a row has 21 fields (columns 0 to 20).
 		If VB.Left(vrem, 13) = "Zenmetro^007_" Then
-			If ExtendedGrid.Col < 13 Or ExtendedGrid.Col > 13 Then
-				ExtendedGrid.Text = text
+			If SoilGrid.Col < 13 Or SoilGrid.Col > 13 Then
+				SoilGrid.Text = text
 			Else
-				ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
+				SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
 			End If
-			If ExtendedGrid.Col = 13 Then ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
-			If ExtendedGrid.Col < 20 Then
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 13 Then SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
+			If SoilGrid.Col < 20 Then
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 				GoTo Str5
-			ElseIf ExtendedGrid.Col = 20 Then 
-				ExtendedGrid.Col = 0
-				ExtendedGrid.Rows = ExtendedGrid.Rows + 1
-				ExtendedGrid.Row = ExtendedGrid.Row + 1
+			ElseIf SoilGrid.Col = 20 Then 
+				SoilGrid.Col = 0
+				SoilGrid.Rows = SoilGrid.Rows + 1
+				SoilGrid.Row = SoilGrid.Row + 1
 				text = ""
 				GoTo Str5
 			End If
@@ -450,19 +450,19 @@ Str6:
 		
 		' In this layout a row has 24 fields (columns 0 to 23).
 		If VB.Left(vrem, 13) = "Zenmetro^012_" Then
-			If ExtendedGrid.Col < 13 Or ExtendedGrid.Col > 13 Then
-				ExtendedGrid.Text = text
+			If SoilGrid.Col < 13 Or SoilGrid.Col > 13 Then
+				SoilGrid.Text = text
 			Else
-				ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
+				SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
 			End If
-			If ExtendedGrid.Col = 13 Then ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
-			If ExtendedGrid.Col < 23 Then
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col = 13 Then SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
+			If SoilGrid.Col < 23 Then
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 				GoTo Str5
-			ElseIf ExtendedGrid.Col = 23 Then 
-				ExtendedGrid.Col = 0
-				ExtendedGrid.Rows = ExtendedGrid.Rows + 1
-				ExtendedGrid.Row = ExtendedGrid.Row + 1
+			ElseIf SoilGrid.Col = 23 Then 
+				SoilGrid.Col = 0
+				SoilGrid.Rows = SoilGrid.Rows + 1
+				SoilGrid.Row = SoilGrid.Row + 1
 				text = ""
 				GoTo Str5
 			End If
@@ -471,30 +471,30 @@ Str6:
 		' In this layout a row has 26 fields (columns 0 to 25), the same layout that Image4_Click
 		' writes.
 		If VB.Left(vrem, 13) = "Zenmetro^014_" Then
-			If ExtendedGrid.Col <> 13 Then
-				ExtendedGrid.Text = text
+			If SoilGrid.Col <> 13 Then
+				SoilGrid.Text = text
 			Else
-				ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
+				SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(Val(text))
 			End If
-			If ExtendedGrid.Col < 25 Then
-				ExtendedGrid.Col = ExtendedGrid.Col + 1 : text = ""
+			If SoilGrid.Col < 25 Then
+				SoilGrid.Col = SoilGrid.Col + 1 : text = ""
 				GoTo Str5
-			ElseIf ExtendedGrid.Col = 25 Then 
-				ExtendedGrid.Col = 0
-				ExtendedGrid.Rows = ExtendedGrid.Rows + 1
-				ExtendedGrid.Row = ExtendedGrid.Row + 1
+			ElseIf SoilGrid.Col = 25 Then 
+				SoilGrid.Col = 0
+				SoilGrid.Rows = SoilGrid.Rows + 1
+				SoilGrid.Row = SoilGrid.Row + 1
 				text = ""
 				GoTo Str5
 			End If
 		End If
 Str7: 
 		' Drops the unused row left after the last complete row, as in Image2_Click.
-		ExtendedGrid.Rows = ExtendedGrid.Rows - 1
+		SoilGrid.Rows = SoilGrid.Rows - 1
 		
 		ms1_ms6()
 		
-		If ExtendedGrid.Visible = True Then
-			ExtendedGrid.Visible = False : ms_color() : ExtendedGrid.Visible = True
+		If SoilGrid.Visible = True Then
+			SoilGrid.Visible = False : ms_color() : SoilGrid.Visible = True
 		Else
 			FallbackGrid.Visible = False : ms_color() : FallbackGrid.Visible = True
 		End If
@@ -510,7 +510,7 @@ ERR_:
 	
 	
 	''' <summary>
-	''' Copies every ExtendedGrid data row as 26 "~"-terminated fields under the 014 tag. Column 13
+	''' Copies every SoilGrid data row as 26 "~"-terminated fields under the 014 tag. Column 13
 	''' is written as the OLE number of its background colour so that a paste can restore it.
 	''' </summary>
 	Private Sub Image4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Image4.Click
@@ -518,17 +518,17 @@ ERR_:
 		Dim i, j As Short
 		s = "Zenmetro^014_"
 		
-		' ExtendedGrid is made the visible grid before its cells are read.
-		FallbackGrid.Visible = False : ExtendedGrid.Visible = True
-		For i = 1 To ExtendedGrid.Rows - 1
-			ExtendedGrid.Row = i
+		' SoilGrid is made the visible grid before its cells are read.
+		FallbackGrid.Visible = False : SoilGrid.Visible = True
+		For i = 1 To SoilGrid.Rows - 1
+			SoilGrid.Row = i
 			
 			For j = 0 To 25
-				ExtendedGrid.Col = j
+				SoilGrid.Col = j
 				If Not (j = 13) Then
-					s = s & ExtendedGrid.Text & "~"
+					s = s & SoilGrid.Text & "~"
 				Else
-					s = s & Str(System.Drawing.ColorTranslator.ToOle(ExtendedGrid.CellBackColor)) & "~"
+					s = s & Str(System.Drawing.ColorTranslator.ToOle(SoilGrid.CellBackColor)) & "~"
 				End If
 			Next j
 		Next i

@@ -16,40 +16,40 @@ Partial Friend Class BoreholeForm
 		' Fixed-width prefix read back on paste: a row count of 12 becomes "0012", and a
 		' 340-character description becomes "00340". The paste side reads exactly four and then
 		' five digits.
-		procent = Format(ExtendedGrid.Rows, "0000")
+		procent = Format(SoilGrid.Rows, "0000")
 		s_t1 = ""
-		i = ExtendedGrid.Row
+		i = SoilGrid.Row
 		' The grid is hidden while its current cell is moved. It is shown again only if
 		' FallbackGrid is not covering it, because Label16_Click swaps the two.
-		ExtendedGrid.Visible = False
+		SoilGrid.Visible = False
 		
 		' Rows - 2 skips header row 0 and the last grid row. Image6_Click rebuilds the same string
 		' with an identical loop, so both loops must change together or every paste reports a
 		' mismatch.
-		For k_col = 1 To ExtendedGrid.Rows - 2
+		For k_col = 1 To SoilGrid.Rows - 2
 			s_t1 = s_t1 & "[ "
-			ExtendedGrid.Row = k_col
+			SoilGrid.Row = k_col
 			For j = 0 To 10
 				' Assigning the loop variable inside a For moves the loop on, so columns 2 and 9
 				' are never read.
 				If j = 2 Then j = 3
 				If j = 9 Then j = 10
-				ExtendedGrid.Col = j
-                If j = 0 Then s_t1 = s_t1 & "№" & " (" & ExtendedGrid.Text & ") "
-                If j = 1 Then s_t1 = s_t1 & "Имя" & " (" & ExtendedGrid.Text & ") "
-                If j = 3 Then s_t1 = s_t1 & "E" & " (" & ExtendedGrid.Text & ") "
-                If j = 4 Then s_t1 = s_t1 & "YII" & " (" & ExtendedGrid.Text & ") "
-                If j = 5 Then s_t1 = s_t1 & "ФII" & " (" & ExtendedGrid.Text & ") "
-                If j = 6 Then s_t1 = s_t1 & "CII" & " (" & ExtendedGrid.Text & ") "
-                If j = 7 Then s_t1 = s_t1 & "кф.П" & " (" & ExtendedGrid.Text & ") "
-                If j = 8 Then s_t1 = s_t1 & "Просад." & " (" & ExtendedGrid.Text & ") "
-                If j = 10 Then s_t1 = s_t1 & "YI" & " (" & ExtendedGrid.Text & ") "
+				SoilGrid.Col = j
+                If j = 0 Then s_t1 = s_t1 & "№" & " (" & SoilGrid.Text & ") "
+                If j = 1 Then s_t1 = s_t1 & "Имя" & " (" & SoilGrid.Text & ") "
+                If j = 3 Then s_t1 = s_t1 & "E" & " (" & SoilGrid.Text & ") "
+                If j = 4 Then s_t1 = s_t1 & "YII" & " (" & SoilGrid.Text & ") "
+                If j = 5 Then s_t1 = s_t1 & "ФII" & " (" & SoilGrid.Text & ") "
+                If j = 6 Then s_t1 = s_t1 & "CII" & " (" & SoilGrid.Text & ") "
+                If j = 7 Then s_t1 = s_t1 & "кф.П" & " (" & SoilGrid.Text & ") "
+                If j = 8 Then s_t1 = s_t1 & "Просад." & " (" & SoilGrid.Text & ") "
+                If j = 10 Then s_t1 = s_t1 & "YI" & " (" & SoilGrid.Text & ") "
 			Next j
 			s_t1 = s_t1 & " ]"
 		Next k_col
 		' The selected row is restored only when it was above the header.
-		If i > 0 Then ExtendedGrid.Row = i
-		If Not FallbackGrid.Visible Then ExtendedGrid.Visible = True
+		If i > 0 Then SoilGrid.Row = i
+		If Not FallbackGrid.Visible Then SoilGrid.Visible = True
 		
 		s_t1 = procent & Format(Len(s_t1), "00000") & s_t1
 		
@@ -115,7 +115,7 @@ Partial Friend Class BoreholeForm
 		sra = Microsoft.VisualBasic.Left(vst, 4)
 		' The pasted row count must equal this grid's row count exactly, otherwise nothing is
 		' imported.
-		If Not Val(sra) = ExtendedGrid.Rows Then 
+		If Not Val(sra) = SoilGrid.Rows Then 
 			MsgBox("Общее количество геологических элементов, их название, тип грунта должны совпадать.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Вставка таблицы")
 			Exit Sub
 		End If
@@ -127,30 +127,30 @@ Partial Friend Class BoreholeForm
 		vst = Microsoft.VisualBasic.Right(vst, Len(vst) - Len(lo_skv_csv))
 		sra = ""
 		
-		ik = ExtendedGrid.Row
-		ExtendedGrid.Visible = False
+		ik = SoilGrid.Row
+		SoilGrid.Visible = False
 		
-		For k_coll = 1 To ExtendedGrid.Rows - 2
+		For k_coll = 1 To SoilGrid.Rows - 2
 			sra = sra & "[ "
-			ExtendedGrid.Row = k_coll
+			SoilGrid.Row = k_coll
 			For p = 0 To 10
 				If p = 2 Then p = 3
 				If p = 9 Then p = 10
-				ExtendedGrid.Col = p
-                If p = 0 Then sra = sra & "№" & " (" & ExtendedGrid.Text & ") "
-                If p = 1 Then sra = sra & "Имя" & " (" & ExtendedGrid.Text & ") "
-                If p = 3 Then sra = sra & "E" & " (" & ExtendedGrid.Text & ") "
-                If p = 4 Then sra = sra & "YII" & " (" & ExtendedGrid.Text & ") "
-                If p = 5 Then sra = sra & "ФII" & " (" & ExtendedGrid.Text & ") "
-                If p = 6 Then sra = sra & "CII" & " (" & ExtendedGrid.Text & ") "
-                If p = 7 Then sra = sra & "кф.П" & " (" & ExtendedGrid.Text & ") "
-                If p = 8 Then sra = sra & "Просад." & " (" & ExtendedGrid.Text & ") "
-                If p = 10 Then sra = sra & "YI" & " (" & ExtendedGrid.Text & ") "
+				SoilGrid.Col = p
+                If p = 0 Then sra = sra & "№" & " (" & SoilGrid.Text & ") "
+                If p = 1 Then sra = sra & "Имя" & " (" & SoilGrid.Text & ") "
+                If p = 3 Then sra = sra & "E" & " (" & SoilGrid.Text & ") "
+                If p = 4 Then sra = sra & "YII" & " (" & SoilGrid.Text & ") "
+                If p = 5 Then sra = sra & "ФII" & " (" & SoilGrid.Text & ") "
+                If p = 6 Then sra = sra & "CII" & " (" & SoilGrid.Text & ") "
+                If p = 7 Then sra = sra & "кф.П" & " (" & SoilGrid.Text & ") "
+                If p = 8 Then sra = sra & "Просад." & " (" & SoilGrid.Text & ") "
+                If p = 10 Then sra = sra & "YI" & " (" & SoilGrid.Text & ") "
 			Next p
 			sra = sra & " ]"
 		Next k_coll
-		If ik > 0 Then ExtendedGrid.Row = ik
-		If Not FallbackGrid.Visible Then ExtendedGrid.Visible = True
+		If ik > 0 Then SoilGrid.Row = ik
+		If Not FallbackGrid.Visible Then SoilGrid.Visible = True
 		
 		' Setting So1bFlag skips the element comparison. On a mismatch, the bracketed element
 		' around the first differing character is shown from both strings. As many characters as
@@ -570,13 +570,13 @@ be_1:
 
     Private Sub Label16_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label16.Click
         ' Lays the alternate grids over the originals at the same position and size. Image5_Click
-        ' and Image6_Click check FallbackGrid.Visible before showing ExtendedGrid again.
-        FallbackGrid.Top = ExtendedGrid.Top
-        FallbackGrid.Left = ExtendedGrid.Left
-        FallbackGrid.Width = ExtendedGrid.Width
-        FallbackGrid.Height = ExtendedGrid.Height
+        ' and Image6_Click check FallbackGrid.Visible before showing SoilGrid again.
+        FallbackGrid.Top = SoilGrid.Top
+        FallbackGrid.Left = SoilGrid.Left
+        FallbackGrid.Width = SoilGrid.Width
+        FallbackGrid.Height = SoilGrid.Height
         FallbackGrid.Visible = True
-        ExtendedGrid.Visible = False
+        SoilGrid.Visible = False
         SecondaryGrid.Top = MainGrid.Top
         SecondaryGrid.Left = MainGrid.Left
         SecondaryGrid.Width = MainGrid.Width

@@ -95,17 +95,17 @@ Partial Friend Class BoreholeForm
 
             ' This extra column exists only while loading. Label 97 removes it on both the normal
             ' path and the error path.
-            ExtendedGrid.Cols = ExtendedGrid.Cols + 1
+            SoilGrid.Cols = SoilGrid.Cols + 1
             bcol = True
-353:        For slsk = 0 To ExtendedGrid.Cols + 1
+353:        For slsk = 0 To SoilGrid.Cols + 1
                 If slsk = 2 Then
                     slsk = 3
-                    ExtendedGrid.Col = ExtendedGrid.Col + 1
+                    SoilGrid.Col = SoilGrid.Col + 1
                 End If
 
                 If slsk = 14 Then
                     slsk = 15
-                    ExtendedGrid.Col = ExtendedGrid.Col + 1
+                    SoilGrid.Col = SoilGrid.Col + 1
                     Input(1, lv)
                     aslsk = Val(lv)
                     Input(1, lv)
@@ -117,7 +117,7 @@ Partial Friend Class BoreholeForm
                         MsgBox("Задан неверный номер цвета ИГЭ !", MsgBoxStyle.Critical, "Ошибка")
                         GoTo 64
                     Else
-                        ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(VB.RGB(aslsk, bslsk, kslsk))
+                        SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(VB.RGB(aslsk, bslsk, kslsk))
                     End If
                 End If
 
@@ -126,14 +126,14 @@ Partial Friend Class BoreholeForm
 
                 ' The first row read discards any rows already in the grid.
                 If j = 0 Then
-                    ExtendedGrid.Rows = 1
-                    ExtendedGrid.Rows = 2
+                    SoilGrid.Rows = 1
+                    SoilGrid.Rows = 2
                     j = 1
-                    ExtendedGrid.Row = 1
+                    SoilGrid.Row = 1
                 End If
 
-                If slsk = 0 Then ExtendedGrid.Col = 0
-                If slsk > 0 Then ExtendedGrid.Col = ExtendedGrid.Col + 1
+                If slsk = 0 Then SoilGrid.Col = 0
+                If slsk > 0 Then SoilGrid.Col = SoilGrid.Col + 1
 
                 If slsk = 16 Then
                     ' This field uses two values from the file. The suffix, for example " [ 3 ]",
@@ -188,15 +188,15 @@ Partial Friend Class BoreholeForm
                 If slsk = 24 Then
                     If Val(lv) = 0 Then
                         lv = ""
-                        ExtendedGrid.Col = 22
+                        SoilGrid.Col = 22
                     Else
                         If Val(lv) = 1 Then lv = "невыветрелый"
                         If Val(lv) = 2 Then lv = "слабовыветрелый"
                         If Val(lv) = 3 Then lv = "выветрелый"
                         If Val(lv) = 4 Then lv = "сильновыветрелый"
-                        ExtendedGrid.Col = 15
-                        ExtendedGrid.Text = ExtendedGrid.Text + " - (" + lv + ")" + schk
-                        ExtendedGrid.Col = 22
+                        SoilGrid.Col = 15
+                        SoilGrid.Text = SoilGrid.Text + " - (" + lv + ")" + schk
+                        SoilGrid.Col = 22
                     End If
                 End If
 
@@ -207,35 +207,35 @@ Partial Friend Class BoreholeForm
                 End If
 
                 If slsk = 4 Then
-                    ExtendedGrid.Col = ExtendedGrid.Col - 1
-                    ExtendedGrid.Text = Format(Val(vstr), "0") & "/" & Format(lv, "0")
+                    SoilGrid.Col = SoilGrid.Col - 1
+                    SoilGrid.Text = Format(Val(vstr), "0") & "/" & Format(lv, "0")
                 Else
-                    If slsk <> 24 Then ExtendedGrid.Text = CStr(lv)
+                    If slsk <> 24 Then SoilGrid.Text = CStr(lv)
                 End If
 
                 'Проверка десятичного разделителя
-                i2 = InStr(1, ExtendedGrid.Text, ",", CompareMethod.Text)
+                i2 = InStr(1, SoilGrid.Text, ",", CompareMethod.Text)
                 ' Val reads only a period as the decimal separator, so the first comma is
                 ' replaced.
-                If i2 > 0 Then ExtendedGrid.Text = VB.Left(ExtendedGrid.Text, i2 - 1) & "." & VB.Right(ExtendedGrid.Text, VB.Len(ExtendedGrid.Text) - i2)
-                If ExtendedGrid.Col = 9 Then
-                    vstr2 = ExtendedGrid.Text
+                If i2 > 0 Then SoilGrid.Text = VB.Left(SoilGrid.Text, i2 - 1) & "." & VB.Right(SoilGrid.Text, VB.Len(SoilGrid.Text) - i2)
+                If SoilGrid.Col = 9 Then
+                    vstr2 = SoilGrid.Text
                 End If
             Next slsk
             ' After each row a spare empty row is added, so the checks and renumbering stop at
             ' Rows - 2.
-            ExtendedGrid.Rows = ExtendedGrid.Rows + 1
-            ExtendedGrid.Row = ExtendedGrid.Row + 1
+            SoilGrid.Rows = SoilGrid.Rows + 1
+            SoilGrid.Row = SoilGrid.Row + 1
             GoTo 353
 
 347:        Check4.Checked = False
-            ExtendedGrid.Col = 1
-            For slsk = 1 To ExtendedGrid.Rows - 2
-                ExtendedGrid.Row = slsk
-                lv = ExtendedGrid.Text
-                For j = slsk + 1 To ExtendedGrid.Rows - 2
-                    ExtendedGrid.Row = j
-                    vstr = ExtendedGrid.Text
+            SoilGrid.Col = 1
+            For slsk = 1 To SoilGrid.Rows - 2
+                SoilGrid.Row = slsk
+                lv = SoilGrid.Text
+                For j = slsk + 1 To SoilGrid.Rows - 2
+                    SoilGrid.Row = j
+                    vstr = SoilGrid.Text
                     If lv = vstr Then
                         MsgBox("Заданы одинаковые наименования ИГЭ (" & vstr & ")!", MsgBoxStyle.Critical, "Ошибка")
                         GoTo 64
@@ -433,12 +433,12 @@ Partial Friend Class BoreholeForm
                     ' The element row must match the layer's soil number in column 0 and have 0
                     ' (above groundwater) or 1 (below) in its last column. Each soil therefore
                     ' needs its own row for each side of groundwater that it reaches.
-                    For j2 = 1 To ExtendedGrid.Rows - 2
-                        ExtendedGrid.Col = 0
-                        ExtendedGrid.Row = j2
-                        If Val(ExtendedGrid.Text) = Val(vstr) Then
-                            ExtendedGrid.Col = ExtendedGrid.Cols - 1
-                            If Val(ExtendedGrid.Text) = l800 Then
+                    For j2 = 1 To SoilGrid.Rows - 2
+                        SoilGrid.Col = 0
+                        SoilGrid.Row = j2
+                        If Val(SoilGrid.Text) = Val(vstr) Then
+                            SoilGrid.Col = SoilGrid.Cols - 1
+                            If Val(SoilGrid.Text) = l800 Then
                                 GoTo 3452
                             End If
                         End If
@@ -454,7 +454,7 @@ Partial Friend Class BoreholeForm
                         GoTo 64
                     End If
 
-3452:               LskvTable(BoreholeGrid.Row - 1, 1 + slsk + l500) = ExtendedGrid.Row
+3452:               LskvTable(BoreholeGrid.Row - 1, 1 + slsk + l500) = SoilGrid.Row
 
                     LskvTable(BoreholeGrid.Row - 1, 31 + slsk + l500) = mlsk - nkol
 
@@ -554,16 +554,16 @@ Partial Friend Class BoreholeForm
 64:         On Error GoTo 0
             BoreholeGrid.Visible = True
             FileClose(1)
-            ExtendedGrid.Col = 0
-            For slsk = 1 To ExtendedGrid.Rows - 2
-                ExtendedGrid.Row = slsk
-                ExtendedGrid.Text = Str(slsk)
+            SoilGrid.Col = 0
+            For slsk = 1 To SoilGrid.Rows - 2
+                SoilGrid.Row = slsk
+                SoilGrid.Text = Str(slsk)
             Next slsk
-97:         If bcol Then ExtendedGrid.Cols = ExtendedGrid.Cols - 1
+97:         If bcol Then SoilGrid.Cols = SoilGrid.Cols - 1
             ms1_ms6()
-            ExtendedGrid.Visible = False
+            SoilGrid.Visible = False
             ms_color()
-            ExtendedGrid.Visible = True
+            SoilGrid.Visible = True
 
 
             BoreholeGrid.Visible = False

@@ -8,7 +8,7 @@ Partial Friend Class BoreholeForm
 	Public WithEvents Text8 As System.Windows.Forms.TextBox
 
 	Private Sub Label18_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label18.Click
-		ExtendedGrid.Visible = True
+		SoilGrid.Visible = True
 		FallbackGrid.Visible = False
 		MainGrid.Visible = True
 		SecondaryGrid.Visible = False
@@ -97,21 +97,21 @@ Partial Friend Class BoreholeForm
 
 		End If
 
-		' Reading column 9 moved Col, so the clicked column is put back before ExtendedGrid
+		' Reading column 9 moved Col, so the clicked column is put back before SoilGrid
 		' follows it.
 		FallbackGrid.Col = y1
-		ExtendedGrid.Col = FallbackGrid.Col
-		ExtendedGrid.Row = FallbackGrid.Row
+		SoilGrid.Col = FallbackGrid.Col
+		SoilGrid.Row = FallbackGrid.Row
 
 	End Sub
 
 	''' <summary>
-	''' The position is copied first so the ExtendedGrid handler works on the same cell.
+	''' The position is copied first so the SoilGrid handler works on the same cell.
 	''' </summary>
 	Private Sub MS6_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FallbackGrid.DblClick
-		ExtendedGrid.Col = FallbackGrid.Col
-		ExtendedGrid.Row = FallbackGrid.Row
-		Call MS1_dblClick(ExtendedGrid, New System.EventArgs())
+		SoilGrid.Col = FallbackGrid.Col
+		SoilGrid.Row = FallbackGrid.Row
+		Call MS1_dblClick(SoilGrid, New System.EventArgs())
 	End Sub
 
 	Private Sub MS2_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MainGrid.ClickEvent

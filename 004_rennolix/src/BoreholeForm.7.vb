@@ -57,7 +57,7 @@ Partial Class BoreholeForm
             Exit Sub
         End If
 
-        If ExtendedGrid.Rows = 2 Then
+        If SoilGrid.Rows = 2 Then
             Label3.Visible = True
             Label3.Text = "Не задан набор грунтовых слоев."
             ichec = 0
@@ -78,18 +78,18 @@ Partial Class BoreholeForm
         Application.DoEvents()
         Application.DoEvents()
 
-        ' ksv records which of ExtendedGrid and FallbackGrid was showing, so the same one is
+        ' ksv records which of SoilGrid and FallbackGrid was showing, so the same one is
         ' shown again on both the success path and at derr1.
-        If ExtendedGrid.Visible = True Then
+        If SoilGrid.Visible = True Then
             ksv = 1
         Else
             ksv = 2
         End If
 
         ' The check moves the current row and column of these grids and writes into
-        ' ExtendedGrid cells. The grids stay hidden until derr1 or the success path shows them
+        ' SoilGrid cells. The grids stay hidden until derr1 or the success path shows them
         ' again.
-        ExtendedGrid.Visible = False
+        SoilGrid.Visible = False
         FallbackGrid.Visible = False
         PileBaseGrid.Visible = False
         BoreholeGrid.Visible = False
@@ -98,8 +98,8 @@ Partial Class BoreholeForm
         'проверка задания грунтовых слоев для скважин и для ростверков
         lchsl1 = BoreholeGrid.Row
         lchsl2 = BoreholeGrid.Col
-        jd1 = ExtendedGrid.Row
-        jd12 = ExtendedGrid.Col
+        jd1 = SoilGrid.Row
+        jd12 = SoilGrid.Col
         For i = 1 To BoreholeGrid.Rows - 2
             BoreholeGrid.Row = i
             BoreholeGrid.Col = 0
@@ -142,18 +142,18 @@ Partial Class BoreholeForm
                 ' ipris has to be set before priss() is called.
                 ipris = iros
                 priss()
-                ExtendedGrid.Col = 9
+                SoilGrid.Col = 9
                 rst = 0
-                If LskvTable(BoreholeGrid.Row, 1) > 1 And LskvTable(BoreholeGrid.Row, 3) <= ExtendedGrid.Rows - 2 Then
-                    ExtendedGrid.Row = LskvTable(BoreholeGrid.Row, 3)
+                If LskvTable(BoreholeGrid.Row, 1) > 1 And LskvTable(BoreholeGrid.Row, 3) <= SoilGrid.Rows - 2 Then
+                    SoilGrid.Row = LskvTable(BoreholeGrid.Row, 3)
                 End If
 
-                If Val(ExtendedGrid.Text) = 9 Then
+                If Val(SoilGrid.Text) = 9 Then
                     rst = LskvTable(BoreholeGrid.Row, 33)
                 End If
 
-                If LskvTable(BoreholeGrid.Row, 2) <= ExtendedGrid.Rows - 2 Then
-                    ExtendedGrid.Row = LskvTable(BoreholeGrid.Row, 2)
+                If LskvTable(BoreholeGrid.Row, 2) <= SoilGrid.Rows - 2 Then
+                    SoilGrid.Row = LskvTable(BoreholeGrid.Row, 2)
                 End If
 
                 ' BoreholeGrid.Col is 1 here, so BoreholeGrid.Text is the borehole top. Only
@@ -280,21 +280,21 @@ Partial Class BoreholeForm
         ' clears the options on os, MainForm and PileCapacityForm again.
         MrzIndex = 0
 
-        For i = 1 To ExtendedGrid.Rows - 2
-            ExtendedGrid.Row = i
-            ExtendedGrid.Col = 9
-            jd = Val(ExtendedGrid.Text)
-            ExtendedGrid.Col = 21
+        For i = 1 To SoilGrid.Rows - 2
+            SoilGrid.Row = i
+            SoilGrid.Col = 9
+            jd = Val(SoilGrid.Text)
+            SoilGrid.Col = 21
             ' Column 21 holding one of these two exact strings marks a permafrost row. Any
             ' other text, including an empty cell, goes to the Else branch.
-            If ExtendedGrid.Text = "< 0.2" Or ExtendedGrid.Text = "0.2<=Ii<=0.4" Then
-                ExtendedGrid.Col = 9
+            If SoilGrid.Text = "< 0.2" Or SoilGrid.Text = "0.2<=Ii<=0.4" Then
+                SoilGrid.Col = 9
                 MrzIndex = 1
                 ' Only these types are accepted for a permafrost row; the leading zeros are
                 ' plain numeric literals.
-                If Val(ExtendedGrid.Text) <> 01 And Val(ExtendedGrid.Text) <> 02 And Val(ExtendedGrid.Text) <> 03 And Val(ExtendedGrid.Text) <> 04 And Val(ExtendedGrid.Text) <> 10 And Val(ExtendedGrid.Text) <> 11 And Val(ExtendedGrid.Text) <> 12 And Val(ExtendedGrid.Text) <> 14 And Val(ExtendedGrid.Text) <> 16 Then
+                If Val(SoilGrid.Text) <> 01 And Val(SoilGrid.Text) <> 02 And Val(SoilGrid.Text) <> 03 And Val(SoilGrid.Text) <> 04 And Val(SoilGrid.Text) <> 10 And Val(SoilGrid.Text) <> 11 And Val(SoilGrid.Text) <> 12 And Val(SoilGrid.Text) <> 14 And Val(SoilGrid.Text) <> 16 Then
                     Label3.Visible = True
-                    Label3.Text = "Некорректный тип вечномерзого грунта " + ExtendedGrid.Text
+                    Label3.Text = "Некорректный тип вечномерзого грунта " + SoilGrid.Text
                     ichec = 0
                     Label13_Click(Label13, New System.EventArgs())
                     Frame7.Visible = False
@@ -305,14 +305,14 @@ Partial Class BoreholeForm
                 ' to 20 of a permafrost row are erased without warning.
                 For j = 2 To 20
                     If j = 9 Then j = 10
-                    ExtendedGrid.Col = j
-                    ExtendedGrid.Text = ""
+                    SoilGrid.Col = j
+                    SoilGrid.Text = ""
                 Next
-                ExtendedGrid.Col = 22
+                SoilGrid.Col = 22
                 ' An empty temperature reads as 0 and fails; only -0.3 or colder passes.
-                If Val(ExtendedGrid.Text) > -0.3 Then
+                If Val(SoilGrid.Text) > -0.3 Then
                     Label3.Visible = True
-                    Label3.Text = "Некорректная температура грунта №" + Str(ExtendedGrid.Row)
+                    Label3.Text = "Некорректная температура грунта №" + Str(SoilGrid.Row)
                     ichec = 0
                     Label13_Click(Label13, New System.EventArgs())
                     Frame7.Visible = False
@@ -331,11 +331,11 @@ Partial Class BoreholeForm
                     GoTo derr1
                 End If
 
-                ' ExtendedGrid.Col is still 21. A talik row keeps its text and sets MrzIndex.
+                ' SoilGrid.Col is still 21. A talik row keeps its text and sets MrzIndex.
                 ' Every other non-permafrost value in column 21 is overwritten with "Нет", and
                 ' the temperature in column 22 is emptied.
-                If ExtendedGrid.Text = "таликовый" Then MrzIndex = 1 Else ExtendedGrid.Text = "Нет"
-                ExtendedGrid.Col = 22 : ExtendedGrid.Text = ""
+                If SoilGrid.Text = "таликовый" Then MrzIndex = 1 Else SoilGrid.Text = "Нет"
+                SoilGrid.Col = 22 : SoilGrid.Text = ""
 
 56571:
                 If MrzIndex = 1 Then
@@ -350,55 +350,55 @@ Partial Class BoreholeForm
                 ' below, so a value typed there is dropped silently instead of being reported.
                 ' Every listed type except 8 empties column 15, so the "Rc,n only for rock"
                 ' error further down can fire only for type numbers outside 1 to 15.
-                ExtendedGrid.Col = 9
-                If Val(ExtendedGrid.Text) = 1 Or Val(ExtendedGrid.Text) = 9 Then 'пески
-                    ExtendedGrid.Col = 14 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 15 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 18 : ExtendedGrid.Text = ""
-                ElseIf Val(ExtendedGrid.Text) = 2 Or Val(ExtendedGrid.Text) = 3 Then 'пыль
-                    ExtendedGrid.Col = 14 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 15 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 16 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 18 : ExtendedGrid.Text = ""
-                ElseIf Val(ExtendedGrid.Text) = 4 Then
-                    ExtendedGrid.Col = 14 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 15 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 16 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 18 : ExtendedGrid.Text = ""
-                ElseIf Val(ExtendedGrid.Text) = 5 Or Val(ExtendedGrid.Text) = 6 Or Val(ExtendedGrid.Text) = 7 Then 'глинистые
-                    ExtendedGrid.Col = 15 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 16 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 17 : ExtendedGrid.Text = ""
-                ElseIf Val(ExtendedGrid.Text) = 8 Then 'скальные
+                SoilGrid.Col = 9
+                If Val(SoilGrid.Text) = 1 Or Val(SoilGrid.Text) = 9 Then 'пески
+                    SoilGrid.Col = 14 : SoilGrid.Text = "" : SoilGrid.Col = 15 : SoilGrid.Text = "" : SoilGrid.Col = 18 : SoilGrid.Text = ""
+                ElseIf Val(SoilGrid.Text) = 2 Or Val(SoilGrid.Text) = 3 Then 'пыль
+                    SoilGrid.Col = 14 : SoilGrid.Text = "" : SoilGrid.Col = 15 : SoilGrid.Text = "" : SoilGrid.Col = 16 : SoilGrid.Text = "" : SoilGrid.Col = 18 : SoilGrid.Text = ""
+                ElseIf Val(SoilGrid.Text) = 4 Then
+                    SoilGrid.Col = 14 : SoilGrid.Text = "" : SoilGrid.Col = 15 : SoilGrid.Text = "" : SoilGrid.Col = 16 : SoilGrid.Text = "" : SoilGrid.Col = 18 : SoilGrid.Text = ""
+                ElseIf Val(SoilGrid.Text) = 5 Or Val(SoilGrid.Text) = 6 Or Val(SoilGrid.Text) = 7 Then 'глинистые
+                    SoilGrid.Col = 15 : SoilGrid.Text = "" : SoilGrid.Col = 16 : SoilGrid.Text = "" : SoilGrid.Col = 17 : SoilGrid.Text = ""
+                ElseIf Val(SoilGrid.Text) = 8 Then 'скальные
                     ' For rock, a zero or empty value in columns 3, 5 and 11 becomes "1", and
                     ' the swelling column 23 becomes "0". Rock rows skip the property loop
                     ' further down, so these values are not checked there.
-                    ExtendedGrid.Col = 3 : If Val(ExtendedGrid.Text) = 0 Then ExtendedGrid.Text = "1"
-                    ExtendedGrid.Col = 5 : If Val(ExtendedGrid.Text) = 0 Then ExtendedGrid.Text = "1"
-                    ExtendedGrid.Col = 11 : If Val(ExtendedGrid.Text) = 0 Then ExtendedGrid.Text = "1"
-                    ExtendedGrid.Col = 23 : ExtendedGrid.Text = "0"
+                    SoilGrid.Col = 3 : If Val(SoilGrid.Text) = 0 Then SoilGrid.Text = "1"
+                    SoilGrid.Col = 5 : If Val(SoilGrid.Text) = 0 Then SoilGrid.Text = "1"
+                    SoilGrid.Col = 11 : If Val(SoilGrid.Text) = 0 Then SoilGrid.Text = "1"
+                    SoilGrid.Col = 23 : SoilGrid.Text = "0"
 
-                    ExtendedGrid.Col = 14 : ExtendedGrid.Text = ""
-                    ExtendedGrid.Col = 16 : ExtendedGrid.Text = ""
-                    ExtendedGrid.Col = 17 : ExtendedGrid.Text = ""
-                    ExtendedGrid.Col = 18 : ExtendedGrid.Text = ""
-                    ExtendedGrid.Col = 19 : ExtendedGrid.Text = ""
-                ElseIf Val(ExtendedGrid.Text) = 10 Then 'супеси
-                    ExtendedGrid.Col = 15 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 16 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 17 : ExtendedGrid.Text = ""
-                ElseIf Val(ExtendedGrid.Text) = 11 Or Val(ExtendedGrid.Text) = 12 Or Val(ExtendedGrid.Text) = 14 Then 'суглинки или глины или ледниковые
-                    ExtendedGrid.Col = 15 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 16 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 17 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 18 : ExtendedGrid.Text = ""
-                ElseIf Val(ExtendedGrid.Text) = 13 Then
-                    ExtendedGrid.Col = 15 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 16 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 17 : ExtendedGrid.Text = ""
-                ElseIf Val(ExtendedGrid.Text) = 15 Then 'озерные
-                    ExtendedGrid.Col = 14 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 15 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 16 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 17 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 18 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 19 : ExtendedGrid.Text = ""
+                    SoilGrid.Col = 14 : SoilGrid.Text = ""
+                    SoilGrid.Col = 16 : SoilGrid.Text = ""
+                    SoilGrid.Col = 17 : SoilGrid.Text = ""
+                    SoilGrid.Col = 18 : SoilGrid.Text = ""
+                    SoilGrid.Col = 19 : SoilGrid.Text = ""
+                ElseIf Val(SoilGrid.Text) = 10 Then 'супеси
+                    SoilGrid.Col = 15 : SoilGrid.Text = "" : SoilGrid.Col = 16 : SoilGrid.Text = "" : SoilGrid.Col = 17 : SoilGrid.Text = ""
+                ElseIf Val(SoilGrid.Text) = 11 Or Val(SoilGrid.Text) = 12 Or Val(SoilGrid.Text) = 14 Then 'суглинки или глины или ледниковые
+                    SoilGrid.Col = 15 : SoilGrid.Text = "" : SoilGrid.Col = 16 : SoilGrid.Text = "" : SoilGrid.Col = 17 : SoilGrid.Text = "" : SoilGrid.Col = 18 : SoilGrid.Text = ""
+                ElseIf Val(SoilGrid.Text) = 13 Then
+                    SoilGrid.Col = 15 : SoilGrid.Text = "" : SoilGrid.Col = 16 : SoilGrid.Text = "" : SoilGrid.Col = 17 : SoilGrid.Text = ""
+                ElseIf Val(SoilGrid.Text) = 15 Then 'озерные
+                    SoilGrid.Col = 14 : SoilGrid.Text = "" : SoilGrid.Col = 15 : SoilGrid.Text = "" : SoilGrid.Col = 16 : SoilGrid.Text = "" : SoilGrid.Col = 17 : SoilGrid.Text = "" : SoilGrid.Col = 18 : SoilGrid.Text = "" : SoilGrid.Col = 19 : SoilGrid.Text = ""
                 Else
-                    ExtendedGrid.Col = 9 : If Val(ExtendedGrid.Text) = 5 Or Val(ExtendedGrid.Text) = 6 Or Val(ExtendedGrid.Text) = 7 Or Val(ExtendedGrid.Text) = 13 Then
-                        ExtendedGrid.Col = 8 : If ExtendedGrid.Text = "Нет" Then
-                            ExtendedGrid.Col = 19
-                            ExtendedGrid.Text = ""
+                    SoilGrid.Col = 9 : If Val(SoilGrid.Text) = 5 Or Val(SoilGrid.Text) = 6 Or Val(SoilGrid.Text) = 7 Or Val(SoilGrid.Text) = 13 Then
+                        SoilGrid.Col = 8 : If SoilGrid.Text = "Нет" Then
+                            SoilGrid.Col = 19
+                            SoilGrid.Text = ""
                         End If
                     End If
                 End If
 4422:
-                ExtendedGrid.Col = 9
-                If Val(ExtendedGrid.Text) = 5 Or Val(ExtendedGrid.Text) = 6 Or Val(ExtendedGrid.Text) = 7 Or Val(ExtendedGrid.Text) = 11 Or Val(ExtendedGrid.Text) = 12 Or Val(ExtendedGrid.Text) = 13 Or Val(ExtendedGrid.Text) = 10 Or Val(ExtendedGrid.Text) = 14 Then '--------------------------------пластичные грунты 
+                SoilGrid.Col = 9
+                If Val(SoilGrid.Text) = 5 Or Val(SoilGrid.Text) = 6 Or Val(SoilGrid.Text) = 7 Or Val(SoilGrid.Text) = 11 Or Val(SoilGrid.Text) = 12 Or Val(SoilGrid.Text) = 13 Or Val(SoilGrid.Text) = 10 Or Val(SoilGrid.Text) = 14 Then '--------------------------------пластичные грунты 
                     ' v serves here only as a flag for type 12, which additionally needs a
                     ' negative IL.
-                    If Val(ExtendedGrid.Text) = 12 Then v = "12" Else v = ""
-                    ExtendedGrid.Col = 14
-                    If ExtendedGrid.Text = "" Then
+                    If Val(SoilGrid.Text) = 12 Then v = "12" Else v = ""
+                    SoilGrid.Col = 14
+                    If SoilGrid.Text = "" Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано значение IL."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано значение IL."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -406,9 +406,9 @@ Partial Class BoreholeForm
                         GoTo derr1
                     End If
 
-                    If Val(ExtendedGrid.Text) >= 0 And v = "12" Then
+                    If Val(SoilGrid.Text) >= 0 And v = "12" Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Значение IL должно быть <0."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Значение IL должно быть <0."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -418,25 +418,25 @@ Partial Class BoreholeForm
 
                 End If
 
-                ExtendedGrid.Col = 9
-                If Val(ExtendedGrid.Text) = 13 Then 'лессы
-                    ExtendedGrid.Col = 8
-                    If ExtendedGrid.Text = "Нет" Then
+                SoilGrid.Col = 9
+                If Val(SoilGrid.Text) = 13 Then 'лессы
+                    SoilGrid.Col = 8
+                    If SoilGrid.Text = "Нет" Then
                         ' This is only a notice; the check goes on.
                         MsgBox("Внимание, для лессовых грунтов не задана просадка.", MsgBoxStyle.Information, "Лессовые грунты")
                     End If
                 End If
 
                 'связные грунты
-                ExtendedGrid.Col = 9
+                SoilGrid.Col = 9
                 ' Types 11, 12 and 14 are not in this list because column 18 was emptied for
                 ' them above.
-                If Val(ExtendedGrid.Text) = 10 Or Val(ExtendedGrid.Text) = 5 Or Val(ExtendedGrid.Text) = 6 Or Val(ExtendedGrid.Text) = 7 Or Val(ExtendedGrid.Text) = 13 Then
-                    i3 = Val(ExtendedGrid.Text)
-                    ExtendedGrid.Col = 18
-                    If ExtendedGrid.Text = "" Then
+                If Val(SoilGrid.Text) = 10 Or Val(SoilGrid.Text) = 5 Or Val(SoilGrid.Text) = 6 Or Val(SoilGrid.Text) = 7 Or Val(SoilGrid.Text) = 13 Then
+                    i3 = Val(SoilGrid.Text)
+                    SoilGrid.Col = 18
+                    If SoilGrid.Text = "" Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано число пластичности Ip."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано число пластичности Ip."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -447,13 +447,13 @@ Partial Class BoreholeForm
                         ' For type 10, an Ip outside 1 to 7 only warns. The hard rule below
                         ' still rejects any Ip under 1, so a value such as 0.5 shows the
                         ' notice and then fails.
-                        If Val(ExtendedGrid.Text) < 1 Or Val(ExtendedGrid.Text) > 7 Then
+                        If Val(SoilGrid.Text) < 1 Or Val(SoilGrid.Text) > 7 Then
                             MsgBox("Внимание. Для супеси задано некорректное число пластичности. Согласно таблице 11 пособия к СНиП 2.02.01-83 для супесей 1<=Lp<=7.", MsgBoxStyle.Information, "Число пластичности")
                         End If
                     End If
-                    If Val(ExtendedGrid.Text) < 1 Then
+                    If Val(SoilGrid.Text) < 1 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Число пластичности Ip должно быть >=1."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Число пластичности Ip должно быть >=1."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -463,15 +463,15 @@ Partial Class BoreholeForm
                 End If
 
                 'не связные грунты
-                ExtendedGrid.Col = 9
+                SoilGrid.Col = 9
 
-                If Val(ExtendedGrid.Text) = 1 Or Val(ExtendedGrid.Text) = 9 Then
-                    ExtendedGrid.Col = 16
+                If Val(SoilGrid.Text) = 1 Or Val(SoilGrid.Text) = 9 Then
+                    SoilGrid.Col = 16
                     ' The comparisons are exact, so the spelling, case and spacing of these
                     ' words must match.
-                    If ExtendedGrid.Text <> "гравелист." And ExtendedGrid.Text <> "крупный" And ExtendedGrid.Text <> "ср.крупности" Then
+                    If SoilGrid.Text <> "гравелист." And SoilGrid.Text <> "крупный" And SoilGrid.Text <> "ср.крупности" Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задана крупность песчаного грунта."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задана крупность песчаного грунта."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -480,12 +480,12 @@ Partial Class BoreholeForm
                     End If
                 End If
 
-                ExtendedGrid.Col = 9
-                If Val(ExtendedGrid.Text) = 1 Or Val(ExtendedGrid.Text) = 9 Or Val(ExtendedGrid.Text) = 2 Or Val(ExtendedGrid.Text) = 3 Or Val(ExtendedGrid.Text) = 4 Then
-                    ExtendedGrid.Col = 17
-                    If ExtendedGrid.Text <> "сред.плотн." And ExtendedGrid.Text <> "плотный" And ExtendedGrid.Text <> "рыхлый" Then
+                SoilGrid.Col = 9
+                If Val(SoilGrid.Text) = 1 Or Val(SoilGrid.Text) = 9 Or Val(SoilGrid.Text) = 2 Or Val(SoilGrid.Text) = 3 Or Val(SoilGrid.Text) = 4 Then
+                    SoilGrid.Col = 17
+                    If SoilGrid.Text <> "сред.плотн." And SoilGrid.Text <> "плотный" And SoilGrid.Text <> "рыхлый" Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задана плотность песчаного грунта."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задана плотность песчаного грунта."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -494,121 +494,121 @@ Partial Class BoreholeForm
                     End If
                 End If
 
-                ExtendedGrid.Col = 9
+                SoilGrid.Col = 9
                 ' Val(...) < 5 is also true for an empty or non-numeric type. A row without a
                 ' type therefore fails here on the void ratio, before the missing-type check
                 ' later on.
-                If Val(ExtendedGrid.Text) = 10 Or Val(ExtendedGrid.Text) = 11 Or Val(ExtendedGrid.Text) = 12 Or Val(ExtendedGrid.Text) = 14 Or Val(ExtendedGrid.Text) = 9 Or Val(ExtendedGrid.Text) < 5 Then 'значение коэф пористости обяз для глинистых, лессовых, ледниковых
-                    v = ExtendedGrid.Text
-                    ExtendedGrid.Col = 19
-                    If ExtendedGrid.Text = "" Or Val(ExtendedGrid.Text) = 0 Then
+                If Val(SoilGrid.Text) = 10 Or Val(SoilGrid.Text) = 11 Or Val(SoilGrid.Text) = 12 Or Val(SoilGrid.Text) = 14 Or Val(SoilGrid.Text) = 9 Or Val(SoilGrid.Text) < 5 Then 'значение коэф пористости обяз для глинистых, лессовых, ледниковых
+                    v = SoilGrid.Text
+                    SoilGrid.Col = 19
+                    If SoilGrid.Text = "" Or Val(SoilGrid.Text) = 0 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задан коэффициент пористости."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задан коэффициент пористости."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
                         Label3.Visible = True
                         GoTo derr1
                     End If
-                    zero = ExtendedGrid.Text
-                    ExtendedGrid.Col = 17
+                    zero = SoilGrid.Text
+                    SoilGrid.Col = 17
                     If Val(v) = 1 Then 'песок
-                        If ExtendedGrid.Text = "плотный" And Val(zero) > 0.55 Then
+                        If SoilGrid.Text = "плотный" And Val(zero) > 0.55 Then
                             ' Void ratio range mismatches are notices, not errors. The grid is
                             ' shown only while the message box is open and is hidden again
                             ' afterwards.
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для " + v + "-го типа грунта задано некорректное значение коэффициента пористости для плотного состояния. Согласно таблице Б.10 ГОСТ25100-2020 должно быть e<=0.55.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
-                        If ExtendedGrid.Text = "сред.плотн." And (Val(zero) <= 0.55 Or Val(zero) > 0.7) Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "сред.плотн." And (Val(zero) <= 0.55 Or Val(zero) > 0.7) Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для " + v + "-го типа грунта задано некорректное значение коэффициента пористости для состояния средней плотности. Согласно таблице Б.10 ГОСТ25100-2020 должно быть 0.55<e<=0.7.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
-                        If ExtendedGrid.Text = "рыхлый" And Val(zero) <= 0.7 Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "рыхлый" And Val(zero) <= 0.7 Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для " + v + "-го типа грунта задано некорректное значение коэффициента пористости для рыхлого состояния. Согласно таблице Б.10 ГОСТ25100-2020 должно быть e>0.7.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
                     End If
 
                     If Val(v) = 9 Then 'пески лессовые
-                        If ExtendedGrid.Text = "плотный" And Val(zero) > 0.6 Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "плотный" And Val(zero) > 0.6 Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для " + v + "-го типа грунта задано некорректное значение коэффициента пористости для плотного состояния. Согласно таблице Б.10 ГОСТ25100-2020 должно быть e<0.6.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
-                        If ExtendedGrid.Text = "сред.плотн." And (Val(zero) <= 0.55 Or Val(zero) > 0.75) Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "сред.плотн." And (Val(zero) <= 0.55 Or Val(zero) > 0.75) Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для " + v + "-го типа грунта задано некорректное значение коэффициента пористости для состояния средней плотности. Согласно таблице Б.10 ГОСТ25100-2020 должно быть 0.55<e<=0.75.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
-                        If ExtendedGrid.Text = "рыхлый" And Val(zero) <= 0.75 Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "рыхлый" And Val(zero) <= 0.75 Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для " + v + "-го типа грунта задано некорректное значение коэффициента пористости для рыхлого состояния. Согласно таблице Б.10 ГОСТ25100-2020 должно быть e>0.75.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
                     End If
 
                     If Val(v) = 2 Then 'пыль
-                        If ExtendedGrid.Text = "плотный" And Val(zero) > 0.6 Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "плотный" And Val(zero) > 0.6 Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для 2-го типа грунта задано некорректное значение коэффициента пористости для плотного состояния. Согласно таблице Б.10 ГОСТ25100-2020 должно быть e<=0.6.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
-                        If ExtendedGrid.Text = "сред.плотн." And (Val(zero) <= 0.6 Or Val(zero) > 0.75) Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "сред.плотн." And (Val(zero) <= 0.6 Or Val(zero) > 0.75) Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для 2-го типа грунта задано некорректное значение коэффициента пористости для состояния средней плотности. Согласно таблице Б.10 ГОСТ25100-2020 должно быть 0.6<e<=0.75.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
-                        If ExtendedGrid.Text = "рыхлый" And Val(zero) <= 0.75 Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "рыхлый" And Val(zero) <= 0.75 Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для 2-го типа грунта задано некорректное значение коэффициента пористости для рыхлого состояния. Согласно таблице Б.10 ГОСТ25100-2020 должно быть e>0.75.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
                     End If
 
                     If Val(v) = 3 Or Val(v) = 4 Then 'пыль лессовая
-                        If ExtendedGrid.Text = "плотный" And Val(zero) > 0.6 Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "плотный" And Val(zero) > 0.6 Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для " + v + "-го типа грунта задано некорректное значение коэффициента пористости для плотного состояния. Согласно таблице Б.10 ГОСТ25100-2020 должно быть e<=0.6.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
-                        If ExtendedGrid.Text = "сред.плотн." And (Val(zero) <= 0.6 Or Val(zero) > 0.8) Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "сред.плотн." And (Val(zero) <= 0.6 Or Val(zero) > 0.8) Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для " + v + "-го типа грунта задано некорректное значение коэффициента пористости для состояния средней плотности. Согласно таблице Б.10 ГОСТ25100-2020 должно быть 0.6<e<=0.8.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
-                        If ExtendedGrid.Text = "рыхлый" And Val(zero) <= 0.8 Then
-                            ExtendedGrid.Visible = True
-                            ExtendedGrid.Refresh()
+                        If SoilGrid.Text = "рыхлый" And Val(zero) <= 0.8 Then
+                            SoilGrid.Visible = True
+                            SoilGrid.Refresh()
                             MsgBox("Внимание. Для " + v + "-го типа грунта задано некорректное значение коэффициента пористости для рыхлого состояния. Согласно таблице Б.10 ГОСТ25100-2020 должно быть e>0.8.", MsgBoxStyle.Information, "Коэффициент пористости")
-                            ExtendedGrid.Visible = False
+                            SoilGrid.Visible = False
                         End If
                     End If
 
                 End If
 
-                ExtendedGrid.Col = 8
-                If ExtendedGrid.Text = "Да" Then 'просадка 
-                    ExtendedGrid.Col = 19
+                SoilGrid.Col = 8
+                If SoilGrid.Text = "Да" Then 'просадка 
+                    SoilGrid.Col = 19
                     ' This uses the same text as the void-ratio message above, so the two
                     ' cases differ only in where the check stops.
-                    If ExtendedGrid.Text = "" Or Val(ExtendedGrid.Text) = 0 Then
+                    If SoilGrid.Text = "" Or Val(SoilGrid.Text) = 0 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задан коэффициент пористости."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задан коэффициент пористости."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -617,9 +617,9 @@ Partial Class BoreholeForm
                     End If
                     ' For collapsible soil, the void ratio must be above 0 and at most
                     ' 1.222222.
-                    If Val(ExtendedGrid.Text) > 1.222222 Then
+                    If Val(SoilGrid.Text) > 1.222222 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Завышенное значение коэф. пористости."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Завышенное значение коэф. пористости."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -628,23 +628,23 @@ Partial Class BoreholeForm
                     End If
                 End If
 
-                ExtendedGrid.Col = 15
+                SoilGrid.Col = 15
                 ' Column 15 was emptied for types 1 to 7 and 9 to 15, so a positive Rc,n here
                 ' belongs either to type 8 or to a type outside that range.
-                If Val(ExtendedGrid.Text) > 0 Then 'заданы Rc
-                    ExtendedGrid.Col = 8
-                    If ExtendedGrid.Text = "Да" Then
+                If Val(SoilGrid.Text) > 0 Then 'заданы Rc
+                    SoilGrid.Col = 8
+                    If SoilGrid.Text = "Да" Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Задана просадочность для скалы."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Задана просадочность для скалы."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
                         Label3.Visible = True
                         GoTo derr1
                     End If
-                    ExtendedGrid.Col = 9 : If Val(ExtendedGrid.Text) <> 8 Then
+                    SoilGrid.Col = 9 : If Val(SoilGrid.Text) <> 8 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Значение Rc,n>0 только для скального грунта."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Значение Rc,n>0 только для скального грунта."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -653,32 +653,32 @@ Partial Class BoreholeForm
                     End If
                 End If
 
-                ExtendedGrid.Col = 9
-                If Val(ExtendedGrid.Text) = 8 Then
-                    ExtendedGrid.Col = 15
+                SoilGrid.Col = 9
+                If Val(SoilGrid.Text) = 8 Then
+                    SoilGrid.Col = 15
                     ' Val reads only the leading number, so the cell may carry text after the
                     ' value. Both substrings checked below must be in the same cell.
-                    If Val(ExtendedGrid.Text) = 0 Then
+                    If Val(SoilGrid.Text) = 0 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано значение Rc,n."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано значение Rc,n."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
                         Label3.Visible = True
                         GoTo derr1
                     End If
-                    If InStr(ExtendedGrid.Text, "выветр") = 0 Then
+                    If InStr(SoilGrid.Text, "выветр") = 0 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задана выветрелость в колонке Rc,n."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задана выветрелость в колонке Rc,n."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
                         Label3.Visible = True
                         GoTo derr1
                     End If
-                    If InStr(ExtendedGrid.Text, "]") = 0 Then
+                    If InStr(SoilGrid.Text, "]") = 0 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задан показатель качества породы."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задан показатель качества породы."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -686,15 +686,15 @@ Partial Class BoreholeForm
                         GoTo derr1
                     End If
                 Else
-                    ExtendedGrid.Col = 9
+                    SoilGrid.Col = 9
                     ' Only non-rock rows reach this branch; the rock branch above skips the
                     ' moisture and property checks.
-                    If Val(ExtendedGrid.Text) = 1 Or Val(ExtendedGrid.Text) = 2 Or Val(ExtendedGrid.Text) = 3 Or Val(ExtendedGrid.Text) = 9 Or Val(ExtendedGrid.Text) = 4 Then
-                        v = ExtendedGrid.Text
-                        ExtendedGrid.Col = 20
-                        If ExtendedGrid.Text <> "маловлаж." And ExtendedGrid.Text <> "влажный" And ExtendedGrid.Text <> "насыщен" Then
+                    If Val(SoilGrid.Text) = 1 Or Val(SoilGrid.Text) = 2 Or Val(SoilGrid.Text) = 3 Or Val(SoilGrid.Text) = 9 Or Val(SoilGrid.Text) = 4 Then
+                        v = SoilGrid.Text
+                        SoilGrid.Col = 20
+                        If SoilGrid.Text <> "маловлаж." And SoilGrid.Text <> "влажный" And SoilGrid.Text <> "насыщен" Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задана влажность песчаного грунта."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задана влажность песчаного грунта."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -702,9 +702,9 @@ Partial Class BoreholeForm
                             GoTo derr1
                         End If
                         ' Type 3 accepts the other two moisture words but not "насыщен".
-                        If Val(v) = 3 And ExtendedGrid.Text = "насыщен" Then
+                        If Val(v) = 3 And SoilGrid.Text = "насыщен" Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Неверно задана влажность грунта."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Неверно задана влажность грунта."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -712,21 +712,21 @@ Partial Class BoreholeForm
                             GoTo derr1
                         End If
                     Else
-                        ExtendedGrid.Col = 20
-                        If ExtendedGrid.Text = "" Then
+                        SoilGrid.Col = 20
+                        If SoilGrid.Text = "" Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задана степень влажности грунта."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задана степень влажности грунта."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
                             Label3.Visible = True
                             GoTo derr1
-                        ElseIf ExtendedGrid.Text = "маловлаж." Or ExtendedGrid.Text = "влажный" Or ExtendedGrid.Text = "насыщен" Then
+                        ElseIf SoilGrid.Text = "маловлаж." Or SoilGrid.Text = "влажный" Or SoilGrid.Text = "насыщен" Then
                             ' The cell is emptied before failing, so running the check again
                             ' reports the same row as having no moisture degree.
-                            ExtendedGrid.Text = ""
+                            SoilGrid.Text = ""
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задана степень влажности грунта."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задана степень влажности грунта."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -740,19 +740,19 @@ Partial Class BoreholeForm
                     For j = 2 To 15
                         If j = 13 Then j = 14
                         If j = 15 Then j = 23
-                        ExtendedGrid.Col = j
-                        If j = 3 And Val(ExtendedGrid.Text) = 0 Then
+                        SoilGrid.Col = j
+                        If j = 3 And Val(SoilGrid.Text) = 0 Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задан модуль Е."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задан модуль Е."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
                             Label3.Visible = True
                             GoTo derr1
                         End If
-                        If j = 4 And Val(ExtendedGrid.Text) = 0 Then
+                        If j = 4 And Val(SoilGrid.Text) = 0 Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано значение YII."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано значение YII."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -760,18 +760,18 @@ Partial Class BoreholeForm
                             GoTo derr1
                         End If
 
-                        If j = 5 And Val(ExtendedGrid.Text) = 0 Then
+                        If j = 5 And Val(SoilGrid.Text) = 0 Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано значение ФII."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано значение ФII."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
                             Label3.Visible = True
                             GoTo derr1
                         End If
-                        If j = 7 And Val(ExtendedGrid.Text) = 0 Then
+                        If j = 7 And Val(SoilGrid.Text) = 0 Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задан кф.Пуассона."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задан кф.Пуассона."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -780,9 +780,9 @@ Partial Class BoreholeForm
                         End If
                         ' LCase makes this test case-insensitive, unlike the "Да" comparisons
                         ' elsewhere, which need the exact case.
-                        If j = 8 And LCase(ExtendedGrid.Text) <> "да" And LCase(ExtendedGrid.Text) <> "нет" Then
+                        If j = 8 And LCase(SoilGrid.Text) <> "да" And LCase(SoilGrid.Text) <> "нет" Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не указана просадочность."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не указана просадочность."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -792,13 +792,13 @@ Partial Class BoreholeForm
                         If j = 9 Then
                             ' Column 9 is visited before column 14, so slr already holds the
                             ' type when the IL ranges are checked.
-                            slr = ExtendedGrid.Text
+                            slr = SoilGrid.Text
                         End If
 
                         If j = 9 Then
-                            If Val(ExtendedGrid.Text) = 0 Then
+                            If Val(SoilGrid.Text) = 0 Then
                                 Label3.Visible = True
-                                Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задан тип грунта."
+                                Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задан тип грунта."
                                 ichec = 0
                                 Label13_Click(Label13, New System.EventArgs())
                                 Frame7.Visible = False
@@ -808,23 +808,23 @@ Partial Class BoreholeForm
                                 ' Str puts a leading space before a non-negative number, so
                                 ' "5" is stored back as " 5" and anything after the number is
                                 ' dropped. Later code reads the type only through Val.
-                                ExtendedGrid.Text = Str(Val(ExtendedGrid.Text))
+                                SoilGrid.Text = Str(Val(SoilGrid.Text))
                             End If
                         End If
 
                         'проверка связных грунтов
-                        If j = 10 And Val(ExtendedGrid.Text) = 0 Then
+                        If j = 10 And Val(SoilGrid.Text) = 0 Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано значение YI."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано значение YI."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
                             Label3.Visible = True
                             GoTo derr1
                         End If
-                        If j = 11 And Val(ExtendedGrid.Text) = 0 Then
+                        If j = 11 And Val(SoilGrid.Text) = 0 Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано значение ФI."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано значение ФI."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -835,9 +835,9 @@ Partial Class BoreholeForm
 
                             ' Allowed IL per type: type 5 needs IL <= 0.25, type 6 needs 0.25
                             ' < IL <= 0.5, and type 7 needs IL > 0.5.
-                            If Val(slr) = 5 And Val(ExtendedGrid.Text) > 0.25 Then
+                            If Val(slr) = 5 And Val(SoilGrid.Text) > 0.25 Then
                                 Label3.Visible = True
-                                Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Для типа 5 значение IL>0.25."
+                                Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Для типа 5 значение IL>0.25."
                                 ichec = 0
 
                                 Label13_Click(Label13, New System.EventArgs())
@@ -845,9 +845,9 @@ Partial Class BoreholeForm
                                 Label3.Visible = True
                                 GoTo derr1
                             End If
-                            If Val(slr) = 6 And Val(ExtendedGrid.Text) <= 0.25 Then
+                            If Val(slr) = 6 And Val(SoilGrid.Text) <= 0.25 Then
                                 Label3.Visible = True
-                                Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Для типа 6 значение IL<0.25."
+                                Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Для типа 6 значение IL<0.25."
                                 ichec = 0
 
                                 Label13_Click(Label13, New System.EventArgs())
@@ -855,9 +855,9 @@ Partial Class BoreholeForm
                                 Label3.Visible = True
                                 GoTo derr1
                             End If
-                            If Val(slr) = 6 And Val(ExtendedGrid.Text) > 0.5 Then
+                            If Val(slr) = 6 And Val(SoilGrid.Text) > 0.5 Then
                                 Label3.Visible = True
-                                Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Для типа 6 значение IL>0.5."
+                                Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Для типа 6 значение IL>0.5."
                                 ichec = 0
 
                                 Label13_Click(Label13, New System.EventArgs())
@@ -865,9 +865,9 @@ Partial Class BoreholeForm
                                 Label3.Visible = True
                                 GoTo derr1
                             End If
-                            If Val(slr) = 7 And Val(ExtendedGrid.Text) <= 0.5 Then
+                            If Val(slr) = 7 And Val(SoilGrid.Text) <= 0.5 Then
                                 Label3.Visible = True
-                                Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Для типа 7 значение IL<=0.5."
+                                Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Для типа 7 значение IL<=0.5."
                                 ichec = 0
                                 Label13_Click(Label13, New System.EventArgs())
                                 Frame7.Visible = False
@@ -877,9 +877,9 @@ Partial Class BoreholeForm
                         End If
 
                         ' An empty swelling cell fails; "0" passes.
-                        If j = 23 And ExtendedGrid.Text = "" Then
+                        If j = 23 And SoilGrid.Text = "" Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано набухание"
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано набухание"
                             ichec = 0
 
                             Label13_Click(Label13, New System.EventArgs())
@@ -890,9 +890,9 @@ Partial Class BoreholeForm
                         End If
                     Next
 
-                    ExtendedGrid.Col = 23 : slgn = ExtendedGrid.Text
-                    ExtendedGrid.Col = 24 : l1tmp = ExtendedGrid.Text
-                    ExtendedGrid.Col = 25 : l4tmp = ExtendedGrid.Text
+                    SoilGrid.Col = 23 : slgn = SoilGrid.Text
+                    SoilGrid.Col = 24 : l1tmp = SoilGrid.Text
+                    SoilGrid.Col = 25 : l4tmp = SoilGrid.Text
 
                     ' Esw (23), Esh (24) and psw (25) must be all zero or all non-zero;
                     ' otherwise the first missing value is named. An Esw sequence such as
@@ -904,7 +904,7 @@ Partial Class BoreholeForm
 
                     ElseIf Val(slgn) = 0 And InStr(slgn, "/") <= 0 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано значение Esw."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано значение Esw."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -912,7 +912,7 @@ Partial Class BoreholeForm
                         GoTo derr1
                     ElseIf Val(l1tmp) = 0 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано значение Esh."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано значение Esh."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -920,7 +920,7 @@ Partial Class BoreholeForm
                         GoTo derr1
                     ElseIf Val(l4tmp) = 0 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Не задано значение psw."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Не задано значение psw."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -931,12 +931,12 @@ Partial Class BoreholeForm
 
 56575:
                     ' A slash means a sequence of Esw values, and its first value must be 0.
-                    ExtendedGrid.Col = 23 : jrp = 0 : v = ExtendedGrid.Text
+                    SoilGrid.Col = 23 : jrp = 0 : v = SoilGrid.Text
 
 
                     If InStr(v, "/") > 0 And Val(v) <> 0 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Неверно задано значение Esw."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Неверно задано значение Esw."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -951,7 +951,7 @@ Partial Class BoreholeForm
 
                     ' jrn1 ends as the position of the last slash in psw, used below to read
                     ' the final value.
-                    ExtendedGrid.Col = 25 : jrn2 = 0 : v = ExtendedGrid.Text
+                    SoilGrid.Col = 25 : jrn2 = 0 : v = SoilGrid.Text
                     For j = 1 To Len(v)
                         If Mid(v, j, 1) = "/" Then jrn2 = jrn2 + 1 : jrn1 = j
                     Next j
@@ -959,7 +959,7 @@ Partial Class BoreholeForm
                     ' number of values.
                     If jrp <> jrn2 Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Неверно задано значение Esw,psw"
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Неверно задано значение Esw,psw"
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -973,7 +973,7 @@ Partial Class BoreholeForm
                     If jrn2 > 0 Then
                         If Val(Mid(v, jrn1 + 1, 100)) <> 0 Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Неверно задано значение psw"
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Неверно задано значение psw"
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -984,7 +984,7 @@ Partial Class BoreholeForm
                         End If
                     End If
 
-                    ExtendedGrid.Col = 23 : jrp = 1 : v = ExtendedGrid.Text
+                    SoilGrid.Col = 23 : jrp = 1 : v = SoilGrid.Text
                     ' Commas become points because Val reads only a point as the decimal
                     ' separator.
                     v = Replace(v, ",", ".")
@@ -999,7 +999,7 @@ Partial Class BoreholeForm
                         jrp = jrp + 1
                         If dlsv <= wg Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Неверно задано значение Esw."
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Неверно задано значение Esw."
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -1015,7 +1015,7 @@ Partial Class BoreholeForm
                     ' in order.
                     If Strings.Left(v, 1) = "/" Or Strings.Right(v, 1) = "/" Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Неверно задано значение Esw."
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Неверно задано значение Esw."
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -1024,7 +1024,7 @@ Partial Class BoreholeForm
                         GoTo derr1
                     End If
 
-                    ExtendedGrid.Col = 25 : jrp = 1 : v = ExtendedGrid.Text
+                    SoilGrid.Col = 25 : jrp = 1 : v = SoilGrid.Text
                     v = Replace(v, ",", ".")
                     ' psw must strictly decrease in the same way, for example 0.3, then 0.1,
                     ' then 0.
@@ -1035,7 +1035,7 @@ Partial Class BoreholeForm
                         jrp = jrp + 1
                         If dlsv >= wg Then
                             Label3.Visible = True
-                            Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Неверно задано значение psw"
+                            Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Неверно задано значение psw"
                             ichec = 0
                             Label13_Click(Label13, New System.EventArgs())
                             Frame7.Visible = False
@@ -1049,7 +1049,7 @@ Partial Class BoreholeForm
 48:
                     If Strings.Left(v, 1) = "/" Or Strings.Right(v, 1) = "/" Then
                         Label3.Visible = True
-                        Label3.Text = "В наборе слой №" & Str(ExtendedGrid.Row) & ". Неверно задано значение psw"
+                        Label3.Text = "В наборе слой №" & Str(SoilGrid.Row) & ". Неверно задано значение psw"
                         ichec = 0
                         Label13_Click(Label13, New System.EventArgs())
                         Frame7.Visible = False
@@ -1122,16 +1122,16 @@ Partial Class BoreholeForm
         Application.DoEvents()
 
         'скальные грунты позже пластичный или сыпучих
-        BoreholeGrid.Col = 0 : ExtendedGrid.Col = 15
+        BoreholeGrid.Col = 0 : SoilGrid.Col = 15
         For i = 1 To BoreholeGrid.Rows - 2
             BoreholeGrid.Row = i
             r = 0
             For j = 1 To LskvTable(i, 1)
-                ExtendedGrid.Row = LskvTable(i, j + 1)
-                If Val(ExtendedGrid.Text) > 0 And r = 0 Then
+                SoilGrid.Row = LskvTable(i, j + 1)
+                If Val(SoilGrid.Text) > 0 And r = 0 Then
                     r = 1
                 End If
-                If Val(ExtendedGrid.Text) = 0 And r = 1 Then
+                If Val(SoilGrid.Text) = 0 And r = 1 Then
                     Label3.Visible = True
                     Label3.Text = "Скважина " + BoreholeGrid.Text + ". Скалу задавать только нижними слоями."
                     ichec = 0
@@ -1144,15 +1144,15 @@ Partial Class BoreholeForm
         Next
 
         'просадка
-        BoreholeGrid.Col = 0 : ExtendedGrid.Col = 9
+        BoreholeGrid.Col = 0 : SoilGrid.Col = 9
         For i = 1 To BoreholeGrid.Rows - 2
             BoreholeGrid.Row = i
             For j = 1 To LskvTable(i, 1)
-                ExtendedGrid.Row = LskvTable(i, j + 1)
-                If j = 1 Then slgn = ExtendedGrid.Text
+                SoilGrid.Row = LskvTable(i, j + 1)
+                If j = 1 Then slgn = SoilGrid.Text
                 ' Type 9 may be layer 1, or layers 1 and 2 together. Examples: 9, 9, 5 passes;
                 ' 5, 9 fails at layer 2; 9, 5, 9 fails at layer 3.
-                If (Val(ExtendedGrid.Text) = 9 And j > 2) Or (j = 2 And Val(slgn) <> 9 And Val(ExtendedGrid.Text) = 9) Then
+                If (Val(SoilGrid.Text) = 9 And j > 2) Or (j = 2 And Val(slgn) <> 9 And Val(SoilGrid.Text) = 9) Then
                     Label3.Visible = True
                     Label3.Text = "Скважина " + BoreholeGrid.Text + ". Грунт тип 9 задавать верхними слоями в количестве не более 2."
                     ichec = 0
@@ -1242,8 +1242,8 @@ Partial Class BoreholeForm
                             GoTo derr1
                         ElseIf ii2 * 1000 > ii2a And ii2 * 1000 < sdp Then
 
-                            ExtendedGrid.Col = 8 : ExtendedGrid.Row = LskvTable(i, i2 + 1)
-                            If ExtendedGrid.Text <> "Да" Then
+                            SoilGrid.Col = 8 : SoilGrid.Row = LskvTable(i, i2 + 1)
+                            If SoilGrid.Text <> "Да" Then
                                 Label3.Visible = True
                                 Label3.Text = "Скважина " + BoreholeGrid.Text + ". Глубина " + Format(ii2, "0.0##") + "м не в просадочном слое."
                                 ichec = 0
@@ -1303,9 +1303,9 @@ Partial Class BoreholeForm
             d0 = 0
             gh = 0
             For j = 1 To LskvTable(i, 1)
-                ExtendedGrid.Col = 8 : ExtendedGrid.Row = LskvTable(i, j + 1)
+                SoilGrid.Col = 8 : SoilGrid.Row = LskvTable(i, j + 1)
                 gh = gh + LskvTable(i, j + 31)
-                If ExtendedGrid.Text = "Да" Then
+                If SoilGrid.Text = "Да" Then
                     If NskvTable(i, 1) = 0 Then
                         Label3.Visible = True
                         Label3.Text = "Скважина " + BoreholeGrid.Text + ". Не заданы данные по просадке."
@@ -1341,8 +1341,8 @@ Partial Class BoreholeForm
 
         BoreholeGrid.Row = lchsl1
         BoreholeGrid.Col = lchsl2
-        ExtendedGrid.Row = jd1
-        ExtendedGrid.Col = jd12
+        SoilGrid.Row = jd1
+        SoilGrid.Col = jd12
 
         ' b_contr_skvaj is cleared only here, after every rule has passed.
         b_contr_skvaj = False
@@ -1356,7 +1356,7 @@ Partial Class BoreholeForm
             Label3.Text = "Ошибок не обнаружено, но есть нарушение требований СП24."
             MsgBox(derr, MsgBoxStyle.Critical, "Нарушение требований СП24")
         End If
-        If ksv = 1 Then ExtendedGrid.Visible = True Else FallbackGrid.Visible = True
+        If ksv = 1 Then SoilGrid.Visible = True Else FallbackGrid.Visible = True
 
         PileBaseGrid.Visible = True
         BoreholeGrid.Visible = True
@@ -1380,7 +1380,7 @@ derr1:
         ' The error handler and every failed rule both end here; this undoes the hiding done
         ' before the checks.
         If ksv = 1 Then
-            ExtendedGrid.Visible = True
+            SoilGrid.Visible = True
         Else
             FallbackGrid.Visible = True
         End If

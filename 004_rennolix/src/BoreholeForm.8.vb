@@ -41,9 +41,9 @@ Partial Friend Class BoreholeForm
         Else
             i_vis = 2
         End If
-        ' Both soil grids are hidden first. ExtendedGrid is the fallback when neither ends up
+        ' Both soil grids are hidden first. SoilGrid is the fallback when neither ends up
         ' visible.
-        ExtendedGrid.Visible = False
+        SoilGrid.Visible = False
         FallbackGrid.Visible = False
 
         fundu()
@@ -68,12 +68,12 @@ Partial Friend Class BoreholeForm
         ms2_ms7()
 
         If i_vis = 1 Then
-            ExtendedGrid.Visible = True
+            SoilGrid.Visible = True
         Else
             Label16_Click(Label16, New System.EventArgs())
         End If
 
-        If Not ExtendedGrid.Visible And Not FallbackGrid.Visible Then ExtendedGrid.Visible = True
+        If Not SoilGrid.Visible And Not FallbackGrid.Visible Then SoilGrid.Visible = True
 
         If Not MainGrid.Visible And Not SecondaryGrid.Visible Then MainGrid.Visible = True
 
@@ -187,7 +187,7 @@ Partial Friend Class BoreholeForm
         On Error GoTo 1
         My.Computer.Clipboard.Clear()
         ' If both grids are visible, the second image replaces the first.
-        If ExtendedGrid.Visible Then My.Computer.Clipboard.SetImage(ExtendedGrid.Picture)
+        If SoilGrid.Visible Then My.Computer.Clipboard.SetImage(SoilGrid.Picture)
         If FallbackGrid.Visible Then My.Computer.Clipboard.SetImage(FallbackGrid.Picture)
         On Error GoTo 0
 
@@ -234,16 +234,16 @@ Partial Friend Class BoreholeForm
             BoreholeLayerGrid.Rows = LskvTable(BoreholeGrid.Row, 1) + 2
 
             Dim ic, ir As Short
-            ' ExtendedGrid's cursor is saved, used to read layer names from column 1, and restored
+            ' SoilGrid's cursor is saved, used to read layer names from column 1, and restored
             ' after the loop.
-            ir = ExtendedGrid.Row : ic = ExtendedGrid.Col : ExtendedGrid.Col = 1
+            ir = SoilGrid.Row : ic = SoilGrid.Col : SoilGrid.Col = 1
             For i = 1 To LskvTable(BoreholeGrid.Row, 1)
                 ' LskvTable row layout: slot 1 is the layer count, slots 2..31 hold row numbers in
                 ' the soil layer set, and slots 32..61 hold the value shown in column 1 as a whole
                 ' number. Layer 3 reads slots 4 and 34.
-                BoreholeLayerGrid.Row = i : BoreholeLayerGrid.Col = 0 : ExtendedGrid.Row = LskvTable(BoreholeGrid.Row, i + 1) : BoreholeLayerGrid.Text = ExtendedGrid.Text : BoreholeLayerGrid.Col = 1 : BoreholeLayerGrid.Text = Format(LskvTable(BoreholeGrid.Row, i + 31), "0")
+                BoreholeLayerGrid.Row = i : BoreholeLayerGrid.Col = 0 : SoilGrid.Row = LskvTable(BoreholeGrid.Row, i + 1) : BoreholeLayerGrid.Text = SoilGrid.Text : BoreholeLayerGrid.Col = 1 : BoreholeLayerGrid.Text = Format(LskvTable(BoreholeGrid.Row, i + 31), "0")
             Next
-            ExtendedGrid.Row = ir : ExtendedGrid.Col = ic
+            SoilGrid.Row = ir : SoilGrid.Col = ic
         End If
 
         ' With no rows the table fill is skipped, and only the calls after label 8 run.
@@ -313,29 +313,29 @@ Partial Friend Class BoreholeForm
 
     Private Sub Label4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label4.Click
 
-        If ExtendedGrid.Rows = 2 Then MsgBox("Набор грунтовых слоев пуст.", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
+        If SoilGrid.Rows = 2 Then MsgBox("Набор грунтовых слоев пуст.", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
         If Not Frame8.Visible Then MsgBox("Откройте таблицу с составом скважины (кнопка <> ).", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
-        If ExtendedGrid.Row >= ExtendedGrid.Rows - 1 Or ExtendedGrid.Row <= 0 Then MsgBox("Выберите предварительно грунтовый слой из набора.", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
+        If SoilGrid.Row >= SoilGrid.Rows - 1 Or SoilGrid.Row <= 0 Then MsgBox("Выберите предварительно грунтовый слой из набора.", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
         ' 32 rows are the header, 30 layers and the blank input row; 30 is the most LskvTable holds
         ' per borehole (slots 2..31). This stops a 31st layer being added from the blank row.
         If BoreholeLayerGrid.Rows = 32 And BoreholeLayerGrid.Row = BoreholeLayerGrid.Rows - 1 Then MsgBox("Не более 30 слоев для одной скважины.", MsgBoxStyle.Exclamation, "Состав скважины") : Exit Sub
 
         Dim j, i_r, i_c As Short
 
-        i_r = ExtendedGrid.Row
-        i_c = ExtendedGrid.Col
+        i_r = SoilGrid.Row
+        i_c = SoilGrid.Col
         b_contr_skvaj = True
         ' As in the layer deletion, i_act keeps the Activated handler from rerunning when the
         ' message box closes.
         i_act = True
 
         BoreholeLayerGrid.Col = 0
-        ExtendedGrid.Col = 1
+        SoilGrid.Col = 1
 
         ' On a data row the chosen layer replaces the existing one after confirmation. On the
         ' blank last row it is appended, and a new blank row is added below.
         If BoreholeLayerGrid.Row > 0 And Not BoreholeLayerGrid.Row = BoreholeLayerGrid.Rows - 1 Then
-            j = MsgBox("Заменить в текущей скважине слой " & BoreholeLayerGrid.Text & " на слой " & ExtendedGrid.Text & " ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Состав скважины")
+            j = MsgBox("Заменить в текущей скважине слой " & BoreholeLayerGrid.Text & " на слой " & SoilGrid.Text & " ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Состав скважины")
 
             If j = MsgBoxResult.No Then
                 i_act = False
@@ -344,7 +344,7 @@ Partial Friend Class BoreholeForm
         End If
 
         i_act = False
-        BoreholeLayerGrid.Text = ExtendedGrid.Text
+        BoreholeLayerGrid.Text = SoilGrid.Text
 
         If BoreholeLayerGrid.Row = BoreholeLayerGrid.Rows - 1 Then
             BoreholeLayerGrid.Rows = BoreholeLayerGrid.Rows + 1
@@ -353,8 +353,8 @@ Partial Friend Class BoreholeForm
         pris()
         ms_color()
 
-        ExtendedGrid.Row = i_r
-        ExtendedGrid.Col = i_c
+        SoilGrid.Row = i_r
+        SoilGrid.Col = i_c
 
     End Sub
 
@@ -367,17 +367,17 @@ Partial Friend Class BoreholeForm
         Dim j2 As Short
         Dim i_color As Integer
 
-        If ExtendedGrid.Rows = 2 Or ExtendedGrid.Row = ExtendedGrid.Rows - 1 Then Exit Sub
-        ExtendedGrid.Col = 1
+        If SoilGrid.Rows = 2 Or SoilGrid.Row = SoilGrid.Rows - 1 Then Exit Sub
+        SoilGrid.Col = 1
         ' A layer still used by any borehole cannot be deleted, because boreholes store layers by
         ' their row number in this set.
         For j = 1 To BoreholeGrid.Rows - 2
             For j1 = 2 To 1 + LskvTable(j, 1)
-                If LskvTable(j, j1) = ExtendedGrid.Row Then
+                If LskvTable(j, j1) = SoilGrid.Row Then
                     ' j1 is reused here to save the current borehole row while the offending
                     ' borehole's name is read.
                     j1 = BoreholeGrid.Row : BoreholeGrid.Row = j : BoreholeGrid.Col = 0
-                    MsgBox("Грунтовый слой " & ExtendedGrid.Text & " встречается в скважине " & BoreholeGrid.Text & ". Удаление невозможно.", MsgBoxStyle.Critical, "Набор грунтовых слоев")
+                    MsgBox("Грунтовый слой " & SoilGrid.Text & " встречается в скважине " & BoreholeGrid.Text & ". Удаление невозможно.", MsgBoxStyle.Critical, "Набор грунтовых слоев")
                     BoreholeGrid.Row = j1
                     Exit Sub
                 End If
@@ -387,7 +387,7 @@ Partial Friend Class BoreholeForm
         ' when the box closes. It is lowered again below.
         i_act = True
 
-        j = MsgBox("Удалить слой под именем " & ExtendedGrid.Text & " ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Набор грунтовых слоев")
+        j = MsgBox("Удалить слой под именем " & SoilGrid.Text & " ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Набор грунтовых слоев")
 
         If j = MsgBoxResult.No Then i_act = False : Exit Sub
 
@@ -395,32 +395,32 @@ Partial Friend Class BoreholeForm
 
         i_act = False
 
-        j1 = ExtendedGrid.Row
+        j1 = SoilGrid.Row
         j2 = j1
-        For i_del = j1 To ExtendedGrid.Rows - 2
+        For i_del = j1 To SoilGrid.Rows - 2
             'Если удаляем строку, то заполняем ее данными из следующей строки
-            For c = 0 To ExtendedGrid.Cols - 1
-                ExtendedGrid.Col = c
-                ExtendedGrid.Row = i_del + 1
-                f = ExtendedGrid.Text
-                ExtendedGrid.Row = i_del
-                ExtendedGrid.Text = f
+            For c = 0 To SoilGrid.Cols - 1
+                SoilGrid.Col = c
+                SoilGrid.Row = i_del + 1
+                f = SoilGrid.Text
+                SoilGrid.Row = i_del
+                SoilGrid.Text = f
                 ' CellBackColor belongs to a single cell, and only column 13's colour is carried
                 ' up, once per row.
                 If c = 13 Then 'обратывать один раз
-                    ExtendedGrid.Row = i_del + 1
-                    i_color = System.Drawing.ColorTranslator.ToOle(ExtendedGrid.CellBackColor)
-                    ExtendedGrid.Row = i_del
-                    ExtendedGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(i_color)
+                    SoilGrid.Row = i_del + 1
+                    i_color = System.Drawing.ColorTranslator.ToOle(SoilGrid.CellBackColor)
+                    SoilGrid.Row = i_del
+                    SoilGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(i_color)
                 End If
             Next
         Next
-        ExtendedGrid.Row = ExtendedGrid.Rows - 2 : ExtendedGrid.Col = 0 : ExtendedGrid.Text = "" : ExtendedGrid.Col = 1 : ExtendedGrid.Text = "" : ExtendedGrid.Rows = ExtendedGrid.Rows - 1
-        ExtendedGrid.Row = j1 : ExtendedGrid.Col = 0
+        SoilGrid.Row = SoilGrid.Rows - 2 : SoilGrid.Col = 0 : SoilGrid.Text = "" : SoilGrid.Col = 1 : SoilGrid.Text = "" : SoilGrid.Rows = SoilGrid.Rows - 1
+        SoilGrid.Row = j1 : SoilGrid.Col = 0
 
         ' Column 0 is renumbered from 1 so the numbers stay consecutive after the shift.
-        For c = 1 To ExtendedGrid.Rows - 2
-            ExtendedGrid.Row = c : ExtendedGrid.Text = Str(c)
+        For c = 1 To SoilGrid.Rows - 2
+            SoilGrid.Row = c : SoilGrid.Text = Str(c)
         Next
 
         For j = 1 To BoreholeGrid.Rows - 2
@@ -499,29 +499,29 @@ Partial Friend Class BoreholeForm
 
     End Sub
 
-    Private Sub MS1_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ExtendedGrid.ClickEvent
+    Private Sub MS1_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SoilGrid.ClickEvent
 
         Dim i_c As Short
 
-        ims1row = ExtendedGrid.Row
+        ims1row = SoilGrid.Row
         ' The grid is hidden while ms_color runs, so it is repainted once.
-        ExtendedGrid.Visible = False
+        SoilGrid.Visible = False
         ms_color()
-        ExtendedGrid.Visible = True
+        SoilGrid.Visible = True
 
-        i_c = ExtendedGrid.Col
-        If ExtendedGrid.Row <> 0 And Not ExtendedGrid.Row = ExtendedGrid.Rows - 1 Then
+        i_c = SoilGrid.Col
+        If SoilGrid.Row <> 0 And Not SoilGrid.Row = SoilGrid.Rows - 1 Then
             ' Column 9 holds a 1-based List1 index. A value of 0 leaves the list selection
             ' unchanged.
-            ExtendedGrid.Col = 9
+            SoilGrid.Col = 9
             ' _isListSyncing is 1 only while SelectedIndex is set from here.
             _isListSyncing = 1
-            If Val(ExtendedGrid.Text) <> 0 Then List1.SelectedIndex = Val(ExtendedGrid.Text) - 1
+            If Val(SoilGrid.Text) <> 0 Then List1.SelectedIndex = Val(SoilGrid.Text) - 1
             _isListSyncing = 0
         End If
-        ExtendedGrid.Col = i_c
-        ' FallbackGrid's cursor follows ExtendedGrid so both grids point at the same cell.
-        FallbackGrid.Col = ExtendedGrid.Col
-        FallbackGrid.Row = ExtendedGrid.Row
+        SoilGrid.Col = i_c
+        ' FallbackGrid's cursor follows SoilGrid so both grids point at the same cell.
+        FallbackGrid.Col = SoilGrid.Col
+        FallbackGrid.Row = SoilGrid.Row
     End Sub
 End Class

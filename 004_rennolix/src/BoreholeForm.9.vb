@@ -265,10 +265,10 @@ Partial Friend Class BoreholeForm
 		Dim Shrift As System.Drawing.Font = _profileLabelFont
 		Dim hatsl As System.Drawing.Drawing2D.HatchBrush
 
-		' Drawing moves the Row/Col of ExtendedGrid and BoreholeGrid. Their cursor is saved here
+		' Drawing moves the Row/Col of SoilGrid and BoreholeGrid. Their cursor is saved here
 		' and restored at the end. PileBaseGrid is not restored.
-		irow = ExtendedGrid.Row
-		jcol = ExtendedGrid.Col
+		irow = SoilGrid.Row
+		jcol = SoilGrid.Col
 		irow0 = BoreholeGrid.Row
 		jcol0 = BoreholeGrid.Col
 
@@ -312,7 +312,7 @@ Partial Friend Class BoreholeForm
 		y0 = 0
 		y2 = 0
 		' Column 1 of LskvTable gives the layer count. Columns from 32 give layer thicknesses, and
-		' columns from 2 give ExtendedGrid rows. If the thicknesses sum to 0, hskv is not finite.
+		' columns from 2 give SoilGrid rows. If the thicknesses sum to 0, hskv is not finite.
 		For l1 = 1 To LskvTable(BoreholeGrid.Row, 1)
 			y0 = y0 + LskvTable(BoreholeGrid.Row, l1 + 31)
 			If y2 < LskvTable(BoreholeGrid.Row, l1 + 31) And l1 <> LskvTable(BoreholeGrid.Row, 1) Then y2 = LskvTable(BoreholeGrid.Row, l1 + 31)
@@ -328,9 +328,9 @@ Partial Friend Class BoreholeForm
 			y0 = y0 + LskvTable(BoreholeGrid.Row, l1 + 31)
 			If l1 = LskvTable(BoreholeGrid.Row, 1) Then y0 = y_c
 			Graf.DrawLine(_borderPen, CSng((k_reszr - k_sv) / 2), CSng((k_ir - k_sl) / 2 + y0 * hskv), CSng((k_reszr - k_sv) / 2 + k_sv), CSng((k_ir - k_sl) / 2 + y0 * hskv))
-			ExtendedGrid.Col = 1
-			ExtendedGrid.Row = LskvTable(BoreholeGrid.Row, l1 + 1)
-			Graf.DrawString(" " & ExtendedGrid.Text, Shrift, Brushes.Black, (k_reszr - k_sv) / 2 + k_sv, (k_ir - k_sl) / 2 + y0 * hskv - 10)
+			SoilGrid.Col = 1
+			SoilGrid.Row = LskvTable(BoreholeGrid.Row, l1 + 1)
+			Graf.DrawString(" " & SoilGrid.Text, Shrift, Brushes.Black, (k_reszr - k_sv) / 2 + k_sv, (k_ir - k_sl) / 2 + y0 * hskv - 10)
 		Next l1
 		_borderPen.Width = 1
 
@@ -371,37 +371,37 @@ Partial Friend Class BoreholeForm
 		For l1 = 1 To LskvTable(BoreholeGrid.Row, 1)
 			y0 = y0 + LskvTable(BoreholeGrid.Row, l1 + 31)
 			If l1 = LskvTable(BoreholeGrid.Row, 1) Then y0 = y_c
-			ExtendedGrid.Col = 9
-			ExtendedGrid.Row = LskvTable(BoreholeGrid.Row, l1 + 1)
+			SoilGrid.Col = 9
+			SoilGrid.Row = LskvTable(BoreholeGrid.Row, l1 + 1)
 			' Later checks override earlier ones: columns 23-25 over column 21 over column 8. The
 			' colours return to black at the end of each layer.
-			i_nras = Val(ExtendedGrid.Text)
-			ExtendedGrid.Col = 8
-			If ExtendedGrid.Text = "Да" Then
+			i_nras = Val(SoilGrid.Text)
+			SoilGrid.Col = 8
+			If SoilGrid.Text = "Да" Then
 				_fillBrush.Color = Drawing.Color.Red
 				DrawingPanel.ForeColor = Drawing.Color.MediumOrchid
 				_borderPen.Color = Drawing.Color.Red
 			End If
-			ExtendedGrid.Col = 21
-			If ExtendedGrid.Text <> "Нет" Then
+			SoilGrid.Col = 21
+			If SoilGrid.Text <> "Нет" Then
 				DrawingPanel.ForeColor = Drawing.Color.Cyan
 				_fillBrush.Color = Drawing.Color.Cyan
 				_borderPen.Color = Drawing.Color.Cyan
 			End If
-			ExtendedGrid.Col = 23
-			If Val(ExtendedGrid.Text) > 0 Then
+			SoilGrid.Col = 23
+			If Val(SoilGrid.Text) > 0 Then
 				DrawingPanel.ForeColor = Drawing.Color.Orange
 				_fillBrush.Color = Drawing.Color.SpringGreen
 				_borderPen.Color = Drawing.Color.SpringGreen
 			End If
-			ExtendedGrid.Col = 24
-			If Val(ExtendedGrid.Text) > 0 Then
+			SoilGrid.Col = 24
+			If Val(SoilGrid.Text) > 0 Then
 				DrawingPanel.ForeColor = Drawing.Color.Orange
 				_fillBrush.Color = Drawing.Color.SpringGreen
 				_borderPen.Color = Drawing.Color.SpringGreen
 			End If
-			ExtendedGrid.Col = 25
-			If Val(ExtendedGrid.Text) > 0 Then
+			SoilGrid.Col = 25
+			If Val(SoilGrid.Text) > 0 Then
 				DrawingPanel.ForeColor = Drawing.Color.Orange
 				_fillBrush.Color = Drawing.Color.SpringGreen
 				_borderPen.Color = Drawing.Color.SpringGreen
@@ -538,8 +538,8 @@ Partial Friend Class BoreholeForm
 
 		End If
 
-		ExtendedGrid.Row = irow
-		ExtendedGrid.Col = jcol
+		SoilGrid.Row = irow
+		SoilGrid.Col = jcol
 		BoreholeGrid.Row = irow0
 		BoreholeGrid.Col = jcol0
 

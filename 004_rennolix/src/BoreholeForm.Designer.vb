@@ -17,7 +17,7 @@ Partial Class BoreholeForm
     Public WithEvents List1 As System.Windows.Forms.ListBox
     Public WithEvents Command3 As System.Windows.Forms.Button
     Public WithEvents Frame13 As System.Windows.Forms.GroupBox
-    Public WithEvents ExtendedGrid As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents SoilGrid As AxMSFlexGridLib.AxMSFlexGrid
     Public WithEvents Label18 As System.Windows.Forms.Label
     Public WithEvents Label16 As System.Windows.Forms.Label
     Public WithEvents Label17 As System.Windows.Forms.Label

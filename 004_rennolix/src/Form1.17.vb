@@ -420,20 +420,20 @@ Partial Friend Class Form1
         End If
 
 
-        ' The loops move ExtendedGrid's cursor, so Row and Col are saved here and restored after the loop.
-        i = BoreholeForm.ExtendedGrid.Row
-        j = BoreholeForm.ExtendedGrid.Col
-        ' ExtendedGrid has a header row and a trailing row that are not piles, so it has Rows - 2 data
-        ' rows. Example: Rows = 5 maps ExtendedGrid rows 1..3 to FiguresGrid rows 0..2. When the count differs, the
+        ' The loops move SoilGrid's cursor, so Row and Col are saved here and restored after the loop.
+        i = BoreholeForm.SoilGrid.Row
+        j = BoreholeForm.SoilGrid.Col
+        ' SoilGrid has a header row and a trailing row that are not piles, so it has Rows - 2 data
+        ' rows. Example: Rows = 5 maps SoilGrid rows 1..3 to FiguresGrid rows 0..2. When the count differs, the
         ' name comparison is skipped and kk99 stays False.
-        If PlanForm.FiguresGrid.RowCount <> BoreholeForm.ExtendedGrid.Rows - 2 Then GoTo 10
+        If PlanForm.FiguresGrid.RowCount <> BoreholeForm.SoilGrid.Rows - 2 Then GoTo 10
 
 
         If PlanForm.FiguresGrid.Rows.Count > 0 Then
-            BoreholeForm.ExtendedGrid.Col = 1
-            For k = 1 To BoreholeForm.ExtendedGrid.Rows - 2
-                BoreholeForm.ExtendedGrid.Row = k
-                If PlanForm.FiguresGrid.Item(0, k - 1).Value.ToString <> BoreholeForm.ExtendedGrid.Text Then
+            BoreholeForm.SoilGrid.Col = 1
+            For k = 1 To BoreholeForm.SoilGrid.Rows - 2
+                BoreholeForm.SoilGrid.Row = k
+                If PlanForm.FiguresGrid.Item(0, k - 1).Value.ToString <> BoreholeForm.SoilGrid.Text Then
                     GoTo 10
                 End If
             Next
@@ -442,22 +442,22 @@ Partial Friend Class Form1
             kk99 = True
         End If
 10:
-        PlanForm.FiguresGrid.RowCount = BoreholeForm.ExtendedGrid.Rows - 2
-        For k = 1 To BoreholeForm.ExtendedGrid.Rows - 2
-            BoreholeForm.ExtendedGrid.Row = k
-            BoreholeForm.ExtendedGrid.Col = 1
-            PlanForm.FiguresGrid.Item(0, k - 1).Value = BoreholeForm.ExtendedGrid.Text
-            ' ExtendedGrid column 13's back color is copied into FiguresGrid column 2.
-            BoreholeForm.ExtendedGrid.Col = 13
-            PlanForm.FiguresGrid.Item(2, k - 1).Style.BackColor = BoreholeForm.ExtendedGrid.CellBackColor
+        PlanForm.FiguresGrid.RowCount = BoreholeForm.SoilGrid.Rows - 2
+        For k = 1 To BoreholeForm.SoilGrid.Rows - 2
+            BoreholeForm.SoilGrid.Row = k
+            BoreholeForm.SoilGrid.Col = 1
+            PlanForm.FiguresGrid.Item(0, k - 1).Value = BoreholeForm.SoilGrid.Text
+            ' SoilGrid column 13's back color is copied into FiguresGrid column 2.
+            BoreholeForm.SoilGrid.Col = 13
+            PlanForm.FiguresGrid.Item(2, k - 1).Style.BackColor = BoreholeForm.SoilGrid.CellBackColor
             If kk99 = False Then
                 PlanForm.FiguresGrid.Item(1, k - 1).Value = "Да"
             End If
             PlanForm.FiguresGrid.Item(0, k - 1).Style.Font = CmDlg1_Text
             PlanForm.FiguresGrid.Item(1, k - 1).Style.Font = CmDlg1_Text
         Next
-        BoreholeForm.ExtendedGrid.Row = i
-        BoreholeForm.ExtendedGrid.Col = j
+        BoreholeForm.SoilGrid.Row = i
+        BoreholeForm.SoilGrid.Col = j
 
         ' b_3dplan is cleared before the window is shown again.
         b_3dplan = False

@@ -70,11 +70,11 @@ Partial Friend Class Form1
             st_kotl = 0
             v1_dig = 0
             For a1 = 1 To LskvTable(Combo9.SelectedIndex + 1, 1)
-                BoreholeForm.ExtendedGrid.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1)
-                BoreholeForm.ExtendedGrid.Col = 1
-                If Check1.CheckState = 1 Then sdsr = sdsr & "Разработка грунта " & BoreholeForm.ExtendedGrid.Text & q2
-                BoreholeForm.ExtendedGrid.Col = 9
-                If Check1.CheckState = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 1)) & q2
+                BoreholeForm.SoilGrid.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1)
+                BoreholeForm.SoilGrid.Col = 1
+                If Check1.CheckState = 1 Then sdsr = sdsr & "Разработка грунта " & BoreholeForm.SoilGrid.Text & q2
+                BoreholeForm.SoilGrid.Col = 9
+                If Check1.CheckState = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.SoilGrid.Text), 1)) & q2
                 'определяю толщину слоя грунта bs
                 If v1_dig + LskvTable(Combo9.SelectedIndex + 1, a1 + 31) / 1000 >= dl_kotl Then
                     hsl = dl_kotl - v1_dig
@@ -87,14 +87,14 @@ Partial Friend Class Form1
                 llsl = Val(Text2(6).Text) + 1.6 + dl_kotl * 2 - 2 * v1_dig - hsl
                 vsl = bbsl * llsl * hsl
                 v_dig = v_dig + vsl
-                BoreholeForm.ExtendedGrid.Col = 4
+                BoreholeForm.SoilGrid.Col = 4
                 ' Column 4 of the soil row turns volume into the tonnage reported later as the
                 ' weight hauled away.
-                v99_dig = v99_dig + vsl * Val(BoreholeForm.ExtendedGrid.Text)
-                BoreholeForm.ExtendedGrid.Col = 9
+                v99_dig = v99_dig + vsl * Val(BoreholeForm.SoilGrid.Text)
+                BoreholeForm.SoilGrid.Col = 9
                 If Check1.CheckState = 1 Then sdsr = sdsr & "Объем разработки Vsl = " & Format(vsl, "0.0##") & "м3" & q2
                 'определяю стоимость грунта в грунтовом слое (по базе)
-                s_hsl = ibaza2(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 1)) / 1000 * vsl
+                s_hsl = ibaza2(ibaza1(Val(BoreholeForm.SoilGrid.Text), 1)) / 1000 * vsl
                 dsro2 = dsro2 + s_hsl
                 st_kotl = st_kotl + s_hsl
                 If Check1.CheckState = 1 Then sdsr = sdsr & "Стоимость (в базе) разработки Сsl = " & Format(s_hsl, "0.0##") & "руб" & q2
@@ -122,11 +122,11 @@ Partial Friend Class Form1
         If n_dl_kotl < 0 Then GoTo 3425
         If Not Val(PileCapacityForm.MenuItem13.Text) = 0 Then n_dl_kotl = n_dl_kotl + Val(PileCapacityForm.MenuItem13.Text) / 1000
         For a1 = i1 To LskvTable(Combo9.SelectedIndex + 1, 1)
-            BoreholeForm.ExtendedGrid.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1) 'лидерной скважины
-            BoreholeForm.ExtendedGrid.Col = 1
-            If Check1.CheckState = 1 Then sdsr = sdsr & "Устройство лидерных скважин в грунте " & BoreholeForm.ExtendedGrid.Text & q2
-            BoreholeForm.ExtendedGrid.Col = 9
-            If Check1.CheckState = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 5)) & q2
+            BoreholeForm.SoilGrid.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1) 'лидерной скважины
+            BoreholeForm.SoilGrid.Col = 1
+            If Check1.CheckState = 1 Then sdsr = sdsr & "Устройство лидерных скважин в грунте " & BoreholeForm.SoilGrid.Text & q2
+            BoreholeForm.SoilGrid.Col = 9
+            If Check1.CheckState = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.SoilGrid.Text), 5)) & q2
 
             'определяю толщину слоя грунта bs
             If v1_dig + LskvTable(Combo9.SelectedIndex + 1, a1 + 31) / 1000 - n_hsl >= n_dl_kotl Then
@@ -138,14 +138,14 @@ Partial Friend Class Form1
             If Check1.CheckState = 1 Then sdsr = sdsr & "Толщина слоя hsl = " & Format(hsl, "0.0##") & "м" & q2
 
             'определяю стоимость устройства лидерных скважин в грунтовом слое (по базе)
-            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 0 Then i2 = 139
-            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 1 Then i2 = 142
-            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 2 Then i2 = 145
-            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 3 Then i2 = 148
-            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 4 Then i2 = 151
-            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 5 Then i2 = 154
-            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 6 Then i2 = 157
-            If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 7 Then i2 = 160
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 0 Then i2 = 139
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 1 Then i2 = 142
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 2 Then i2 = 145
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 3 Then i2 = 148
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 4 Then i2 = 151
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 5 Then i2 = 154
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 6 Then i2 = 157
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 7 Then i2 = 160
 
             'определяю на какую длину сваи
             If PileCapacityForm.MenuItem12.Checked = True Then
@@ -178,14 +178,14 @@ Partial Friend Class Form1
         n_dl_kotl = n_dl_kotl + _grillageLength 'устройство сваи глубина расчитывается от нижней отметки ростверка  n_dl_kotl = глубина лидреных свдажин
         st_kotl = 0
         For a1 = i1 To LskvTable(Combo9.SelectedIndex + 1, 1)
-            BoreholeForm.ExtendedGrid.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1) 'лидерной скважины
-            BoreholeForm.ExtendedGrid.Col = 1
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = True Then sdsr = sdsr & "Забивка сваи в грунт " & BoreholeForm.ExtendedGrid.Text & q2
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = False Then sdsr = sdsr & "Устройство буронабивной сваи в грунте " & BoreholeForm.ExtendedGrid.Text & q2
-            BoreholeForm.ExtendedGrid.Col = 9
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = True Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 2)) & q2
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = False And ibaza2(138) = 0 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3)) & q2
-            If Check1.CheckState = 1 And DrivenPileItem.Checked = False And ibaza2(138) = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4)) & q2
+            BoreholeForm.SoilGrid.Row = LskvTable(Combo9.SelectedIndex + 1, a1 + 1) 'лидерной скважины
+            BoreholeForm.SoilGrid.Col = 1
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = True Then sdsr = sdsr & "Забивка сваи в грунт " & BoreholeForm.SoilGrid.Text & q2
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = False Then sdsr = sdsr & "Устройство буронабивной сваи в грунте " & BoreholeForm.SoilGrid.Text & q2
+            BoreholeForm.SoilGrid.Col = 9
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = True Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.SoilGrid.Text), 2)) & q2
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = False And ibaza2(138) = 0 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.SoilGrid.Text), 3)) & q2
+            If Check1.CheckState = 1 And DrivenPileItem.Checked = False And ibaza2(138) = 1 Then sdsr = sdsr & "Категория разработки грунта " & Str(ibaza1(Val(BoreholeForm.SoilGrid.Text), 4)) & q2
             'определяю толщину слоя грунта bs
             If v1_dig + LskvTable(Combo9.SelectedIndex + 1, a1 + 31) / 1000 - n_hsl >= n_dl_kotl Then
                 hsl = n_dl_kotl - v1_dig
@@ -195,9 +195,9 @@ Partial Friend Class Form1
             If Check1.CheckState = 1 Then sdsr = sdsr & "Толщина слоя hsl = " & Format(hsl, "0.0##") & "м" & q2
             'определяю стоимость забивки сваи в грунтовый слой (по базе)
             If DrivenPileItem.Checked = True Then
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 2) = 0 Then i2 = 8
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 2) = 1 Then i2 = 12
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 2) = 2 Then i2 = 16
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 2) = 0 Then i2 = 8
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 2) = 1 Then i2 = 12
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 2) = 2 Then i2 = 16
                 ' Length class from _grillageLength: ≤6, ≤8, ≤12, ≤16 give 0–3. Longer values keep
                 ' the previous i3.
                 If _grillageLength <= 16 Then i3 = 3
@@ -212,14 +212,14 @@ Partial Friend Class Form1
             ' ibaza2(138) selects the bored method. With 0, rates come from column 3 at 20–48;
             ' with 1, from column 4 at 52–80. Each block holds four diameter classes.
             If DrivenPileItem.Checked = False And ibaza2(138) = 0 Then
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 0 Then i2 = 20
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 1 Then i2 = 24
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 2 Then i2 = 28
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 3 Then i2 = 32
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 4 Then i2 = 36
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 5 Then i2 = 40
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 6 Then i2 = 44
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 3) = 7 Then i2 = 48
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 0 Then i2 = 20
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 1 Then i2 = 24
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 2 Then i2 = 28
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 3 Then i2 = 32
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 4 Then i2 = 36
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 5 Then i2 = 40
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 6 Then i2 = 44
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 7 Then i2 = 48
                 ' Any diameter above 1200 mm falls into class 3, the same as 1200–1500.
                 If Val(Text2(3).Text) * 1000 > 1500 Then i3 = 3
                 If Val(Text2(3).Text) * 1000 <= 1500 Then i3 = 3
@@ -231,14 +231,14 @@ Partial Friend Class Form1
             End If
 
             If DrivenPileItem.Checked = False And ibaza2(138) = 1 Then
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 0 Then i2 = 52
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 1 Then i2 = 56
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 2 Then i2 = 60
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 3 Then i2 = 64
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 4 Then i2 = 68
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 5 Then i2 = 72
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 6 Then i2 = 76
-                If ibaza1(Val(BoreholeForm.ExtendedGrid.Text), 4) = 7 Then i2 = 80
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 4) = 0 Then i2 = 52
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 4) = 1 Then i2 = 56
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 4) = 2 Then i2 = 60
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 4) = 3 Then i2 = 64
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 4) = 4 Then i2 = 68
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 4) = 5 Then i2 = 72
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 4) = 6 Then i2 = 76
+                If ibaza1(Val(BoreholeForm.SoilGrid.Text), 4) = 7 Then i2 = 80
                 'на диаметр сваи
                 If Val(Text2(3).Text) * 1000 > 1020 Then i3 = 3
                 If Val(Text2(3).Text) * 1000 <= 1020 Then i3 = 3

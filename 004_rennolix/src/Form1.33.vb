@@ -317,14 +317,14 @@ L2:
                 WriteLine(1, NskvTable(n, m))
             Next
         Next n
-        ' BoreholeForm.ExtendedGrid columns 0..13 are written here. Later blocks write column 13's back colour
+        ' BoreholeForm.SoilGrid columns 0..13 are written here. Later blocks write column 13's back colour
         ' and columns 14 to 25 one column at a time, each over rows 1..Rows-1.
-        WriteLine(1, BoreholeForm.ExtendedGrid.Rows - 1)
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
+        WriteLine(1, BoreholeForm.SoilGrid.Rows - 1)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
             For m = 0 To 13
-                BoreholeForm.ExtendedGrid.Col = m
-                WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+                BoreholeForm.SoilGrid.Col = m
+                WriteLine(1, BoreholeForm.SoilGrid.Text)
             Next
         Next n
         WriteLine(1, BoreholeForm.MainGrid.Rows - 1)
@@ -448,11 +448,11 @@ L2:
         WriteLine(1, "###>>>4_Zenmetro_fund_end")
 
 
-        BoreholeForm.ExtendedGrid.Col = 13
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
+        BoreholeForm.SoilGrid.Col = 13
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
             ' Colours are stored as OLE colour integers through ColorTranslator.ToOle.
-            WriteLine(1, ColorTranslator.ToOle(BoreholeForm.ExtendedGrid.CellBackColor))
+            WriteLine(1, ColorTranslator.ToOle(BoreholeForm.SoilGrid.CellBackColor))
         Next
 
         For p = 1 To PileGrid.Rows - 1
@@ -569,10 +569,10 @@ L2:
         Next
 
 
-        BoreholeForm.ExtendedGrid.Col = 14
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 14
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
 
         WriteLine(1, Command40.Text)
@@ -603,40 +603,40 @@ L2:
         Ms1ChangeIndex = 0
 
         WriteLine(1, DetailMenuItem.Checked)
-        BoreholeForm.ExtendedGrid.Col = 15
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 15
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 16
+        BoreholeForm.SoilGrid.Col = 16
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 17
+        BoreholeForm.SoilGrid.Col = 17
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next n
-        BoreholeForm.ExtendedGrid.Col = 18
+        BoreholeForm.SoilGrid.Col = 18
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 19
+        BoreholeForm.SoilGrid.Col = 19
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 20
+        BoreholeForm.SoilGrid.Col = 20
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
         For p = 1 To PileGrid.Rows - 1
             For o = 101 To 120
@@ -1151,15 +1151,15 @@ L2:
         WriteLine(1, MainForm2.Check5.CheckState)
         WriteLine(1, fact_m.Check1.Item(13).CheckState)
         WriteLine(1, Combo12(0).SelectedIndex)
-        BoreholeForm.ExtendedGrid.Col = 21
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 21
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 22
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 22
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
 
         WriteLine(1, MrzIndex)
@@ -1256,7 +1256,7 @@ L5:
         WriteLine(1, kombi.MS1.Visible)
         WriteLine(1, kombi.MS2.Visible)
 
-        WriteLine(1, BoreholeForm.ExtendedGrid.Visible)
+        WriteLine(1, BoreholeForm.SoilGrid.Visible)
         WriteLine(1, BoreholeForm.FallbackGrid.Visible)
         WriteLine(1, BoreholeForm.MainGrid.Visible)
         WriteLine(1, BoreholeForm.SecondaryGrid.Visible)
@@ -1430,22 +1430,22 @@ L5:
         WriteLine(1, PileCapacityForm.MenuItem5.Text)
         WriteLine(1, PileCapacityForm.MenuItem6.Text)
         WriteLine(1, PileCapacityForm.MenuItem7.Text)
-        BoreholeForm.ExtendedGrid.Col = 23
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 23
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 24
+        BoreholeForm.SoilGrid.Col = 24
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 25
+        BoreholeForm.SoilGrid.Col = 25
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            WriteLine(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            WriteLine(1, BoreholeForm.SoilGrid.Text)
         Next
         WriteLine(1, os.CheckBox111.Checked)
         WriteLine(1, os.CheckBox3.Checked)

@@ -57,17 +57,17 @@ Partial Friend Class Form1
 			z = z + LskvTable(r, 31 + n) / 1000
 			MS7.Rows = MS7.Rows + 1
 			MS7.Row = MS7.Rows - 2
-			BoreholeForm.ExtendedGrid.Row = LskvTable(r, 1 + n)
+			BoreholeForm.SoilGrid.Row = LskvTable(r, 1 + n)
 			For c = 0 To 22
 				MS7.Col = c
 				If c = 0 Then
-					BoreholeForm.ExtendedGrid.Col = 1
-					MS7.Text = Format(MS7.Row, "0") & " [" & BoreholeForm.ExtendedGrid.Text & "]"
+					BoreholeForm.SoilGrid.Col = 1
+					MS7.Text = Format(MS7.Row, "0") & " [" & BoreholeForm.SoilGrid.Text & "]"
 				ElseIf c = 1 Then
 					MS7.Text = Replace(Format(h, "0.0##"), ",", ".")
 				Else
-					BoreholeForm.ExtendedGrid.Col = map(c)
-					MS7.Text = BoreholeForm.ExtendedGrid.Text
+					BoreholeForm.SoilGrid.Col = map(c)
+					MS7.Text = BoreholeForm.SoilGrid.Text
 				End If
 			Next c
 nextLayer:

@@ -222,12 +222,12 @@ Partial Friend Class Form1
                 Input(1, NskvTable(n, m))
             Next
         Next n
-        Input(1, tI) : BoreholeForm.ExtendedGrid.Rows = tI + 1
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
+        Input(1, tI) : BoreholeForm.SoilGrid.Rows = tI + 1
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
             For m = 0 To 13
-                BoreholeForm.ExtendedGrid.Col = m
-                Input(1, BoreholeForm.ExtendedGrid.Text)
+                BoreholeForm.SoilGrid.Col = m
+                Input(1, BoreholeForm.SoilGrid.Text)
             Next
         Next n
         Input(1, tI) : BoreholeForm.MainGrid.Rows = tI + 1
@@ -342,10 +342,10 @@ Partial Friend Class Form1
         Input(1, tS)
 
 
-        BoreholeForm.ExtendedGrid.Col = 13
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, tI) : BoreholeForm.ExtendedGrid.CellBackColor = ColorTranslator.FromOle(tI)
+        BoreholeForm.SoilGrid.Col = 13
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, tI) : BoreholeForm.SoilGrid.CellBackColor = ColorTranslator.FromOle(tI)
         Next
 
         For p = 1 To PileGrid.Rows - 1
@@ -462,10 +462,10 @@ Partial Friend Class Form1
         Next
 
 
-        BoreholeForm.ExtendedGrid.Col = 14
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 14
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
 
         Input(1, Command40.Text)
@@ -490,40 +490,40 @@ Partial Friend Class Form1
         Ms1ChangeIndex = 1
 
         Input(1, DetailMenuItem.Checked)
-        BoreholeForm.ExtendedGrid.Col = 15
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 15
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 16
+        BoreholeForm.SoilGrid.Col = 16
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 17
+        BoreholeForm.SoilGrid.Col = 17
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next n
-        BoreholeForm.ExtendedGrid.Col = 18
+        BoreholeForm.SoilGrid.Col = 18
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 19
+        BoreholeForm.SoilGrid.Col = 19
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 20
+        BoreholeForm.SoilGrid.Col = 20
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
         For p = 1 To PileGrid.Rows - 1
             For o = 101 To 120
@@ -1024,15 +1024,15 @@ Partial Friend Class Form1
         Input(1, tI) : MainForm2.Check5.CheckState = tI
         Input(1, tI) : fact_m.Check1.Item(13).CheckState = tI
         Input(1, tI) : SetIndex(Combo12(0), tI)
-        BoreholeForm.ExtendedGrid.Col = 21
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 21
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 22
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 22
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
 
         Input(1, MrzIndex)
@@ -1110,7 +1110,7 @@ Partial Friend Class Form1
         Input(1, kombi.MS1.Visible)
         Input(1, kombi.MS2.Visible)
 
-        Input(1, BoreholeForm.ExtendedGrid.Visible)
+        Input(1, BoreholeForm.SoilGrid.Visible)
         Input(1, BoreholeForm.FallbackGrid.Visible)
         Input(1, BoreholeForm.MainGrid.Visible)
         Input(1, BoreholeForm.SecondaryGrid.Visible)
@@ -1276,22 +1276,22 @@ Partial Friend Class Form1
         Input(1, PileCapacityForm.MenuItem5.Text)
         Input(1, PileCapacityForm.MenuItem6.Text)
         Input(1, PileCapacityForm.MenuItem7.Text)
-        BoreholeForm.ExtendedGrid.Col = 23
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        BoreholeForm.SoilGrid.Col = 23
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 24
+        BoreholeForm.SoilGrid.Col = 24
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
-        BoreholeForm.ExtendedGrid.Col = 25
+        BoreholeForm.SoilGrid.Col = 25
 
-        For n = 1 To BoreholeForm.ExtendedGrid.Rows - 1
-            BoreholeForm.ExtendedGrid.Row = n
-            Input(1, BoreholeForm.ExtendedGrid.Text)
+        For n = 1 To BoreholeForm.SoilGrid.Rows - 1
+            BoreholeForm.SoilGrid.Row = n
+            Input(1, BoreholeForm.SoilGrid.Text)
         Next
         Input(1, os.CheckBox111.Checked)
         Input(1, os.CheckBox3.Checked)

@@ -50,9 +50,9 @@ Partial Friend Class Form1
 					.Row = .Rows - 1
 					.Col = 0 : .Text = Format(.Row, "0")
 					.Col = 1 : .Text = Replace(Format(z2 - z1, "0.0##"), ",", ".")
-					BoreholeForm.ExtendedGrid.Row = LskvTable(r, 1 + n)
-					BoreholeForm.ExtendedGrid.Col = 4
-					.Col = 4 : .Text = BoreholeForm.ExtendedGrid.Text
+					BoreholeForm.SoilGrid.Row = LskvTable(r, 1 + n)
+					BoreholeForm.SoilGrid.Col = 4
+					.Col = 4 : .Text = BoreholeForm.SoilGrid.Text
 					.Rows = .Rows + 1
 				End If
 			Next n

@@ -64,8 +64,8 @@ Partial Friend Class PileCapacityForm
 
 			' Grid positions are saved so the exits below can put them back after this routine
 			' moves the cursors.
-			p1 = BoreholeForm.ExtendedGrid.Row
-			p2 = BoreholeForm.ExtendedGrid.Col
+			p1 = BoreholeForm.SoilGrid.Row
+			p2 = BoreholeForm.SoilGrid.Col
 			p3 = BoreholeForm.BoreholeGrid.Row
 			p4 = BoreholeForm.BoreholeGrid.Col
 
@@ -122,8 +122,8 @@ Partial Friend Class PileCapacityForm
 			If ee <= 0 Then
 				MsgBox("Свая за пределами грунтового массива.", MsgBoxStyle.Critical, "График")
 5:
-				BoreholeForm.ExtendedGrid.Row = p1
-				BoreholeForm.ExtendedGrid.Col = p2
+				BoreholeForm.SoilGrid.Row = p1
+				BoreholeForm.SoilGrid.Col = p2
 				BoreholeForm.BoreholeGrid.Row = p3
 				BoreholeForm.BoreholeGrid.Col = p4
 				GoTo 1
@@ -159,7 +159,7 @@ Partial Friend Class PileCapacityForm
 			_graphPen.Width = 1
 
 			' LskvTable(row,1) is the layer count. Column i+31 holds the layer thickness in mm,
-			' and column i+1 the ExtendedGrid row with the layer name. sumd accumulates depth below skv.
+			' and column i+1 the SoilGrid row with the layer name. sumd accumulates depth below skv.
 			For i = 1 To LskvTable(BoreholeForm.BoreholeGrid.Row, 1)
 				sumd = sumd + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
 				' A boundary is drawn only where a layer bottom falls strictly inside the pile's
@@ -168,15 +168,15 @@ Partial Friend Class PileCapacityForm
 					no9 = (l * 1000 + ee - (skv * 1000 - sumd)) 'mm!
 					g.DrawLine(_graphPen, CInt((no1 - nn1) / 2) + 4, CInt((no - mo1) / 2 + (no9 * dl)), CInt((no1 - nn1) / 2 + nn1), CInt((no - mo1) / 2 + (no9 * dl)))
 
-					BoreholeForm.ExtendedGrid.Col = 1
-					BoreholeForm.ExtendedGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
-					g.DrawString(" " & BoreholeForm.ExtendedGrid.Text, font1, Brushes.Black, (no1 - nn1) / 2 + 5, (no - mo1) / 2 + (no9 * dl) - 15)
+					BoreholeForm.SoilGrid.Col = 1
+					BoreholeForm.SoilGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
+					g.DrawString(" " & BoreholeForm.SoilGrid.Text, font1, Brushes.Black, (no1 - nn1) / 2 + 5, (no - mo1) / 2 + (no9 * dl) - 15)
 					'=============
 					If i + 1 <= LskvTable(BoreholeForm.BoreholeGrid.Row, 1) Then
 						If skv - (sumd + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31 + 1)) / 1000 < l Then
-							BoreholeForm.ExtendedGrid.Col = 1
-							BoreholeForm.ExtendedGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 2)
-							g.DrawString(" " & BoreholeForm.ExtendedGrid.Text, font1, Brushes.Black, (no1 - nn1) / 2 + 5, (no - mo1) / 2 + (no9 * dl) + 5)
+							BoreholeForm.SoilGrid.Col = 1
+							BoreholeForm.SoilGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 2)
+							g.DrawString(" " & BoreholeForm.SoilGrid.Text, font1, Brushes.Black, (no1 - nn1) / 2 + 5, (no - mo1) / 2 + (no9 * dl) + 5)
 						End If
 					End If
 					'=============
@@ -237,8 +237,8 @@ Partial Friend Class PileCapacityForm
 			'--------------------------------------
 			If sumd <= 0 Then
 				MsgBox("Получены нулевые значения несущей способности.", MsgBoxStyle.Critical, "График")
-				BoreholeForm.ExtendedGrid.Row = p1
-				BoreholeForm.ExtendedGrid.Col = p2
+				BoreholeForm.SoilGrid.Row = p1
+				BoreholeForm.SoilGrid.Col = p2
 				BoreholeForm.BoreholeGrid.Row = p3
 				BoreholeForm.BoreholeGrid.Col = p4
 				GoTo 1
@@ -334,8 +334,8 @@ Partial Friend Class PileCapacityForm
 			Command1_Click(Command1, New System.EventArgs())
 			picbox1.Visible = True
 			LoadProgress.Visible = False
-			BoreholeForm.ExtendedGrid.Row = p1
-			BoreholeForm.ExtendedGrid.Col = p2
+			BoreholeForm.SoilGrid.Row = p1
+			BoreholeForm.SoilGrid.Col = p2
 			BoreholeForm.BoreholeGrid.Row = p3
 			BoreholeForm.BoreholeGrid.Col = p4
 			picbox1.Image = bmp

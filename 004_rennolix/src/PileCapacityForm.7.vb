@@ -51,7 +51,7 @@ Partial Friend Class PileCapacityForm
 
     ''' <summary>
     ''' Draws the borehole selected in Combo9. Combo9 index n maps to BoreholeGrid row n+1. For that row,
-    ''' LskvTable column 1 holds the layer count. Columns 2.. hold each layer's row in ExtendedGrid, and
+    ''' LskvTable column 1 holds the layer count. Columns 2.. hold each layer's row in SoilGrid, and
     ''' columns 32.. hold each layer's thickness. Thickness divided by 1000 gives the elevation
     ''' drop.
     ''' </summary>
@@ -73,10 +73,10 @@ Partial Friend Class PileCapacityForm
         Dim i_r1, i_r2 As Short
         ' Any runtime error shows a message and closes the whole form.
         On Error GoTo ox
-        ' The ExtendedGrid and BoreholeGrid cursors are moved to read cells, so their positions are saved here and
+        ' The SoilGrid and BoreholeGrid cursors are moved to read cells, so their positions are saved here and
         ' put back at the end.
-        i_r1 = BoreholeForm.ExtendedGrid.Row
-        i_r2 = BoreholeForm.ExtendedGrid.Col
+        i_r1 = BoreholeForm.SoilGrid.Row
+        i_r2 = BoreholeForm.SoilGrid.Col
         i_x = BoreholeForm.BoreholeGrid.Row
         i_y = BoreholeForm.BoreholeGrid.Col
 
@@ -112,16 +112,16 @@ Partial Friend Class PileCapacityForm
         ni = i_h / (summa1)
         summa1 = 0
         _graphPen.Width = 2
-        ' Draws each layer's lower boundary and labels it with the soil name from ExtendedGrid column 1.
+        ' Draws each layer's lower boundary and labels it with the soil name from SoilGrid column 1.
         For i = 1 To LskvTable(BoreholeForm.BoreholeGrid.Row, 1)
             summa1 = summa1 + LskvTable(BoreholeForm.BoreholeGrid.Row, i + 31)
             If i = LskvTable(BoreholeForm.BoreholeGrid.Row, 1) Then
                 summa1 = vse
             End If
             Graf.DrawLine(_graphPen, CInt((s - i_w) / 2), CInt(((t - i_h) / 2) + summa1 * ni), CInt(((s - i_w) / 2) + i_w), CInt(((t - i_h) / 2) + summa1 * ni))
-            BoreholeForm.ExtendedGrid.Col = 1
-            BoreholeForm.ExtendedGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
-            Graf.DrawString(" " + BoreholeForm.ExtendedGrid.Text, Font2, Brushes.Black, ((s - i_w) / 2) + i_w, ((t - i_h) / 2) + summa1 * ni - 10)
+            BoreholeForm.SoilGrid.Col = 1
+            BoreholeForm.SoilGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
+            Graf.DrawString(" " + BoreholeForm.SoilGrid.Text, Font2, Brushes.Black, ((s - i_w) / 2) + i_w, ((t - i_h) / 2) + summa1 * ni - 10)
         Next i
         _graphPen.Width = 1
         osadka = 0
@@ -161,38 +161,38 @@ Partial Friend Class PileCapacityForm
             If i = LskvTable(BoreholeForm.BoreholeGrid.Row, 1) Then
                 summa1 = vse
             End If
-            ' ExtendedGrid column 9 is the hatch code. Columns 8, 21 and 23-25 set the colour.
-            BoreholeForm.ExtendedGrid.Col = 9
-            BoreholeForm.ExtendedGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
-            ngr = Val(BoreholeForm.ExtendedGrid.Text)
+            ' SoilGrid column 9 is the hatch code. Columns 8, 21 and 23-25 set the colour.
+            BoreholeForm.SoilGrid.Col = 9
+            BoreholeForm.SoilGrid.Row = LskvTable(BoreholeForm.BoreholeGrid.Row, i + 1)
+            ngr = Val(BoreholeForm.SoilGrid.Text)
             ' The colour checks run in this order and each one overrides the one before. Red is
             ' replaced by cyan, and any positive value in columns 23-25 ends green.
-            BoreholeForm.ExtendedGrid.Col = 8
-            If BoreholeForm.ExtendedGrid.Text = "Да" Then
+            BoreholeForm.SoilGrid.Col = 8
+            If BoreholeForm.SoilGrid.Text = "Да" Then
                 _fillBrush.Color = Color.Red
                 DiagramPicture.ForeColor = Color.MediumOrchid
                 _graphPen.Color = Color.Red
             End If
-            BoreholeForm.ExtendedGrid.Col = 21
-            If BoreholeForm.ExtendedGrid.Text <> "Нет" Then
+            BoreholeForm.SoilGrid.Col = 21
+            If BoreholeForm.SoilGrid.Text <> "Нет" Then
                 DiagramPicture.ForeColor = Color.Cyan
                 _fillBrush.Color = Color.Cyan
                 _graphPen.Color = Color.Cyan
             End If
-            BoreholeForm.ExtendedGrid.Col = 23
-            If Val(BoreholeForm.ExtendedGrid.Text) > 0 Then
+            BoreholeForm.SoilGrid.Col = 23
+            If Val(BoreholeForm.SoilGrid.Text) > 0 Then
                 DiagramPicture.ForeColor = Color.Orange
                 _fillBrush.Color = Color.SpringGreen
                 _graphPen.Color = Color.SpringGreen
             End If
-            BoreholeForm.ExtendedGrid.Col = 24
-            If Val(BoreholeForm.ExtendedGrid.Text) > 0 Then
+            BoreholeForm.SoilGrid.Col = 24
+            If Val(BoreholeForm.SoilGrid.Text) > 0 Then
                 DiagramPicture.ForeColor = Color.Orange
                 _fillBrush.Color = Color.SpringGreen
                 _graphPen.Color = Color.SpringGreen
             End If
-            BoreholeForm.ExtendedGrid.Col = 25
-            If Val(BoreholeForm.ExtendedGrid.Text) > 0 Then
+            BoreholeForm.SoilGrid.Col = 25
+            If Val(BoreholeForm.SoilGrid.Text) > 0 Then
                 DiagramPicture.ForeColor = Color.Orange
                 _fillBrush.Color = Color.SpringGreen
                 _graphPen.Color = Color.SpringGreen
@@ -333,8 +333,8 @@ Partial Friend Class PileCapacityForm
             End If
         End If
 
-        BoreholeForm.ExtendedGrid.Row = i_r1
-        BoreholeForm.ExtendedGrid.Col = i_r2
+        BoreholeForm.SoilGrid.Row = i_r1
+        BoreholeForm.SoilGrid.Col = i_r2
         BoreholeForm.BoreholeGrid.Row = i_x
         BoreholeForm.BoreholeGrid.Col = i_y
 

@@ -16,7 +16,7 @@ Partial Friend Class PlanForm
         Dim bcolors As OpenTK.Graphics.Color4
         ' Alpha falls as TrackBar8 rises: a value of 40 gives 255 - 102 = 153. Type-1 records
         ' overwrite all four channels.
-        bcolors = System.Drawing.Color.FromArgb(255 - 255 * TrackBar8.Value / 100, BoreholeForm.ExtendedGrid.CellBackColor.R, BoreholeForm.ExtendedGrid.CellBackColor.G, BoreholeForm.ExtendedGrid.CellBackColor.B)
+        bcolors = System.Drawing.Color.FromArgb(255 - 255 * TrackBar8.Value / 100, BoreholeForm.SoilGrid.CellBackColor.R, BoreholeForm.SoilGrid.CellBackColor.G, BoreholeForm.SoilGrid.CellBackColor.B)
         Dim alast_x, alast_y, aline_n As Short
         Dim bborder, aparam_sobs As Single
         Dim sline1, sline2 As String

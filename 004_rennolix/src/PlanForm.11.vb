@@ -110,7 +110,7 @@ Partial Friend Class PlanForm
         End If
         ' This is the default colour. Alpha falls as TrackBar8 rises: a value of 40 gives 255 -
         ' 102 = 153. Each body record overwrites it.
-        colors = Color.FromArgb(255 - 255 * TrackBar8.Value / 100, BoreholeForm.ExtendedGrid.CellBackColor.R, BoreholeForm.ExtendedGrid.CellBackColor.G, BoreholeForm.ExtendedGrid.CellBackColor.B)
+        colors = Color.FromArgb(255 - 255 * TrackBar8.Value / 100, BoreholeForm.SoilGrid.CellBackColor.R, BoreholeForm.SoilGrid.CellBackColor.G, BoreholeForm.SoilGrid.CellBackColor.B)
         ' b_err reports to the caller that no model file exists.
         If Not System.IO.File.Exists(sfile) Then
             b_err = True

@@ -134,17 +134,17 @@ Partial Class PlanForm
             '5 цвет
             Dim tmp1, tmp2 As Int16
 
-            tmp1 = BoreholeForm.ExtendedGrid.Row
-            tmp2 = BoreholeForm.ExtendedGrid.Col
+            tmp1 = BoreholeForm.SoilGrid.Row
+            tmp2 = BoreholeForm.SoilGrid.Col
 
-            BoreholeForm.ExtendedGrid.Col = 13
-            ' ExtendedGrid rows are offset by one from grid rows. Row and Col are saved and restored
+            BoreholeForm.SoilGrid.Col = 13
+            ' SoilGrid rows are offset by one from grid rows. Row and Col are saved and restored
             ' because the cell is addressed through the cursor.
-            BoreholeForm.ExtendedGrid.Row = FiguresGrid.CurrentCell.RowIndex + 1
-            BoreholeForm.ExtendedGrid.CellBackColor = FiguresGrid.CurrentCell.Style.BackColor
+            BoreholeForm.SoilGrid.Row = FiguresGrid.CurrentCell.RowIndex + 1
+            BoreholeForm.SoilGrid.CellBackColor = FiguresGrid.CurrentCell.Style.BackColor
 
-            BoreholeForm.ExtendedGrid.Row = tmp1
-            BoreholeForm.ExtendedGrid.Col = tmp2
+            BoreholeForm.SoilGrid.Row = tmp1
+            BoreholeForm.SoilGrid.Col = tmp2
 
             Dim fig As ThreeDlib.Figures.Figure
 

@@ -218,18 +218,18 @@ Partial Friend Class PlanForm
 
     Private Function SoilColor(ByVal r As Short) As Color
         Dim ir, ic As Short
-        ir = BoreholeForm.ExtendedGrid.Row : ic = BoreholeForm.ExtendedGrid.Col
-        BoreholeForm.ExtendedGrid.Row = r : BoreholeForm.ExtendedGrid.Col = 13
-        SoilColor = BoreholeForm.ExtendedGrid.CellBackColor
-        BoreholeForm.ExtendedGrid.Row = ir : BoreholeForm.ExtendedGrid.Col = ic
+        ir = BoreholeForm.SoilGrid.Row : ic = BoreholeForm.SoilGrid.Col
+        BoreholeForm.SoilGrid.Row = r : BoreholeForm.SoilGrid.Col = 13
+        SoilColor = BoreholeForm.SoilGrid.CellBackColor
+        BoreholeForm.SoilGrid.Row = ir : BoreholeForm.SoilGrid.Col = ic
     End Function
 
     Private Function SoilName(ByVal r As Short) As String
         Dim ir, ic As Short
-        ir = BoreholeForm.ExtendedGrid.Row : ic = BoreholeForm.ExtendedGrid.Col
-        BoreholeForm.ExtendedGrid.Row = r : BoreholeForm.ExtendedGrid.Col = 1
-        SoilName = BoreholeForm.ExtendedGrid.Text
-        BoreholeForm.ExtendedGrid.Row = ir : BoreholeForm.ExtendedGrid.Col = ic
+        ir = BoreholeForm.SoilGrid.Row : ic = BoreholeForm.SoilGrid.Col
+        BoreholeForm.SoilGrid.Row = r : BoreholeForm.SoilGrid.Col = 1
+        SoilName = BoreholeForm.SoilGrid.Text
+        BoreholeForm.SoilGrid.Row = ir : BoreholeForm.SoilGrid.Col = ic
     End Function
 
     ''' <summary>

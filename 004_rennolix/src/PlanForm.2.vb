@@ -80,7 +80,7 @@ Partial Friend Class PlanForm
             BoreholeForm.BoreholeGrid.Col = 2
             BoreholeForm.BoreholeGrid.Text = SlskviString1
 
-            ' In LskviValues, index 1 is the layer count, 2–31 are BoreholeForm.ExtendedGrid rows for the soil
+            ' In LskviValues, index 1 is the layer count, 2–31 are BoreholeForm.SoilGrid rows for the soil
             ' colour, and 32–61 are layer thicknesses in mm, as the section loop reads them.
             For hk1 = 1 To 61
                 LskvTable(BoreholeForm.BoreholeGrid.Row, hk1) = LskviValues(hk1)
@@ -180,8 +180,8 @@ Partial Friend Class PlanForm
                 hk = hk + (hk2 * CInt(liplans * _scale)) : hk2 = hk2 + 1
                 For k = 1 To LskviValues(1)
                     hk1 = hk1 + 1
-                    BoreholeForm.ExtendedGrid.Row = LskviValues(hk1 - 30) : BoreholeForm.ExtendedGrid.Col = 13
-                    Dim sbr As New SolidBrush(BoreholeForm.ExtendedGrid.CellBackColor)
+                    BoreholeForm.SoilGrid.Row = LskviValues(hk1 - 30) : BoreholeForm.SoilGrid.Col = 13
+                    Dim sbr As New SolidBrush(BoreholeForm.SoilGrid.CellBackColor)
 
                     DrawingPanel.ForeColor = Color.Black : _drawPen.Color = Color.Black
                     ' Each layer starts where the previous one ended; /1000*1000 cancels, so the
@@ -191,8 +191,8 @@ Partial Friend Class PlanForm
                     ' Soil names are written only beside the last column.
                     If hkk1 = _thirdDistance Then
                         If LskviValues(hk1) <> 0 Then
-                            BoreholeForm.ExtendedGrid.Col = 1
-                            Graf10.DrawString(BoreholeForm.ExtendedGrid.Text, drawFont1, Brushes.Black, hk + (liplans * _scale / 2) + 10, 50 + ((hmax - yy1 + (LskviValues(hk1) / 1000)) * 1000 * yhod) - 20)
+                            BoreholeForm.SoilGrid.Col = 1
+                            Graf10.DrawString(BoreholeForm.SoilGrid.Text, drawFont1, Brushes.Black, hk + (liplans * _scale / 2) + 10, 50 + ((hmax - yy1 + (LskviValues(hk1) / 1000)) * 1000 * yhod) - 20)
                         End If
                     End If
                     yy1 = yy1 - LskviValues(hk1) / 1000

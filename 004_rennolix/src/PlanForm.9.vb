@@ -23,7 +23,7 @@ Partial Class PlanForm
         Dim col3D As OpenTK.Graphics.Color4
         ' Alpha falls as TrackBar8 rises, so a value of 40 gives 255 - 102 = 153. Each model
         ' record read below overwrites this colour.
-        col3D = CType(Drawing.Color.FromArgb(CInt(255 - 255 * TrackBar8.Value / 100), CInt(BoreholeForm.ExtendedGrid.CellBackColor.R), CInt(BoreholeForm.ExtendedGrid.CellBackColor.G), CInt(BoreholeForm.ExtendedGrid.CellBackColor.B)), OpenTK.Graphics.Color4)
+        col3D = CType(Drawing.Color.FromArgb(CInt(255 - 255 * TrackBar8.Value / 100), CInt(BoreholeForm.SoilGrid.CellBackColor.R), CInt(BoreholeForm.SoilGrid.CellBackColor.G), CInt(BoreholeForm.SoilGrid.CellBackColor.B)), OpenTK.Graphics.Color4)
         Dim vip3D As Boolean
         Dim xs3d, ys3d, zs3d, li3D As Single
         Dim lx_, li3Dr As Single

@@ -149,15 +149,15 @@ Public Class BoreholeTests
                 Assert.Equal("Ошибок не обнаружено.", Result())
                 Assert.Equal("1", Ui.Run(Function() B.Text4.Text))
                 Assert.Equal({"Скважина|Устье, м|УГВ, м|Водоупор, м", "C1|150|140|139", "C2|151|141|140", "|||"}, Ui.Run(Function() Enumerable.Range(0, B.BoreholeGrid.Rows).Select(Function(r) String.Join("|", Enumerable.Range(0, 4).Select(Function(c) B.BoreholeGrid.TextMatrix(r, c)))).ToArray()))
-                Assert.Equal({"Песок", "Суглинок", "Глина", ""}, Ui.Run(Function() Enumerable.Range(1, B.ExtendedGrid.Rows - 1).Select(Function(r) B.ExtendedGrid.TextMatrix(r, 1)).ToArray()))
+                Assert.Equal({"Песок", "Суглинок", "Глина", ""}, Ui.Run(Function() Enumerable.Range(1, B.SoilGrid.Rows - 1).Select(Function(r) B.SoilGrid.TextMatrix(r, 1)).ToArray()))
                 ' Each layer: its row in the soil set and its thickness in mm.
                 Assert.Equal({1, 2000, 2, 3000, 3, 4000}, Layers(1))
                 Assert.Equal({1, 2500, 2, 2500, 3, 4000}, Layers(2))
                 ' The coded values read as words, the colour as the cell colour.
-                Assert.Equal({"крупный", "сред.плотн.", "влажный"}, Ui.Run(Function() {B.ExtendedGrid.TextMatrix(1, 16), B.ExtendedGrid.TextMatrix(1, 17), B.ExtendedGrid.TextMatrix(1, 20)}))
+                Assert.Equal({"крупный", "сред.плотн.", "влажный"}, Ui.Run(Function() {B.SoilGrid.TextMatrix(1, 16), B.SoilGrid.TextMatrix(1, 17), B.SoilGrid.TextMatrix(1, 20)}))
                 Assert.Equal(Color.FromArgb(200, 180, 120).ToArgb(), Ui.Run(Function()
-                                                                                B.ExtendedGrid.Row = 2 : B.ExtendedGrid.Col = 13
-                                                                                Return B.ExtendedGrid.CellBackColor.ToArgb()
+                                                                                B.SoilGrid.Row = 2 : B.SoilGrid.Col = 13
+                                                                                Return B.SoilGrid.CellBackColor.ToArgb()
                                                                             End Function))
             Finally
                 Close()
@@ -178,8 +178,8 @@ Public Class BoreholeTests
 
                 ' Clay of type 5 with IL 0.4, typed into the soil set, fails the check.
                 Import(GeoFile(Soils, TwoHoles))
-                Ui.Answering(Sub() Steps.DblClick(B.ExtendedGrid, 3, 14), "0.4")
-                Assert.Equal("0.4", Ui.Run(Function() B.ExtendedGrid.TextMatrix(3, 14)))
+                Ui.Answering(Sub() Steps.DblClick(B.SoilGrid, 3, 14), "0.4")
+                Assert.Equal("0.4", Ui.Run(Function() B.SoilGrid.TextMatrix(3, 14)))
                 Ui.Answering(Sub() B.Command2.PerformClick())
                 Assert.Equal("В наборе слой № 3. Для типа 5 значение IL>0.25.", Result())
                 Assert.Equal("0", Ui.Run(Function() B.Text4.Text))
@@ -288,7 +288,7 @@ Public Class BoreholeTests
                 Ui.Run(Sub()
                            B.BoreholeGrid.Row = 1
                            Steps.Click(B.Label14)
-                           B.ExtendedGrid.Row = 1
+                           B.SoilGrid.Row = 1
                            B.BoreholeLayerGrid.Row = B.BoreholeLayerGrid.Rows - 1
                        End Sub)
                 Ui.Answering(Sub() Steps.Click(B.Label4))

@@ -108,13 +108,13 @@ Friend NotInheritable Class OptionsProject
         For j = 0 To RosnTable.GetUpperBound(1) : RosnTable(2, j) = RosnTable(1, j) : Next
         Dim b = F.BoreholeForm
         b.Text1.Text = "150" : b.Text2.Text = "1" : b.Text4.Text = "1" : b.Text7.Text = "6" : b.Text9.Text = "-2"
-        b.ExtendedGrid.Rows = 4
+        b.SoilGrid.Rows = 4
         ' №, name, -, E, YII, FiII, CII, -, -, type, YI, FiI, CI.
         Dim soils = {"1|Суглинок||1500|1.9|20|2|||1|2.0|18|1.8", "2|Песок||3000|1.8|30|0|||2|1.9|28|0"}
         For r = 1 To 2
             Dim c = soils(r - 1).Split("|"c)
             For k = 0 To c.Length - 1
-                If c(k) <> "" Then b.ExtendedGrid.TextMatrix(r, k) = c(k)
+                If c(k) <> "" Then b.SoilGrid.TextMatrix(r, k) = c(k)
             Next
         Next
         b.BoreholeGrid.Rows = 3

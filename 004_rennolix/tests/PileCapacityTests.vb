@@ -19,7 +19,7 @@ Public Class PileCapacityTests
         b.Text1.Text = "0"
         b.Text10.Text = "0"
         b.Check4.CheckState = CheckState.Unchecked
-        With b.ExtendedGrid
+        With b.SoilGrid
             .Rows = 3
             Dim soil()() As String = {
                 New String() {"1", "Суглинок", "", "1500", "1.9", "20", "2", "", "", "11", "1.9", "18", "1.5", "", "0.3", "", "", "", "12", "0.7", "0.8"},
@@ -207,7 +207,7 @@ Public Class PileCapacityTests
         Try
             Ui.Answering(Sub()
                              TwoLayerBorehole()
-                             MyProject.Forms.BoreholeForm.ExtendedGrid.TextMatrix(2, 20) = "насыщен"
+                             MyProject.Forms.BoreholeForm.SoilGrid.TextMatrix(2, 20) = "насыщен"
                              Dim p = Pile("5")
                              p.Option7(2).Checked = True
                              p.Show()

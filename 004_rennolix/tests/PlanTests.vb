@@ -59,12 +59,12 @@ Friend NotInheritable Class PlanProject
                    Dim b = F.BoreholeForm
                    b.Text1.Text = "150"
                    b.Text2.Text = "1" : b.Text4.Text = "1"
-                   b.ExtendedGrid.Rows = 4
-                   b.ExtendedGrid.Row = 1 : b.ExtendedGrid.Col = 1 : b.ExtendedGrid.Text = "Суглинок"
-                   b.ExtendedGrid.Col = 13 : b.ExtendedGrid.CellBackColor = Loam
-                   b.ExtendedGrid.Row = 2 : b.ExtendedGrid.Col = 1 : b.ExtendedGrid.Text = "Песок"
-                   b.ExtendedGrid.Col = 13 : b.ExtendedGrid.CellBackColor = Sand
-                   b.ExtendedGrid.Row = 1 : b.ExtendedGrid.Col = 1
+                   b.SoilGrid.Rows = 4
+                   b.SoilGrid.Row = 1 : b.SoilGrid.Col = 1 : b.SoilGrid.Text = "Суглинок"
+                   b.SoilGrid.Col = 13 : b.SoilGrid.CellBackColor = Loam
+                   b.SoilGrid.Row = 2 : b.SoilGrid.Col = 1 : b.SoilGrid.Text = "Песок"
+                   b.SoilGrid.Col = 13 : b.SoilGrid.CellBackColor = Sand
+                   b.SoilGrid.Row = 1 : b.SoilGrid.Col = 1
                    b.BoreholeGrid.Rows = 5
                    Dim tops = {"150.5", "150", "150.2"}
                    Dim loam_mm = {3000, 2500, 3500}

@@ -56,7 +56,7 @@ Public Class SettlementTests
                        Dim s1 = settle()
                        Assert.True(s1 > 0, CStr(s1))
                        ' The sand under the pile tips twice as stiff: half the settlement.
-                       Ui.Run(Sub() F.BoreholeForm.ExtendedGrid.TextMatrix(2, 3) = "6000")
+                       Ui.Run(Sub() F.BoreholeForm.SoilGrid.TextMatrix(2, 3) = "6000")
                        Assert.Equal(s1 / 2, settle(), 2)
                        Dim said = Ui.Answering(Sub()
                                                    Ms1ChangeIndex = 1 : M.PileGrid.Rows = 1 : Ms1ChangeIndex = 0
