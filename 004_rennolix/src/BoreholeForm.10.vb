@@ -29,12 +29,12 @@ Partial Friend Class BoreholeForm
     End Sub
 
     ''' <summary>
-    ''' Stripes the soil set (SoilGrid and its twin FallbackGrid) row by row. Column 13 holds
+    ''' Stripes the soil set (SoilGrid and its twin SoilGridKn) row by row. Column 13 holds
     ''' the colour of the soil and is left as it is; the row last clicked (ims1row) is grey.
     ''' </summary>
     Private Sub ms_color()
         ms_color_grid(SoilGrid, ims1row, 13)
-        ms_color_grid(FallbackGrid, ims1row, 13)
+        ms_color_grid(SoilGridKn, ims1row, 13)
     End Sub
 
     ''' <summary>
@@ -78,15 +78,15 @@ Partial Friend Class BoreholeForm
     End Sub
 
     ''' <summary>
-    ''' FallbackGrid shows the same soil set as SoilGrid: rows, columns, texts and the colour
+    ''' SoilGridKn shows the same soil set as SoilGrid: rows, columns, texts and the colour
     ''' of column 13 are copied over.
     ''' </summary>
     Private Sub ms1_ms6()
-        CopyGrid(SoilGrid, FallbackGrid)
+        CopyGrid(SoilGrid, SoilGridKn)
     End Sub
 
     Private Sub ms6_ms1()
-        CopyGrid(FallbackGrid, SoilGrid)
+        CopyGrid(SoilGridKn, SoilGrid)
     End Sub
 
     Private Sub CopyGrid(ByVal ms_from As AxMSFlexGridLib.AxMSFlexGrid, ByVal ms_to As AxMSFlexGridLib.AxMSFlexGrid)

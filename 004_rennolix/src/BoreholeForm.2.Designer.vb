@@ -20,7 +20,7 @@ Partial Friend Class BoreholeForm
         Me.Label31 = New System.Windows.Forms.Label()
         Me.Command6 = New System.Windows.Forms.Button()
         Me.SoilGrid = New AxMSFlexGridLib.AxMSFlexGrid()
-        Me.FallbackGrid = New AxMSFlexGridLib.AxMSFlexGrid()
+        Me.SoilGridKn = New AxMSFlexGridLib.AxMSFlexGrid()
         Me.List1 = New System.Windows.Forms.ListBox()
         Me.Command3 = New System.Windows.Forms.Button()
         Me.Command4 = New System.Windows.Forms.Button()
@@ -102,7 +102,7 @@ Partial Friend Class BoreholeForm
         CType(Me.Image3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Image4, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SoilGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.FallbackGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SoilGridKn, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ReferenceGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Image5, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Image6, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -146,7 +146,7 @@ Partial Friend Class BoreholeForm
         Me.Frame13.Controls.Add(Me.Label31)
         Me.Frame13.Controls.Add(Me.Command6)
         Me.Frame13.Controls.Add(Me.SoilGrid)
-        Me.Frame13.Controls.Add(Me.FallbackGrid)
+        Me.Frame13.Controls.Add(Me.SoilGridKn)
         Me.Frame13.Controls.Add(Me.List1)
         Me.Frame13.Controls.Add(Me.Command3)
         Me.Frame13.Controls.Add(Me.Command4)
@@ -253,15 +253,15 @@ Partial Friend Class BoreholeForm
         Me.SoilGrid.Rows = 2
         Me.SoilGrid.Cols = 26
         '
-        'FallbackGrid
+        'SoilGridKn
         '
-        Me.FallbackGrid.Location = New System.Drawing.Point(8, 44)
-        Me.FallbackGrid.Name = "FallbackGrid"
-        Me.FallbackGrid.Size = New System.Drawing.Size(700, 280)
-        Me.FallbackGrid.FormatString = "№|Наименование|2|E|YII|ФII|6|ν|Просадочность|Тип|YI|ФI|12|Цвет|IL|15|16|17|18|19|20|21|22|Esw|Esh|psw"
-        Me.FallbackGrid.Rows = 2
-        Me.FallbackGrid.Cols = 26
-        Me.FallbackGrid.Visible = False
+        Me.SoilGridKn.Location = New System.Drawing.Point(8, 44)
+        Me.SoilGridKn.Name = "SoilGridKn"
+        Me.SoilGridKn.Size = New System.Drawing.Size(700, 280)
+        Me.SoilGridKn.FormatString = "№|Наименование|2|E|YII|ФII|6|ν|Просадочность|Тип|YI|ФI|12|Цвет|IL|15|16|17|18|19|20|21|22|Esw|Esh|psw"
+        Me.SoilGridKn.Rows = 2
+        Me.SoilGridKn.Cols = 26
+        Me.SoilGridKn.Visible = False
         '
         'List1
         '
@@ -876,7 +876,7 @@ Partial Friend Class BoreholeForm
         CType(Me.Image6, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Image5, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ReferenceGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.FallbackGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SoilGridKn, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SoilGrid, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Image4, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Image3, System.ComponentModel.ISupportInitialize).EndInit()

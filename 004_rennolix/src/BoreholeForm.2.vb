@@ -496,7 +496,7 @@ Str7:
 		If SoilGrid.Visible = True Then
 			SoilGrid.Visible = False : ms_color() : SoilGrid.Visible = True
 		Else
-			FallbackGrid.Visible = False : ms_color() : FallbackGrid.Visible = True
+			SoilGridKn.Visible = False : ms_color() : SoilGridKn.Visible = True
 		End If
 		
 		Text4.Text = "0"
@@ -519,7 +519,7 @@ ERR_:
 		s = "Zenmetro^014_"
 		
 		' SoilGrid is made the visible grid before its cells are read.
-		FallbackGrid.Visible = False : SoilGrid.Visible = True
+		SoilGridKn.Visible = False : SoilGrid.Visible = True
 		For i = 1 To SoilGrid.Rows - 1
 			SoilGrid.Row = i
 			

@@ -20,7 +20,7 @@ Partial Friend Class BoreholeForm
 		s_t1 = ""
 		i = SoilGrid.Row
 		' The grid is hidden while its current cell is moved. It is shown again only if
-		' FallbackGrid is not covering it, because Label16_Click swaps the two.
+		' SoilGridKn is not covering it, because Label16_Click swaps the two.
 		SoilGrid.Visible = False
 		
 		' Rows - 2 skips header row 0 and the last grid row. Image6_Click rebuilds the same string
@@ -49,7 +49,7 @@ Partial Friend Class BoreholeForm
 		Next k_col
 		' The selected row is restored only when it was above the header.
 		If i > 0 Then SoilGrid.Row = i
-		If Not FallbackGrid.Visible Then SoilGrid.Visible = True
+		If Not SoilGridKn.Visible Then SoilGrid.Visible = True
 		
 		s_t1 = procent & Format(Len(s_t1), "00000") & s_t1
 		
@@ -150,7 +150,7 @@ Partial Friend Class BoreholeForm
 			sra = sra & " ]"
 		Next k_coll
 		If ik > 0 Then SoilGrid.Row = ik
-		If Not FallbackGrid.Visible Then SoilGrid.Visible = True
+		If Not SoilGridKn.Visible Then SoilGrid.Visible = True
 		
 		' Setting So1bFlag skips the element comparison. On a mismatch, the bracketed element
 		' around the first differing character is shown from both strings. As many characters as
@@ -570,12 +570,12 @@ be_1:
 
     Private Sub Label16_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label16.Click
         ' Lays the alternate grids over the originals at the same position and size. Image5_Click
-        ' and Image6_Click check FallbackGrid.Visible before showing SoilGrid again.
-        FallbackGrid.Top = SoilGrid.Top
-        FallbackGrid.Left = SoilGrid.Left
-        FallbackGrid.Width = SoilGrid.Width
-        FallbackGrid.Height = SoilGrid.Height
-        FallbackGrid.Visible = True
+        ' and Image6_Click check SoilGridKn.Visible before showing SoilGrid again.
+        SoilGridKn.Top = SoilGrid.Top
+        SoilGridKn.Left = SoilGrid.Left
+        SoilGridKn.Width = SoilGrid.Width
+        SoilGridKn.Height = SoilGrid.Height
+        SoilGridKn.Visible = True
         SoilGrid.Visible = False
         SecondaryGrid.Top = MainGrid.Top
         SecondaryGrid.Left = MainGrid.Left

@@ -36,7 +36,7 @@ Partial Friend Class BoreholeForm
 		Dim kslsk As Short
 		Dim bslsk As Short
 		
-		If FallbackGrid.Visible Then
+		If SoilGridKn.Visible Then
 			
 			Label17x_Click()
 			

@@ -51,18 +51,18 @@ read11:
         n1 = 0
         ' This temporary column takes the last value of each soil record, the above/below water
         ' table flag; it is removed again at fvars on both the normal and the error path.
-        FallbackGrid.Cols = FallbackGrid.Cols + 1
+        SoilGridKn.Cols = SoilGridKn.Cols + 1
         colAdded = True
 read4:
-        For c = 0 To FallbackGrid.Cols + 1
+        For c = 0 To SoilGridKn.Cols + 1
             If c = 2 Then
                 c = 3
-                FallbackGrid.Col = FallbackGrid.Col + 1
+                SoilGridKn.Col = SoilGridKn.Col + 1
             End If
             ' Column 14 has no file value; three colour parts follow, each within 0..255.
             If c = 14 Then
                 c = 15
-                FallbackGrid.Col = FallbackGrid.Col + 1
+                SoilGridKn.Col = SoilGridKn.Col + 1
 
                 Input(1, FF)
                 av = Val(FF)
@@ -78,23 +78,23 @@ read4:
                     GoTo finish
                 End If
 
-                FallbackGrid.CellBackColor = System.Drawing.ColorTranslator.FromOle(RGB(av, bv, cv))
+                SoilGridKn.CellBackColor = System.Drawing.ColorTranslator.FromOle(RGB(av, bv, cv))
             End If
 read5:
             Input(1, FF)
             If InStr(1, FF, "zenmetro_geo_rostverk_element_end") > 0 Then GoTo read3
             If n1 = 0 Then
                 ' The first record clears all rows left from earlier data.
-                FallbackGrid.Rows = 1
-                FallbackGrid.Rows = 2
+                SoilGridKn.Rows = 1
+                SoilGridKn.Rows = 2
                 n1 = 1
-                FallbackGrid.Row = 1
+                SoilGridKn.Row = 1
             End If
 
             If c = 0 Then
-                FallbackGrid.Col = 0
+                SoilGridKn.Col = 0
             Else
-                FallbackGrid.Col = FallbackGrid.Col + 1
+                SoilGridKn.Col = SoilGridKn.Col + 1
             End If
 
 
@@ -140,16 +140,16 @@ read5:
             If c = 24 Then
                 If Val(FF) = 0 Then
                     FF = ""
-                    FallbackGrid.Col = 22
+                    SoilGridKn.Col = 22
                 Else
                     If Val(FF) = 1 Then FF = "невыветрелый"
                     If Val(FF) = 2 Then FF = "слабовыветрелый"
                     If Val(FF) = 3 Then FF = "выветрелый"
                     If Val(FF) = 4 Then FF = "сильновыветрелый"
 
-                    FallbackGrid.Col = 15
-                    FallbackGrid.Text = FallbackGrid.Text + " - (" + FF + ")" + st
-                    FallbackGrid.Col = 22
+                    SoilGridKn.Col = 15
+                    SoilGridKn.Text = SoilGridKn.Text + " - (" + FF + ")" + st
+                    SoilGridKn.Col = 22
                 End If
             End If
 
@@ -161,37 +161,37 @@ read5:
             ' The two values read at c = 3 and c = 4 share one cell as "a/b", e.g. 12 and 34 give
             ' "12/34", so the column is stepped back.
             If c = 4 Then
-                FallbackGrid.Col = FallbackGrid.Col - 1
-                FallbackGrid.Text = Format(Val(ee), "0") + "/" + Format(FF, "0")
+                SoilGridKn.Col = SoilGridKn.Col - 1
+                SoilGridKn.Text = Format(Val(ee), "0") + "/" + Format(FF, "0")
                 GoTo READ7
             End If
             If c <> 24 Then
-                FallbackGrid.Text = FF
+                SoilGridKn.Text = FF
             End If
 READ7:
             ' Val stops at a comma, so "1,5" would read as 1; the comma is turned into a dot.
-            i = InStr(1, FallbackGrid.Text, ",", 1)
-            If i > 0 Then FallbackGrid.Text = Strings.Left(FallbackGrid.Text, i - 1) & "." & Strings.Right(FallbackGrid.Text, Len(FallbackGrid.Text) - i)
+            i = InStr(1, SoilGridKn.Text, ",", 1)
+            If i > 0 Then SoilGridKn.Text = Strings.Left(SoilGridKn.Text, i - 1) & "." & Strings.Right(SoilGridKn.Text, Len(SoilGridKn.Text) - i)
 
             ' The column 9 value of the current row decides how the codes at c = 21 are labelled.
-            If FallbackGrid.Col = 9 Then
-                cvet = FallbackGrid.Text
+            If SoilGridKn.Col = 9 Then
+                cvet = SoilGridKn.Text
             End If
         Next c
         ' One empty row is always kept at the bottom, which is why the loops run to Rows - 2.
-        FallbackGrid.Rows = FallbackGrid.Rows + 1
-        FallbackGrid.Row = FallbackGrid.Row + 1
+        SoilGridKn.Rows = SoilGridKn.Rows + 1
+        SoilGridKn.Row = SoilGridKn.Row + 1
         GoTo read4
 read3:
         Check4.Checked = False
 
-        FallbackGrid.Col = 1
-        For r = 1 To FallbackGrid.Rows - 2
-            FallbackGrid.Row = r
-            FF = FallbackGrid.Text
-            For n1 = r + 1 To FallbackGrid.Rows - 2
-                FallbackGrid.Row = n1
-                ee = FallbackGrid.Text
+        SoilGridKn.Col = 1
+        For r = 1 To SoilGridKn.Rows - 2
+            SoilGridKn.Row = r
+            FF = SoilGridKn.Text
+            For n1 = r + 1 To SoilGridKn.Rows - 2
+                SoilGridKn.Row = n1
+                ee = SoilGridKn.Text
                 If FF = ee Then
                     MsgBox("Заданы одинаковые наименования ИГЭ (" & ee & ")!", 16, "Ошибка")
                     GoTo finish
@@ -358,13 +358,13 @@ read1:
                     Check4.Checked = True
                 End If
                 ' The soil is matched by its number in column 0 and by the flag in the temporary
-                ' last column; after the jump, FallbackGrid.Row is the matching row.
-                For r = 1 To FallbackGrid.Rows - 2
-                    FallbackGrid.Col = 0
-                    FallbackGrid.Row = r
-                    If Val(FallbackGrid.Text) = Val(gn) Then
-                        FallbackGrid.Col = FallbackGrid.Cols - 1
-                        If Val(FallbackGrid.Text) = cv Then
+                ' last column; after the jump, SoilGridKn.Row is the matching row.
+                For r = 1 To SoilGridKn.Rows - 2
+                    SoilGridKn.Col = 0
+                    SoilGridKn.Row = r
+                    If Val(SoilGridKn.Text) = Val(gn) Then
+                        SoilGridKn.Col = SoilGridKn.Cols - 1
+                        If Val(SoilGridKn.Text) = cv Then
                             GoTo goed1
                         End If
                     End If
@@ -381,7 +381,7 @@ goed1:
                 ' Per borehole row, LskvTable column 1 holds the layer count, columns 2..31 the
                 ' matched soil row and columns 32..61 the thickness in mm, so at most 30 layers
                 ' after splitting.
-                LskvTable(BoreholeGrid.Row - 1, 1 + n1 + cc) = FallbackGrid.Row
+                LskvTable(BoreholeGrid.Row - 1, 1 + n1 + cc) = SoilGridKn.Row
                 LskvTable(BoreholeGrid.Row - 1, 31 + n1 + cc) = hmax - hmin
                 hmax = hmin
 
@@ -471,17 +471,17 @@ finish:
 
         ' Soil rows are renumbered 1..n, so the soil numbers match the row indexes stored in
         ' LskvTable; Str adds a leading space.
-        FallbackGrid.Col = 0
-        For r = 1 To FallbackGrid.Rows - 2
-            FallbackGrid.Row = r
-            FallbackGrid.Text = Str(r)
+        SoilGridKn.Col = 0
+        For r = 1 To SoilGridKn.Rows - 2
+            SoilGridKn.Row = r
+            SoilGridKn.Text = Str(r)
         Next r
 fvars:
-        If colAdded Then FallbackGrid.Cols = FallbackGrid.Cols - 1
+        If colAdded Then SoilGridKn.Cols = SoilGridKn.Cols - 1
         ms6_ms1()
-        FallbackGrid.Visible = False
+        SoilGridKn.Visible = False
         ms_color()
-        FallbackGrid.Visible = True
+        SoilGridKn.Visible = True
         BoreholeGrid.Visible = False
 
         ms_color_ms3()

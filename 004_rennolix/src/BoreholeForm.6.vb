@@ -9,7 +9,7 @@ Partial Friend Class BoreholeForm
 
 	Private Sub Label18_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label18.Click
 		SoilGrid.Visible = True
-		FallbackGrid.Visible = False
+		SoilGridKn.Visible = False
 		MainGrid.Visible = True
 		SecondaryGrid.Visible = False
 		MsVisibility = 0
@@ -71,27 +71,27 @@ Partial Friend Class BoreholeForm
 		DrawProfile()
 	End Sub
 
-	Private Sub MS6_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FallbackGrid.ClickEvent
+	Private Sub MS6_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SoilGridKn.ClickEvent
 
 		Dim y1 As Short
 
 
 		' The clicked row is kept before ms_color runs.
-		ims1row = FallbackGrid.Row
-		FallbackGrid.Visible = False
+		ims1row = SoilGridKn.Row
+		SoilGridKn.Visible = False
 		ms_color()
-		FallbackGrid.Visible = True
-		y1 = FallbackGrid.Col
+		SoilGridKn.Visible = True
+		y1 = SoilGridKn.Col
 
 		' The header row and the last row do not change the list selection.
-		If (FallbackGrid.Row <> 0 And FallbackGrid.Row <> FallbackGrid.Rows - 1) Then
+		If (SoilGridKn.Row <> 0 And SoilGridKn.Row <> SoilGridKn.Rows - 1) Then
 
-			FallbackGrid.Col = 9
+			SoilGridKn.Col = 9
 			_isListSyncing = 1
 
 			' Column 9 holds a 1-based list index, and 0 leaves the selection as it is.
 			' _isListSyncing is 1 only while the grid sets SelectedIndex.
-			If (Val(FallbackGrid.Text) <> 0) Then List1.SelectedIndex = Val(FallbackGrid.Text) - 1
+			If (Val(SoilGridKn.Text) <> 0) Then List1.SelectedIndex = Val(SoilGridKn.Text) - 1
 
 			_isListSyncing = 0
 
@@ -99,18 +99,18 @@ Partial Friend Class BoreholeForm
 
 		' Reading column 9 moved Col, so the clicked column is put back before SoilGrid
 		' follows it.
-		FallbackGrid.Col = y1
-		SoilGrid.Col = FallbackGrid.Col
-		SoilGrid.Row = FallbackGrid.Row
+		SoilGridKn.Col = y1
+		SoilGrid.Col = SoilGridKn.Col
+		SoilGrid.Row = SoilGridKn.Row
 
 	End Sub
 
 	''' <summary>
 	''' The position is copied first so the SoilGrid handler works on the same cell.
 	''' </summary>
-	Private Sub MS6_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FallbackGrid.DblClick
-		SoilGrid.Col = FallbackGrid.Col
-		SoilGrid.Row = FallbackGrid.Row
+	Private Sub MS6_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SoilGridKn.DblClick
+		SoilGrid.Col = SoilGridKn.Col
+		SoilGrid.Row = SoilGridKn.Row
 		Call MS1_dblClick(SoilGrid, New System.EventArgs())
 	End Sub
 

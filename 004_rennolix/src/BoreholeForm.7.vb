@@ -78,7 +78,7 @@ Partial Class BoreholeForm
         Application.DoEvents()
         Application.DoEvents()
 
-        ' ksv records which of SoilGrid and FallbackGrid was showing, so the same one is
+        ' ksv records which of SoilGrid and SoilGridKn was showing, so the same one is
         ' shown again on both the success path and at derr1.
         If SoilGrid.Visible = True Then
             ksv = 1
@@ -90,7 +90,7 @@ Partial Class BoreholeForm
         ' SoilGrid cells. The grids stay hidden until derr1 or the success path shows them
         ' again.
         SoilGrid.Visible = False
-        FallbackGrid.Visible = False
+        SoilGridKn.Visible = False
         PileBaseGrid.Visible = False
         BoreholeGrid.Visible = False
         BoreholeLayerGrid.Visible = False
@@ -1356,7 +1356,7 @@ Partial Class BoreholeForm
             Label3.Text = "Ошибок не обнаружено, но есть нарушение требований СП24."
             MsgBox(derr, MsgBoxStyle.Critical, "Нарушение требований СП24")
         End If
-        If ksv = 1 Then SoilGrid.Visible = True Else FallbackGrid.Visible = True
+        If ksv = 1 Then SoilGrid.Visible = True Else SoilGridKn.Visible = True
 
         PileBaseGrid.Visible = True
         BoreholeGrid.Visible = True
@@ -1382,7 +1382,7 @@ derr1:
         If ksv = 1 Then
             SoilGrid.Visible = True
         Else
-            FallbackGrid.Visible = True
+            SoilGridKn.Visible = True
         End If
         PileBaseGrid.Visible = True
         BoreholeGrid.Visible = True

@@ -44,7 +44,7 @@ Partial Friend Class BoreholeForm
         ' Both soil grids are hidden first. SoilGrid is the fallback when neither ends up
         ' visible.
         SoilGrid.Visible = False
-        FallbackGrid.Visible = False
+        SoilGridKn.Visible = False
 
         fundu()
 
@@ -73,7 +73,7 @@ Partial Friend Class BoreholeForm
             Label16_Click(Label16, New System.EventArgs())
         End If
 
-        If Not SoilGrid.Visible And Not FallbackGrid.Visible Then SoilGrid.Visible = True
+        If Not SoilGrid.Visible And Not SoilGridKn.Visible Then SoilGrid.Visible = True
 
         If Not MainGrid.Visible And Not SecondaryGrid.Visible Then MainGrid.Visible = True
 
@@ -188,7 +188,7 @@ Partial Friend Class BoreholeForm
         My.Computer.Clipboard.Clear()
         ' If both grids are visible, the second image replaces the first.
         If SoilGrid.Visible Then My.Computer.Clipboard.SetImage(SoilGrid.Picture)
-        If FallbackGrid.Visible Then My.Computer.Clipboard.SetImage(FallbackGrid.Picture)
+        If SoilGridKn.Visible Then My.Computer.Clipboard.SetImage(SoilGridKn.Picture)
         On Error GoTo 0
 
         MsgBox("Изображение таблицы скопировано.", MsgBoxStyle.Information, "Таблица")
@@ -520,8 +520,8 @@ Partial Friend Class BoreholeForm
             _isListSyncing = 0
         End If
         SoilGrid.Col = i_c
-        ' FallbackGrid's cursor follows SoilGrid so both grids point at the same cell.
-        FallbackGrid.Col = SoilGrid.Col
-        FallbackGrid.Row = SoilGrid.Row
+        ' SoilGridKn's cursor follows SoilGrid so both grids point at the same cell.
+        SoilGridKn.Col = SoilGrid.Col
+        SoilGridKn.Row = SoilGrid.Row
     End Sub
 End Class

@@ -9,7 +9,7 @@ Partial Class BoreholeForm
     Public WithEvents Check2 As System.Windows.Forms.CheckBox
     Public WithEvents PileBaseGrid As AxMSFlexGridLib.AxMSFlexGrid
     Public WithEvents Frame6 As System.Windows.Forms.GroupBox
-    Public WithEvents FallbackGrid As AxMSFlexGridLib.AxMSFlexGrid
+    Public WithEvents SoilGridKn As AxMSFlexGridLib.AxMSFlexGrid
     Public WithEvents Command1 As System.Windows.Forms.Button
     Public WithEvents Command6 As System.Windows.Forms.Button
     Public WithEvents Command5 As System.Windows.Forms.Button

@@ -1257,7 +1257,7 @@ L5:
         WriteLine(1, kombi.MS2.Visible)
 
         WriteLine(1, BoreholeForm.SoilGrid.Visible)
-        WriteLine(1, BoreholeForm.FallbackGrid.Visible)
+        WriteLine(1, BoreholeForm.SoilGridKn.Visible)
         WriteLine(1, BoreholeForm.MainGrid.Visible)
         WriteLine(1, BoreholeForm.SecondaryGrid.Visible)
         ' ibaza1 columns 1..4 are written here; column 5 of the same 16 rows comes after ibaza2.

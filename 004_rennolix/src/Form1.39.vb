@@ -1111,7 +1111,7 @@ Partial Friend Class Form1
         Input(1, kombi.MS2.Visible)
 
         Input(1, BoreholeForm.SoilGrid.Visible)
-        Input(1, BoreholeForm.FallbackGrid.Visible)
+        Input(1, BoreholeForm.SoilGridKn.Visible)
         Input(1, BoreholeForm.MainGrid.Visible)
         Input(1, BoreholeForm.SecondaryGrid.Visible)
         For p = 1 To 16
