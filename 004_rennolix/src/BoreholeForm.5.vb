@@ -12,7 +12,7 @@ Partial Class BoreholeForm
         Dim st, gs As String
         Dim gc, gw, bm As Single
         Dim av, bv, cv, dv As Short
-        Dim cvet As String
+        Dim soilType As String
 
         Dim km As Short  'km - коэффициент пересчета в мм (если в м km=1000, если в мм - km=1)
         Dim colAdded As Boolean
@@ -116,13 +116,13 @@ read5:
                 If Val(FF) = 1 Then FF = "плотный"
                 If Val(FF) = 2 Then FF = "рыхлый"
             End If
-            If c = 21 And (Val(cvet) <= 3 Or Val(cvet) = 9) Then
+            If c = 21 And (Val(soilType) <= 3 Or Val(soilType) = 9) Then
                 If Val(FF) = 0 Then FF = "маловлаж."
                 If Val(FF) = 1 Then FF = "влажный"
                 If Val(FF) = 2 Then FF = "насыщен"
             End If
 
-            If c = 21 And Val(cvet) = 4 Then
+            If c = 21 And Val(soilType) = 4 Then
                 If Val(FF) = 2 Then FF = "насыщен"
             End If
 
@@ -175,7 +175,7 @@ READ7:
 
             ' The column 9 value of the current row decides how the codes at c = 21 are labelled.
             If SoilGridKn.Col = 9 Then
-                cvet = SoilGridKn.Text
+                soilType = SoilGridKn.Text
             End If
         Next c
         ' One empty row is always kept at the bottom, which is why the loops run to Rows - 2.
