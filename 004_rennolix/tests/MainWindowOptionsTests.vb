@@ -541,6 +541,18 @@ Public Class SaveSlotsTests
                             Assert.StartsWith("9 - ", Ui.Run(Function() M.rezrv.Text))
                             Ui.Answering(Sub() Ui.Press(M.rezrv), "0")
                             Assert.StartsWith("0 - ", Ui.Run(Function() M.rezrv.Text))
+                            ' A path that can't be opened is met by the code's message once, and the save returns;
+                            ' a save that does not is freed by making its folder, so the test fails instead of hanging.
+                            Dim bad = IO.Path.Combine(dir, "no_such_folder", "p.sva")
+                            Dim save = Threading.Tasks.Task.Run(Function() Ui.Answering(Sub()
+                                                                                          SetField("_pendingFilter", bad)
+                                                                                          Ui.Press(M.FilterMenuItem)
+                                                                                      End Sub))
+                            Dim ended = save.Wait(20000)
+                            If Not ended Then IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(bad)) : save.Wait()
+                            Assert.True(ended, "the save to " & bad & " did not return")
+                            Assert.Contains("Ошибка записи файла", Assert.Single(save.Result))
+                            Assert.Empty(Ui.Errors)
                             ' The project saved with X = 1.5 becomes copy 2; then X is changed.
                             Ui.Answering(Sub()
                                              SetField("_pendingFilter", sva)
