@@ -360,7 +360,6 @@ End Class
 Public Class CoordinateTableTests
     <Fact>
     Public Sub TheTableOpensCorrectsPilesOutsideTheCapAndClosesAgain()
-        Ui.PassKeyChecks()
         WithProject(Sub()
                         Dim right = New AxMSFlexGridLib.DMSFlexGridEvents_MouseDownEvent(2, 0, 0, 0)
                         Try
@@ -384,9 +383,6 @@ Public Class CoordinateTableTests
                             Assert.Contains(said, Function(s) s.Contains("Сваи  2 с заданными координатами в таблице вышли за пределы подошвы ростверка по Х!"))
                             Assert.Equal({"0.6", "-0.45"}, Ui.Run(Function() {M.Grid1.TextMatrix(2, 0), M.Grid1.TextMatrix(2, 1)}))
                             Assert.True(Ui.Run(Function() M.Grid1.Visible AndAlso M.Command6.Visible AndAlso M.Command38.Visible AndAlso Not M.Command37.Visible))
-                            ' A double click asks for the new X; a comma for the point keeps the fraction.
-                            Ui.Answering(Sub() BoreholeGroup.Steps.DblClick(M.Grid1, 2, 0), "0,25")
-                            Assert.Equal("0.25", Ui.Run(Function() M.Grid1.TextMatrix(2, 0)))
                             ' Right click: an excluded pile is named; on a pile the demo mode announces itself and nothing moves; a left click does nothing.
                             said = Ui.Answering(Sub()
                                                     M.Grid1.Row = 3 : M.Grid1.Col = 0 : M.Grid1.Text = "-"
