@@ -338,8 +338,6 @@ lv:
         End If
     End Sub
 
-    Private cursorView3 As System.Windows.Forms.Cursor
-
     Private Sub ToolStripButton31_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton31.Click
         'определение отметки в точке
         iuvcheck = 0
@@ -349,8 +347,8 @@ lv:
 
         If ToolStripButton31.Checked = True Then
 
-            If cursorView3 Is Nothing Then cursorView3 = New System.Windows.Forms.Cursor(sdir_ & "view3.ico")
-            DrawingPanel.Cursor = cursorView3
+            If _viewCursor Is Nothing Then _viewCursor = New System.Windows.Forms.Cursor(sdir_ & "view3.ico")
+            DrawingPanel.Cursor = _viewCursor
             iive = 1
             ToolStripButton27.Checked = False
             ToolStripButton28.Checked = False
