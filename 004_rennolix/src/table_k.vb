@@ -35,6 +35,8 @@ Public Class table_k
         i_p1 = 0
         i_p2 = 0
         i_p3 = 0
+        ' The last line needs no CrLf. One is added so it is checked, cut and counted like the others.
+        If str_buf <> "" AndAlso Strings.Right(str_buf, 2) <> vbCrLf Then str_buf = str_buf + vbCrLf
         'проверяем правильность содержания буфера обмена
         For i = 1 To Len(str_buf) - 1
             'проверяем количество знаков табуляции
@@ -50,17 +52,6 @@ Public Class table_k
                 i_tch = 0
             End If
         Next i
-        If str_buf <> "" AndAlso Strings.Right(str_buf, 2) <> vbCrLf Then
-            If Strings.Right(str_buf, 1) = vbTab Then i_tch = i_tch + 1
-            If i_tch <> 2 Then
-                MsgBox("Каждая строка должна содержать номер узла, координату Х и Y !", vbExclamation, "Ошибка")
-                Exit Sub
-            End If
-            ' The last line needs no CrLf. One is added so it is cut like the others and counted
-            ' as a row.
-            str_buf = str_buf + vbCrLf
-            i_row1 = i_row1 + 1
-        End If
         'заменяем символы-разделители на символ "_"
         str_buf = Replace(str_buf, vbTab, "_")
         str_buf = Replace(str_buf, vbCrLf, "_")
