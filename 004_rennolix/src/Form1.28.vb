@@ -276,7 +276,7 @@ lf3:
                     PileCapacityForm.Text2(12).Text = "0"
                     PileCapacityForm.Text2(13).Text = "0"
                     PileCapacityForm.Text2(8).Text = Replace(Format(Math.Abs(dqtecy), "0.00##"), ",", ".")
-                    If CombinedModeItem.Checked = 0 Then PileCapacityForm.Text2(9).Text = Replace(Format(-dmtecy, "0.00##"), ",", ".")
+                    If CombinedModeItem.Checked = 0 Then PileCapacityForm.Text2(9).Text = Replace(Format(dmtecy, "0.00##"), ",", ".")
                     If CombinedModeItem.Checked And isinmy = Math.Sign(dqtecy) Then PileCapacityForm.Text2(9).Text = Replace(Format(dmtecy, "0.00##"), ",", ".")
                     If CombinedModeItem.Checked And isinmy <> Math.Sign(dqtecy) Then PileCapacityForm.Text2(9).Text = Replace(Format(-dmtecy, "0.00##"), ",", ".")
                     PileCapacityForm.Text2(11).Text = Replace(Format(qm1fd_y, "0.00##"), ",", ".")
