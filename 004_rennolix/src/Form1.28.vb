@@ -357,8 +357,8 @@ lf3:
                 If nqmax_sv < nqmax Then nqmax_sv = nqmax
                 If nmmax_sv < nmmax Then nmmax_sv = nmmax
             Else
-                PileCapacityForm.Text2(0).Text = Replace(PileCapacityForm.Text2(0).Text, ",", ".")
-                If sfd = "" Or sfd <> "" And Val(sfd) > Val(PileCapacityForm.Text2(0).Text) Then sfd = PileCapacityForm.Text2(6).Text
+                PileCapacityForm.Text2(6).Text = Replace(PileCapacityForm.Text2(6).Text, ",", ".")
+                If sfd = "" Or sfd <> "" And Val(sfd) > Val(PileCapacityForm.Text2(6).Text) Then sfd = PileCapacityForm.Text2(6).Text
                 If nqmax_sv < nqmaxeq Then nqmax_sv = nqmaxeq
                 If nmmax_sv < nmmaxeq Then nmmax_sv = nmmaxeq
             End If
