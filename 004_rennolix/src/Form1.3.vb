@@ -644,7 +644,7 @@ L1:
             isv_k51 = isv_k5
         Else
             If ssvaya5 = res5 Then GoTo 5055
-            If ssvaya5 = "-" Then GoTo 50
+            If ssvaya5 = "-" Then GoTo 5055
             If ssvaya5 = "+" And res5 <> "-" Then GoTo 5055
             If ssvaya5 = "+" And res5 = "-" Then
                 txt3 = MainForm.Text3.Text
