@@ -484,7 +484,7 @@ L1:
         ' positive, and the reverse also holds.
         If res3 = "-" Or res3 = "+" Then isv_d31 = -1
         If isv_d31 = -1 And isv_d11 > 0 Then isv_d31 = isv_d11
-        If isv_d11 = -1 And isv_d31 > 0 Then isv_d11 = isv_d31 : IsfmTable(PileGrid.Row, 7) = 12
+        If isv_d11 = -1 And isv_d31 > 0 Then isv_d11 = isv_d31 : IsfmTable(PileGrid.Row, 7) = isv_d11
         IsfmTable(PileGrid.Row, 5) = isv_d31 : IsfmTable(PileGrid.Row, 6) = isv_k31
         If ssvaya3 = "!" Then MLeftValue = -1
         If MLeftValue >= 0 And ichi = 1 Then
