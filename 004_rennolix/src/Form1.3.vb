@@ -292,7 +292,8 @@ Partial Friend Class Form1
                     End If
 
                     ' Command11 and Command12 are saved in Command27 and Command28 because the
-                    ' variants below overwrite them. They are restored when the run ends.
+                    ' variants below overwrite them. They are restored after the variants, so the
+                    ' next pass saves them as they were, and when the run ends.
                     SysText9 = SysText8
                     Command27.Text = Command11.Text
                     Command27.Image = Command11.Image
@@ -381,6 +382,8 @@ Partial Friend Class Form1
                         ' the results.
                         On Error GoTo L1 : aaaa = 0 : kkk1 = CShort(1 / aaaa) : On Error GoTo 0
                     Next i
+                    Command11.Text = Command27.Text : Command11.Image = Command27.Image
+                    Command12.Text = Command28.Text : Command12.Image = Command28.Image
 38:
                 Next ipr
 
