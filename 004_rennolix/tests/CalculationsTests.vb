@@ -183,6 +183,42 @@ Public Class ReinforcementRunTests
                     Assert.Empty(Ui.Errors)
                 End Sub)
     End Sub
+    ''' <summary>
+    ''' "Мх и Му в обеих направлениях" runs each combination of "Все" with the four pairs of
+    ''' directions; the run ends with the directions the user set.
+    ''' </summary>
+    <Fact>
+    Public Sub TheDirectionsVariantsEndWithTheUsersDirections()
+        OnAstra(Sub()
+                    Ties()
+                    Dim dirs = Function() Ui.Run(Function() M.Command11.Text & " / " & M.Command12.Text)
+                    Dim before = dirs()
+                    Try
+                        Ui.Run(Sub() M.Check2.Checked = True)
+                        Ui.Answering(Sub() Ui.Press(M.Command26))
+                        Assert.Equal(before, dirs())
+                    Finally
+                        Ui.Run(Sub() M.Check2.Checked = False)
+                    End Try
+                End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Only My gives the slab a top moment: the top mesh in X, without a force of its own, takes
+    ''' the bars of the one in Y.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTopMeshInXWithoutAForceTakesTheYMeshsBars()
+        OnAstra(Sub()
+                    NewCapWithLoads("20|0|30|0|0")
+                    Ties()
+                    Ui.Answering(Sub() Ui.Press(M.Command26))
+                    Assert.Equal("нет расчетного усилия", Ui.Run(Function() M.Text7.Text))
+                    Dim d = Ui.Run(Function() {IsfmTable(M.PileGrid.Row, 5), IsfmTable(M.PileGrid.Row, 7)})
+                    Assert.True(d(0) > 0, d(0).ToString())
+                    Assert.Equal(d(0), d(1))
+                End Sub)
+    End Sub
 End Class
 
 ''' <summary>
@@ -335,6 +371,47 @@ Public Class StopItemTests
                             Ui.Run(Sub()
                                        If stopper IsNot Nothing Then stopper.Stop()
                                        sros(1, 155) = "" : sros(2, 155) = ""
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>
+''' The capacity by soil with a seismicity of 7 (as a project holds it) runs the pile for X, then
+''' for Y; a single pile takes the head moment. The same load along X or along Y gives the same
+''' pile moment, and Fd is the smaller of the two axes in both cases.
+''' </summary>
+Public Class SeismicCapacityTests
+    <Fact>
+    Public Sub TheSameLoadAlongXOrYGivesTheSameFigures()
+        WithProject(Sub()
+                        Dim keep = Ui.Run(Function() {M.m_astra.Checked, M.CombinedModeItem.Checked, F.PileCapacityForm.Check4.Checked})
+                        Dim concrete = Ui.Run(Function() M.Combo11.SelectedIndex)
+                        Try
+                            Ui.PassKeyChecks()
+                            Dim run = Function(mx As String, tx As String, my As String, ty As String)
+                                          Ui.Run(Sub()
+                                                     M.Text2(0).Text = "1" : M.Text2(4).Text = "1"
+                                                     M.Text2(2).Text = mx : M.Text2(8).Text = tx : M.Text2(7).Text = my : M.Text2(9).Text = ty
+                                                     F.PileCapacityForm.Check9.Checked = True : F.PileCapacityForm.Check4.Checked = True : M.Combo11.SelectedIndex = 7
+                                                     M.m_astra.Checked = True : M.CombinedModeItem.Checked = False
+                                                     SetField("ssesm", "7")
+                                                 End Sub)
+                                          Ui.Answering(Sub() Ui.Press(M.Command1))
+                                          Return Ui.Run(Function()
+                                                            If F.kust.Visible Then F.kust.Close()
+                                                            Return {Field(Of Single)("_pileMomentX"), Field(Of Single)("_pileMomentY"), CSng(Val(Field(Of String)("sfd")))}
+                                                        End Function)
+                                      End Function
+                            Dim alongX = run("5", "2", "0", "0"), alongY = run("0", "0", "5", "2")
+                            Assert.True(alongX(0) > 0, alongX(0).ToString())
+                            Assert.Equal(alongX(0), alongY(1))
+                            Assert.Equal(alongX(2), alongY(2))
+                        Finally
+                            Ui.Run(Sub()
+                                       SetField("ssesm", "6")
+                                       M.m_astra.Checked = keep(0) : M.CombinedModeItem.Checked = keep(1) : F.PileCapacityForm.Check4.Checked = keep(2) : M.Combo11.SelectedIndex = concrete
                                    End Sub)
                         End Try
                     End Sub)
