@@ -635,7 +635,7 @@ L1:
         ' Element 6 is folded into element 5 when it is "!" or numerically larger, so only one
         ' governing value reaches columns 13 and 14.
         If ssvaya6 = "!" Then ssvaya5 = ssvaya6 : MainForm.Text3.Text = MainForm.Text6.Text : MainForm.Text1(2).Text = MainForm.Text1(5).Text
-        If ssvaya5 <> "!" And Val(ssvaya6) > Val(ssvaya5) Then ssvaya5 = ssvaya6 : ssvaya50 = ssvaya60 : MainForm.Text3.Text = MainForm.Text6.Text : MainForm.Text1(2).Text = MainForm.Text1(5).Text : isv_d51 = isv_d5 : isv_k51 = isv_k5
+        If ssvaya5 <> "!" And Val(ssvaya6) > Val(ssvaya5) Then ssvaya5 = ssvaya6 : ssvaya50 = ssvaya60 : MainForm.Text3.Text = MainForm.Text6.Text : MainForm.Text1(2).Text = MainForm.Text1(5).Text : isv_d5 = isv_d6 : isv_k5 = isv_k6
         ichi = 0
         If ssvaya5 = "!" Or res5 = "" Then
             txt3 = MainForm.Text3.Text
