@@ -158,6 +158,26 @@ Public Class ReinforcementRunTests
     End Sub
 
     ''' <summary>
+    ''' Two piles in one row under My alone: the pile's My section governs, and its bars are both
+    ''' the ones shown and the ones kept for the cap (IsfmTable columns 13 and 14).
+    ''' </summary>
+    <Fact>
+    Public Sub ThePilesGoverningMySectionKeepsItsBars()
+        OnAstra(Sub()
+                    NewCapWithLoads("100|0|8|0|0")
+                    Ui.Run(Sub()
+                               M.Text2(0).Text = "2" : M.Text2(4).Text = "1"
+                           End Sub)
+                    Ui.Answering(Sub() Ui.Press(M.Command45))
+                    Ui.Answering(Sub() Ui.Press(F.MainForm.Command26))
+                    Dim shown = Ui.Run(Function() F.MainForm.Text1(2).Text)
+                    Ui.Run(Sub() F.MainForm.Close())
+                    Assert.Equal("4Ø14", shown)
+                    Assert.Equal({14S, 4S}, Ui.Run(Function() {IsfmTable(M.PileGrid.Row, 13), IsfmTable(M.PileGrid.Row, 14)}))
+                End Sub)
+    End Sub
+
+    ''' <summary>
     ''' A run stopped by the cluster's guard (a new cap with no tests) leaves the flags as a finished
     ''' run does: "Куст" on another cap starts its report afresh each time, and "Армир" gives its steel.
     ''' </summary>
