@@ -138,14 +138,14 @@ Partial Friend Class Form1
             If Check1.CheckState = 1 Then sdsr = sdsr & "Толщина слоя hsl = " & Format(hsl, "0.0##") & "м" & q2
 
             'определяю стоимость устройства лидерных скважин в грунтовом слое (по базе)
-            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 0 Then i2 = 139
-            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 1 Then i2 = 142
-            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 2 Then i2 = 145
-            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 3 Then i2 = 148
-            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 4 Then i2 = 151
-            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 5 Then i2 = 154
-            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 6 Then i2 = 157
-            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 3) = 7 Then i2 = 160
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 5) = 0 Then i2 = 139
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 5) = 1 Then i2 = 142
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 5) = 2 Then i2 = 145
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 5) = 3 Then i2 = 148
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 5) = 4 Then i2 = 151
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 5) = 5 Then i2 = 154
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 5) = 6 Then i2 = 157
+            If ibaza1(Val(BoreholeForm.SoilGrid.Text), 5) = 7 Then i2 = 160
 
             'определяю на какую длину сваи
             If PileCapacityForm.MenuItem12.Checked = True Then
@@ -389,14 +389,17 @@ Partial Friend Class Form1
             If v_of <= 0 Then v_of = 0
             v1_d = v_dig
             v_dig = v_dig - v_of
+            If v_dig < 0 Then v_dig = 0
             If Check1.CheckState = 1 And v_dig >= 0 Then sdsr = sdsr & "Объем вывозимого грунта: " & Format(v_dig, "0.0##") & "м3" & q2
             ' Weight shrinks by the same fraction as the volume. Example: 100 m3 and 180 t with 40
             ' m3 of backfill give 60 m3 and 108 t. The guard avoids dividing by zero.
             If v1_d <> 0 Then v99_dig = v99_dig * v_dig / v1_d
             If Check1.CheckState = 1 Then sdsr = sdsr & "Вес вывозимого грунта: " & Format(v99_dig, "0.0##") & "т" & q2
-            s_sv = v99_dig * ibaza2(84 + ibaza2(113)) / 100 'стоимость вывоза грунта
-            If Check1.CheckState = 1 Then sdsr = sdsr & "Стоимость (в базе) вывоза грунта: " & Format(s_sv, "0.0##") & "руб" & q2
-            dsro2 = dsro2 + s_sv
+            If ibaza2(113) >= 0 Then
+                s_sv = v99_dig * ibaza2(84 + ibaza2(113)) / 100 'стоимость вывоза грунта
+                If Check1.CheckState = 1 Then sdsr = sdsr & "Стоимость (в базе) вывоза грунта: " & Format(s_sv, "0.0##") & "руб" & q2
+                dsro2 = dsro2 + s_sv
+            End If
 24356:      If v_of = 0 Then GoTo 2435
             If Check1.CheckState = 1 Then sdsr = sdsr & "Объем обратной засыпки: " & Format(v_of, "0.0##") & "м3" & q2
             s_sv = v_of * ibaza2(106) / 1000
@@ -442,8 +445,8 @@ Partial Friend Class Form1
             ' A failed Kill (for example, no old file) resumes at the next line.
             On Error GoTo 1
             Kill(Text14.Text & "sysrostvc.rrr")
-            ' From here on, a failure in SaveFile reaches the caller.
-            On Error GoTo 0
+            ' From here on, a failure, as in SaveFile, shows the save error at 2.
+            On Error GoTo 2
             ' Form3 is shown only when WrIndex is 0; the file is saved either way.
             If WrIndex = 0 Then Form3.Show()
             Form3.RichTextBox1.Text = sdsr

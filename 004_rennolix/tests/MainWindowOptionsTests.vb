@@ -260,6 +260,64 @@ Public Class VibrationAndCostTests
                         Assert.True(Ui.Run(Function() F.Form3.Visible))
                         ' (Mono's RichTextBox writes the Cyrillic of the report as "?", so only the file is checked.)
                         Assert.True(Ui.Run(Function() IO.File.Exists(M.Text14.Text & "sysrostvc.rrr")))
+                        ' A report that can't be saved (no such folder) meets the routine's own message.
+                        Dim saySave = Ui.Answering(Sub()
+                                                       Dim keep = M.Text14.Text
+                                                       M.Text14.Text = IO.Path.Combine(IO.Path.GetTempPath(), "no_such_dir") & "/"
+                                                       M.Check1.Checked = True
+                                                       Try
+                                                           Handler(M, "CalculateFoundationCost")
+                                                       Finally
+                                                           M.Check1.Checked = False : M.Text14.Text = keep
+                                                       End Try
+                                                   End Sub)
+                        Assert.Contains(saySave, Function(s) s.Contains("Ошибка сохранения отчета по расчету стоимости."))
+                        ' The cost (nkif 39) with the prices changed in between: leader holes of driven piles
+                        ' take the rate of the soils' leader-hole category (1), not of their bored category
+                        ' (0); with the backfill of dug soil in a pit too shallow to give it, nothing is
+                        ' hauled; and with the haul off nothing is hauled either.
+                        Dim base1(16, 5) As Short, base2(165) As Integer, driven, leader As Boolean, concrete As Integer
+                        Ui.Run(Sub()
+                                   Array.Copy(ibaza1, base1, ibaza1.Length) : Array.Copy(ibaza2, base2, ibaza2.Length)
+                                   driven = M.DrivenPileItem.Checked : leader = F.PileCapacityForm.MenuItem10.Checked : concrete = M.Combo1.SelectedIndex
+                                   ' B20: the cap's concrete price is slot 91.
+                                   M.Combo1.SelectedIndex = 7
+                                   M.DrivenPileItem.Checked = True : F.PileCapacityForm.MenuItem10.Checked = True
+                                   For t = 1 To 2 : ibaza1(t, 3) = 0 : ibaza1(t, 5) = 1 : Next
+                               End Sub)
+                        Dim price = Function(slot As Integer, add As Integer) Ui.Run(Function()
+                                                                                         ibaza2(slot) += add
+                                                                                         Handler(M, "CalculateFoundationCost")
+                                                                                         Return nkif(M.PileGrid.Row, 39)
+                                                                                     End Function)
+                        Try
+                            ' Pile side 0.3 m less the 50 mm of MenuItem12: size class 0 of the category-1
+                            ' rates 142-144.
+                            Dim c0 = price(142, 0)
+                            Dim c1 = price(142, 100000)
+                            Assert.True(c1 > c0, c0 & " " & c1)
+                            ' Pit 0.7 m deep (borehole top 149.0) and the backfill of dug soil (112); the haul
+                            ' rate (84 + 113) then costs nothing.
+                            Ui.Run(Sub()
+                                       F.BoreholeForm.BoreholeGrid.TextMatrix(1, 1) = "149.0"
+                                       ibaza2(112) = 1 : ibaza2(113) = 0
+                                   End Sub)
+                            c0 = price(84, 0)
+                            Assert.Equal(c0, price(84, 100000))
+                            ' The haul off (113 = -1): nothing is charged at 84 - 1, the slot below the haul rates.
+                            Ui.Run(Sub()
+                                       F.BoreholeForm.BoreholeGrid.TextMatrix(1, 1) = "150.5"
+                                       ibaza2(113) = -1
+                                   End Sub)
+                            c0 = price(83, 0)
+                            Assert.Equal(c0, price(83, 100000))
+                        Finally
+                            Ui.Run(Sub()
+                                       Array.Copy(base1, ibaza1, ibaza1.Length) : Array.Copy(base2, ibaza2, ibaza2.Length)
+                                       M.DrivenPileItem.Checked = driven : F.PileCapacityForm.MenuItem10.Checked = leader : M.Combo1.SelectedIndex = concrete
+                                       F.BoreholeForm.BoreholeGrid.TextMatrix(1, 1) = "150.5"
+                                   End Sub)
+                        End Try
                         Ui.Run(Sub()
                                    F.BoreholeForm.BoreholeGrid.Rows = 2
                                    Handler(M, "CalculateFoundationCost")
