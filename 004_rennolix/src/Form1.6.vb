@@ -31,7 +31,7 @@ Partial Friend Class Form1
 		Dim istrloss As Short
 		Dim iksv1 As Short
 		Dim ibeg2 As Short
-		Dim i9, i10, i11 As Short
+		Dim i9 As Short, i10, i11 As Integer
 		Dim idoppol_nagr As Short
 		Dim nk_fd, nk_fdu, nk_r, nk_n, nk_q, nk_m As Single
 		' During the input checks errors are not trapped in this sub.
@@ -565,7 +565,7 @@ Partial Friend Class Form1
                     End If
                     PileCapacityForm.argreg2.Checked = True
                     PileCapacityForm.argreg.Checked = False
-                    If i3 = 0 Then PileCapacityForm.ererea.Checked = False : PileCapacityForm.erffef.Checked = True
+                    If i3 = 1 Then PileCapacityForm.ererea.Checked = True : PileCapacityForm.erffef.Checked = False
                     PileCapacityForm.MenuItem22.Text = snag_
                 End If
 
@@ -1232,8 +1232,6 @@ Partial Friend Class Form1
                     If i9 = 10 Then snag1 = "Превышена заданная предельно допустимая нагрузка N на выдергивание !"
                     If i9 = 11 Then snag1 = "Превышена заданная предельно допустимая нагрузка Q !"
                     If i9 = 12 Then snag1 = "Превышена заданная предельно допустимая нагрузка M !"
-                    ' i10 and i11 are Short, so a report longer than 32767 characters overflows
-                    ' and ends at L18.
                     i10 = Form3.RichTextBox1.Find(snag1)
                     If i10 <= 0 Then GoTo 4
                     ' The highlight runs to the next "!" inclusive, which covers the number in the
