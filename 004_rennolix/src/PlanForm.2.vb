@@ -278,11 +278,11 @@ Partial Friend Class PlanForm
                             End If
 
                             If Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 2 Or Val(Mid(sros(IshFTable(k), 93), 50, 1)) = 3 Then
-                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
-                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx - Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 43)) * 1000 * _scale / 2 + (isogsy - Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 43)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 43)) * 1000 * _scale / 2 + (isogsy - Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 43)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
 
-                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
-                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 42)) * 1000 * _scale / 2 + (isogsx + Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 42)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.FillRectangle(b_f, CInt(hk - Val(sros(IshFTable(k), 43)) * 1000 * _scale / 2 + (isogsy + Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 43)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
+                                Graf10.DrawRectangle(_drawPen, CInt(hk - Val(sros(IshFTable(k), 43)) * 1000 * _scale / 2 + (isogsy + Val(sros(IshFTable(k), 128)) / 2) * _scale), CInt(50 + ((hmax - Val(BoreholeForm.Text1.Text) - Val(sros(IshFTable(k), 5))) * 1000 * yhod)), CInt(Val(sros(IshFTable(k), 43)) * 1000 * _scale), CInt(Val(shr) * 1000 * yhod))
 
                             End If
 

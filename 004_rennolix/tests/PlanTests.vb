@@ -181,6 +181,43 @@ Public Class PlanSectionTests
             ClosePlan()
         End Try
     End Sub
+
+    ''' <summary>Cap 2's section runs between boreholes 3 and 2, mostly along Y. Its pedestals
+    ''' are doubled along Y (flag 2 at character 50 of column 93), 0.8 m in Y (column 43), 0.4 m
+    ''' in X (column 42), 600 mm apart (column 128), above a cap lowered by 0.5 m. They are cut
+    ''' with their Y size, so they join at the pile's axis and reach 0.6 m beside it.</summary>
+    <Fact>
+    Public Sub PedestalsDoubledAlongYAreCutWithTheirYSize()
+        Dim p = OpenPlan()
+        Try
+            Ui.Run(Sub()
+                       sros(2, 42) = "0.4" : sros(2, 43) = "0.8" : sros(2, 44) = "0.5"
+                       sros(2, 93) = New String(" "c, 49) & "2" : sros(2, 128) = "600"
+                   End Sub)
+            Ui.Answering(Sub()
+                             p.ToolStripButton28.PerformClick()
+                             Dim xs = Field(Of Integer())(p, "_pileXs"), ys = Field(Of Integer())(p, "lprfy")
+                             MouseAt(p, xs(2), ys(2))
+                             ClickPlan(p)
+                         End Sub, "1000")
+            Ui.Run(Sub()
+                       Dim bmp = CType(p.DrawingPanel.Image, Bitmap)
+                       ' The pile's columns (DimGray down its length) and the pedestals' rows (Gray).
+                       Dim w = p.DrawingPanel.ClientSize.Width, h = p.DrawingPanel.ClientSize.Height
+                       Dim pile = Enumerable.Range(0, w).Where(Function(x) Enumerable.Range(0, h).Count(Function(y) bmp.GetPixel(x, y).ToArgb() = Color.DimGray.ToArgb()) > 100).ToList()
+                       Dim ped = Enumerable.Range(0, h).Where(Function(y) Enumerable.Range(0, w).Count(Function(x) bmp.GetPixel(x, y).ToArgb() = Color.Gray.ToArgb()) > 20).ToList()
+                       Dim cx = (pile.Min() + pile.Max()) \ 2, py = (ped.Min() + ped.Max()) \ 2
+                       Dim m = 1000 * Field(Of Single)(p, "_scale")
+                       Assert.Equal(Color.Gray.ToArgb(), bmp.GetPixel(cx, py).ToArgb())
+                       Assert.Equal(Color.Gray.ToArgb(), bmp.GetPixel(CInt(cx + 0.6 * m), py).ToArgb())
+                   End Sub)
+        Finally
+            Ui.Run(Sub()
+                       sros(2, 93) = "" : sros(2, 128) = ""
+                   End Sub)
+            ClosePlan()
+        End Try
+    End Sub
 End Class
 
 Public Class PlanArtificialBoreholeTests
