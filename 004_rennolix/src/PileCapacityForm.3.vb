@@ -2851,7 +2851,7 @@ L21:
                                     If irasfd = 0 Then ReportText = ReportText & "при значении L1 >= 5 принимаем коэффициент n_ = 2.5 " & NewLine
                                 Else
                                     If _loadValue < 5 And Check7.CheckState = Windows.Forms.CheckState.Checked And _loadValue > 2.6 Then
-                                        nn_ = 2.5 + (((_loadValue - 2.6) / 2.4) * 1.5)
+                                        nn_ = 4 - (((_loadValue - 2.6) / 2.4) * 1.5)
                                         If irasfd = 0 Then ReportText = ReportText & "Для особо ответственных сооружений " & NewLine
                                         If irasfd = 0 Then ReportText = ReportText & "При выполнении условия 2.6 < L1 < 5 принимаем коэффициент n_ = " & Format(nn_, "0.00####") & NewLine
                                     Else

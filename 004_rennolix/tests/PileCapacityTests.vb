@@ -219,6 +219,37 @@ Public Class PileCapacityTests
             Ui.Run(Sub() MyProject.Forms.PileCapacityForm.Option7(0).Checked = True)
         End Try
     End Sub
+
+    ' Stability of the soil beside the pile (Check8, always) of a structure of special importance
+    ' (Check7), under moments Mc = 2 tm and Mt = 1 tm: the coefficient n_ of formula (26) is 4 at
+    ' L1 <= 2.6 and 2.5 at L1 >= 5, and between them it falls linearly, n_ = 4 - (L1-2.6)/2.4*1.5,
+    ' so that it meets both. The pile of the first test has L1 between them.
+    <Fact>
+    Public Sub NOfAnImportantStructureFallsFrom4To2_5AsL1GoesFrom2_6To5()
+        Ui.PassKeyChecks()
+        Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000)
+        Try
+            Ui.Answering(Sub()
+                             TwoLayerBorehole()
+                             Dim p = Pile("5")
+                             p.Check7.Checked = True : p.Check8.Checked = True
+                             p.Text2(12).Text = "2" : p.Text2(13).Text = "1"
+                             p.Show()
+                             Ui.Press(p.Command1)
+                         End Sub, Answers("OK"))
+            Dim r = Ui.Run(Function() MyProject.Forms.PileCapacityForm.HelpTextBox.Text)
+            Dim l1 = Val(Text.RegularExpressions.Regex.Match(r, "L1 = \(hсв-L0\)\*Ae = ([0-9.]+)").Groups(1).Value)
+            Dim n = Val(Text.RegularExpressions.Regex.Match(r, "2\.6 < L1 < 5 принимаем коэффициент n_ = ([0-9.]+)").Groups(1).Value)
+            Assert.InRange(l1, 2.7, 4.9)
+            Assert.Equal(4 - (l1 - 2.6) / 2.4 * 1.5, n, 2)
+        Finally
+            Ui.Run(Sub()
+                       Dim p = MyProject.Forms.PileCapacityForm
+                       p.Check7.Checked = False : p.Check8.Checked = False
+                       p.Text2(12).Text = "" : p.Text2(13).Text = ""
+                   End Sub)
+        End Try
+    End Sub
 End Class
 
 End Namespace
