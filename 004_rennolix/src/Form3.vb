@@ -196,8 +196,7 @@ oshibka:
 	Public Sub m_podp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_podp.Click
 		RichTextBox1.Visible = True
 		ReportGrid.Visible = False
-		' This handler leaves ssave as it was, so a later save uses the suffix of the previously
-		' shown report.
+		ssave = "_подпорная_стена"
 		On Error GoTo oshibka
 		RichTextBox1.LoadFile(Form1.Text14.Text & "sys$$$.rrr")
 		Me.Frame1.Text = "Расчет нагрузок на ростверк (подпорная стена) от грунта и полезной"
@@ -241,7 +240,7 @@ oshibka:
 	Public Sub m_zondo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles m_zondo.Click
 		RichTextBox1.Visible = True
 		ReportGrid.Visible = False
-		' ssave is not changed here either; a save keeps the previous report's suffix.
+		ssave = "_зондирование"
 		On Error GoTo oshibka
 		RichTextBox1.LoadFile(Form1.Text14.Text & "z$_zenmetro_system.rrr")
 		Me.Frame1.Text = "Расчет несущей способности сваи по грунту по результатам зондирования"

@@ -74,6 +74,36 @@ Public Class ReportViewerTests
         Assert.False(File.Exists(work))
     End Sub
 
+    ''' <summary>The retaining wall's loads (m_podp) are saved under their own suffix, not over the
+    ''' file of the cap's report saved before them.</summary>
+    <Fact>
+    Public Sub TheRetainingWallReportIsSavedUnderItsOwnSuffix()
+        WriteReport("sysrostv.rrr", "Cap F1")
+        WriteReport("sys$$$.rrr", "Wall loads")
+        Dim cap = Dir & "proj_ростверк.rtf", wall = Dir & "proj_подпорная_стена.rtf"
+        File.Delete(cap) : File.Delete(wall)
+        Try
+            Ui.Run(Sub()
+                       F.Form3.Show()
+                       F.Form3.Text = "Zenmetro - Ростверк ( " & Dir & "proj.rtf )"
+                       F.Form3.PileCapItem.PerformClick()
+                   End Sub)
+            Ui.Answering(Sub() F.Form3.SaveReportItem.PerformClick())
+            Ui.Run(Sub() F.Form3.m_podp.PerformClick())
+            Ui.Answering(Sub() F.Form3.SaveReportItem.PerformClick())
+            Ui.Run(Sub()
+                       Using r As New RichTextBox
+                           r.LoadFile(cap)
+                           Assert.Equal("Cap F1", r.Text.Trim())
+                           r.LoadFile(wall)
+                           Assert.Equal("Wall loads", r.Text.Trim())
+                       End Using
+                   End Sub)
+        Finally
+            Ui.Run(Sub() F.Form3.Close())
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AMissingReportIsToldAndNothingIsSavedBeforeTheProjectIs()
         Dim work = WriteReport("sysmx.rrr", "Подколонник")
