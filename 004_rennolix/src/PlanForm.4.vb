@@ -263,7 +263,11 @@ Partial Friend Class PlanForm
                     Else
                         gr1.DrawLine(_drawPen, CSng(_point1X), CSng(_point1Y), X, Y)
                     End If
+                    ' The image replaced is the copy with the pile marker, or the shared LargeBitmap,
+                    ' which stays.
+                    Dim shownImage As System.Drawing.Image = DrawingPanel.Image
                     DrawingPanel.Image = bitMap1
+                    If shownImage IsNot LargeBitmap Then shownImage.Dispose()
                     gr1.Dispose()
                     gr1 = Nothing
                     bitMap1 = Nothing

@@ -218,6 +218,34 @@ Public Class PlanSectionTests
             ClosePlan()
         End Try
     End Sub
+
+    ''' <summary>Moving over a cap in the section mode shows a copy of the plan with the cap
+    ''' marked, then a copy with the line to the boreholes in its place; the copy replaced is
+    ''' disposed, the shared plan (LargeBitmap) kept.</summary>
+    <Fact>
+    Public Sub PlanCopyReplacedWhileMovingOverACapIsDisposed()
+        Dim p = OpenPlan()
+        Dim shown As New Collections.Generic.List(Of Image)
+        Dim note As InvalidateEventHandler = Sub(s, e) shown.Add(p.DrawingPanel.Image)
+        Try
+            Ui.Answering(Sub()
+                             p.ToolStripButton28.PerformClick()
+                             AddHandler p.DrawingPanel.Invalidated, note
+                             MouseAt(p, Field(Of Integer())(p, "_pileXs")(1), Field(Of Integer())(p, "lprfy")(1))
+                             RemoveHandler p.DrawingPanel.Invalidated, note
+                         End Sub)
+            Ui.Run(Sub()
+                       Dim copies = shown.Distinct().Where(Function(i) i IsNot LargeBitmap AndAlso i IsNot p.DrawingPanel.Image).ToList()
+                       Assert.NotEmpty(copies)
+                       For Each c In copies
+                           Assert.Throws(Of ArgumentException)(Function() c.Width)
+                       Next
+                       Assert.Equal(2000, LargeBitmap.Width)
+                   End Sub)
+        Finally
+            ClosePlan()
+        End Try
+    End Sub
 End Class
 
 Public Class PlanArtificialBoreholeTests
