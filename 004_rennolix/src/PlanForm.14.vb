@@ -340,7 +340,9 @@ Partial Friend Class PlanForm
         If iplan = -1 And _planCache IsNot Nothing And iuvcheck = 0 And irabzone <> 3 And Not _plan3DActive And Not _isCot Then
             g.Clear(Color.White)
             g.DrawImage(_planCache, 0, 0)
+            Dim shownImage As System.Drawing.Image = DrawingPanel.Image
             DrawingPanel.Image = LargeBitmap
+            If shownImage IsNot Nothing AndAlso shownImage IsNot LargeBitmap Then shownImage.Dispose()
             DrawingPanel.Refresh()
             Exit Sub
         End If
@@ -566,7 +568,10 @@ Partial Friend Class PlanForm
 
         If _planCache IsNot Nothing Then _planCache.Dispose()
         _planCache = LargeBitmap.Clone(New Rectangle(0, 0, Math.Max(W0, 1), Math.Max(H0, 1)), LargeBitmap.PixelFormat)
+        Dim oldImage As System.Drawing.Image = DrawingPanel.Image
         DrawingPanel.Image = LargeBitmap
+        ' The copy with the last mouse move's marks is not needed again.
+        If oldImage IsNot Nothing AndAlso oldImage IsNot LargeBitmap Then oldImage.Dispose()
         DrawingPanel.Refresh()
         irazch = 0
         irisvhod = 0

@@ -221,7 +221,8 @@ Public Class PlanSectionTests
 
     ''' <summary>Moving over a cap in the section mode shows a copy of the plan with the cap
     ''' marked, then a copy with the line to the boreholes in its place; the copy replaced is
-    ''' disposed, the shared plan (LargeBitmap) kept.</summary>
+    ''' disposed, as is the last copy when the next move draws the plan again; the shared plan
+    ''' (LargeBitmap) is kept.</summary>
     <Fact>
     Public Sub PlanCopyReplacedWhileMovingOverACapIsDisposed()
         Dim p = OpenPlan()
@@ -231,6 +232,7 @@ Public Class PlanSectionTests
             Ui.Answering(Sub()
                              p.ToolStripButton28.PerformClick()
                              AddHandler p.DrawingPanel.Invalidated, note
+                             MouseAt(p, Field(Of Integer())(p, "_pileXs")(1), Field(Of Integer())(p, "lprfy")(1))
                              MouseAt(p, Field(Of Integer())(p, "_pileXs")(1), Field(Of Integer())(p, "lprfy")(1))
                              RemoveHandler p.DrawingPanel.Invalidated, note
                          End Sub)
