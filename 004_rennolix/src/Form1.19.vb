@@ -6,15 +6,15 @@ Partial Friend Class Form1
 
 	Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
 		Dim y, x, w, v, u, t As String
+		icheck = 0
+		' Reentrancy guard: MsgBox runs a message loop, so further ticks can arrive while a
+		' message box from this handler is open. The flag is cleared at L2 and L3, and at the
+		' timeout and empty-file exits.
+		If itmz = 1 Then Exit Sub
+		itmz = 1
 		' These menu items stay disabled unless some record in this file reports "#true#".
 		Form3.PedestalNdmItem.Enabled = False
 		Form3.PedestalNdmNminItem.Enabled = False
-		icheck = 0
-		' Reentrancy guard: MsgBox runs a message loop, so further ticks can arrive while a
-		' message box from this handler is open. The flag is cleared at L2, and at the timeout and
-		' empty-file exits.
-		If itmz = 1 Then Exit Sub
-		itmz = 1
 		y = ""
 		x = ""
 		w = ""
@@ -724,12 +724,14 @@ lenn:
 		End If
 		iuuu = 1
 ' The normal run falls through to this label, so it is both the error exit and the regular end
-' that clears the busy flag.
+' that clears the busy flag. A read that failed on a partly written file left handle 1 open.
 L2:
+		FileClose(1)
 		itmz = 0
 		Exit Sub
 L3:
 		MsgBox(Err.Description & " Не могу загрузить расчет ростверка и свайного куста !", MsgBoxStyle.Critical, "Расчет ростверка")
+		itmz = 0
 		Exit Sub
 	End Sub
 End Class
