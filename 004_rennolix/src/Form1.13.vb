@@ -42,12 +42,12 @@ Partial Friend Class Form1
 		bg0 = Text2(22).Text
 		
 		' Indirect reinforcement is switched off during fitting. Its earlier state is restored on
-		' both the success path and the failure path.
+		' every exit.
 		ir3 = CShort(IndirectReinforcementItem.Checked)
 		IndirectReinforcementItem.Checked = False
 		
-		If Val(Text2(10).Text) = 0 Then ir = MsgBox("Не задана высота ростверка", MsgBoxStyle.Critical, "Подбор подколонника (стены)") : Exit Sub
-		If Val(Combo3.Text) = 0 Then ir = MsgBox("Не задан диаметр нижней сетки", MsgBoxStyle.Critical, "Подбор подколонника (стены)") : Exit Sub
+		If Val(Text2(10).Text) = 0 Then ir = MsgBox("Не задана высота ростверка", MsgBoxStyle.Critical, "Подбор подколонника (стены)") : IndirectReinforcementItem.Checked = CBool(ir3) : Exit Sub
+		If Val(Combo3.Text) = 0 Then ir = MsgBox("Не задан диаметр нижней сетки", MsgBoxStyle.Critical, "Подбор подколонника (стены)") : IndirectReinforcementItem.Checked = CBool(ir3) : Exit Sub
 		
 		bg = InputBox("Подбор высоты подколонника (стены) будет произведен при текущих заданных исходных данных. Задайте кратность, м", "Подбор подколонника (стены)", "0.1")
 		
@@ -56,7 +56,7 @@ Partial Friend Class Form1
 		ir2 = InStr(1, bg, ",", CompareMethod.Text)
 		If ir2 > 0 Then bg = Strings.Left(bg, ir2 - 1) & "." & Strings.Right(bg, Len(bg) - ir2)
 		
-		If Val(bg) = 0 Then Exit Sub
+		If Val(bg) = 0 Then IndirectReinforcementItem.Checked = CBool(ir3) : Exit Sub
 		
 		' This is the same limit as check_tol, but it is computed whatever state m_jestk is in.
 		di_ = 0
@@ -286,6 +286,11 @@ Partial Friend Class Form1
 		' The settlement module (003) is started from the program's folder the same way; it answers
 		' through the work folder (astra_os, os_tr_xxx) or its window "Zenmetro_os_xxx_r".
 		On Error Resume Next
+		' An end marker left for a module at the last close (Form1_FormClosing) would end the one
+		' started here.
+		Kill(stempdir_ & "astra_os_end")
+		Kill(stempdir_ & "astra_bl_end")
+		Err.Clear()
 		_osState = 0
 		Shell(sdir_ & "osadka.exe rennolix|" & stempdir_, AppWinStyle.Hide)
 		If Err.Number = 0 Then _osState = 1
@@ -304,6 +309,7 @@ Partial Friend Class Form1
 			Command26.Enabled = False
 			MainForm.Command26.Enabled = False
 			MainForm.Command3.Enabled = False
+			Exit Sub
 		End If
 		
 343:    ' сообщение и включение
