@@ -294,9 +294,10 @@ Partial Friend Class Form1
         Kill(stempdir_ & "2.rmo")
         Kill(stempdir_ & "bl_tr_xxx")
         Kill(stempdir_ & "astra_bl")
-        Kill(stempdir_ & "astra_bl_end")
+        ' An end marker written above stays for its module to read.
+        If Not (_blState = 1 And m_astra.Checked) Then Kill(stempdir_ & "astra_bl_end")
         Kill(stempdir_ & "astra_os")
-        Kill(stempdir_ & "astra_os_end")
+        If Not (_osState = 1 And m_astra.Checked) Then Kill(stempdir_ & "astra_os_end")
         Kill(stempdir_ & "os_tr_xxx")
 
 
