@@ -178,12 +178,13 @@ Partial Friend Class Form1
             Dim q As String = SoilWeightForm.Text10.Text
             Dim retval As Short
             ' 183 is the Win32 "already exists" code. If the mutex already exists, another process
-            ' holds that name and the code moves on to the readiness check at 60. Otherwise this
-            ' process now owns the mutex and must release and close it.
+            ' holds that name, this handle is closed, and the code moves on to the readiness check
+            ' at 60. Otherwise this process now owns the mutex and must release and close it.
             mutexvalue = CreateMutex(0, 1, "ZENMETRO-OS_")
             retval = Err.LastDllError
             If Err.LastDllError = 183 Then
                 retval = Err.LastDllError
+                CloseHandle(mutexvalue)
                 If WrIndex = 12 Then
                     WrIndex = 13
                     Exit Sub
