@@ -74,6 +74,132 @@ Public Class ReinforcementTests
 End Class
 
 ''' <summary>
+''' Job 8: the module's answer 1.rmo is read by Timer1 once more after a read that failed (a
+''' partly written file, a detailed report that is missing) and after a message that Timer1's
+''' next ticks waited behind; a module that fails to start leaves its buttons off.
+''' </summary>
+Public Class ReinforcementAnswerTests
+    <Fact>
+    Public Sub TheAnswerIsReadAgainAfterAFailedReadAndKeepsItsMenuAfterAMessage()
+        OnAstra(Sub()
+                    Ties()
+                    ' The module started at load, unless another test ended it.
+                    Dim balka = Function() IO.Directory.GetDirectories("/proc").Any(
+                        Function(d)
+                            Try
+                                Dim c = IO.File.ReadAllText(d & "/cmdline")
+                                Return c.Contains("balka.exe") AndAlso c.Contains(stempdir_)
+                            Catch
+                                Return False
+                            End Try
+                        End Function)
+                    If Not balka() Then Process.Start(Ui.Run(Function() sdir_) & "balka.exe", "rennolix|" & stempdir_)
+                    Dim tick = Sub() Handler(M, "Timer1_Tick", M.Timer1, EventArgs.Empty)
+                    Dim area = Function() Ui.Run(Function() M.Text10.Text)
+                    Ui.Answering(Sub() Ui.Press(M.Command26))
+                    Assert.StartsWith("As = ", area())
+                    Dim rmo = stempdir_ & "1.rmo", answer = IO.File.ReadAllBytes(rmo)
+                    Try
+                        ' The module has written half of its answer, then all of it.
+                        IO.File.WriteAllBytes(rmo, answer.Take(answer.Length \ 2).ToArray())
+                        Ui.Run(Sub()
+                                   M.Text10.Text = ""
+                                   tick()
+                               End Sub)
+                        IO.File.WriteAllBytes(rmo, answer)
+                        Assert.Empty(Ui.Answering(tick))
+                        Assert.StartsWith("As = ", area())
+                        ' The detailed report that the module did not write.
+                        IO.File.Delete(stempdir_ & "sysrostv.rrr")
+                        Dim said = Ui.Answering(Sub()
+                                                    M.Check1.Checked = True
+                                                    tick()
+                                                    M.Check1.Checked = False
+                                                    M.Text10.Text = ""
+                                                End Sub)
+                        Assert.Contains(said, Function(s) s.Contains("Не могу загрузить расчет ростверка"))
+                        Assert.Empty(Ui.Answering(tick))
+                        Assert.StartsWith("As = ", area())
+                        ' An answer whose records allow the pedestal's NDM reports, with an
+                        ' unsatisfactory slab: Timer1 ticks on while its question is open.
+                        IO.File.WriteAllText(rmo, IO.File.ReadAllText(rmo, System.Text.Encoding.Default).Replace("#false#", "#true#"), System.Text.Encoding.Default)
+                        Ui.Run(Sub()
+                                   M.ReportBox.BackColor = Color.Red : SetField("irogol", CShort(0))
+                                   M.Timer1.Enabled = True
+                               End Sub)
+                        Assert.True(Ui.WaitFor(Function() Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Modal)))
+                        Threading.Thread.Sleep(2500)
+                        Ui.Run(Sub()
+                                   Dim q As New Queue(Of Control)(Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Modal).Controls.Cast(Of Control)())
+                                   Do While q.Count > 0
+                                       Dim c = q.Dequeue()
+                                       If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = "No" Then DirectCast(c, Button).PerformClick() : Exit Do
+                                       For Each k As Control In c.Controls : q.Enqueue(k) : Next
+                                   Loop
+                               End Sub)
+                        Assert.True(Ui.WaitFor(Function() Not M.Timer1.Enabled))
+                        Assert.True(Ui.Run(Function() F.Form3.PedestalNdmItem.Enabled AndAlso F.Form3.PedestalNdmNminItem.Enabled))
+                        Assert.Empty(Ui.Errors)
+                    Finally
+                        Ui.Run(Sub()
+                                   M.Timer1.Enabled = False : M.Check1.Checked = False
+                                   M.ReportBox.BackColor = Color.White
+                               End Sub)
+                    End Try
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AModuleThatFailsToStartLeavesItsButtonsOff()
+        WithProject(Sub()
+                        Dim keep = Ui.Run(Function() New Object() {sdir_, Field(Of Object)("_osState"), Field(Of Object)("_blState"), M.erfeh1.Enabled, M.m_astra.Checked})
+                        Try
+                            Ui.Run(Sub()
+                                       M.m_astra.Checked = False
+                                       sdir_ = IO.Path.Combine(IO.Path.GetTempPath(), "no-such-folder") & IO.Path.DirectorySeparatorChar
+                                   End Sub)
+                            Dim said = Ui.Answering(Sub() Ui.Press(M.FdMenuItem), "Yes")
+                            Assert.Contains(said, Function(s) s.Contains("Не удалось подключить модуль расчета армирования!"))
+                            Assert.False(Ui.Run(Function() M.Command26.Enabled OrElse F.MainForm.Command26.Enabled))
+                        Finally
+                            Ui.Run(Sub()
+                                       sdir_ = CStr(keep(0)) : SetField("_osState", keep(1)) : SetField("_blState", keep(2))
+                                       M.erfeh1.Enabled = CBool(keep(3)) : M.m_astra.Checked = CBool(keep(4))
+                                       M.Command26.Enabled = True : F.MainForm.Command26.Enabled = True
+                                   End Sub)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>
+''' Job 4: the pedestal's height fitting (Label30) switches the indirect reinforcement off while it
+''' runs and gives its tick back on each way out.
+''' </summary>
+Public Class PedestalFittingTests
+    <Fact>
+    Public Sub TheIndirectReinforcementKeepsItsTickWhenTheFittingDoesNotStart()
+        WithProject(Sub()
+                        Try
+                            Ui.Run(Sub() M.IndirectReinforcementItem.Checked = True)
+                            ' The step prompt cancelled.
+                            Ui.Answering(Sub() Handler(M, "Label30_Click"), "Cancel")
+                            Assert.True(Ui.Run(Function() M.IndirectReinforcementItem.Checked))
+                            ' The cap's height not given.
+                            Dim said = Ui.Answering(Sub()
+                                                        M.Text2(10).Text = ""
+                                                        Handler(M, "Label30_Click")
+                                                    End Sub)
+                            Assert.Contains(said, Function(s) s.Contains("Не задана высота ростверка"))
+                            Assert.True(Ui.Run(Function() M.IndirectReinforcementItem.Checked))
+                        Finally
+                            Ui.Run(Sub() M.IndirectReinforcementItem.Checked = False)
+                        End Try
+                    End Sub)
+    End Sub
+End Class
+
+''' <summary>
 ''' Job 6: "Куст" checks the cluster of the cap with the project's loads, "Проверить плиту" the slab
 ''' by material, and the editor shows the slab's report in Form3.
 ''' </summary>

@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports rennolix.Tests.MainWindowGroup.OptionsProject
 
 Namespace SettlementGroup
@@ -92,6 +93,40 @@ Public Class SettlementTests
                        ' The saved report, read back (Mono's RTF keeps its Latin text).
                        Assert.Contains("Yh1 = ", Ui.Run(Function() F.Form3.RichTextBox1.Text))
                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheReportOffersToStartTheSettlementProgramOnceItHasEnded()
+        Ui.PassKeyChecks()
+        WithProject(Sub()
+                        Dim held = 0
+                        Try
+                            ' No settlement program of this work folder runs.
+                            Dim settlement = Function() IO.Directory.GetDirectories("/proc").Where(
+                                Function(d)
+                                    Try
+                                        Dim c = IO.File.ReadAllText(d & "/cmdline")
+                                        Return c.Contains("osadka.exe") AndAlso c.Contains(stempdir_)
+                                    Catch
+                                        Return False
+                                    End Try
+                                End Function).Select(Function(d) CInt(IO.Path.GetFileName(d))).ToList()
+                            For Each pid In settlement() : Process.GetProcessById(pid).Kill() : Next
+                            Assert.True(Ui.WaitFor(Function() settlement().Count = 0))
+                            Dim report = Function(answer As String) Ui.Answering(Sub()
+                                                                                     M.erfeh1.Enabled = True : M.Label52.BackColor = Drawing.Color.White
+                                                                                     Ui.Press(M.erfeh(3))
+                                                                                 End Sub, answer)
+                            ' It runs, still loading (its first mutex only)...
+                            held = CreateMutex(0, 1, "ZENMETRO-OS_")
+                            Assert.Contains(report(Nothing), Function(s) s.Contains("Дождитесь окончания загрузки"))
+                            ' ...and ends: the report asks to start it.
+                            CloseHandle(held) : held = 0
+                            Assert.Contains(report("No"), Function(s) s.Contains("Запустить программу ?"))
+                        Finally
+                            If held <> 0 Then CloseHandle(held)
+                        End Try
+                    End Sub)
     End Sub
 End Class
 
