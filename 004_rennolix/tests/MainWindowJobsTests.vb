@@ -82,6 +82,7 @@ Public Class ReinforcementAnswerTests
     <Fact>
     Public Sub TheAnswerIsReadAgainAfterAFailedReadAndKeepsItsMenuAfterAMessage()
         OnAstra(Sub()
+                    Dim keep = Ui.Run(Function() New Object() {M.Combo4.SelectedIndex, M.Text2(45).Text, M.Text2(46).Text})
                     Ties()
                     ' The module started at load, unless another test ended it.
                     Dim balka = Function() IO.Directory.GetDirectories("/proc").Any(
@@ -121,14 +122,15 @@ Public Class ReinforcementAnswerTests
                         Assert.Empty(Ui.Answering(tick))
                         Assert.StartsWith("As = ", area())
                         ' An answer whose records allow the pedestal's NDM reports, with an
-                        ' unsatisfactory slab: Timer1 ticks on while its question is open.
+                        ' unsatisfactory slab: Timer1 ticks again while its question is open (as
+                        ' Windows delivers a tick in a message box's loop; Mono's timer waits).
                         IO.File.WriteAllText(rmo, IO.File.ReadAllText(rmo, System.Text.Encoding.Default).Replace("#false#", "#true#"), System.Text.Encoding.Default)
                         Ui.Run(Sub()
                                    M.ReportBox.BackColor = Color.Red : SetField("irogol", CShort(0))
                                    M.Timer1.Enabled = True
                                End Sub)
                         Assert.True(Ui.WaitFor(Function() Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Modal)))
-                        Threading.Thread.Sleep(2500)
+                        Ui.Run(tick)
                         Ui.Run(Sub()
                                    Dim q As New Queue(Of Control)(Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Modal).Controls.Cast(Of Control)())
                                    Do While q.Count > 0
@@ -144,6 +146,7 @@ Public Class ReinforcementAnswerTests
                         Ui.Run(Sub()
                                    M.Timer1.Enabled = False : M.Check1.Checked = False
                                    M.ReportBox.BackColor = Color.White
+                                   M.Combo4.SelectedIndex = CInt(keep(0)) : M.Text2(45).Text = CStr(keep(1)) : M.Text2(46).Text = CStr(keep(2))
                                End Sub)
                     End Try
                 End Sub)
@@ -180,6 +183,7 @@ Public Class PedestalFittingTests
     <Fact>
     Public Sub TheIndirectReinforcementKeepsItsTickWhenTheFittingDoesNotStart()
         WithProject(Sub()
+                        Dim keep = Ui.Run(Function() M.IndirectReinforcementItem.Checked)
                         Try
                             Ui.Run(Sub() M.IndirectReinforcementItem.Checked = True)
                             ' The step prompt cancelled.
@@ -193,7 +197,7 @@ Public Class PedestalFittingTests
                             Assert.Contains(said, Function(s) s.Contains("Не задана высота ростверка"))
                             Assert.True(Ui.Run(Function() M.IndirectReinforcementItem.Checked))
                         Finally
-                            Ui.Run(Sub() M.IndirectReinforcementItem.Checked = False)
+                            Ui.Run(Sub() M.IndirectReinforcementItem.Checked = keep)
                         End Try
                     End Sub)
     End Sub
