@@ -247,6 +247,36 @@ Public Class ClusterCheckTests
                 End Sub)
     End Sub
 
+    ''' <summary>
+    ''' With the capacity by soil and the negative friction to the depth of settlement (argreg2),
+    ''' piles on rock take their length as that depth; its pass of the capacity turns fi's sign
+    ''' (erffef), and the user's choice, ererea, comes back after it.
+    ''' </summary>
+    <Fact>
+    Public Sub TheFrictionDepthPassGivesBackTheUsersSignOfFi()
+        OnAstra(Sub()
+                    Dim p = Ui.Run(Function() F.PileCapacityForm)
+                    Dim keep = Ui.Run(Function() {p.FlagThreeMenuItem.Checked, p.argreg2.Checked, p.ererea.Checked, p.erffef.Checked, p.ererea2.Checked})
+                    Try
+                        Ui.Run(Sub()
+                                   p.Check9.Checked = True : M.Combo11.SelectedIndex = 7
+                                   p.FlagThreeMenuItem.Checked = True : p.argreg2.Checked = True
+                                   p.ererea_Click(p.ererea, EventArgs.Empty)
+                                   F.BoreholeForm.SoilGrid.TextMatrix(2, 9) = "8"
+                               End Sub)
+                        Ui.Answering(Sub() Ui.Press(M.Command1))
+                        Assert.True(Ui.Run(Function() p.ererea.Checked))
+                        Assert.False(Ui.Run(Function() p.erffef.Checked))
+                    Finally
+                        Ui.Run(Sub()
+                                   p.FlagThreeMenuItem.Checked = keep(0) : p.argreg2.Checked = keep(1)
+                                   p.ererea.Checked = keep(2) : p.erffef.Checked = keep(3) : p.ererea2.Checked = keep(4)
+                                   F.BoreholeForm.SoilGrid.TextMatrix(2, 9) = "2"
+                               End Sub)
+                    End Try
+                End Sub)
+    End Sub
+
     <Fact>
     Public Sub ANewCapHasNoTestsSoKustAsksForTheCapacity()
         Ui.PassKeyChecks()
