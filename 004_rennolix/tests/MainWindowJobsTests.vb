@@ -303,21 +303,27 @@ Public Class GroupSelectionTests
         WithProject(Sub()
                         Try
                             Dim fields = Function() Ui.Run(Function() {M.Text2(0).Text, M.Text2(4).Text, M.Text2(6).Text, M.Text2(5).Text})
+                            ' The groups tried past the demo's 1.5 m start Timer3, whose notice may come after the
+                            ' selection's message; it is answered with the selection.
+                            Dim pressed = Function(b As Button) Ui.Answering(Sub()
+                                                                                 Ui.Press(b)
+                                                                                 Do While M.Timer3.Enabled : Application.DoEvents() : Loop
+                                                                             End Sub)
                             Ui.Run(Sub()
                                        sros(1, 155) = "110001" : sros(2, 155) = "110001"
                                        M.Text2(13).Text = "60/10/20/5"
                                        M.Text2(0).Text = "9" : M.Text2(4).Text = "3"
                                    End Sub)
-                            Dim said = Ui.Answering(Sub() Ui.Press(M.Command3))
+                            Dim said = pressed(M.Command3)
                             Assert.Contains(said, Function(s) s.Contains("Подобран куст: 4 свай в 2 ряд(а), ростверк 1.5 x 1.5 м."))
                             Assert.Equal({"4", "2", "1.5", "1.5"}, fields())
                             ' Over all loads the same group.
                             Ui.Run(Sub() M.Text2(0).Text = "9")
-                            said = Ui.Answering(Sub() Ui.Press(M.Command47))
+                            said = pressed(M.Command47)
                             Assert.Contains(said, Function(s) s.Contains("Подобран куст: 4 свай"))
                             ' With R = 30 t no group fits the demo's 1.5 m: the message and the fields as they were.
                             Ui.Run(Sub() M.Text2(13).Text = "30/10/20/5")
-                            said = Ui.Answering(Sub() Ui.Press(M.Command3))
+                            said = pressed(M.Command3)
                             Assert.Contains(said, Function(s) s.Contains("Куст в заданных пределах подбора не найден."))
                             Assert.Equal({"4", "2", "1.5", "1.5"}, fields())
                             ' Every cap (here the one): the cap without a group is named.
