@@ -85,16 +85,7 @@ Public Class ReinforcementAnswerTests
                     Dim keep = Ui.Run(Function() New Object() {M.Combo4.SelectedIndex, M.Text2(45).Text, M.Text2(46).Text})
                     Ties()
                     ' The module started at load, unless another test ended it.
-                    Dim balka = Function() IO.Directory.GetDirectories("/proc").Any(
-                        Function(d)
-                            Try
-                                Dim c = IO.File.ReadAllText(d & "/cmdline")
-                                Return c.Contains("balka.exe") AndAlso c.Contains(stempdir_)
-                            Catch
-                                Return False
-                            End Try
-                        End Function)
-                    If Not balka() Then Process.Start(Ui.Run(Function() sdir_) & "balka.exe", "rennolix|" & stempdir_)
+                    If ModuleProcesses("balka.exe").Count = 0 Then Process.Start(Ui.Run(Function() sdir_) & "balka.exe", "rennolix|" & stempdir_)
                     Dim tick = Sub() Handler(M, "Timer1_Tick", M.Timer1, EventArgs.Empty)
                     Dim area = Function() Ui.Run(Function() M.Text10.Text)
                     Ui.Answering(Sub() Ui.Press(M.Command26))

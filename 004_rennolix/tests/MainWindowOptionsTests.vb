@@ -48,6 +48,25 @@ Friend NotInheritable Class OptionsProject
         End Try
     End Sub
 
+    ''' <summary>The processes of a module (exe) that run for this work folder.</summary>
+    Friend Shared Function ModuleProcesses(exe As String) As List(Of Integer)
+        Return IO.Directory.GetDirectories("/proc").Where(
+            Function(d)
+                Try
+                    Dim c = IO.File.ReadAllText(d & "/cmdline")
+                    Return c.Contains(exe) AndAlso c.Contains(stempdir_)
+                Catch
+                    Return False
+                End Try
+            End Function).Select(Function(d) CInt(IO.Path.GetFileName(d))).ToList()
+    End Function
+
+    ''' <summary>Ends the settlement programs of this work folder (started at load) and waits until they are gone.</summary>
+    Friend Shared Sub EndSettlementProgram()
+        For Each pid In ModuleProcesses("osadka.exe") : Process.GetProcessById(pid).Kill() : Next
+        Assert.True(Ui.WaitFor(Function() ModuleProcesses("osadka.exe").Count = 0))
+    End Sub
+
     ''' <summary>Runs a with the project open and puts the window back as it was after it.</summary>
     Friend Shared Sub WithProject(a As Action)
         Ui.WaitFor(Function() kaktiv = 1 AndAlso dsys6 = 1)
@@ -343,17 +362,7 @@ Public Class SettlementHandOverTests
                             ' The settlement program started at load runs unregistered, which the report
                             ' refuses (the check in force): the test ends it, and without it the code asks
                             ' to start it.
-                            Dim settlement = Function() IO.Directory.GetDirectories("/proc").Where(
-                                Function(d)
-                                    Try
-                                        Dim c = IO.File.ReadAllText(d & "/cmdline")
-                                        Return c.Contains("osadka.exe") AndAlso c.Contains(stempdir_)
-                                    Catch
-                                        Return False
-                                    End Try
-                                End Function).Select(Function(d) CInt(IO.Path.GetFileName(d))).ToList()
-                            For Each pid In settlement() : Process.GetProcessById(pid).Kill() : Next
-                            Assert.True(Ui.WaitFor(Function() settlement().Count = 0))
+                            EndSettlementProgram()
                             ' (A calculation before it without the Astra path may have left the cap without a
                             ' settlement and its menu disabled.)
                             Dim said = Ui.Answering(Sub()

@@ -102,17 +102,7 @@ Public Class SettlementTests
                         Dim held = 0
                         Try
                             ' No settlement program of this work folder runs.
-                            Dim settlement = Function() IO.Directory.GetDirectories("/proc").Where(
-                                Function(d)
-                                    Try
-                                        Dim c = IO.File.ReadAllText(d & "/cmdline")
-                                        Return c.Contains("osadka.exe") AndAlso c.Contains(stempdir_)
-                                    Catch
-                                        Return False
-                                    End Try
-                                End Function).Select(Function(d) CInt(IO.Path.GetFileName(d))).ToList()
-                            For Each pid In settlement() : Process.GetProcessById(pid).Kill() : Next
-                            Assert.True(Ui.WaitFor(Function() settlement().Count = 0))
+                            EndSettlementProgram()
                             Dim report = Function(answer As String) Ui.Answering(Sub()
                                                                                      M.erfeh1.Enabled = True : M.Label52.BackColor = Drawing.Color.White
                                                                                      Ui.Press(M.erfeh(3))
