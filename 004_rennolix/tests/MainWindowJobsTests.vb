@@ -178,12 +178,12 @@ Public Class PedestalFittingTests
                         Try
                             Ui.Run(Sub() M.IndirectReinforcementItem.Checked = True)
                             ' The step prompt cancelled.
-                            Ui.Answering(Sub() Handler(M, "Label30_Click"), "Cancel")
+                            Ui.Answering(Sub() Ui.Press(M.Label30), "Cancel")
                             Assert.True(Ui.Run(Function() M.IndirectReinforcementItem.Checked))
                             ' The cap's height not given.
                             Dim said = Ui.Answering(Sub()
                                                         M.Text2(10).Text = ""
-                                                        Handler(M, "Label30_Click")
+                                                        Ui.Press(M.Label30)
                                                     End Sub)
                             Assert.Contains(said, Function(s) s.Contains("Не задана высота ростверка"))
                             Assert.True(Ui.Run(Function() M.IndirectReinforcementItem.Checked))
