@@ -74,9 +74,8 @@ Public Class SettlementTests
                                   M.Combo9.Items.Clear()
                                   SkvNames(1) = ""
                               End Sub)
-                       Dim sw = Stopwatch.StartNew()
+                       ' Without the answer 004 waits out its 10 s and says "Не получен ответ от расчетного модуля!".
                        Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
-                       Assert.True(sw.ElapsedMilliseconds < 10000, CStr(sw.ElapsedMilliseconds))
                        ' With Rгр given the stress check passes and the label shows the module's code.
                        Ui.Run(Sub() F.os.Text6(4).Text = "50")
                        Assert.Empty(Ui.Answering(Sub() Ui.Press(M.Command1)))
