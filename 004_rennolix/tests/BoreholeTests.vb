@@ -50,14 +50,19 @@ Friend Module Steps
         End Sub
     End Class
 
+    ' True from Choose until it answers its file dialog, which Ui.Answering leaves to it meanwhile.
+    Friend Choosing As Boolean
+
     ' Answers the file dialog d with the file, once the next step opens it.
     Friend Sub Choose(d As FileDialog, file As String)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 10}
+        Choosing = True
         Dim field = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d)
         AddHandler t.Tick, Sub()
                                Dim f = CType(field("form"), Form)
                                If f Is Nothing OrElse Not f.Visible Then Exit Sub
                                t.Stop()
+                               Choosing = False
                                CType(field("fileNameComboBox"), ComboBox).Text = file
                                CType(field("openSaveButton"), Button).PerformClick()
                            End Sub

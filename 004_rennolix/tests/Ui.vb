@@ -94,7 +94,8 @@ Friend Module Ui
                 AddHandler timer.Tick,
                     Sub()
                         Dim dlg = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
-                        If dlg IsNot Nothing Then Answer(dlg, If(q.Count > 0, q.Dequeue(), Nothing), seen)
+                        ' A file dialog that Steps.Choose waits for is its own (Mono's file dialogs are CommonDialog's forms).
+                        If dlg IsNot Nothing AndAlso Not (BoreholeGroup.Steps.Choosing AndAlso dlg.GetType().DeclaringType Is GetType(CommonDialog)) Then Answer(dlg, If(q.Count > 0, q.Dequeue(), Nothing), seen)
                     End Sub
                 timer.Start()
                 Try
