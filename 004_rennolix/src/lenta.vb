@@ -80,7 +80,7 @@ ErrorHandler:
         'Находим количество участков
         If Form1.Combo14.SelectedIndex = 3 Or Form1.Combo14.SelectedIndex = 1 Then
             'Стена по оси 
-            snz = Val(Form1.Text2.Item(0).Text) / Val(Form1.Text2.Item(4).Text)
+            If Val(Form1.Text2.Item(4).Text) <> 0 Then snz = Val(Form1.Text2.Item(0).Text) / Val(Form1.Text2.Item(4).Text)
             If snz <= 1 Then
                 MsgBox("Не определена многопролетная схема!", MsgBoxStyle.Exclamation, "Расчет")
                 Close()

@@ -215,8 +215,19 @@ Public Class StripCapTests
                        m.Combo1.SelectedIndex = 5
                        F.lenta.Show()
                    End Sub)
+            ' A strip cap along X with no rows typed has no spans: the window says so and closes.
+            Dim strip = Ui.Run(Function() m.Combo14.SelectedIndex)
+            Ui.Run(Sub()
+                       m.Combo14.SelectedIndex = 3 : m.Text2(4).Text = ""
+                   End Sub)
+            Dim said = Ui.Answering(Sub() F.lenta.Command2.PerformClick())
+            Assert.Contains("Не определена многопролетная схема!", Assert.Single(said))
+            Ui.Run(Sub()
+                       m.Combo14.SelectedIndex = strip
+                       F.lenta.Show()
+                   End Sub)
             ' The program isn't running: the user is asked whether to start it.
-            Dim said = Ui.Answering(Sub() F.lenta.Command2.PerformClick(), "No")
+            said = Ui.Answering(Sub() F.lenta.Command2.PerformClick(), "No")
             Assert.Contains(said, Function(s) s.Contains("Запустить программу ?"))
             ' It runs, still loading (no "_ok" mutex).
             held.Add(CreateMutex(0, 1, "ZENMETRO-RJS_"))
