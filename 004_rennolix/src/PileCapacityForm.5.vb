@@ -70,7 +70,7 @@ Partial Friend Class PileCapacityForm
 			p4 = BoreholeForm.BoreholeGrid.Col
 
 			BoreholeForm.BoreholeGrid.Row = Combo9.SelectedIndex + 1
-			If BoreholeForm.BoreholeGrid.Row = BoreholeForm.BoreholeGrid.Rows - 1 Then Exit Sub
+			If BoreholeForm.BoreholeGrid.Row = BoreholeForm.BoreholeGrid.Rows - 1 Then GoTo 5
 			'=============================================================================
 			xmx = picbox1.ClientRectangle.Width : ymx = picbox1.ClientRectangle.Height
 			' The axes take 90% of the width and 85% of the height, centred. For example, a
