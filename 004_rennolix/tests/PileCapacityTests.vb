@@ -138,6 +138,24 @@ Public Class PileCapacityTests
         Assert.Equal(0, Fd())
     End Sub
 
+    ' The graph ("График Fd(Fdu)", Command12) of a listed borehole "2" that the borehole list
+    ' lacks (its row is the list's empty last one) draws nothing and leaves the input panel
+    ' (Frame2) and the list's chosen row as they were.
+    <Fact>
+    Public Sub GraphOfABoreholeWithoutARowPutsTheFormBack()
+        Ui.WaitFor(Function() kaktiv = 1 AndAlso Not load_f, 60000)
+        Ui.Answering(Sub()
+                         TwoLayerBorehole()
+                         Dim p = Pile("5")
+                         p.Combo9.Items.Add("2") : p.Combo9.SelectedIndex = 1
+                         p.Show()
+                         MyProject.Forms.BoreholeForm.BoreholeGrid.Row = 1
+                         Ui.Press(p.Command12)
+                     End Sub)
+        Assert.True(Ui.Run(Function() MyProject.Forms.PileCapacityForm.Frame2.Visible AndAlso Not MyProject.Forms.PileCapacityForm.picbox1.Visible))
+        Assert.Equal(1, Ui.Run(Function() MyProject.Forms.BoreholeForm.BoreholeGrid.Row))
+    End Sub
+
     ' A bored pile (Option4, the second type: Ycf = 0.9 in all soils, table 5) of 300 mm: in sand
     ' R comes from formula (12), R = 0.75*a4*(a1*YI'*d + a2*a3*YI*h), with table 6 at ФI = 30
     ' (between 29 and 31): a1 = (24.4 + 34.6)/2 = 29.5, a2 = (45.5 + 64)/2 = 54.75, a3 at
