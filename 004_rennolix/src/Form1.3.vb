@@ -166,7 +166,7 @@ Partial Friend Class Form1
         For idd = 1 To 2
             ' Up to two passes: the first with the live load in Text2(31), the second with it set
             ' to "0". Setting idd to 2 inside the loop leaves just one pass. Text2(31) is restored
-            ' from pro1 at the end.
+            ' from pro1 at the end, and when the run stops.
             If Not CheckedMenuItem.Checked Or Val(Text2(31).Text) = 0 Then
                 idd = 2
             Else
@@ -293,7 +293,7 @@ Partial Friend Class Form1
 
                     ' Command11 and Command12 are saved in Command27 and Command28 because the
                     ' variants below overwrite them. They are restored after the variants, so the
-                    ' next pass saves them as they were, and when the run ends.
+                    ' next pass saves them as they were, and when the run ends or stops.
                     SysText9 = SysText8
                     Command27.Text = Command11.Text
                     Command27.Image = Command11.Image
@@ -374,7 +374,10 @@ Partial Friend Class Form1
                             If iarm_sva <> 0 Then MainForm.Combo10.SelectedIndex = iv
                             If iprkarst = 9 And Grid1.Visible = True Then Picture1_Click(Picture1, New System.EventArgs)
                             b_contr_rasch_plita = False : b_contr_moment = False : b_contr_rqn_epuri = False
-                            Exit Sub
+                            Command11.Text = Command27.Text : Command11.Image = Command27.Image
+                            Command12.Text = Command28.Text : Command12.Image = Command28.Image
+                            Label48.Visible = False : If iarm_sva <> 0 Then MainForm.Label48.Visible = False
+                            Text2(31).Text = pro1 : Exit Sub
                         End If
                         ' CShort(1 / 0) throws because 1 / 0 is Infinity, so control always jumps
                         ' to L1. The merge block there ends in Resume Next, which comes back to On
