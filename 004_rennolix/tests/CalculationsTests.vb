@@ -203,6 +203,32 @@ Public Class ReinforcementRunTests
                     Assert.Empty(Ui.Errors)
                 End Sub)
     End Sub
+
+    ''' <summary>
+    ''' A run without the live load ("Нет" to the question) that the guard stops gives the user's
+    ''' live load back and hides its notice (Label48), as a finished run does.
+    ''' </summary>
+    <Fact>
+    Public Sub AStoppedRunWithoutTheLiveLoadGivesItBack()
+        OnAstra(Sub()
+                    Ui.Answering(Sub() Ui.Press(M.Command33), "Ф3")
+                    Ties()
+                    Try
+                        Ui.Run(Sub()
+                                   M.Text2(31).Text = "0.5"
+                                   If Not M.Check1.Checked Then Ui.Press(M.Check1)
+                                   If Not M.CheckedMenuItem.Checked Then Ui.Press(M.CheckedMenuItem)
+                               End Sub)
+                        Dim said = Ui.Answering(Sub() Ui.Press(M.Command26), "No")
+                        Assert.Contains(said, Function(s) s.Contains("на прижим"))
+                        Assert.Equal({"0.5", "False"}, Ui.Run(Function() {M.Text2(31).Text, CStr(M.Label48.Visible)}))
+                    Finally
+                        Ui.Run(Sub()
+                                   M.CheckedMenuItem.Checked = False : M.Check1.Checked = False
+                               End Sub)
+                    End Try
+                End Sub)
+    End Sub
     ''' <summary>
     ''' "Мх и Му в обеих направлениях" runs each combination of "Все" with the four pairs of
     ''' directions; the run ends with the directions the user set.
