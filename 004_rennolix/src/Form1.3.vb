@@ -285,9 +285,10 @@ Partial Friend Class Form1
                         b_karst_act = False
 
                     End If
-                    ' ityparm is forced to 2 for all karst sub-cases. It is saved in har and
-                    ' restored after the ipr loop.
-                    If iprkarst = 9 And ipr = 1 Then
+                    ' ityparm is forced to 2 for all karst sub-cases, from the first one that runs
+                    ' (b_karst needs ityparm <> 2). It is saved in har and restored after the ipr
+                    ' loop if it was forced.
+                    If iprkarst = 9 And ityparm <> 2 Then
                         har = ityparm : ityparm = 2
                     End If
 
@@ -390,7 +391,7 @@ Partial Friend Class Form1
 38:
                 Next ipr
 
-                If iprkarst = 9 Then
+                If iprkarst = 9 And ityparm = 2 Then
                     ityparm = har
                 End If
                 If iprkarst = 9 And Grid1.Visible = True Then Picture1_Click(Picture1, New System.EventArgs)
