@@ -229,6 +229,44 @@ Public Class ReinforcementRunTests
                     End Try
                 End Sub)
     End Sub
+
+    ''' <summary>
+    ''' A karst combination ("карст" in kombi) whose first sub-case is off runs the sub-case that is
+    ''' on over the karst layout: with the upper right pile left out, the slab's bottom mesh in X
+    ''' takes other steel than on the plain layout.
+    ''' </summary>
+    <Fact>
+    Public Sub AKarstSubCaseAfterAnOffFirstOneRunsOnTheKarstLayout()
+        Dim keep = Ui.Run(Function() New Object() {skarst, b_karst_ch(0), i_skarst})
+        OnAstra(Sub()
+                    Try
+                        NewCapWithLoads("150|5|4|1|1")
+                        Ties()
+                        Ui.Answering(Sub() Ui.Press(M.Command26))
+                        Dim plain = Ui.Run(Function() M.Text10.Text)
+                        Ui.Run(Sub() Ui.Press(M.Command31))
+                        Ui.Run(Sub()
+                                   F.kombi.MS1.TextMatrix(1, 6) = "карст" : F.kombi.Close()
+                                   Ui.Press(M.m_karst_d)
+                               End Sub)
+                        Assert.True(Ui.WaitFor(Function() F.karst.Visible))
+                        Ui.Run(Sub()
+                                   F.karst.AllCapsRadio.Checked = True : F.karst.Button11.PerformClick()
+                                   F.karst.UpperRightCheck.Checked = True : F.karst.Close()
+                               End Sub)
+                        Assert.True(Ui.WaitFor(Function() Timer18Index = 0 AndAlso M.Enabled))
+                        Ui.Answering(Sub() Ui.Press(M.Command26))
+                        Assert.StartsWith("As = ", plain)
+                        Assert.NotEqual(plain, Ui.Run(Function() M.Text10.Text))
+                        Assert.Empty(Ui.Errors)
+                    Finally
+                        Ui.Run(Sub()
+                                   skarst = CStr(keep(0)) : b_karst_ch(0) = CBool(keep(1)) : i_skarst = CShort(keep(2))
+                               End Sub)
+                    End Try
+                End Sub)
+    End Sub
+
     ''' <summary>
     ''' "Мх и Му в обеих направлениях" runs each combination of "Все" with the four pairs of
     ''' directions; the run ends with the directions the user set.
