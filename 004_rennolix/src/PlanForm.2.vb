@@ -153,8 +153,8 @@ Partial Friend Class PlanForm
             scale1 = _scale
             If _scale > fitScale Then _scale = fitScale
             ' Keeps each column at least 3 px wide by widening the step, then recomputes fitScale,
-            ' which depends on liplans.
-            If liplans * _scale <= 3 And _scale <> 0 Then liplans = 3 / _scale + 1 : GoTo 3
+            ' which depends on liplans, from the plan scale.
+            If liplans * _scale <= 3 And _scale <> 0 Then liplans = 3 / _scale + 1 : _scale = scale1 : GoTo 3
             BoreholeForm.BoreholeGrid.Row = hkk
 
             DrawingPanel.ForeColor = Color.Black : _drawPen.Width = 1 : _drawPen.Color = Color.Black
@@ -163,12 +163,12 @@ Partial Friend Class PlanForm
             ProgressBar.Min = 0 : ProgressBar.Value = 0 : ProgressBar.Max = 100 : ProgressBar.Visible = True
 
             hk2 = 0
-            For hkk1 = 0 To _thirdDistance Step liplans * _scale
+            For hkk1 = 0 To _thirdDistance Step liplans * scale1
                 ProgressBar.Value = (hkk1 / _thirdDistance) * 100
                 ' Snaps the last column to the exact end so the second borehole's column is always
                 ' drawn. For example, a distance of 100 with a step of 30 scans 0, 30, 60, then 90
                 ' becomes 100.
-                If hkk1 + (liplans * _scale) > _thirdDistance Then hkk1 = _thirdDistance
+                If hkk1 + (liplans * scale1) > _thirdDistance Then hkk1 = _thirdDistance
                 _distance1 = (hkk1)
                 Call issk()
                 yy1 = Val(SlskviString)
@@ -176,7 +176,7 @@ Partial Friend Class PlanForm
 
                 ' Columns sit side by side, one per step, centred on the panel, whatever hkk1 is.
                 ' A snapped last column still lies next to the previous one.
-                hk = CInt(DrawingPanel.ClientRectangle.Width / 2 - (CInt(_thirdDistance / 2)) - CInt(liplans * _scale / 2))
+                hk = CInt(DrawingPanel.ClientRectangle.Width / 2 - (CInt(_thirdDistance / scale1 * _scale / 2)) - CInt(liplans * _scale / 2))
                 hk = hk + (hk2 * CInt(liplans * _scale)) : hk2 = hk2 + 1
                 For k = 1 To LskviValues(1)
                     hk1 = hk1 + 1
@@ -199,21 +199,21 @@ Partial Friend Class PlanForm
                 Next
             Next
 
-            hk = CInt(DrawingPanel.ClientRectangle.Width / 2 - (_thirdDistance / 2) - CInt(liplans * _scale) - 75)
+            hk = CInt(DrawingPanel.ClientRectangle.Width / 2 - (_thirdDistance / scale1 * _scale / 2) - CInt(liplans * _scale) - 75)
             ' A line every metre from hmax down. The left label is relative to BoreholeForm.Text1, the
             ' right one absolute.
             For yy = hmax To hmin Step -1
-                Graf10.DrawLine(_drawPen, CInt(DrawingPanel.ClientRectangle.Width / 2 + (_thirdDistance / 2) + CInt(liplans * _scale) + 75), CInt(50 + ((hmax - yy) * 1000 * yhod)), hk, CInt(50 + ((hmax - yy) * 1000 * yhod)))
+                Graf10.DrawLine(_drawPen, CInt(DrawingPanel.ClientRectangle.Width / 2 + (_thirdDistance / scale1 * _scale / 2) + CInt(liplans * _scale) + 75), CInt(50 + ((hmax - yy) * 1000 * yhod)), hk, CInt(50 + ((hmax - yy) * 1000 * yhod)))
                 Graf10.DrawString(Format(yy - Val(BoreholeForm.Text1.Text), "0.000"), drawFont1, Brushes.Black, hk, CInt(50 + ((hmax - yy) * 1000 * yhod)) - 10)
-                Graf10.DrawString(Format(yy, "0.000"), drawFont1, Brushes.Black, CInt(DrawingPanel.ClientRectangle.Width / 2 + (_thirdDistance / 2) + CInt(liplans * _scale) + 75) - 20, CInt(50 + ((hmax - yy) * 1000 * yhod)) - 10)
+                Graf10.DrawString(Format(yy, "0.000"), drawFont1, Brushes.Black, CInt(DrawingPanel.ClientRectangle.Width / 2 + (_thirdDistance / scale1 * _scale / 2) + CInt(liplans * _scale) + 75) - 20, CInt(50 + ((hmax - yy) * 1000 * yhod)) - 10)
             Next
 
             If spre2 <> "" Then
-                Graf10.DrawString("Расстояние между скважинами " & Format(_thirdDistance / _scale / 1000, "0.0##") & "м", drawFont1, Brushes.Black, 10, DrawingPanel.ClientRectangle.Height - 25)
+                Graf10.DrawString("Расстояние между скважинами " & Format(_thirdDistance / scale1 / 1000, "0.0##") & "м", drawFont1, Brushes.Black, 10, DrawingPanel.ClientRectangle.Height - 25)
             End If
 
-            Graf10.DrawString("Скв." & spre1, drawFont1, Brushes.Black, DrawingPanel.ClientRectangle.Width / 2 - (_thirdDistance / 2) - CInt(liplans * _scale), 14)
-            If spre2 <> "" Then Graf10.DrawString("Скв." & spre2, drawFont1, Brushes.Black, DrawingPanel.ClientRectangle.Width / 2 + (_thirdDistance / 2), 14)
+            Graf10.DrawString("Скв." & spre1, drawFont1, Brushes.Black, DrawingPanel.ClientRectangle.Width / 2 - (_thirdDistance / scale1 * _scale / 2) - CInt(liplans * _scale), 14)
+            If spre2 <> "" Then Graf10.DrawString("Скв." & spre2, drawFont1, Brushes.Black, DrawingPanel.ClientRectangle.Width / 2 + (_thirdDistance / scale1 * _scale / 2), 14)
 
             ' The pile cap overlay is drawn only when CapsOnSectionCheck is checked.
             If CapsOnSectionCheck.CheckState = CheckState.Unchecked Then GoTo 5673
@@ -237,8 +237,8 @@ Partial Friend Class PlanForm
                         _distance1 = CInt((_savedDistance1 ^ 2 - _distance2 ^ 2 + _thirdDistance ^ 2) / 2 / _thirdDistance)
                         ' With one borehole, the cap is centred in the section.
                         If spre2 = "" Then _distance1 = CInt(_thirdDistance / 2)
-                        hk = CInt(DrawingPanel.ClientRectangle.Width / 2 - (CInt(_thirdDistance / 2)) - CInt(liplans * _scale / 2))
-                        hk = hk + (_distance1)
+                        hk = CInt(DrawingPanel.ClientRectangle.Width / 2 - (CInt(_thirdDistance / scale1 * _scale / 2)) - CInt(liplans * _scale / 2))
+                        hk = hk + CInt(_distance1 / scale1 * _scale)
                         _drawPen.Width = 2
                         Dim b_f As New SolidBrush(ColorTranslator.FromOle(likisp(IshFTable(k), 2)))
 
