@@ -182,6 +182,50 @@ Public Class PlanSectionTests
         End Try
     End Sub
 
+    ''' <summary>Draws the section between boreholes 1 and 2, 10 m apart, with the given step
+    ''' (mm), from a point between them; returns what the dialogs said.</summary>
+    Private Shared Function SectionOneToTwo(p As PlanForm, stepMm As String) As Collections.Generic.List(Of String)
+        Return Ui.Answering(Sub()
+                                p.ToolStripButton28.PerformClick()
+                                Dim bx = Field(Of Integer())(p, "lprsx"), by = Field(Of Integer())(p, "lprsy")
+                                MouseAt(p, (bx(1) + bx(2)) \ 2, by(1) + 10)
+                                ClickPlan(p)
+                            End Sub, stepMm)
+    End Function
+
+    ''' <summary>A section wider than the panel is drawn at a smaller scale: from the first
+    ''' borehole's column to the last one's it spans its 10 m and one 1 m step at that scale.</summary>
+    <Fact>
+    Public Sub SectionWiderThanThePanelIsFittedToIt()
+        Dim p = OpenPlan()
+        Try
+            SectionOneToTwo(p, "1000")
+            Ui.Run(Sub()
+                       Dim bmp = CType(p.DrawingPanel.Image, Bitmap)
+                       Dim xs = Enumerable.Range(0, bmp.Width).Where(Function(x) Enumerable.Range(0, p.DrawingPanel.ClientSize.Height).Any(Function(y) bmp.GetPixel(x, y).ToArgb() = Loam.ToArgb())).ToList()
+                       Dim sc = Field(Of Single)(p, "_scale")
+                       Dim bx = Field(Of Integer())(p, "lprsx")
+                       Assert.True(sc * 11000 < bx(2) - bx(1))
+                       Assert.Equal(sc * 11000, xs.Max() - xs.Min(), 8.0)
+                   End Sub)
+        Finally
+            ClosePlan()
+        End Try
+    End Sub
+
+    ''' <summary>A step too fine for the section's scale (30 mm over 10 m) is widened to columns
+    ''' of 3 px, and the section is drawn.</summary>
+    <Fact>
+    Public Sub FineStepOnAWideSectionIsWidened()
+        Dim p = OpenPlan()
+        Try
+            Assert.Single(SectionOneToTwo(p, "30"))
+            Assert.InRange(Ui.Run(Function() Field(Of Integer)(p, "liplans") * Field(Of Single)(p, "_scale")), 3.0F, 4.0F)
+        Finally
+            ClosePlan()
+        End Try
+    End Sub
+
     ''' <summary>Cap 2's section runs between boreholes 3 and 2, mostly along Y. Its pedestals
     ''' are doubled along Y (flag 2 at character 50 of column 93), 0.8 m in Y (column 43), 0.4 m
     ''' in X (column 42), 600 mm apart (column 128), above a cap lowered by 0.5 m. They are cut
