@@ -1039,13 +1039,15 @@ Partial Friend Class Form1
         If PileCapacityForm.Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
             nsvam = nmmax_sv
             If bindxx Then HelpText.Text = HelpText.Text + "Yn*Mmax на тело сваи от грунта : " + Format(nycrryn * nmmax_sv, "0.000") + "тм" & vbCrLf
+        Else
+            nsvam = 0
         End If
         If bindxx Then
             HelpText.Text = HelpText.Text + "Момент Yn*Mx на оголовок сваи : " + Format(nycrryn * dmtecx, "0.000") + "тм" & vbCrLf
             HelpText.Text = HelpText.Text + "Момент Yn*My на оголовок сваи : " + Format(nycrryn * dmtecy, "0.000") + "тм" & vbCrLf
         End If
-        ' nsvam is only assigned here and at the ground step. Without the ground calculation it
-        ' starts from its previous value.
+        ' nsvam is this pass's pile moment: the ground's Mmax (0 without the ground calculation),
+        ' raised to the head moments.
         If nsvam < dmtecx Then nsvam = dmtecx
         If nsvam < dmtecy Then nsvam = dmtecy
         If IspMFlag = True Then
