@@ -239,6 +239,28 @@ Public Class ClusterCheckTests
     End Sub
 
     ''' <summary>
+    ''' The tested M (3 t*m, Yc,g 1.2) against two piles in one row, whose heads take My: 8 t*m is over
+    ''' it, then 1 t*m, the next load, is checked with its own moment.
+    ''' </summary>
+    <Fact>
+    Public Sub KustChecksEachLoadWithItsOwnPileMoment()
+        OnAstra(Sub()
+                    NewCapWithLoads("100|0|8|0|0", "100|0|1|0|0")
+                    Ui.Answering(Sub() Ui.Press(M.Button3), "110101")
+                    Ui.Run(Sub()
+                               M.Text2(0).Text = "2" : M.Text2(4).Text = "1" : M.Text2(13).Text = "200/10/200/3"
+                           End Sub)
+                    Dim kust = Function(c As Integer)
+                                   Ui.Run(Sub() M.Combo10.SelectedIndex = c)
+                                   Ui.Answering(Sub() Ui.Press(M.Command1))
+                                   Return Ui.Run(Function() M.HelpText.Text)
+                               End Function
+                    Assert.Contains("Превышена заданная предельно допустимая нагрузка M !", kust(1))
+                    Assert.DoesNotContain("нагрузка M !", kust(2))
+                End Sub)
+    End Sub
+
+    ''' <summary>
     ''' With the capacity by soil and the negative friction to the depth of settlement (argreg2),
     ''' piles on rock take their length as that depth; its pass of the capacity turns fi's sign
     ''' (erffef), and the user's choice, ererea, comes back after it.
