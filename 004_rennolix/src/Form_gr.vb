@@ -719,8 +719,8 @@ e1:
 	End Sub
 	
 	Private Sub Command6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command6.Click
-		' A value of 0.1 still passes the test, so the zoom can step down to about zero, where the
-		' section shrinks to a point.
+		' Zoom shrinks in 0.1 steps down to 0.1. The Single holds that last step as 0.09999993,
+		' just under 0.1, so the test stops there and the zoom never reaches zero.
 		If fsc_corr >= 0.1 Then
 			fsc_corr = fsc_corr - 0.1
 			ris()
