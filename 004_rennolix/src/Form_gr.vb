@@ -753,7 +753,9 @@ e1:
 	End Sub
 	
 	Private Sub Form_gr_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
-		If IsLoaded = False Then Exit Sub
+		' Minimized, the form reads its title-bar size (about 160 x 28 px on Windows), which would
+		' leave the box no height, and ris's bitmap can't be made; restoring raises Resize again.
+		If IsLoaded = False Or Me.WindowState = System.Windows.Forms.FormWindowState.Minimized Then Exit Sub
 		
 		' Minimum size 8100 x 6660 twips. Setting Width or Height here raises Resize again, and
 		' that pass finds the size within limits.
