@@ -11,6 +11,11 @@ Friend Class Form_gr
 	Dim IsLoaded As Boolean = False
 	
 	''' <summary>
+	''' True while ris shows its error box, whose closing activates the form again.
+	''' </summary>
+	Dim ShowingError As Boolean = False
+	
+	''' <summary>
 	''' Redraws the whole diagram into a new bitmap from the current input fields, the calculated
 	''' results and the toolbar layer states. The picture box only receives the bitmap if drawing
 	''' finishes without error.
@@ -654,7 +659,9 @@ Friend Class Form_gr
 ' Any runtime error while drawing lands here; DiagramBox keeps its previous image and the user is
 ' told to check the input.
 e1: 
+		ShowingError = True
 		MsgBox("Ошибка отрисовки стены. Проверьте корректность заданных исходных данных.", MsgBoxStyle.Critical, "Ошибка")
+		ShowingError = False
 	End Sub
 	
 	''' <summary>
@@ -729,10 +736,11 @@ e1:
 	
 	''' <summary>
 	''' Redraws whenever the form regains focus, so edits made on the main form appear without a
-	''' manual refresh.
+	''' manual refresh. The focus that ris's own error box gives back on closing draws nothing:
+	''' that redraw would fail again and show the box without end.
 	''' </summary>
 	Private Sub Form_gr_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
-		ris()
+		If Not ShowingError Then ris()
 	End Sub
 	
 	Private Sub Form_gr_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
