@@ -136,6 +136,13 @@ Public Class RetainingWallTests
                                         g.DiagramBox.Image = Nothing
                                         g.ToolStripButton7.PerformClick()
                                         Assert.NotNull(g.DiagramBox.Image)
+                                        ' Minimized, the scheme is not laid out from its minimized size (on
+                                        ' Windows that left the box no height, and drawing threw).
+                                        Dim box = g.DiagramBox.Size, sw = Stopwatch.StartNew()
+                                        g.WindowState = FormWindowState.Minimized
+                                        Do While sw.ElapsedMilliseconds < 1000 : Application.DoEvents() : Loop
+                                        Assert.Equal(box, g.DiagramBox.Size)
+                                        g.WindowState = FormWindowState.Normal
                                         g.Close()
                                         Assert.False(g.Visible)
                                         Assert.True(w.Enabled)
